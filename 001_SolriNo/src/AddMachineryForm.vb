@@ -1,3 +1,4 @@
+Imports SolriNo.ExceptionHandling
 Imports System.Text.RegularExpressions
 
 Public Class AddMachineryForm

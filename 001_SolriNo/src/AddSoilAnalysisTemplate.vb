@@ -1,3 +1,4 @@
+Imports SolriNo.ExceptionHandling
 Imports Alriria.BlackBoxAPI.Client.Api
 Imports Alriria.BlackBoxAPI.Client.Model
 

@@ -10,13 +10,6 @@ Partial Public Class BBCoreWSHelper
     End Sub
 
     ''' <summary>
-    ''' Only the API key goes with the request, so no user login is needed.
-    ''' </summary>
-    Public Shared Sub ReadBoundaryFromWebTrack(Boundary As String)
-        Call ConnectionErrorUtil.withConnection(Sub() Call BlackBoxCoreWebService.ReadBoundaryFromWebTrack(APIKey, Boundary))
-    End Sub
-
-    ''' <summary>
     ''' Like DownloadBoundaryForField, this sends the stored username and password rather than
     ''' UserGuid.
     ''' </summary>
@@ -86,11 +79,11 @@ Partial Public Class BBCoreWSHelper
     ''' Only the API key goes with the search, so this works without a logged-in user.
     ''' </summary>
     Public Shared Function GetLatLngFromSearch(SearchString As String) As PointF
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetLatLngFromSearch(APIKey, SearchString))
+        Return ConnectionErrorUtil.withConnection(Function() GetLocationFromSearch(SearchString))
     End Function
 
     Public Shared Function GetFarmLatLng(CustomerGuid As String) As PointF
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetFarmLatLng(apikey, UserGuid, CustomerGuid))
+        Return ConnectionErrorUtil.withConnection(Function() GetFarmLocationFromCustomerPostcode(CustomerGuid))
     End Function
 
     Public Shared Sub AddBoundaryJobToWT3DB(CustomerGuid As String, FarmGuid As String, FieldGuid As String, Filename As String, FieldSize As Double)
@@ -116,15 +109,11 @@ Partial Public Class BBCoreWSHelper
     End Function
 
     Public Shared Sub GetListOfJobsAfterDate(FieldGuid As String, FromDate As Date, ToDate As Date)
-        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.GetListOfJobsAfterDate(APIKey, UserGuid, FieldGuid, FromDate, ToDate))
-    End Sub
-
-    Public Shared Sub GetListOfFilesForField(FieldGuid As String)
-        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.GetListOfFilesForField(APIKey, UserGuid, FieldGuid))
+        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.GetListOfJobsForFieldAfterDate(APIKey, UserGuid, FieldGuid, FromDate, ToDate))
     End Sub
 
     Public Shared Sub GetListOfJobs(FieldGuid As String)
-        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.GetListOfJobs(APIKey, UserGuid, FieldGuid))
+        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.GetListOfJobsForField(APIKey, UserGuid, FieldGuid))
     End Sub
 
     Public Shared Sub GetListOfJobsForThisDate(StartDate As Date, EndDate As Date)
@@ -133,13 +122,6 @@ Partial Public Class BBCoreWSHelper
 
     Public Shared Sub GetListOfJobsForThisDateNew(StartDate As Date, EndDate As Date)
         Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.GetListOfJobsForThisDateNew(APIKey, UserGuid, StartDate, EndDate))
-    End Sub
-
-    ''' <summary>
-    ''' showStatus defaults to True and is passed straight to the service.
-    ''' </summary>
-    Public Shared Sub ProcessInbox(Optional showStatus As Boolean = True)
-        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.ProcessInbox(APIKey, UserGuid, showStatus))
     End Sub
 
     ''' <summary>
@@ -167,60 +149,40 @@ Partial Public Class BBCoreWSHelper
                                                   End Function)
     End Function
 
-    Public Shared Sub DeleteJobByGuid(JobGuid As String)
-        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.DeleteJob(APIKey, UserGuid, JobGuid))
-    End Sub
-
     ''' <summary>
     ''' JobGuids must not be Nothing. ToArray runs inside the wrapped call, so a Nothing list fails
     ''' there. All GUIDs go to the service in one request.
     ''' </summary>
     Public Shared Sub DeleteJobs(JobGuids As List(Of String))
-        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.DeleteJobs(APIKey, UserGuid, JobGuids.ToArray()))
-    End Sub
-
-    Public Shared Sub SyncJobWithDevice(JobGuid As String, DeviceGuid As String)
-        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.SyncJobWithDevice(APIKey, UserGuid, DeviceGuid, JobGuid))
+        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.DeleteJob(APIKey, UserGuid, JobGuids.ToArray()))
     End Sub
 
     Public Shared Sub CopyJobWithDeviceArchiveFolder(JobGuid As String, DeviceGuid As String)
-        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.CopyJobWithDevice(APIKey, UserGuid, DeviceGuid, JobGuid))
-    End Sub
-
-    Public Shared Sub UploadFileToInbox(ByVal FullFileName As String, ShortFilename As String)
-        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.UploadFileToInbox(APIKey, UserGuid, FullFileName, ShortFilename))
-    End Sub
-
-    Public Shared Sub UploadFileToFolder(ByVal FullFilename As String, ShortFilename As String, Folder As String)
-        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.UploadJobToFolder(APIKey, UserGuid, FullFilename, ShortFilename, Folder))
-    End Sub
-
-    Public Shared Sub UploadFileToDeviceFolder(ByVal FullFilename As String, ShortFilename As String, Folder As String, DeviceGuid As String)
-        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.UploadFileToDeviceVRTFolder(APIKey, UserGuid, DeviceGuid, FullFilename, ShortFilename, Folder))
+        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.CopyJobToDeviceArchive(APIKey, UserGuid, JobGuid, DeviceGuid))
     End Sub
 
     Public Shared Function GetListOfFilesBBA(DeviceGuid As String) As String()
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfFilesBBA(APIKey, UserGuid, DeviceGuid))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfFilesFromDeviceFolderBBA(APIKey, UserGuid, DeviceGuid))
     End Function
 
     Public Shared Function GetListOfFilesPlanned(DeviceGuid As String) As String()
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfFilesXMLVRT(APIKey, UserGuid, DeviceGuid))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfFilesFromDeviceFolderPlanned(APIKey, UserGuid, DeviceGuid))
     End Function
 
     Public Shared Function GetListOfFilesShapeVRT(DeviceGuid As String) As String()
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfFilesShapeVRT(APIKey, UserGuid, DeviceGuid))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfFilesFromDeviceFolderShapeVRT(APIKey, UserGuid, DeviceGuid))
     End Function
 
     Public Shared Function GetListOfFilesCompleted(DeviceGuid As String) As String()
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfFilesCompleted(APIKey, UserGuid, DeviceGuid))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfFilesFromDeviceFolderCompleted(APIKey, UserGuid, DeviceGuid))
     End Function
 
     Public Shared Function GetListOfFilesArchive(DeviceGuid As String) As String()
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfFilesArchive(APIKey, UserGuid, DeviceGuid))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfFilesFromDeviceFolderArchive(APIKey, UserGuid, DeviceGuid))
     End Function
 
     Public Shared Function GetListOfFilesFromFolder(Folder As String) As String()
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfFilesFromFolder(APIKey, UserGuid, Folder))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfFiles(APIKey, UserGuid, Folder))
     End Function
 
     Public Shared Sub DownloadNonZipFile(ByVal FullFilename As String, ShortFilename As String, Folder As String)
@@ -247,27 +209,27 @@ Partial Public Class BBCoreWSHelper
     End Sub
 
     Public Shared Sub RemoveXMLVRTFileFromDeviceFolder(JobFilename As String, DeviceGuid As String)
-        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.RemoveXMLVRTFileFromFolder(APIKey, UserGuid, DeviceGuid, JobFilename))
+        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.RemoveXMLVRTJobFromDevice(APIKey, UserGuid, JobFilename, DeviceGuid))
     End Sub
 
     Public Shared Sub RemoveBBAVRTFileFromDeviceFolder(JobFilename As String, DeviceGuid As String)
-        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.RemoveBBAVRTFileFromFolder(APIKey, UserGuid, DeviceGuid, JobFilename))
+        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.RemoveBBAVRTJobFromDevice(APIKey, UserGuid, JobFilename, DeviceGuid))
     End Sub
 
     Public Shared Sub RemoveShapeVRTFileFromDeviceFolder(JobFilename As String, DeviceGuid As String)
-        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.RemoveShapeVRTFileFromFolder(APIKey, UserGuid, DeviceGuid, JobFilename))
+        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.RemoveShapeVRTJobFromDevice(APIKey, UserGuid, JobFilename, DeviceGuid))
     End Sub
 
     Public Shared Sub RemoveCompletedFileFromDeviceFolder(JobFilename As String, DeviceGuid As String)
-        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.RemoveCompletedFileFromDeviceCompletedFolder(APIKey, UserGuid, DeviceGuid, JobFilename))
+        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.RemoveCompletedJobFromDevice(APIKey, UserGuid, JobFilename, DeviceGuid))
     End Sub
 
     Public Shared Sub ArchiveFileFromDeviceFolder(JobFilename As String, DeviceGuid As String)
-        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.CopyFileToArchive(APIKey, UserGuid, DeviceGuid, DeviceGuid, JobFilename))
+        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.ArchiveCompletedJobForDevice(APIKey, UserGuid, JobFilename, DeviceGuid))
     End Sub
 
     Public Shared Sub UnArchiveFileFromDeviceFolder(JobFilename As String, DeviceGuid As String)
-        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.UnArchiveFile(APIKey, UserGuid, DeviceGuid, JobFilename))
+        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.UnArchiveCompletedJobForDevice(APIKey, UserGuid, JobFilename, DeviceGuid))
     End Sub
 
     Public Shared Sub SaveScoutSettings(DeviceGuid As String, ScoutDeviceSettings As BBCoreWS.ScoutSettings)
@@ -279,15 +241,15 @@ Partial Public Class BBCoreWSHelper
     End Function
 
     Public Shared Sub RequestLogCommand(DeviceGuid As String)
-        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.SendCommandRequestLogs(APIKey, UserGuid, DeviceGuid))
+        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.RequestLogStatus(APIKey, UserGuid, DeviceGuid))
     End Sub
 
     Public Shared Function RequestLastLog(DeviceGuid As String) As String
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.ReadLastLogMessages(APIKey, UserGuid, DeviceGuid))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.ReadLastLog(APIKey, UserGuid, DeviceGuid))
     End Function
 
     Public Shared Function ProcessScoutDataForThisDevice(DeviceGuid As String) As Boolean
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.ProcessScoutDataForThisDevice(APIKey, UserGuid, DeviceGuid))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.ProcessDeviceCompletedScoutData(APIKey, UserGuid, DeviceGuid))
     End Function
 
     ''' <summary>
@@ -309,7 +271,7 @@ Partial Public Class BBCoreWSHelper
     End Function
 
     Public Shared Function GetNumJobsForThisField(FieldGuid As String) As Long
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetNumJobsForThisField(APIKey, UserGuid, FieldGuid))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetNumOfJobsForField(APIKey, UserGuid, FieldGuid))
     End Function
 
     Public Shared Function DeleteField(FieldGuid As String) As Boolean
@@ -329,7 +291,7 @@ Partial Public Class BBCoreWSHelper
     End Function
 
     Public Shared Function GetNumJobsForThisFarm(CustomerGuid As String, FarmGuid As String) As Long
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetNumJobsForThisFarm(APIKey, UserGuid, CustomerGuid, FarmGuid))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetNumOfJobsForFarm(APIKey, UserGuid, CustomerGuid, FarmGuid))
     End Function
 
     Public Shared Function DeleteFarm(FarmGuid As String) As Boolean
@@ -337,7 +299,7 @@ Partial Public Class BBCoreWSHelper
     End Function
 
     Public Shared Function GetNumJobsForThisCustomer(CustomerGuid As String) As Long
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetNumJobsForThisCustomer(APIKey, UserGuid, CustomerGuid))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetNumOfJobsForCustomer(APIKey, UserGuid, CustomerGuid))
     End Function
 
     Public Shared Function DeleteCustomer(CustomerGuid As String) As Boolean
@@ -345,19 +307,15 @@ Partial Public Class BBCoreWSHelper
     End Function
 
     Public Shared Function MoveJobs(OldCustomerGuid As String, OldFarmGuid As String, OldFieldGuid As String, NewCustomerGuid As String, NewFarmGuid As String, NewFieldGuid As String) As Boolean
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.MoveListOfJobs(APIKey, UserGuid, OldCustomerGuid, OldFarmGuid, OldFieldGuid, NewCustomerGuid, NewFarmGuid, NewFieldGuid))
-    End Function
-
-    Public Shared Function GetListOfLogFiles(DeviceGuid As String) As String()
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfLogFiles(APIKey, UserGuid, DeviceGuid))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.MoveJobsToNewField(APIKey, UserGuid, OldCustomerGuid, OldFarmGuid, OldFieldGuid, NewCustomerGuid, NewFarmGuid, NewFieldGuid))
     End Function
 
     Public Shared Function RequestStealthLogFile(DeviceGuid As String, Filename As String) As String
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.RequestStealthLogFile(APIKey, UserGuid, DeviceGuid, Filename))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.ReadStealthLogFile(APIKey, UserGuid, DeviceGuid, Filename))
     End Function
 
     Public Shared Function DeleteStealthLogFile(DeviceGuid As String, Filename As String) As String
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.DeleteStealthLogFile(APIKey, UserGuid, DeviceGuid, Filename))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.DeleteLogFile(APIKey, UserGuid, DeviceGuid, Filename))
     End Function
 
     Public Shared Function EditJobDetails(JobGuid As String, VehicleName As String, ImplementName As String, OperatorName As String, JobType As String, Width As Double, LayerName As String, FillColour As String) As Boolean
@@ -369,7 +327,7 @@ Partial Public Class BBCoreWSHelper
     ''' instead.
     ''' </summary>
     Public Shared Function MoveJob(JobGuid As String, CustomerName As String, FarmName As String, FieldName As String) As Boolean
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.MoveJobWithNames(BBCoreWSHelper.APIKey, BBCoreWSHelper.UserGuid, JobGuid, CustomerName, FarmName, FieldName))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.MoveJobToField(BBCoreWSHelper.APIKey, BBCoreWSHelper.UserGuid, JobGuid, CustomerName, FarmName, FieldName))
     End Function
 
     ''' <summary>
@@ -394,18 +352,6 @@ Partial Public Class BBCoreWSHelper
                                                   End Function)
     End Function
 
-    Public Shared Function GetListOfScoutFiles(DeviceGuid As Object) As String()
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfScoutFiles(APIKey, UserGuid, DeviceGuid))
-    End Function
-
-    Public Shared Function GetMasterRecordFile(Filename As String) As String
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetMasterRecordFile(APIKey, UserGuid, Filename))
-    End Function
-
-    Public Shared Function GetScoutFile(DeviceGuid As String, Filename As String) As String
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetScoutFile(APIKey, UserGuid, DeviceGuid, Filename))
-    End Function
-
     ''' <summary>
     ''' Returns the URL of the user's job zip file, logging in first if UserGuid is empty.
     ''' </summary>
@@ -422,16 +368,12 @@ Partial Public Class BBCoreWSHelper
                                                   End Function)
     End Function
 
-    Public Shared Function ZipXMLFilesForDownload(FileList As String) As String
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.ZipVRTFilesForDownload(APIKey, UserGuid, FileList))
-    End Function
-
     Public Shared Function UpdateBoundaryFile(oldXMLFilename As String, newXMlFilename As String, PositionString As String) As Boolean
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.UpdateBoundaryFile(APIKey, UserGuid, oldXMLFilename, newXMlFilename, PositionString))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.UpdateBoundaryPositionsWithNewFilename(APIKey, UserGuid, oldXMLFilename, newXMlFilename, PositionString))
     End Function
 
     Public Shared Function MoveListOfJobs(JobGuid As String, CustomerGuid As String, FarmGuid As String, FieldGuid As String) As Boolean
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.MoveListOfJobs(APIKey, UserGuid, JobGuid, CustomerGuid, FarmGuid, FieldGuid))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.MoveSingleJobToNewField(APIKey, UserGuid, JobGuid, CustomerGuid, FarmGuid, FieldGuid))
     End Function
 
     Public Shared Function GetSoilSampleJobIdFromSampleJobId(SampleId As Long) As Long
@@ -439,23 +381,23 @@ Partial Public Class BBCoreWSHelper
     End Function
 
     Public Shared Sub GetListOfSamplePlans(FieldGuid As String)
-        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.GetListOfSamplePlans(APIKey, UserGuid, FieldGuid))
+        Call ConnectionErrorUtil.withConnection(Sub() GetSoiLSamplePlansByStatusAndField(FieldGuid))
     End Sub
 
     Public Shared Function AddpHResult(SoilSampleJobId As Long, FieldGuid As String, SampleRef As String, phValue As Single) As Boolean
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.AddpHResult(APIKey, UserGuid, SoilSampleJobId, FieldGuid, SampleRef, phValue))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.SetSampleResultsForpH(APIKey, UserGuid, SoilSampleJobId, FieldGuid, SampleRef, phValue))
     End Function
 
     Public Shared Function GetListOfpHValues(SoilSampleJobId As Long) As Long
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfpHValues(APIKey, UserGuid, SoilSampleJobId, mSamplePoints))
+        Return ConnectionErrorUtil.withConnection(Function() If(GetSampleResultsForpH(SoilSampleJobId), CustomerData.SampleResults.Count, 0))
     End Function
 
     Public Shared Function AddPKMgpHResult(SoilSampleJobId As Long, FieldGuid As String, SampleRef As String, pValue As Single, kValue As Single, mgValue As Single, phValue As Single) As Boolean
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.AddPKMgpHResult(APIKey, UserGuid, SoilSampleJobId, FieldGuid, SampleRef, pValue, kValue, mgValue, phValue))
+        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.SetSampleResultsForPKMgpH(APIKey, UserGuid, SoilSampleJobId, FieldGuid, SampleRef, pValue, kValue, mgValue, phValue))
     End Function
 
     Public Shared Function GetListOfPKMgpHValues(SoilSampleJobId As Long) As Long
-        Return ConnectionErrorUtil.withConnection(Function() BlackBoxCoreWebService.GetListOfPKMgpHValues(APIKey, UserGuid, SoilSampleJobId, mSamplePoints))
+        Return ConnectionErrorUtil.withConnection(Function() If(GetSampleResultsForpHMgK(SoilSampleJobId), CustomerData.SampleResults.Count, 0))
     End Function
 
 End Class

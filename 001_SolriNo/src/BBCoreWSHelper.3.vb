@@ -232,23 +232,6 @@ Partial Public Class BBCoreWSHelper
         Return ListOfLimeProductsRanges
     End Function
 
-    Public Shared Function AddLimeProduct(ByVal ProductName As String, ByVal ProductAmountPer1T As Single, ByVal TargetpH As Single, ByVal RangeMethod As Int16, ByVal HighestRate As Single, ByVal RangeValues As List(Of LimeProductsRange))
-        Return ConnectionErrorUtil.withConnection(Function()
-                                                      If UserGuid = "" Then
-                                                          UserGuid = BlackBoxCoreWebService.LoginNew(APIKey, Settings.username, Settings.password, expired, badapi)
-                                                      End If
-
-                                                      If UserGuid <> "" Then
-                                                          ' The reply is not inspected. True means only that a
-                                                          ' session existed and the call returned without an
-                                                          ' exception. False means no login was possible.
-                                                          Dim retstr As String = BlackBoxCoreWebService.AddLimeProduct(APIKey, UserGuid, ProductName, ProductAmountPer1T, TargetpH, RangeMethod, HighestRate, RangeValues)
-                                                          Return True
-                                                      End If
-                                                      Return False
-                                                  End Function)
-    End Function
-
     Public Shared Function EditLimeProduct(ByVal ProductId As Long, ByVal ProductName As String, ByVal ProductAmountPer1T As Single, ByVal TargetpH As Single, ByVal RangeMethod As Int16, ByVal HigherRate As Single, ByVal RangeValues As List(Of LimeProductsRange), ByVal CustomColours As Boolean)
         Return ConnectionErrorUtil.withConnection(Function()
                                                       If UserGuid = "" Then
@@ -290,7 +273,7 @@ Partial Public Class BBCoreWSHelper
                                                ' No login is attempted here. UserGuid must already
                                                ' hold a session from an earlier call such as one of
                                                ' the list loaders.
-                                               BlackBoxCoreWebService.AddSampleJob(APIKey, UserGuid, CustomerGuid, FarmGuid, FieldGuid, BoundaryGuid, SamplePlanGuid, SampleResultsGuid, ZoneMapGuid)
+                                               BlackBoxCoreWebService.AddNewSamplingJobFeb2021(APIKey, UserGuid, CustomerGuid, FarmGuid, FieldGuid, BoundaryGuid, SamplePlanGuid, SampleResultsGuid, ZoneMapGuid)
                                            End Sub)
     End Sub
 
@@ -314,7 +297,7 @@ Partial Public Class BBCoreWSHelper
         Return ConnectionErrorUtil.withConnection(Function()
                                                       ' No login is attempted, so UserGuid must already
                                                       ' hold a session.
-                                                      Dim retstr As String = BlackBoxCoreWebService.GetFilenameForJob(APIKey, UserGuid, JobId)
+                                                      Dim retstr As String = BlackBoxCoreWebService.GetFilenameFromJobId(APIKey, UserGuid, JobId)
                                                       Return retstr
                                                   End Function)
     End Function
@@ -323,7 +306,7 @@ Partial Public Class BBCoreWSHelper
         Return ConnectionErrorUtil.withConnection(Function()
                                                       ' No login is attempted, so UserGuid must already
                                                       ' hold a session.
-                                                      Dim retstr As String = BlackBoxCoreWebService.GetFilenameForJobGuid(APIKey, UserGuid, JobGUID)
+                                                      Dim retstr As String = BlackBoxCoreWebService.GetFilenameFromJobGUID(APIKey, UserGuid, JobGUID)
                                                       Return retstr
                                                   End Function)
     End Function
@@ -333,7 +316,7 @@ Partial Public Class BBCoreWSHelper
         ConnectionErrorUtil.withConnection(Sub()
                                                ' Relies on an existing session. The service reply
                                                ' is not returned to the caller.
-                                               BlackBoxCoreWebService.GetListOfPHSummaryRecordsForField(APIKey, UserGuid, FieldGUID)
+                                               BlackBoxCoreWebService.GetPHSummaryRecordsForThisUserAndField(APIKey, UserGuid, FieldGUID)
                                            End Sub)
     End Sub
     Public Shared Function DeletepHSummaryRecord(ByVal SummaryId As Long) As Boolean
@@ -353,7 +336,7 @@ Partial Public Class BBCoreWSHelper
         ConnectionErrorUtil.withConnection(Sub()
                                                ' Relies on an existing session. The service reply
                                                ' is not returned to the caller.
-                                               BlackBoxCoreWebService.GetListOfPHSummaryRecordsForFarm(APIKey, UserGuid, farmguid)
+                                               BlackBoxCoreWebService.GetPHSummaryRecordsForThisUserAndFarm(APIKey, UserGuid, farmguid)
                                            End Sub)
     End Sub
 
@@ -361,7 +344,7 @@ Partial Public Class BBCoreWSHelper
         ConnectionErrorUtil.withConnection(Sub()
                                                ' Relies on an existing session. The service reply
                                                ' is not returned to the caller.
-                                               BlackBoxCoreWebService.GetListOfPKMgSummaryRecordsForFarm(APIKey, UserGuid, FarmGuid)
+                                               BlackBoxCoreWebService.GetPKMgSummaryRecordsForThisUserAndFarm(APIKey, UserGuid, FarmGuid)
                                            End Sub)
     End Sub
 

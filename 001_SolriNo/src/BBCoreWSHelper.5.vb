@@ -554,7 +554,7 @@ Partial Public Class BBCoreWSHelper
         End If
     End Sub
 
-    Public Shared Sub UploadFileToDeviceFolder(ByVal LocalFilename As String, ByVal SerialNo As String, ByVal DeviceFolderFilename As String, ByVal subFolder As String)
+    Public Shared Sub UploadFileToDeviceFolder(ByVal LocalFilename As String, ByVal DeviceFolderFilename As String, ByVal subFolder As String, ByVal SerialNo As String)
         If UserGuid = "" Then
             'Do the login
             UserGuid = BlackBoxCoreWebService.LoginNew(APIKey, Settings.username, Settings.password, expired, badapi)

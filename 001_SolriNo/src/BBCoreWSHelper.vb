@@ -312,7 +312,7 @@ Partial Public Class BBCoreWSHelper
                  UserGuid = BlackBoxCoreWebService.LoginNew(APIKey, Settings.username, Settings.password, expired, badapi)
              End If
              If UserGuid <> "" Then
-                 s = BlackBoxCoreWebService.GetListOfCustomerFarms(APIKey, UserGuid, CustomerGUID)
+                 s = BlackBoxCoreWebService.GetListOfFarmsFaster(APIKey, UserGuid, CustomerGUID)
 
                  If s <> "" Then
                      Dim Farms As String() = s.Split("¬"c)
@@ -351,7 +351,7 @@ Partial Public Class BBCoreWSHelper
                   UserGuid = BlackBoxCoreWebService.LoginNew(APIKey, Settings.username, Settings.password, expired, badapi)
               End If
               If UserGuid <> "" Then
-                s = BlackBoxCoreWebService.GetListOfFarmFields(APIKey, UserGuid, FarmGUID)
+                s = BlackBoxCoreWebService.GetListOfFieldsFaster(APIKey, UserGuid, FarmGUID)
 
                   If s <> "" Then
                       Dim Fields As String() = s.Split("¬"c)
@@ -591,7 +591,7 @@ Partial Public Class BBCoreWSHelper
   Public Shared Sub AddDevice(DeviceName As String, DeviceTypeId As Short, DeviceTrack As Short, DeviceModel As Short)
     ConnectionErrorUtil.withConnection(
            Sub()
-               BlackBoxCoreWebService.AddNewDevice(APIKey, UserGuid, DeviceName, DeviceTypeId, DeviceTrack, DeviceModel)
+               BlackBoxCoreWebService.AddDevice(APIKey, UserGuid, DeviceName, DeviceTypeId, DeviceTrack, DeviceModel)
            End Sub)
   End Sub
 
@@ -604,7 +604,7 @@ Partial Public Class BBCoreWSHelper
   Public Shared Function DeleteDevice(DeviceGuid As String) As Boolean
     Return ConnectionErrorUtil.withConnection(
        Function()
-           Return BlackBoxCoreWebService.RemoveDevice(APIKey, UserGuid, DeviceGuid)
+           Return BlackBoxCoreWebService.DeleteDevice(APIKey, UserGuid, DeviceGuid)
        End Function)
   End Function
   Public Shared Sub UpdateListOfDeviceTypes()

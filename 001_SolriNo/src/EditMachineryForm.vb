@@ -1,3 +1,4 @@
+Imports SolriNo.ExceptionHandling
 Imports Alriria.BlackBoxAPI.Client.Model
 Imports System.Text.RegularExpressions
 Public Class EditMachineryForm

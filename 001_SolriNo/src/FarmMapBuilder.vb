@@ -81,22 +81,22 @@ Public Class FarmMapBuilder
                 ' This second assignment replaces the contour extents, so the field name is
                 ' centred on the working boundary. Records without data for this nutrient keep
                 ' MapExtents as Nothing and get no label.
-                mapName.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
+                mapName.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
             End If
 
             If nutrient = "K" AndAlso r.K IsNot Nothing AndAlso r.K.Nutrient IsNot Nothing Then
                 mapName.MapExtents = mapDisplay.AddContourMap(r.K.Nutrient.Filename)
-                mapName.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
+                mapName.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
             End If
 
             If nutrient = "Mg" AndAlso r.Mg IsNot Nothing AndAlso r.Mg.Nutrient IsNot Nothing Then
                 mapName.MapExtents = mapDisplay.AddContourMap(r.Mg.Nutrient.Filename)
-                mapName.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
+                mapName.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
             End If
 
             If nutrient = "pH" AndAlso r.pH IsNot Nothing AndAlso r.pH.Nutrient IsNot Nothing Then
                 mapName.MapExtents = mapDisplay.AddContourMap(r.pH.Nutrient.Filename)
-                mapName.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
+                mapName.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
             End If
 
             mapFieldNames.Add(mapName)
@@ -162,7 +162,7 @@ Public Class FarmMapBuilder
                 ' Extents are stored on the record itself rather than in a local list. The
                 ' labelling loop below reads r.FieldBoundaryExtents, so this changes the caller's
                 ' record.
-                r.FieldBoundaryExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
+                r.FieldBoundaryExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
                 ' An empty file name means there is no zone map. The boundary is still drawn.
                 If r.OM.ZoneMapFilename <> "" Then
                     mapDisplay.AddZoneMap(r.OM.ZoneMapFilename)
@@ -280,7 +280,7 @@ Public Class FarmMapBuilder
             ' The boundary is added for every field and overwrites the VRT extents. Names are
             ' therefore centred on the boundary, and fields without a rate map still appear
             ' outlined.
-            mapName.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
+            mapName.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
 
             mapFieldNames.Add(mapName)
         Next
@@ -348,7 +348,7 @@ Public Class FarmMapBuilder
                 ' There are no Nothing checks here: every record must carry r.pH with a Nutrient,
                 ' or this line throws.
                 mapName.MapExtents = mapDisplay.AddContourMap(r.pH.Nutrient.Filename)
-                mapName.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
+                mapName.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
             End If
 
             mapFieldNames.Add(mapName)
@@ -492,7 +492,7 @@ Public Class FarmMapBuilder
             Dim mapField As New FarmMapBuilderFieldNames
             mapField.FieldName = r.FieldName
             mapField.FieldSize = r.FieldSize
-            mapField.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
+            mapField.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
             mapFieldNames.Add(mapField)
         Next
 
@@ -536,7 +536,7 @@ Public Class FarmMapBuilder
             Dim mapField As New FarmMapBuilderFieldNames
             mapField.FieldName = r.FieldName
             mapField.FieldSize = r.FieldSize
-            mapField.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
+            mapField.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
             mapFieldNames.Add(mapField)
         Next
 
@@ -587,7 +587,7 @@ Public Class FarmMapBuilder
             Dim mapField As New FarmMapBuilderFieldNames
             mapField.FieldName = r.FieldName
             mapField.FieldSize = r.FieldSize
-            mapField.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
+            mapField.MapExtents = mapDisplay.AddBoundaryMap(r.FieldBoundaryFilename, CType(0, Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum), "WorkingBoundary", Nothing, True)
             mapFieldNames.Add(mapField)
         Next
 

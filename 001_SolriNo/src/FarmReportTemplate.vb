@@ -1,3 +1,4 @@
+Imports SolriNo.FileHelper
 Imports System.IO
 Imports Newtonsoft.Json
 

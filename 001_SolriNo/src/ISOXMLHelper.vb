@@ -76,7 +76,7 @@ Public Class ISOXMLHelper
             Else
                 farmindex = isoXml.ISO11783_TaskData.Farms.Length
             End If
-            Dim NewFarm As New Farm
+            Dim NewFarm As New Alriria.Libraries.IsoXml.Win32.Farm
             storefarmid = "FRM" & farmindex.ToString
             NewFarm.FarmId = storefarmid
             NewFarm.FarmDesignator = pwxmlFile.PWXMLHeader.FarmName
@@ -148,7 +148,7 @@ Public Class ISOXMLHelper
         If bdryPF.LoadXMLFile(BoundaryXMLFilename) Then
             bdryPF.ReadWholeJob()
             Dim pwxmlPoint As PWXMLPointType
-            Dim boundaryPolygon As New Polygon()
+            Dim boundaryPolygon As New Alriria.Libraries.IsoXml.Win32.Polygon()
             Dim boundaryLine As New Linestring()
             boundaryPolygon.PolygonType = "1" 'should be a PF boundary
             boundaryLine.LinestringType = "1" 'should be a PF boundary

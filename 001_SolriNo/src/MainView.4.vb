@@ -18,7 +18,7 @@ Partial Public Class MainView
         ' Column 0 is the visibility checkbox and is always handled. Clicks on other columns are
         ' handled only when no zone map is being edited, so the action icons do nothing during
         ' zone map editing.
-        If e.ColumnIndex = JobGrid.Columns(0).Index OrElse CurrentEditZoneMapMode = ZoneMapEditMode.None Then  'if in zonemap mode, clicks can (un)select maps
+        If e.ColumnIndex = JobGrid.Columns(0).Index OrElse ZoneMapHelper.CurrentEditZoneMapMode = EditZoneMapMode.None Then  'if in zonemap mode, clicks can (un)select maps
             Dim index As Long = e.RowIndex
             Dim ext1 = New MapExtents
             Dim ext2 = New MapExtents
@@ -139,12 +139,12 @@ Partial Public Class MainView
                                 Dim displayName As String = CustomerStoreAPI.GetState().selectedField.Name & " (" & ((CustomerStoreAPI.GetState().selectedField.FieldSizes.FirstOrDefault(Function(fieldSize) fieldSize.SizeType.Equals(FieldSizeDTO.SizeTypeEnum.MAPPEDSIZE))).Size.ToString("0.000")) & " ha)"
                                 frmMain.MainLayout1.mainView.RecordingLayout.showFormView(New AddFieldBoundaryForm, displayName, records, False, True)
                             End If
-                            If (map.MapType = MapDTO.MapTypeEnum.ZONES AndAlso CurrentEditZoneMapMode = ZoneMapEditMode.None) Then
+                            If (map.MapType = MapDTO.MapTypeEnum.ZONES AndAlso ZoneMapHelper.CurrentEditZoneMapMode = EditZoneMapMode.None) Then
                                 MainMapDisplay.ClearOverlays("EditZoneMap")
                                 MainMapDisplay.ClearOverlays("ZoneMap")
                                 StartZoneMapEditMode(map)
                             End If
-                            If (map.MapType = MapDTO.MapTypeEnum.ZONES AndAlso CurrentEditZoneMapMode = ZoneMapEditMode.None) Then
+                            If (map.MapType = MapDTO.MapTypeEnum.ZONES AndAlso ZoneMapHelper.CurrentEditZoneMapMode = EditZoneMapMode.None) Then
                                 StartZoneMapEditMode(map)
                             End If
                             Exit Sub
@@ -160,7 +160,7 @@ Partial Public Class MainView
                                 End If
                                 ' Point edit mode is started only when no point mode is active, so
                                 ' an edit already running isn't restarted.
-                                If CurrentPointMode = NewPointMode.None Then
+                                If NewPointJob.CurrentPointMode = NewPointMode.None Then
                                     ResetMapDisplays()
                                     StartPointJobEditMode(job)
                                 End If
@@ -316,7 +316,7 @@ Partial Public Class MainView
                 JobGrid.Rows(index).Selected = False
                 ' While point jobs are being edited, the edit overlay is redrawn instead of the
                 ' normal map. Exiting here also skips the select-all checkbox update.
-                If CurrentPointMode = NewPointMode.Editing Then
+                If NewPointJob.CurrentPointMode = NewPointMode.Editing Then
                     UpdateMapEditPointJobMode()
                     Exit Sub
                 Else

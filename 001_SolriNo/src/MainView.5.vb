@@ -50,7 +50,7 @@ Partial Public Class MainView
         ' With pointJob True nothing is cleared, so the checked maps are drawn over what is
         ' already shown, and jobs are skipped.
         If Not pointJob Then
-            If Not ZoneMapHelper.CurrentEditZoneMapMode = ZoneMapEditType.NONE Then
+            If Not ZoneMapHelper.CurrentEditZoneMapMode = EditZoneMapMode.None Then
                 ' Iterate from the end because ClearOverlays removes entries from the collection.
                 ' Only the overlay with Id "EditZoneMap" survives, so the zone map being edited
                 ' stays on screen.
@@ -175,7 +175,7 @@ Partial Public Class MainView
             ' Multi-select is usable when at least one of its three actions is enabled.
             MultiSelectButton.Enabled = (DeleteSelectedToolStripMenuItem.Enabled OrElse ExportSelectedToolStripMenuItem.Enabled OrElse TransferSelectedToolStripMenuItem.Enabled)
             'Disable all edits if we are in edit mode
-            Dim editingZoneMap As Boolean = ZoneMapHelper.CurrentEditZoneMapMode <> ZoneMapEditType.NONE
+            Dim editingZoneMap As Boolean = ZoneMapHelper.CurrentEditZoneMapMode <> EditZoneMapMode.None
             ' Create is allowed only with a selected field, at least one of the four mapping
             ' contexts, and no zone map edit in progress.
             If CustomerStoreAPI.GetState().selectedField Is Nothing OrElse Not (CoreSecurity.PHMappingContext OrElse CoreSecurity.PKMappingContext OrElse CoreSecurity.ConductivityContext OrElse CoreSecurity.PCNModuleContext) OrElse editingZoneMap Then

@@ -45,7 +45,7 @@ Partial Public Class MainView
                     Not (job.JobType = JobDTO.JobTypeEnum.Quote OrElse
                     (job.JobType = JobDTO.JobTypeEnum.ImportedPrescription AndAlso CanEditJob(job)) OrElse
                     (job.JobType = JobDTO.JobTypeEnum.TramlineFromVRX AndAlso CanAllocateScannedJob(job))) OrElse
-                    ZoneMapHelper.CurrentEditZoneMapMode <> ZoneMapHelper.EditZoneMapMode.normal Then
+                    ZoneMapHelper.CurrentEditZoneMapMode <> EditZoneMapMode.None Then
                 e.Graphics.DrawImage(DisabledImage, New Rectangle(x, y, DisabledImage.Width, DisabledImage.Height))
                 'NOTE: We show the disabled image in the allocation column if the grid is currently disabled for this shared view and the current event isn't the export view.
                 '(ie. If we're in edit zone mode, or exporting a prescription map).
@@ -87,7 +87,7 @@ Partial Public Class MainView
             Dim y As Double = e.CellBounds.Top + (e.CellBounds.Height - DeleteImage.Height) / 2
 
             e.Paint(e.CellBounds, DataGridViewPaintParts.All)
-            If actionsDisabled OrElse ZoneMapHelper.CurrentEditZoneMapMode <> ZoneMapHelper.EditZoneMapMode.normal Then
+            If actionsDisabled OrElse ZoneMapHelper.CurrentEditZoneMapMode <> EditZoneMapMode.None Then
                 e.Graphics.DrawImage(DisabledImage, New Rectangle(x, y, DisabledImage.Width, DisabledImage.Height))
             ElseIf (hoverRowIndex IsNot Nothing AndAlso hoverRowIndex = e.RowIndex AndAlso hoverColumnIndex IsNot Nothing AndAlso hoverColumnIndex = JobGrid.Columns("DeleteIconColumn").Index) Then
                 'draw the mouse over version
@@ -151,7 +151,7 @@ Partial Public Class MainView
             ' And binds tighter than OrElse, so this reads as (four or more map displays AndAlso
             ' this row is not split) OrElse zone mode is not normal. A row that is already split
             ' stays clickable when the panel is full.
-            If MapTablePanel.MapDisplays.Count >= 4 AndAlso JobGrid.Rows(e.RowIndex).Cells("MapSplit").Value Is Nothing OrElse (ZoneMapHelper.CurrentEditZoneMapMode <> ZoneMapHelper.EditZoneMapMode.normal) Then
+            If MapTablePanel.MapDisplays.Count >= 4 AndAlso JobGrid.Rows(e.RowIndex).Cells("MapSplit").Value Is Nothing OrElse (ZoneMapHelper.CurrentEditZoneMapMode <> EditZoneMapMode.None) Then
                 e.Graphics.DrawImage(DisabledImage, New Rectangle(x, y, DisabledImage.Width, DisabledImage.Height))
             ElseIf JobGrid.Rows(e.RowIndex).Cells("MapSplit").Value Is Nothing Then
                 If (hoverRowIndex IsNot Nothing AndAlso hoverRowIndex = e.RowIndex AndAlso hoverColumnIndex IsNot Nothing AndAlso hoverColumnIndex = JobGrid.Columns("SplitMapIconColumn").Index) Then
@@ -257,7 +257,7 @@ Partial Public Class MainView
         Dim bColumns = getJobGridButtonColumns()
         ' Hover is tracked only in normal zone mode, so no button shows a hover state while zones
         ' are being edited.
-        If bColumns.Select(Function(column) column.Index).Contains(e.ColumnIndex) AndAlso e.RowIndex >= 0 AndAlso ZoneMapHelper.CurrentEditZoneMapMode = ZoneMapHelper.EditZoneMapMode.normal Then
+        If bColumns.Select(Function(column) column.Index).Contains(e.ColumnIndex) AndAlso e.RowIndex >= 0 AndAlso ZoneMapHelper.CurrentEditZoneMapMode = EditZoneMapMode.None Then
             hoverRowIndex = e.RowIndex
             hoverColumnIndex = e.ColumnIndex
             Me.Cursor = Cursors.Hand

@@ -182,6 +182,7 @@ Public Class MapMainForm
     End Sub
 
     Public Sub DrawMap(ByVal map As Alriria.BlackBoxAPI.Client.Model.MapDTO, Optional ByVal showFill As Boolean = True)
+        RecordDrawnMap(map)
         Dim mapFilenames As List(Of String) = APIFileIO.GetFilenamesForMap(map)
 
         If Not mapFilenames Is Nothing Then
@@ -218,6 +219,7 @@ Public Class MapMainForm
     End Sub
 
     Public Sub DrawJob(ByVal job As Alriria.BlackBoxAPI.Client.Model.JobDTO)
+        RecordDrawnJob(job)
         Dim jobFilenames As List(Of String) = APIFileIO.GetFilenamesForJob(job)
 
         If Not jobFilenames Is Nothing Then

@@ -19,15 +19,15 @@ Public Class NewPointJob
    Public Shared BoundaryGridMaxX As Double
    Public Shared BoundaryGridMaxY As Double
    Public Shared pwxmlBoundary As New Alriria.Libraries.PWXML.Win32.PWXML
-   Public Shared CancelCustomer As BlackBoxAPI.Client.Model.CustomerDTO
-   Public Shared CancelJob As BlackBoxAPI.Client.Model.JobDTO
+   Public Shared CancelCustomer As Alriria.BlackBoxAPI.Client.Model.CustomerDTO
+   Public Shared CancelJob As Alriria.BlackBoxAPI.Client.Model.JobDTO
 
    ' -------------------------------------------------------------------------------------------------
    ' TemporaryPointJob()
    '
    ' purpose:
    ' -------------------------------------------------------------------------------------------------
-   Public Shared Sub TemporaryPointJob(ByVal customer As BlackBoxAPI.Client.Model.CustomerDTO, ByVal samplejob As BlackBoxAPI.Client.Model.JobDTO)
+   Public Shared Sub TemporaryPointJob(ByVal customer As Alriria.BlackBoxAPI.Client.Model.CustomerDTO, ByVal samplejob As Alriria.BlackBoxAPI.Client.Model.JobDTO)
       ' Kept so CancelTemporaryPointJob can delete this job later.
       CancelCustomer = customer
       CancelJob = samplejob
@@ -76,7 +76,7 @@ Public Class NewPointJob
    '
    ' purpose:
    ' -------------------------------------------------------------------------------------------------
-   Private Shared Function ReadBoundary(selectedmap As BlackBoxAPI.Client.Model.MapDTO) As Alriria.Libraries.PWXML.Win32.PWXML
+   Private Shared Function ReadBoundary(selectedmap As Alriria.BlackBoxAPI.Client.Model.MapDTO) As Alriria.Libraries.PWXML.Win32.PWXML
       ' Returns Nothing when there is no file list, no name ending in ".xml", or the file does not
       ' load. EndsWith is case-sensitive here.
       Dim filenameList As List(Of String) = APIFileIO.GetFilenamesForMap(selectedmap)
@@ -146,7 +146,7 @@ Public Class NewPointJob
    '   GridSize - the spacing to use in the X and Y directions to place new sample site points
    '   boundaryMap  - contains the sampling boundary to ensure only points within the boundary are added
    ' -------------------------------------------------------------------------------------------------
-   Public Shared Sub BuildNormalGrid(GridSize As Double, boundaryMap As BlackBoxAPI.Client.Model.MapDTO)
+   Public Shared Sub BuildNormalGrid(GridSize As Double, boundaryMap As Alriria.BlackBoxAPI.Client.Model.MapDTO)
       Dim x, y As Double
       Dim pointnumber As Int16 = 1
       Dim lat, lon As Double
@@ -185,7 +185,7 @@ Public Class NewPointJob
    '   GridSize - the spacing to use for linear points placed along the zigzag path
    '   boundaryMap  - contains the sampling boundary to ensure only points within the boundary are added
    ' -------------------------------------------------------------------------------------------------
-   Public Shared Sub BuildHorizontalShuffleGrid(GridSize As Double, boundaryMap As BlackBoxAPI.Client.Model.MapDTO)
+   Public Shared Sub BuildHorizontalShuffleGrid(GridSize As Double, boundaryMap As Alriria.BlackBoxAPI.Client.Model.MapDTO)
       Dim x, y As Double
       Dim pointnumber As Int16 = 1
       Dim lat, lon As Double
@@ -271,7 +271,7 @@ Public Class NewPointJob
    '   GridSize - the spacing to use for linear points placed along the zigzag path
    '   boundaryMap  - contains the sampling boundary to ensure only points within the boundary are added
    ' -------------------------------------------------------------------------------------------------
-   Public Shared Sub BuildVerticalShuffleGrid(GridSize As Double, boundaryMap As BlackBoxAPI.Client.Model.MapDTO)
+   Public Shared Sub BuildVerticalShuffleGrid(GridSize As Double, boundaryMap As Alriria.BlackBoxAPI.Client.Model.MapDTO)
       Dim x, y As Double
       Dim pointnumber As Int16 = 1
       Dim lat, lon As Double
@@ -347,7 +347,7 @@ Public Class NewPointJob
    '   GridSize - the spacing to use for linear points placed along the zigzag path
    '   boundaryMap  - contains the sampling boundary to ensure only points within the boundary are added
    ' -------------------------------------------------------------------------------------------------
-   Public Shared Sub BuildHorizontalAlternatingGrid(GridSize As Double, boundaryMap As BlackBoxAPI.Client.Model.MapDTO)
+   Public Shared Sub BuildHorizontalAlternatingGrid(GridSize As Double, boundaryMap As Alriria.BlackBoxAPI.Client.Model.MapDTO)
       Dim x, y As Double
       Dim pointnumber As Int16 = 1
       Dim lat, lon As Double
@@ -576,13 +576,13 @@ Public Class NewPointJob
    '
    ' purpose: Creates a new sample plan based on the zone map in zonemapfilename
    ' -------------------------------------------------------------------------------------------------
-   Public Shared Function CreateSamplePlanFromZoneXML(ByVal Customer As BlackBoxAPI.Client.Model.CustomerDTO, ByVal Farm As BlackBoxAPI.Client.Model.FarmDTO, ByVal Field As BlackBoxAPI.Client.Model.FieldDTO, zonemapfilename As String, zoneMap As BlackBoxAPI.Client.Model.MapDTO) As BlackBoxAPI.Client.Model.JobDTO
+   Public Shared Function CreateSamplePlanFromZoneXML(ByVal Customer As Alriria.BlackBoxAPI.Client.Model.CustomerDTO, ByVal Farm As Alriria.BlackBoxAPI.Client.Model.FarmDTO, ByVal Field As Alriria.BlackBoxAPI.Client.Model.FieldDTO, zonemapfilename As String, zoneMap As Alriria.BlackBoxAPI.Client.Model.MapDTO) As Alriria.BlackBoxAPI.Client.Model.JobDTO
       Dim myXML As New Alriria.Libraries.PWXML.Win32.PWXML ' File
       ' The same file is loaded twice. myXML is turned into sample points, while polyXML keeps the
       ' zone polygons for WhichZoneAmIIn.
       Dim polyXML As New Alriria.Libraries.PWXML.Win32.PWXML ' Boundary polygon
-      Dim associations As List(Of BlackBoxAPI.Client.Model.NewAssociationDTO)
-      Dim zoneassociation As BlackBoxAPI.Client.Model.NewAssociationDTO
+      Dim associations As List(Of Alriria.BlackBoxAPI.Client.Model.NewAssociationDTO)
+      Dim zoneassociation As Alriria.BlackBoxAPI.Client.Model.NewAssociationDTO
 
       ' Returns Nothing if either load fails, and nothing is uploaded.
       If Not myXML.LoadXMLFile(zonemapfilename) Then
@@ -642,10 +642,10 @@ Public Class NewPointJob
       Next
 
       ' Fill associations with MapId
-      associations = New List(Of BlackBoxAPI.Client.Model.NewAssociationDTO)
+      associations = New List(Of Alriria.BlackBoxAPI.Client.Model.NewAssociationDTO)
 
       ' Links the new sample job to the zone map it came from.
-      zoneassociation = New BlackBoxAPI.Client.Model.NewAssociationDTO(BlackBoxAPI.Client.Model.NewAssociationDTO.AssociationTypeEnum.Map, zoneMap.Id)
+      zoneassociation = New Alriria.BlackBoxAPI.Client.Model.NewAssociationDTO(Alriria.BlackBoxAPI.Client.Model.NewAssociationDTO.AssociationTypeEnum.Map, zoneMap.Id)
       associations.Add(zoneassociation)
 
       ' Create and upload sample plan based on zone map
@@ -658,9 +658,9 @@ Public Class NewPointJob
    '          InBoundaryByLatLon                
    '  -------------------------------------------------------------------------------------------------
    Public Shared Sub InitialiseRotatedGrid()
-      Dim SelectedCustomer As BlackBoxAPI.Client.Model.CustomerDTO = CustomerStoreAPI.GetState.selectedCustomer
-      Dim SelectedField As BlackBoxAPI.Client.Model.FieldDTO = CustomerStoreAPI.GetState.selectedField
-      Dim boundaryFilename As String = MapHandler.GetLatestBoundaryFilenameWithPathForField(SelectedCustomer, SelectedField, BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum.Boundary)
+      Dim SelectedCustomer As Alriria.BlackBoxAPI.Client.Model.CustomerDTO = CustomerStoreAPI.GetState.selectedCustomer
+      Dim SelectedField As Alriria.BlackBoxAPI.Client.Model.FieldDTO = CustomerStoreAPI.GetState.selectedField
+      Dim boundaryFilename As String = MapHandler.GetLatestBoundaryFilenameWithPathForField(SelectedCustomer, SelectedField, Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum.Boundary)
       If boundaryFilename IsNot Nothing Then
 
          ' If there is no boundary file or it fails to load, pwxmlBoundary keeps whatever it held

@@ -454,7 +454,7 @@ Public Class PKMapBuilder
         TempColorRange.NumDecimals = numberOfDecimals
         TempColorRange.StandardDeviation = 0
         TempColorRange.ShowPercentageInResults = True
-        TempColorRange.ColorRangeMethod = ColorRangeMethodType.STATIC_RANGE
+        TempColorRange.ColorRangeMethod = Alriria.Libraries.PWContour.Win32.ColorRangeMethodType.STATIC_RANGE
         TempColorRange.NumColors = bandValues.Count
         Dim lastLowerValue As Double
 

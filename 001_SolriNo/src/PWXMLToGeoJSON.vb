@@ -148,7 +148,7 @@ Partial Public Class PWXMLToGeoJson
 
         polygonPath.Add(New LinearRing(coordinates))
 
-        Return New Polygon(polygonPath)
+        Return New BAMCIS.GeoJSON.Polygon(polygonPath)
 
     End Function
 
@@ -169,7 +169,7 @@ Partial Public Class PWXMLToGeoJson
         Dim polygonPath As List(Of LinearRing) = New List(Of LinearRing)
         polygonPath.Add(New LinearRing(coordinates))
 
-        Return New Polygon(polygonPath)
+        Return New BAMCIS.GeoJSON.Polygon(polygonPath)
 
     End Function
 
@@ -186,7 +186,7 @@ Partial Public Class PWXMLToGeoJson
         Dim polygonPath As List(Of LinearRing) = New List(Of LinearRing)
         polygonPath.Add(New LinearRing(coordinates))
 
-        Return New Polygon(polygonPath)
+        Return New BAMCIS.GeoJSON.Polygon(polygonPath)
 
     End Function
     Private Shared Function BuildGeoJsonBoundary(ByVal pwxml As PWXML) As String

@@ -4,8 +4,8 @@ Imports BAMCIS.GeoJSON
 Imports GMap.NET
 
 ''' <summary>
-''' Fetches land-cover parcels for one SBI from the public environment.data.gov.uk WFS service as
-''' GeoJSON. It turns them into RPABoundary objects.
+''' Fetches land-cover parcels for one SBI as GeoJSON from the WFS service at My.Settings.RPAWSBaseURL
+''' (by default the public environment.data.gov.uk one). It turns them into RPABoundary objects.
 ''' </summary>
 Public Class RPAWSHelper
 
@@ -19,7 +19,7 @@ Public Class RPAWSHelper
 
         ' EPSG:4326 asks for latitude/longitude, which matches the PointLatLng values built from
         ' the coordinates.
-        Dim httpReq As HttpWebRequest = WebRequest.Create("https://environment.data.gov.uk/data-services/RPA/LandCovers/wfs?version=2.0.0&request=GetFeature&typeNames=RPA:LandCovers&cql_filter=SBI=" & SBI & "&srsname=EPSG:4326&outputFormat=application/json")
+        Dim httpReq As HttpWebRequest = WebRequest.Create(My.Settings.RPAWSBaseURL & "/RPA/LandCovers/wfs?version=2.0.0&request=GetFeature&typeNames=RPA:LandCovers&cql_filter=SBI=" & SBI & "&srsname=EPSG:4326&outputFormat=application/json")
 
         Try
             Dim webResponse As WebResponse = httpReq.GetResponse()
@@ -59,7 +59,7 @@ Public Class RPAWSHelper
                 ' Features with any other geometry keep an empty boundary and zero parcel code,
                 ' but still go through the filter below.
                 If feature.Geometry.Type = GeoJsonType.Polygon Then
-                    Dim geometry As Polygon = feature.Geometry
+                    Dim geometry As BAMCIS.GeoJSON.Polygon = feature.Geometry
                     For Each coordinateGroup In geometry.Coordinates
                         For Each coordinate In coordinateGroup.Coordinates
                             Dim newPoint As New PointLatLng(coordinate.Latitude, coordinate.Longitude)

@@ -4,10 +4,10 @@ Imports Alriria
 ''' Holds five job slots, N1Product to N5Product. Any unset slot is Nothing.
 ''' </summary>
 Public Class ShapeExportNProductDTO
-    Public N1Product As BlackBoxAPI.Client.Model.JobDTO
-    Public N2Product As BlackBoxAPI.Client.Model.JobDTO
-    Public N3Product As BlackBoxAPI.Client.Model.JobDTO
-    Public N4Product As BlackBoxAPI.Client.Model.JobDTO
-    Public N5Product As BlackBoxAPI.Client.Model.JobDTO
+    Public N1Product As Alriria.BlackBoxAPI.Client.Model.JobDTO
+    Public N2Product As Alriria.BlackBoxAPI.Client.Model.JobDTO
+    Public N3Product As Alriria.BlackBoxAPI.Client.Model.JobDTO
+    Public N4Product As Alriria.BlackBoxAPI.Client.Model.JobDTO
+    Public N5Product As Alriria.BlackBoxAPI.Client.Model.JobDTO
 
 End Class

@@ -19,9 +19,9 @@ Public Class ShapeImportHelper
 
         shapeFile.ReadShapeFile(shapefilename)
 
-        Dim selectedCustomer As BlackBoxAPI.Client.Model.CustomerDTO = CustomerStoreAPI.GetState().selectedCustomer
-        Dim selectedFarm As BlackBoxAPI.Client.Model.FarmDTO = CustomerStoreAPI.GetState().selectedFarm
-        Dim selectedField As BlackBoxAPI.Client.Model.FieldDTO = CustomerStoreAPI.GetState().selectedField
+        Dim selectedCustomer As Alriria.BlackBoxAPI.Client.Model.CustomerDTO = CustomerStoreAPI.GetState().selectedCustomer
+        Dim selectedFarm As Alriria.BlackBoxAPI.Client.Model.FarmDTO = CustomerStoreAPI.GetState().selectedFarm
+        Dim selectedField As Alriria.BlackBoxAPI.Client.Model.FieldDTO = CustomerStoreAPI.GetState().selectedField
 
 
         Dim points As List(Of GMap.NET.PointLatLng) = New List(Of GMap.NET.PointLatLng)
@@ -36,7 +36,7 @@ Public Class ShapeImportHelper
 
 
         If (mapType = Client.Model.MapDTO.MapTypeEnum.OriginalField) Then
-            Dim existingMaps As List(Of BlackBoxAPI.Client.Model.MapDTO) = MapHandler.GetAllWorkingBoundariesForField(selectedCustomer, selectedField)
+            Dim existingMaps As List(Of Alriria.BlackBoxAPI.Client.Model.MapDTO) = MapHandler.GetAllWorkingBoundariesForField(selectedCustomer, selectedField)
 
             ' The subscription check runs before anything is deleted, so a refused import
             ' leaves the current boundary in place. With no existing boundary the first
@@ -53,7 +53,7 @@ Public Class ShapeImportHelper
         End If
 
         If (mapType = Client.Model.MapDTO.MapTypeEnum.FieldMarker) Then
-            Dim existingMaps As List(Of BlackBoxAPI.Client.Model.MapDTO) = MapHandler.GetAllMapFilesForField(selectedCustomer, selectedField, New List(Of String) From {BlackBoxAPI.Client.Client.EnumUtils.getEnumName(Client.Model.MapDTO.MapTypeEnum.FieldMarker)})
+            Dim existingMaps As List(Of Alriria.BlackBoxAPI.Client.Model.MapDTO) = MapHandler.GetAllMapFilesForField(selectedCustomer, selectedField, New List(Of String) From {Alriria.BlackBoxAPI.Client.Client.EnumUtils.getEnumName(Client.Model.MapDTO.MapTypeEnum.FieldMarker)})
             ' Only the first existing marker found is removed.
             If existingMaps.Count > 0 Then
                 MapHandler.DeleteMap(selectedCustomer, existingMaps(0))
@@ -91,7 +91,7 @@ Public Class ShapeImportHelper
             End If
 
             ' A field is counted once for each existing field with the same name.
-            For Each foundField As BlackBoxAPI.Client.Model.FieldDTO In farm.Fields
+            For Each foundField As Alriria.BlackBoxAPI.Client.Model.FieldDTO In farm.Fields
                 If foundField.Name = fieldname Then
                     fields.Add(foundField)
                 End If
@@ -128,13 +128,13 @@ Public Class ShapeImportHelper
         ' The DBF path is taken from the shapefile path by replacing "shp".
         dbfFile.DBFReadFile(shapefilename.Replace("shp", "dbf"))
 
-        Dim selectedCustomer As BlackBoxAPI.Client.Model.CustomerDTO = CustomerStoreAPI.GetState().selectedCustomer
-        Dim selectedFarm As BlackBoxAPI.Client.Model.FarmDTO = CustomerStoreAPI.GetState().selectedFarm
+        Dim selectedCustomer As Alriria.BlackBoxAPI.Client.Model.CustomerDTO = CustomerStoreAPI.GetState().selectedCustomer
+        Dim selectedFarm As Alriria.BlackBoxAPI.Client.Model.FarmDTO = CustomerStoreAPI.GetState().selectedFarm
 
 
         ' The subscription check applies only to OriginalField imports. Other map types go
         ' straight to upload.
-        If (mapType.Equals(BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum.OriginalField)) Then
+        If (mapType.Equals(Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum.OriginalField)) Then
             Dim fieldSizes = getFieldSizesForBoundaries(shapeFile, dbfFile, selectedColumn, selectedFarm, multiFieldAutonumber)
 
             If Not CoreSecurity.checkFieldsInSubscription(fieldSizes.Item1, fieldSizes.Item2) Then
@@ -157,9 +157,9 @@ Public Class ShapeImportHelper
                 fieldname = FileHelper.CleanString(PWXML.ValidateXMLString(dbfFile.DBFRecords(i).DBFRecordField(selectedColumn).Replace(vbNullChar, "").Trim()))
             End If
 
-            Dim foundField As BlackBoxAPI.Client.Model.FieldDTO = Nothing
+            Dim foundField As Alriria.BlackBoxAPI.Client.Model.FieldDTO = Nothing
             ' If several farm fields share the name, the last one in the list is used.
-            For Each someField As BlackBoxAPI.Client.Model.FieldDTO In selectedFarm.Fields
+            For Each someField As Alriria.BlackBoxAPI.Client.Model.FieldDTO In selectedFarm.Fields
                 If someField.Name = fieldname Then
                     foundField = someField
                 End If
@@ -175,7 +175,7 @@ Public Class ShapeImportHelper
             ' so it can be seen without a reload.
             If foundField Is Nothing Then
                 'create field with name and size 
-                Dim apiFieldResponse As APIResponsePayload(Of BlackBoxAPI.Client.Model.FieldDTO) = FieldHandler.AddField(fieldname, size, "", errorPanel)
+                Dim apiFieldResponse As APIResponsePayload(Of Alriria.BlackBoxAPI.Client.Model.FieldDTO) = FieldHandler.AddField(fieldname, size, "", errorPanel)
                 If Not apiFieldResponse.isSuccessful Then
                     ' The loop stops at the first field that cannot be created. Polygons
                     ' already processed keep their uploads.
@@ -216,9 +216,9 @@ Public Class ShapeImportHelper
 
         shapeFile.ReadShapeFile(shapefilename)
 
-        Dim selectedCustomer As BlackBoxAPI.Client.Model.CustomerDTO = CustomerStoreAPI.GetState().selectedCustomer
-        Dim selectedFarm As BlackBoxAPI.Client.Model.FarmDTO = CustomerStoreAPI.GetState().selectedFarm
-        Dim selectedField As BlackBoxAPI.Client.Model.FieldDTO = CustomerStoreAPI.GetState().selectedField
+        Dim selectedCustomer As Alriria.BlackBoxAPI.Client.Model.CustomerDTO = CustomerStoreAPI.GetState().selectedCustomer
+        Dim selectedFarm As Alriria.BlackBoxAPI.Client.Model.FarmDTO = CustomerStoreAPI.GetState().selectedFarm
+        Dim selectedField As Alriria.BlackBoxAPI.Client.Model.FieldDTO = CustomerStoreAPI.GetState().selectedField
 
         Dim zoneShapes As List(Of ZonePolygon) = New List(Of ZonePolygon)
 
@@ -248,7 +248,7 @@ Public Class ShapeImportHelper
 
         ' Nothing is returned when the upload fails, which is the case the message box
         ' reports.
-        Dim newmap As BlackBoxAPI.Client.Model.MapDTO = MapBuilder.UploadZoneMap(selectedCustomer, selectedFarm, selectedField, zoneShapes, Nothing)
+        Dim newmap As Alriria.BlackBoxAPI.Client.Model.MapDTO = MapBuilder.UploadZoneMap(selectedCustomer, selectedFarm, selectedField, zoneShapes, Nothing)
         UtilHelper.HidePleaseWait()
         frmMain.MainLayout1.mainView.Cursor = Cursors.Default
         If newmap Is Nothing Then
@@ -272,9 +272,9 @@ Public Class ShapeImportHelper
 
         shapeFile.ReadShapeFile(shapefilename)
 
-        Dim selectedCustomer As BlackBoxAPI.Client.Model.CustomerDTO = CustomerStoreAPI.GetState().selectedCustomer
-        Dim selectedFarm As BlackBoxAPI.Client.Model.FarmDTO = CustomerStoreAPI.GetState().selectedFarm
-        Dim selectedField As BlackBoxAPI.Client.Model.FieldDTO = CustomerStoreAPI.GetState().selectedField
+        Dim selectedCustomer As Alriria.BlackBoxAPI.Client.Model.CustomerDTO = CustomerStoreAPI.GetState().selectedCustomer
+        Dim selectedFarm As Alriria.BlackBoxAPI.Client.Model.FarmDTO = CustomerStoreAPI.GetState().selectedFarm
+        Dim selectedField As Alriria.BlackBoxAPI.Client.Model.FieldDTO = CustomerStoreAPI.GetState().selectedField
 
         Dim samplePoints As List(Of SamplePointLatLng) = New List(Of SamplePointLatLng)
 
@@ -301,7 +301,7 @@ Public Class ShapeImportHelper
         Next
 
         'create a sample job and upload it
-        Dim newJob As BlackBoxAPI.Client.Model.JobDTO = JobBuilder.UploadSampleJob(selectedCustomer, selectedFarm, selectedField, samplePoints, "Grid Based", Nothing, Nothing)
+        Dim newJob As Alriria.BlackBoxAPI.Client.Model.JobDTO = JobBuilder.UploadSampleJob(selectedCustomer, selectedFarm, selectedField, samplePoints, "Grid Based", Nothing, Nothing)
 
         UtilHelper.HidePleaseWait()
         frmMain.MainLayout1.mainView.Cursor = Cursors.Default
@@ -334,9 +334,9 @@ Public Class ShapeImportHelper
         ' DBF field names are null padded, and the padding is removed for the column title.
         Dim selectedColFieldName As String = dbfFile.DBFFields(selectedColumn).FieldName.Replace(vbNullChar, "")
 
-        Dim selectedCustomer As BlackBoxAPI.Client.Model.CustomerDTO = CustomerStoreAPI.GetState().selectedCustomer
-        Dim selectedFarm As BlackBoxAPI.Client.Model.FarmDTO = CustomerStoreAPI.GetState().selectedFarm
-        Dim selectedField As BlackBoxAPI.Client.Model.FieldDTO = CustomerStoreAPI.GetState().selectedField
+        Dim selectedCustomer As Alriria.BlackBoxAPI.Client.Model.CustomerDTO = CustomerStoreAPI.GetState().selectedCustomer
+        Dim selectedFarm As Alriria.BlackBoxAPI.Client.Model.FarmDTO = CustomerStoreAPI.GetState().selectedFarm
+        Dim selectedField As Alriria.BlackBoxAPI.Client.Model.FieldDTO = CustomerStoreAPI.GetState().selectedField
 
         'create a VRT xml file
         Dim PWXML As New PWXML
@@ -425,7 +425,7 @@ Public Class ShapeImportHelper
         filenames.Add(xmlfilename.Replace("xml", "png"))
         filenames.Add(xmlfilename.Replace("xml", "leg"))
 
-        Dim newJob As BlackBoxAPI.Client.Model.JobDTO = MapBuilder.UploadVRTMap(selectedCustomer, selectedFarm, selectedField, filenames, layerName)
+        Dim newJob As Alriria.BlackBoxAPI.Client.Model.JobDTO = MapBuilder.UploadVRTMap(selectedCustomer, selectedFarm, selectedField, filenames, layerName)
 
         UtilHelper.HidePleaseWait()
         frmMain.MainLayout1.mainView.Cursor = Cursors.Default

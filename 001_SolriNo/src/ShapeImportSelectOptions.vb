@@ -1,3 +1,6 @@
+Imports SolriNo.ShapeImportHelper
+Imports SolriNo.ButtonHelper
+Imports SolriNo.DialogHelper
 Imports Alriria.BlackBoxAPI.Client.Api
 Imports Alriria.BlackBoxAPI.Client.Model
 Imports System.ComponentModel
@@ -44,7 +47,7 @@ Public Class ShapeImportSelectOptions
         EventInit()
 
         'Setup initial map size and location
-        InitMap(MainMap.ViewArea.LocationMiddle(), MainMap.Zoom)
+        InitMap(MapHelper.MainMap.ViewArea.LocationMiddle(), MapHelper.MainMap.Zoom)
         ' InitMap must have run first so that StartPos and StartZoom copy the main map's centre
         ' and zoom.
         mapDisplay.StartPos = startPoint

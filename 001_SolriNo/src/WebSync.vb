@@ -1,3 +1,5 @@
+Imports SolriNo.Settings
+Imports SolriNo.FileHelper
 Imports System.IO
 
 Public Class WebSync

@@ -74,7 +74,7 @@ Public Class frmEditPointJob
 
     Private Sub btnFinished_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         ' Outside Editing mode, Save does nothing and the dialog stays open.
-        If CurrentPointMode = NewPointMode.Editing Then
+        If NewPointJob.CurrentPointMode = NewPointMode.Editing Then
             Cursor = Cursors.WaitCursor
 
             Dim selectedCustomer As CustomerDTO = CustomerStoreAPI.GetState.selectedCustomer
@@ -110,7 +110,7 @@ Public Class frmEditPointJob
             frmMain.MainLayout1.mainView.UpdateJobGridItem(updatedPointJob)
 
             'Update UI
-            CurrentPointMode = NewPointMode.None
+            NewPointJob.CurrentPointMode = NewPointMode.None
 
             frmMain.MainLayout1.mainView.UpdateJobToolBar()
             frmMain.MainLayout1.mainView.UpdateJobGrid()
@@ -131,7 +131,7 @@ Public Class frmEditPointJob
         CancelTemporaryPointJob()
 
         'Reset Point Mode
-        CurrentPointMode = NewPointMode.None
+        NewPointJob.CurrentPointMode = NewPointMode.None
 
         frmMain.MainLayout1.mainView.UpdateMapFromJobGrid(False)
         frmMain.MainLayout1.mainView.UpdateJobToolBar()

@@ -1,9 +1,10 @@
+Imports System.ComponentModel
 Imports SolriNo.Configurations
 Imports SolriNo.GeneralUtility
 Imports SolriNo.ArcGIS
 Imports SolriNo.Components
 Imports SolriNo.ExceptionHandling
-Imports SolriNo.Helpers
+Imports Helpers = SolriNo
 Imports SolriNo.DialogHelper
 Imports Alriria.BlackBoxAPI.Client
 Imports Alriria.BlackBoxAPI.CoreApp

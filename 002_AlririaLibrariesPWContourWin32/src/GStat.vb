@@ -400,7 +400,7 @@ Module GStat
     Public Function launchWithoutShellExec(ByVal filename As String, ByVal Args As String) As Boolean
         Dim myp As New ProcessStartInfo
         Try
-            myp.FileName = filename
+            myp.FileName = IO.Path.GetFullPath(filename)
             myp.UseShellExecute = False
             myp.Arguments = Args
             myp.CreateNoWindow = True
@@ -436,7 +436,7 @@ Module GStat
                     Colours(i) = Convert.ToInt32(strHexColor, 16)
                 Next
 
-                Colours(ColorRanges.ColorRangeList(idxColorRange).IndicyValues.Count + 1) = 0
+                Colours(ColorRanges.ColorRangeList(idxColorRange).IndicyValues.Count + 1) = ColorRanges.ColorRangeList(idxColorRange).IndicyValues(ColorRanges.ColorRangeList(idxColorRange).IndicyValues.Count - 1).RangeColor.ToArgb() And &HFFFFFF
                 Range(ColorRanges.ColorRangeList(idxColorRange).IndicyValues.Count + 1) = Range(ColorRanges.ColorRangeList(idxColorRange).IndicyValues.Count) * 2
             End If
         Else
@@ -691,7 +691,31 @@ Module GStat
         Next
     End Sub
 
+    ''' <summary>
+    ''' Sets ColourCount ranges that each hold about the same number of the in-boundary result
+    ''' values, as CalcEqualValueJumpsOnResult sets ranges of equal width.
+    ''' </summary>
     Private Sub CalcEqualNumberOfJumpsOnResult()
+        Dim values As New List(Of Double)
+        Dim i As Integer
+
+        For i = 0 To GridData.GlnCount - 1
+            If GridData.GlarnInB(i) Then
+                values.Add(GridData.GlardV(i))
+            End If
+        Next
+        values.Sort()
+
+        ReDim Colours(ColourCount)
+        ReDim Range(ColourCount)
+        If values.Count = 0 Then
+            Exit Sub
+        End If
+
+        Range(0) = values(0)
+        For i = 1 To ColourCount
+            Range(i) = values(Math.Min(values.Count - 1, CInt(Math.Floor(values.Count * i / ColourCount))))
+        Next
     End Sub
 
     'Build a Z filter

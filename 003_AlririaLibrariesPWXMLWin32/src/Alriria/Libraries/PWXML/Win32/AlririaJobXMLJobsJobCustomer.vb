@@ -1,6 +1,6 @@
 Imports System.Xml.Serialization
 
-Namespace Alriria.Libraries.PWXML.Win32
+Namespace Global.Alriria.Libraries.PWXML.Win32
 
 ''' <summary>
 ''' Property names double as XML element names, so renaming name or id changes the file format.

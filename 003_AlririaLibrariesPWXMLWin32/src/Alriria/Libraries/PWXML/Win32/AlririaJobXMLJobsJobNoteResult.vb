@@ -1,6 +1,6 @@
 Imports System.Xml.Serialization
 
-Namespace Alriria.Libraries.PWXML.Win32
+Namespace Global.Alriria.Libraries.PWXML.Win32
 
 Public Class AlririaJobXMLJobsJobNoteResult
 

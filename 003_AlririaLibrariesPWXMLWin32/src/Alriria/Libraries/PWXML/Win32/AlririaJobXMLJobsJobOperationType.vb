@@ -1,6 +1,6 @@
 Imports System.Xml.Serialization
 
-Namespace Alriria.Libraries.PWXML.Win32
+Namespace Global.Alriria.Libraries.PWXML.Win32
 
 ''' <summary>
 ''' All four values are plain strings. Nothing here checks tiedToForm or dataName against any form

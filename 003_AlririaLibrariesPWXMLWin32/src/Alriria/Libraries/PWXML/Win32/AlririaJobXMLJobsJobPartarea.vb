@@ -1,6 +1,6 @@
 Imports System.Xml.Serialization
 
-Namespace Alriria.Libraries.PWXML.Win32
+Namespace Global.Alriria.Libraries.PWXML.Win32
 
 ''' <summary>
 ''' This has the same shape as the area record. The properties map to child elements named name and

@@ -1,6 +1,6 @@
 Imports System.Xml.Serialization
 
-Namespace Alriria.Libraries.PWXML.Win32
+Namespace Global.Alriria.Libraries.PWXML.Win32
 
 ''' <summary>
 ''' The id is SByte, so XML text outside -128..127 makes deserialization fail.

@@ -1,0 +1,6 @@
+''' <summary>
+''' A view that redraws itself from its data on request.
+''' </summary>
+Public Interface CanRender
+    Sub render()
+End Interface

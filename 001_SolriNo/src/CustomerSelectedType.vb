@@ -1,0 +1,9 @@
+''' <summary>
+''' The deepest level selected in a CustomerState.
+''' </summary>
+Public Enum CustomerSelectedType
+    NONE
+    CUSTOMER
+    FARM
+    FIELD
+End Enum

@@ -1,0 +1,12 @@
+''' <summary>
+''' What a shape file being imported holds.
+''' </summary>
+Public Enum ShapeFileType
+    FieldBoundary
+    MultiBoundary
+    SamplePoints
+    ZoneMap
+    VariableRate
+    ECPointValues
+    EMIPointValues
+End Enum

@@ -1,0 +1,26 @@
+''' <summary>
+''' Shows and hides the shared "please wait" box (frmPleaseWait) over the main view while long work
+''' runs on the UI thread.
+''' </summary>
+Public Class UtilHelper
+
+    ''' <summary>
+    ''' Shows the box with the message, or updates the message when it is already shown.
+    ''' </summary>
+    Public Shared Sub ShowPleaseWait(message As String)
+        Dim waitForm As frmPleaseWait = My.Forms.frmPleaseWait
+        If waitForm.Visible Then
+            waitForm.UpdateText(message)
+        Else
+            waitForm.ShowForm(message)
+        End If
+        waitForm.dialog.UpdateSizeAndPosition()
+        waitForm.BringToFront()
+    End Sub
+
+    Public Shared Sub HidePleaseWait()
+        If My.Forms.frmPleaseWait.Visible Then
+            My.Forms.frmPleaseWait.Hide()
+        End If
+    End Sub
+End Class

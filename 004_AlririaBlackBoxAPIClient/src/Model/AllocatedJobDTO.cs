@@ -1,0 +1,191 @@
+using System;
+using System.Collections.Generic;
+using System.Runtime.Serialization;
+using Newtonsoft.Json;
+using Newtonsoft.Json.Converters;
+
+namespace Alriria.BlackBoxAPI.Client.Model
+{
+    /// <summary>
+    /// AllocatedJobDTO
+    /// </summary>
+    [DataContract(Name = "AllocatedJobDTO")]
+    public partial class AllocatedJobDTO
+    {
+        /// <summary>
+        /// Defines JobType
+        /// </summary>
+        [JsonConverter(typeof(StringEnumConverter))]
+        public enum JobTypeEnum
+        {
+            [EnumMember(Value = "SOIL_SAMPLES")]
+            SOIL_SAMPLES = 1,
+
+            SAMPLE = 1,
+
+            SAMPLEPLAN = 1,
+
+            SOILSAMPLESAMPLEPLAN = 1,
+
+            SAMPLING = 1,
+
+            Soil_Sampling_Plan = 1,
+
+            SOIL_SAMPLING = 1,
+
+            SOILZONECOLLECTION = 1,
+
+            [EnumMember(Value = "VRT_PLAN")]
+            VRT_PLAN = 2,
+
+            VRT = 2,
+
+            VRTJob = 2,
+
+            VRTMap = 2,
+
+            PolyVRT = 2,
+
+            Variable = 2,
+
+            Variable_Rate_Application_Plan = 2,
+
+            _2 = 2,
+
+            [EnumMember(Value = "AS_APPLIED_MAP")]
+            AS_APPLIED_MAP = 3,
+
+            Summary_of_Actual = 3,
+
+            [EnumMember(Value = "SCAN")]
+            SCAN = 4,
+
+            ScannedJob = 4,
+
+            Scan_Job = 4,
+
+            SOILECDATA = 4,
+
+            [EnumMember(Value = "POINT_VALUE_MAP")]
+            POINT_VALUE_MAP = 5,
+
+            PointJob = 5,
+
+            MAP = 5,
+
+            _5 = 5,
+
+            [EnumMember(Value = "IMPORTED_PRESCRIPTION")]
+            ImportedPrescription = 6,
+
+            [EnumMember(Value = "QUOTE")]
+            Quote = 7,
+
+            [EnumMember(Value = "TRAMLINE_FROM_VRX")]
+            TramlineFromVRX = 8,
+
+            [EnumMember(Value = "LIME")]
+            LIME = 9,
+
+            [EnumMember(Value = "CULTIVATE")]
+            CULTIVATE = 10,
+
+            [EnumMember(Value = "ANALYSE")]
+            ANALYSE = 11,
+
+            [EnumMember(Value = "FERTILISING")]
+            FERTILISING = 12,
+
+            [EnumMember(Value = "HARVEST")]
+            HARVEST = 13,
+
+            [EnumMember(Value = "OTHER")]
+            OTHER = 14,
+
+            [EnumMember(Value = "PLANTING")]
+            PLANTING = 15,
+
+            [EnumMember(Value = "SEEDING")]
+            SEEDING = 16,
+
+            [EnumMember(Value = "SPRAYING")]
+            SPRAYING = 17,
+
+            [EnumMember(Value = "NONE")]
+            NONE = 18
+        }
+
+        /// <summary>
+        /// Defines Status
+        /// </summary>
+        [JsonConverter(typeof(StringEnumConverter))]
+        public enum StatusEnum
+        {
+            [EnumMember(Value = "SCHEDULED")]
+            SCHEDULED = 1,
+
+            PLANNED = 1,
+
+            _1 = 1,
+
+            [EnumMember(Value = "ALLOCATED")]
+            Allocated = 2,
+
+            [EnumMember(Value = "IN_PROGRESS")]
+            INPROGRESS = 3,
+
+            [EnumMember(Value = "COMPLETED")]
+            COMPLETED = 4,
+
+            Complete = 4
+        }
+
+        /// <summary>
+        /// Gets or Sets JobType
+        /// </summary>
+        [DataMember(Name = "jobType", EmitDefaultValue = false)]
+        public JobTypeEnum? JobType { get; set; }
+
+        /// <summary>
+        /// Gets or Sets Status
+        /// </summary>
+        [DataMember(Name = "status", EmitDefaultValue = false)]
+        public StatusEnum? Status { get; set; }
+
+        /// <summary>
+        /// Gets or Sets Id
+        /// </summary>
+        [DataMember(Name = "id", EmitDefaultValue = false)]
+        public long Id { get; set; }
+
+        /// <summary>
+        /// Gets or Sets FarmId
+        /// </summary>
+        [DataMember(Name = "farmId", EmitDefaultValue = false)]
+        public long FarmId { get; set; }
+
+        /// <summary>
+        /// Gets or Sets FarmName
+        /// </summary>
+        [DataMember(Name = "farmName", EmitDefaultValue = false)]
+        public string FarmName { get; set; }
+
+        /// <summary>
+        /// Gets or Sets FieldId
+        /// </summary>
+        [DataMember(Name = "fieldId", EmitDefaultValue = false)]
+        public long FieldId { get; set; }
+
+        /// <summary>
+        /// Gets or Sets FieldName
+        /// </summary>
+        [DataMember(Name = "fieldName", EmitDefaultValue = false)]
+        public string FieldName { get; set; }
+
+        /// <summary>
+        /// Gets or Sets AllocatedUsers
+        /// </summary>
+        [DataMember(Name = "allocatedUsers", EmitDefaultValue = false)]
+        public List<AppUserDTO> AllocatedUsers { get; set; }
+    }
+}

@@ -1,0 +1,21 @@
+using System;
+using System.Collections.Generic;
+using System.Runtime.Serialization;
+using Newtonsoft.Json;
+using Newtonsoft.Json.Converters;
+
+namespace Alriria.BlackBoxAPI.Client.Model
+{
+    /// <summary>
+    /// ForgotPasswordDTO
+    /// </summary>
+    [DataContract(Name = "ForgotPasswordDTO")]
+    public partial class ForgotPasswordDTO
+    {
+        /// <summary>
+        /// Gets or Sets Email
+        /// </summary>
+        [DataMember(Name = "email", EmitDefaultValue = false)]
+        public string Email { get; set; }
+    }
+}

@@ -1,0 +1,27 @@
+using System;
+using System.Collections.Generic;
+using System.Runtime.Serialization;
+using Newtonsoft.Json;
+using Newtonsoft.Json.Converters;
+
+namespace Alriria.BlackBoxAPI.Client.Model
+{
+    /// <summary>
+    /// MapFileDTO
+    /// </summary>
+    [DataContract(Name = "MapFileDTO")]
+    public partial class MapFileDTO
+    {
+        /// <summary>
+        /// Gets or Sets Id
+        /// </summary>
+        [DataMember(Name = "id", EmitDefaultValue = false)]
+        public long Id { get; set; }
+
+        /// <summary>
+        /// Gets or Sets FileName
+        /// </summary>
+        [DataMember(Name = "fileName", EmitDefaultValue = false)]
+        public string FileName { get; set; }
+    }
+}

@@ -1,0 +1,21 @@
+using System;
+using System.Collections.Generic;
+using System.Runtime.Serialization;
+using Newtonsoft.Json;
+using Newtonsoft.Json.Converters;
+
+namespace Alriria.BlackBoxAPI.Client.Model
+{
+    /// <summary>
+    /// NewCustomerDTO
+    /// </summary>
+    [DataContract(Name = "NewCustomerDTO")]
+    public partial class NewCustomerDTO
+    {
+        /// <summary>
+        /// Gets or Sets Name
+        /// </summary>
+        [DataMember(Name = "name", EmitDefaultValue = false)]
+        public string Name { get; set; }
+    }
+}

@@ -1,0 +1,70 @@
+using System;
+using System.Collections.Generic;
+using System.Runtime.Serialization;
+using Newtonsoft.Json;
+using Newtonsoft.Json.Converters;
+
+namespace Alriria.BlackBoxAPI.Client.Model
+{
+    /// <summary>
+    /// UpdateFarmShareSyncedDTO
+    /// </summary>
+    [DataContract(Name = "UpdateFarmShareSyncedDTO")]
+    public partial class UpdateFarmShareSyncedDTO
+    {
+        /// <summary>
+        /// Initializes a new instance of the <see cref="UpdateFarmShareSyncedDTO" /> class.
+        /// </summary>
+        [JsonConstructorAttribute]
+        protected UpdateFarmShareSyncedDTO() { }
+
+        /// <summary>
+        /// Initializes a new instance of the <see cref="UpdateFarmShareSyncedDTO" /> class.
+        /// </summary>
+        public UpdateFarmShareSyncedDTO(long farmId = default(long), long? dataShareId = default(long?), string reference = default(string), long sharedTeamId = default(long), bool synced = default(bool), long _version = default(long))
+        {
+            this.FarmId = farmId;
+            this.DataShareId = dataShareId;
+            this.Reference = reference;
+            this.SharedTeamId = sharedTeamId;
+            this.Synced = synced;
+            this._Version = _version;
+        }
+
+        /// <summary>
+        /// Gets or Sets FarmId
+        /// </summary>
+        [DataMember(Name = "farmId", EmitDefaultValue = false)]
+        public long FarmId { get; set; }
+
+        /// <summary>
+        /// Gets or Sets DataShareId
+        /// </summary>
+        [DataMember(Name = "dataShareId", EmitDefaultValue = false)]
+        public long? DataShareId { get; set; }
+
+        /// <summary>
+        /// Gets or Sets Reference
+        /// </summary>
+        [DataMember(Name = "reference", EmitDefaultValue = false)]
+        public string Reference { get; set; }
+
+        /// <summary>
+        /// Gets or Sets SharedTeamId
+        /// </summary>
+        [DataMember(Name = "sharedTeamId", EmitDefaultValue = false)]
+        public long SharedTeamId { get; set; }
+
+        /// <summary>
+        /// Gets or Sets Synced
+        /// </summary>
+        [DataMember(Name = "synced", EmitDefaultValue = false)]
+        public bool Synced { get; set; }
+
+        /// <summary>
+        /// Gets or Sets _Version
+        /// </summary>
+        [DataMember(Name = "_version", EmitDefaultValue = false)]
+        public long _Version { get; set; }
+    }
+}

@@ -1,0 +1,63 @@
+using System;
+using System.Collections.Generic;
+using System.Runtime.Serialization;
+using Newtonsoft.Json;
+using Newtonsoft.Json.Converters;
+
+namespace Alriria.BlackBoxAPI.Client.Model
+{
+    /// <summary>
+    /// UpdateFieldOperatorSettingsDTO
+    /// </summary>
+    [DataContract(Name = "UpdateFieldOperatorSettingsDTO")]
+    public partial class UpdateFieldOperatorSettingsDTO
+    {
+        /// <summary>
+        /// Initializes a new instance of the <see cref="UpdateFieldOperatorSettingsDTO" /> class.
+        /// </summary>
+        [JsonConstructorAttribute]
+        protected UpdateFieldOperatorSettingsDTO() { }
+
+        /// <summary>
+        /// Initializes a new instance of the <see cref="UpdateFieldOperatorSettingsDTO" /> class.
+        /// </summary>
+        public UpdateFieldOperatorSettingsDTO(bool canAddCustomerFarms = default(bool), bool canAddFields = default(bool), long id = default(long), bool syncTasksOnly = default(bool), long _version = default(long))
+        {
+            this.CanAddCustomerFarms = canAddCustomerFarms;
+            this.CanAddFields = canAddFields;
+            this.Id = id;
+            this.SyncTasksOnly = syncTasksOnly;
+            this._Version = _version;
+        }
+
+        /// <summary>
+        /// Gets or Sets CanAddCustomerFarms
+        /// </summary>
+        [DataMember(Name = "canAddCustomerFarms", EmitDefaultValue = false)]
+        public bool CanAddCustomerFarms { get; set; }
+
+        /// <summary>
+        /// Gets or Sets CanAddFields
+        /// </summary>
+        [DataMember(Name = "canAddFields", EmitDefaultValue = false)]
+        public bool CanAddFields { get; set; }
+
+        /// <summary>
+        /// Gets or Sets Id
+        /// </summary>
+        [DataMember(Name = "id", EmitDefaultValue = false)]
+        public long Id { get; set; }
+
+        /// <summary>
+        /// Gets or Sets SyncTasksOnly
+        /// </summary>
+        [DataMember(Name = "syncTasksOnly", EmitDefaultValue = false)]
+        public bool SyncTasksOnly { get; set; }
+
+        /// <summary>
+        /// Gets or Sets _Version
+        /// </summary>
+        [DataMember(Name = "_version", EmitDefaultValue = false)]
+        public long _Version { get; set; }
+    }
+}

@@ -1,0 +1,51 @@
+using System;
+using System.Collections.Generic;
+using System.Runtime.Serialization;
+using Newtonsoft.Json;
+using Newtonsoft.Json.Converters;
+
+namespace Alriria.BlackBoxAPI.Client.Model
+{
+    /// <summary>
+    /// VRTemplateDTO
+    /// </summary>
+    [DataContract(Name = "VRTemplateDTO")]
+    public partial class VRTemplateDTO
+    {
+        /// <summary>
+        /// Gets or Sets Id
+        /// </summary>
+        [DataMember(Name = "id", EmitDefaultValue = false)]
+        public long Id { get; set; }
+
+        /// <summary>
+        /// Gets or Sets Name
+        /// </summary>
+        [DataMember(Name = "name", EmitDefaultValue = false)]
+        public string Name { get; set; }
+
+        /// <summary>
+        /// Gets or Sets LimeInputName
+        /// </summary>
+        [DataMember(Name = "limeInputName", EmitDefaultValue = false)]
+        public string LimeInputName { get; set; }
+
+        /// <summary>
+        /// Gets or Sets MaxLimeRate
+        /// </summary>
+        [DataMember(Name = "maxLimeRate", EmitDefaultValue = false)]
+        public double MaxLimeRate { get; set; }
+
+        /// <summary>
+        /// Gets or Sets TargetPhValue
+        /// </summary>
+        [DataMember(Name = "targetPhValue", EmitDefaultValue = false)]
+        public double TargetPhValue { get; set; }
+
+        /// <summary>
+        /// Gets or Sets VrtBands
+        /// </summary>
+        [DataMember(Name = "vrtBands", EmitDefaultValue = false)]
+        public List<VRTBandDTO> VrtBands { get; set; }
+    }
+}
