@@ -48,4 +48,37 @@ Public Class ColourHelper
         transparency = argb.A
         colour = Color.FromArgb(255, argb.R, argb.G, argb.B)
     End Sub
+
+    Private colours As New List(Of Color)
+
+    ''' <summary>
+    ''' Fills the palette with distinct colours for rate bands: white for the first (zero) entry,
+    ''' then strong colours that stay apart from their neighbours.
+    ''' </summary>
+    Public Sub NewListOfColor()
+        colours = New List(Of Color) From {
+            Color.White, Color.Red, Color.Yellow, Color.Lime, Color.Blue, Color.Orange, Color.Cyan,
+            Color.Magenta, Color.DarkGreen, Color.Brown, Color.Purple, Color.Gold, Color.Teal,
+            Color.Pink, Color.Olive, Color.Navy, Color.Salmon, Color.SkyBlue, Color.Khaki, Color.Gray}
+    End Sub
+
+    ''' <summary>
+    ''' Fills the palette with steps + 1 blues from very light (entry 0) to dark (entry steps).
+    ''' </summary>
+    Public Sub NewListOfColorGradiantBlue(ByVal steps As Integer)
+        colours = New List(Of Color)
+        Dim count As Integer = Math.Max(1, steps)
+        For i As Integer = 0 To count
+            Dim t As Double = i / count
+            colours.Add(Color.FromArgb(CInt(230 - 200 * t), CInt(240 - 180 * t), CInt(255 - 115 * t)))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Palette entry index; past the end the palette repeats. An empty palette gives black.
+    ''' </summary>
+    Public Function GetColor(ByVal index As Integer) As Color
+        If colours.Count = 0 Then Return Color.Black
+        Return colours(Math.Abs(index) Mod colours.Count)
+    End Function
 End Class

@@ -295,6 +295,24 @@ Partial Public Class MainView
 
     End Sub
 
+    Private Sub TransferSelectedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TransferSelectedToolStripMenuItem.Click
+        ' The ticked maps and jobs of the grid go to the dialog, which moves them to the field chosen
+        ' there, reloads the customer tree and closes.
+        Dim selectedJobList As List(Of JobDTO) = (From row As DataGridViewRow In JobGrid.Rows Where
+                                                              CBool(row.Cells(0).Value) = True AndAlso row.Cells(5).Value = "Job" Select row.Cells(6).Value).Cast(Of JobDTO)().ToList
+
+        Dim selectedMapList As List(Of MapDTO) = (From row As DataGridViewRow In JobGrid.Rows Where
+                                                              CBool(row.Cells(0).Value) = True AndAlso row.Cells(5).Value = "Map" Select row.Cells(6).Value).Cast(Of MapDTO)().ToList
+
+        Dim state As CustomerAPIState = CustomerStoreAPI.GetState()
+        Dim moveDialog As New MoveJobsandMapsDialog(state.selectedCustomer, state.selectedFarm, state.selectedField, selectedMapList, selectedJobList)
+        moveDialog.ShowDialog(Me)
+
+        'reload the grid and toolbar
+        UpdateJobGrid()
+        UpdateJobToolBar()
+    End Sub
+
     Private Sub navigateToFieldRecordScreen()  'would like to do something better with MVP
         'BUG 2105 - check fields exist
         Dim tp As TabPage = frmMain.MainLayout1.mainView.tabFieldRecords

@@ -54,13 +54,13 @@ Public Class ShapeExportSelectOptions : Implements IsWizardForm
         RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
     End Sub
 
-    Private Sub HandleCustomerStateChange(customerState As UtilityModel.CustomerAPIState)
+    Private Sub HandleCustomerStateChange(customerState As CustomerAPIState)
         RenderLayout(customerState)
     End Sub
 #End Region
 
 #Region "layout handling"
-    Private Sub RenderLayout(ByVal customerState As UtilityModel.CustomerAPIState)
+    Private Sub RenderLayout(ByVal customerState As CustomerAPIState)
 
         ' Dialogs are closed on every customer state change before the layout is redrawn.
         DialogHelper.CloseDialogs()

@@ -10,7 +10,6 @@ Imports Alriria.Libraries.PWXML.Win32
 ''' zones and boundaries are outlined, and points are drawn as dots.
 ''' </summary>
 Public Class Snapshot
-    Private Const MarginFraction As Double = 0.05
 
     Public Shared Function SnapShotFileNameFromFilename(ByVal filename As String) As String
         Return Path.ChangeExtension(filename, ".png")

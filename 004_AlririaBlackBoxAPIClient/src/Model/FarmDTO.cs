@@ -15,7 +15,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Defines DefaultAreaUnit
         /// </summary>
-        [JsonConverter(typeof(StringEnumConverter))]
+        [JsonConverter(typeof(AliasStringEnumConverter))]
         public enum DefaultAreaUnitEnum
         {
             [EnumMember(Value = "HECTARES")]

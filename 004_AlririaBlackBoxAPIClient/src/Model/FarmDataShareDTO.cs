@@ -15,7 +15,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Defines DataSharePermissionType
         /// </summary>
-        [JsonConverter(typeof(StringEnumConverter))]
+        [JsonConverter(typeof(AliasStringEnumConverter))]
         public enum DataSharePermissionTypeEnum
         {
             [EnumMember(Value = "READ")]

@@ -15,7 +15,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Defines Type
         /// </summary>
-        [JsonConverter(typeof(StringEnumConverter))]
+        [JsonConverter(typeof(AliasStringEnumConverter))]
         public enum TypeEnum
         {
             [EnumMember(Value = "SOIL_SAMPLES")]
@@ -30,8 +30,6 @@ namespace Alriria.BlackBoxAPI.Client.Model
             SAMPLING = 1,
 
             Soil_Sampling_Plan = 1,
-
-            SOIL_SAMPLING = 1,
 
             SOILZONECOLLECTION = 1,
 
@@ -112,7 +110,10 @@ namespace Alriria.BlackBoxAPI.Client.Model
             SPRAYING = 17,
 
             [EnumMember(Value = "NONE")]
-            NONE = 18
+            NONE = 18,
+
+            [EnumMember(Value = "SOIL_SAMPLING")]
+            SOIL_SAMPLING = 19
         }
 
         /// <summary>

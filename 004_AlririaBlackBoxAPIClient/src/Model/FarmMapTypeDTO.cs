@@ -15,7 +15,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Defines Type
         /// </summary>
-        [JsonConverter(typeof(StringEnumConverter))]
+        [JsonConverter(typeof(AliasStringEnumConverter))]
         public enum TypeEnum
         {
             [EnumMember(Value = "FIELD_BOUNDARY")]

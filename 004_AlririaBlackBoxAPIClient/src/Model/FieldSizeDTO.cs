@@ -15,7 +15,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Defines SizeType
         /// </summary>
-        [JsonConverter(typeof(StringEnumConverter))]
+        [JsonConverter(typeof(AliasStringEnumConverter))]
         public enum SizeTypeEnum
         {
             [EnumMember(Value = "FIELD")]

@@ -20,7 +20,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Defines InputType
         /// </summary>
-        [JsonConverter(typeof(StringEnumConverter))]
+        [JsonConverter(typeof(AliasStringEnumConverter))]
         public enum InputTypeEnum
         {
             [EnumMember(Value = "LIME")]
@@ -38,7 +38,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Defines InputUnit
         /// </summary>
-        [JsonConverter(typeof(StringEnumConverter))]
+        [JsonConverter(typeof(AliasStringEnumConverter))]
         public enum InputUnitEnum
         {
             [EnumMember(Value = "T")]

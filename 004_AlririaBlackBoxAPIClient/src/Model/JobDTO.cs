@@ -23,7 +23,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Defines JobType
         /// </summary>
-        [JsonConverter(typeof(StringEnumConverter))]
+        [JsonConverter(typeof(AliasStringEnumConverter))]
         public enum JobTypeEnum
         {
             [EnumMember(Value = "SOIL_SAMPLES")]
@@ -38,8 +38,6 @@ namespace Alriria.BlackBoxAPI.Client.Model
             SAMPLING = 1,
 
             Soil_Sampling_Plan = 1,
-
-            SOIL_SAMPLING = 1,
 
             SOILZONECOLLECTION = 1,
 
@@ -120,13 +118,16 @@ namespace Alriria.BlackBoxAPI.Client.Model
             SPRAYING = 17,
 
             [EnumMember(Value = "NONE")]
-            NONE = 18
+            NONE = 18,
+
+            [EnumMember(Value = "SOIL_SAMPLING")]
+            SOIL_SAMPLING = 19
         }
 
         /// <summary>
         /// Defines Status
         /// </summary>
-        [JsonConverter(typeof(StringEnumConverter))]
+        [JsonConverter(typeof(AliasStringEnumConverter))]
         public enum StatusEnum
         {
             [EnumMember(Value = "SCHEDULED")]

@@ -18,81 +18,6 @@ namespace Alriria.BlackBoxAPI.Client.Model
         [JsonConverter(typeof(StringEnumConverter))]
         public enum JobTypeEnum
         {
-            [EnumMember(Value = "SOIL_SAMPLES")]
-            SOIL_SAMPLES = 1,
-
-            SAMPLE = 1,
-
-            SAMPLEPLAN = 1,
-
-            SOILSAMPLESAMPLEPLAN = 1,
-
-            SAMPLING = 1,
-
-            Soil_Sampling_Plan = 1,
-
-            SOIL_SAMPLING = 1,
-
-            SOILZONECOLLECTION = 1,
-
-            [EnumMember(Value = "VRT_PLAN")]
-            VRT_PLAN = 2,
-
-            VRT = 2,
-
-            VRTJob = 2,
-
-            VRTMap = 2,
-
-            PolyVRT = 2,
-
-            Variable = 2,
-
-            Variable_Rate_Application_Plan = 2,
-
-            _2 = 2,
-
-            [EnumMember(Value = "AS_APPLIED_MAP")]
-            AS_APPLIED_MAP = 3,
-
-            Summary_of_Actual = 3,
-
-            [EnumMember(Value = "SCAN")]
-            SCAN = 4,
-
-            ScannedJob = 4,
-
-            Scan_Job = 4,
-
-            SOILECDATA = 4,
-
-            [EnumMember(Value = "POINT_VALUE_MAP")]
-            POINT_VALUE_MAP = 5,
-
-            PointJob = 5,
-
-            MAP = 5,
-
-            _5 = 5,
-
-            [EnumMember(Value = "IMPORTED_PRESCRIPTION")]
-            ImportedPrescription = 6,
-
-            [EnumMember(Value = "QUOTE")]
-            Quote = 7,
-
-            [EnumMember(Value = "TRAMLINE_FROM_VRX")]
-            TramlineFromVRX = 8,
-
-            [EnumMember(Value = "LIME")]
-            LIME = 9,
-
-            [EnumMember(Value = "CULTIVATE")]
-            CULTIVATE = 10,
-
-            [EnumMember(Value = "ANALYSE")]
-            ANALYSE = 11,
-
             [EnumMember(Value = "FERTILISING")]
             FERTILISING = 12,
 
@@ -105,14 +30,14 @@ namespace Alriria.BlackBoxAPI.Client.Model
             [EnumMember(Value = "PLANTING")]
             PLANTING = 15,
 
-            [EnumMember(Value = "SEEDING")]
-            SEEDING = 16,
-
             [EnumMember(Value = "SPRAYING")]
             SPRAYING = 17,
 
             [EnumMember(Value = "NONE")]
-            NONE = 18
+            NONE = 18,
+
+            [EnumMember(Value = "SOIL_SAMPLING")]
+            SOIL_SAMPLING = 19
         }
 
         /// <summary>

@@ -15,7 +15,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Defines Category
         /// </summary>
-        [JsonConverter(typeof(StringEnumConverter))]
+        [JsonConverter(typeof(AliasStringEnumConverter))]
         public enum CategoryEnum
         {
             [EnumMember(Value = "SOIL")]
@@ -35,7 +35,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Defines Unit
         /// </summary>
-        [JsonConverter(typeof(StringEnumConverter))]
+        [JsonConverter(typeof(AliasStringEnumConverter))]
         public enum UnitEnum
         {
             [EnumMember(Value = "PH")]

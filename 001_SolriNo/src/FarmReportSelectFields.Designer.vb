@@ -1,0 +1,278 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FarmReportSelectFields
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.MapPanel = New System.Windows.Forms.Panel()
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
+        Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel()
+        Me.ErrorLabel = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.CheckedListBoxOfFields = New System.Windows.Forms.CheckedListBox()
+        Me.TableLayoutPanel3 = New System.Windows.Forms.TableLayoutPanel()
+        Me.SelectAllButton = New System.Windows.Forms.Button()
+        Me.SelectNoneButton = New System.Windows.Forms.Button()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.MapTypeComboBox = New System.Windows.Forms.ComboBox()
+        Me.TableLayoutPanel4 = New System.Windows.Forms.TableLayoutPanel()
+        Me.FromDateTimePicker = New System.Windows.Forms.DateTimePicker()
+        Me.ToDateTimePicker = New System.Windows.Forms.DateTimePicker()
+        Me.InfoToolTip = New System.Windows.Forms.ToolTip(Me.components)
+        Me.TableLayoutPanel1.SuspendLayout()
+        Me.TableLayoutPanel2.SuspendLayout()
+        Me.TableLayoutPanel3.SuspendLayout()
+        Me.TableLayoutPanel4.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'MapPanel
+        '
+        Me.MapPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.MapPanel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.MapPanel.Location = New System.Drawing.Point(428, 3)
+        Me.MapPanel.Name = "MapPanel"
+        Me.MapPanel.Size = New System.Drawing.Size(567, 789)
+        Me.MapPanel.TabIndex = 0
+        '
+        'TableLayoutPanel1
+        '
+        Me.TableLayoutPanel1.ColumnCount = 2
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+        Me.TableLayoutPanel1.Controls.Add(Me.MapPanel, 1, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel2, 0, 0)
+        Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        Me.TableLayoutPanel1.RowCount = 1
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(998, 795)
+        Me.TableLayoutPanel1.TabIndex = 2
+        '
+        'TableLayoutPanel2
+        '
+        Me.TableLayoutPanel2.ColumnCount = 1
+        Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel2.Controls.Add(Me.ErrorLabel, 0, 6)
+        Me.TableLayoutPanel2.Controls.Add(Me.Label1, 0, 4)
+        Me.TableLayoutPanel2.Controls.Add(Me.CheckedListBoxOfFields, 0, 5)
+        Me.TableLayoutPanel2.Controls.Add(Me.TableLayoutPanel3, 0, 7)
+        Me.TableLayoutPanel2.Controls.Add(Me.Label2, 0, 0)
+        Me.TableLayoutPanel2.Controls.Add(Me.Label3, 0, 2)
+        Me.TableLayoutPanel2.Controls.Add(Me.MapTypeComboBox, 0, 1)
+        Me.TableLayoutPanel2.Controls.Add(Me.TableLayoutPanel4, 0, 3)
+        Me.TableLayoutPanel2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel2.Location = New System.Drawing.Point(3, 3)
+        Me.TableLayoutPanel2.Name = "TableLayoutPanel2"
+        Me.TableLayoutPanel2.RowCount = 8
+        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 30.0!))
+        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 40.0!))
+        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 30.0!))
+        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 40.0!))
+        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 40.0!))
+        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 40.0!))
+        Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 60.0!))
+        Me.TableLayoutPanel2.Size = New System.Drawing.Size(419, 789)
+        Me.TableLayoutPanel2.TabIndex = 1
+        '
+        'ErrorLabel
+        '
+        Me.ErrorLabel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ErrorLabel.Location = New System.Drawing.Point(3, 689)
+        Me.ErrorLabel.Name = "ErrorLabel"
+        Me.ErrorLabel.Size = New System.Drawing.Size(413, 40)
+        Me.ErrorLabel.TabIndex = 2
+        Me.ErrorLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label1
+        '
+        Me.Label1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!)
+        Me.Label1.ForeColor = System.Drawing.Color.Green
+        Me.Label1.Location = New System.Drawing.Point(3, 140)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(413, 40)
+        Me.Label1.TabIndex = 0
+        Me.Label1.Text = "Select the fields for the report"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'CheckedListBoxOfFields
+        '
+        Me.CheckedListBoxOfFields.CheckOnClick = True
+        Me.CheckedListBoxOfFields.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.CheckedListBoxOfFields.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CheckedListBoxOfFields.FormattingEnabled = True
+        Me.CheckedListBoxOfFields.Location = New System.Drawing.Point(3, 183)
+        Me.CheckedListBoxOfFields.Name = "CheckedListBoxOfFields"
+        Me.CheckedListBoxOfFields.Size = New System.Drawing.Size(413, 503)
+        Me.CheckedListBoxOfFields.TabIndex = 1
+        '
+        'TableLayoutPanel3
+        '
+        Me.TableLayoutPanel3.ColumnCount = 2
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel3.Controls.Add(Me.SelectAllButton, 0, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.SelectNoneButton, 1, 0)
+        Me.TableLayoutPanel3.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel3.Location = New System.Drawing.Point(3, 732)
+        Me.TableLayoutPanel3.Name = "TableLayoutPanel3"
+        Me.TableLayoutPanel3.RowCount = 1
+        Me.TableLayoutPanel3.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel3.Size = New System.Drawing.Size(413, 54)
+        Me.TableLayoutPanel3.TabIndex = 3
+        '
+        'SelectAllButton
+        '
+        Me.SelectAllButton.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SelectAllButton.Location = New System.Drawing.Point(3, 3)
+        Me.SelectAllButton.Name = "SelectAllButton"
+        Me.SelectAllButton.Size = New System.Drawing.Size(200, 48)
+        Me.SelectAllButton.TabIndex = 0
+        Me.SelectAllButton.Text = "Select All"
+        Me.SelectAllButton.UseVisualStyleBackColor = True
+        '
+        'SelectNoneButton
+        '
+        Me.SelectNoneButton.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SelectNoneButton.Location = New System.Drawing.Point(209, 3)
+        Me.SelectNoneButton.Name = "SelectNoneButton"
+        Me.SelectNoneButton.Size = New System.Drawing.Size(201, 48)
+        Me.SelectNoneButton.TabIndex = 1
+        Me.SelectNoneButton.Text = "Select None"
+        Me.SelectNoneButton.UseVisualStyleBackColor = True
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!)
+        Me.Label2.ForeColor = System.Drawing.Color.Green
+        Me.Label2.Location = New System.Drawing.Point(3, 3)
+        Me.Label2.Margin = New System.Windows.Forms.Padding(3, 3, 3, 0)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(413, 27)
+        Me.Label2.TabIndex = 4
+        Me.Label2.Text = "Map Type"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Label3.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!)
+        Me.Label3.ForeColor = System.Drawing.Color.Green
+        Me.Label3.Location = New System.Drawing.Point(3, 70)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(413, 30)
+        Me.Label3.TabIndex = 5
+        Me.Label3.Text = "Soil Sample Date Range"
+        Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'MapTypeComboBox
+        '
+        Me.MapTypeComboBox.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.MapTypeComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.MapTypeComboBox.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.MapTypeComboBox.FormattingEnabled = True
+        Me.MapTypeComboBox.Items.AddRange(New Object() {"Road", "Satellite", "None"})
+        Me.MapTypeComboBox.Location = New System.Drawing.Point(3, 33)
+        Me.MapTypeComboBox.Name = "MapTypeComboBox"
+        Me.MapTypeComboBox.Size = New System.Drawing.Size(413, 24)
+        Me.MapTypeComboBox.TabIndex = 6
+        '
+        'TableLayoutPanel4
+        '
+        Me.TableLayoutPanel4.ColumnCount = 2
+        Me.TableLayoutPanel4.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel4.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel4.Controls.Add(Me.FromDateTimePicker, 0, 0)
+        Me.TableLayoutPanel4.Controls.Add(Me.ToDateTimePicker, 1, 0)
+        Me.TableLayoutPanel4.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel4.Location = New System.Drawing.Point(3, 103)
+        Me.TableLayoutPanel4.Name = "TableLayoutPanel4"
+        Me.TableLayoutPanel4.RowCount = 1
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel4.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.TableLayoutPanel4.Size = New System.Drawing.Size(413, 34)
+        Me.TableLayoutPanel4.TabIndex = 7
+        '
+        'FromDateTimePicker
+        '
+        Me.FromDateTimePicker.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.FromDateTimePicker.Location = New System.Drawing.Point(3, 3)
+        Me.FromDateTimePicker.Name = "FromDateTimePicker"
+        Me.FromDateTimePicker.Size = New System.Drawing.Size(200, 23)
+        Me.FromDateTimePicker.TabIndex = 0
+        '
+        'ToDateTimePicker
+        '
+        Me.ToDateTimePicker.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ToDateTimePicker.Location = New System.Drawing.Point(209, 3)
+        Me.ToDateTimePicker.Name = "ToDateTimePicker"
+        Me.ToDateTimePicker.Size = New System.Drawing.Size(200, 23)
+        Me.ToDateTimePicker.TabIndex = 1
+        '
+        '
+        '
+        'InfoToolTip
+        '
+        Me.InfoToolTip.AutoPopDelay = 10000
+        Me.InfoToolTip.InitialDelay = 250
+        Me.InfoToolTip.ReshowDelay = 100
+        Me.InfoToolTip.ToolTipIcon = System.Windows.Forms.ToolTipIcon.Info
+        Me.InfoToolTip.ToolTipTitle = "Info"
+        '
+        'FarmReportSelectFields
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.Name = "FarmReportSelectFields"
+        Me.Size = New System.Drawing.Size(998, 795)
+        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.TableLayoutPanel2.ResumeLayout(False)
+        Me.TableLayoutPanel2.PerformLayout()
+        Me.TableLayoutPanel3.ResumeLayout(False)
+        Me.TableLayoutPanel4.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents MapPanel As System.Windows.Forms.Panel
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents ErrorLabel As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents CheckedListBoxOfFields As System.Windows.Forms.CheckedListBox
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents SelectAllButton As System.Windows.Forms.Button
+    Friend WithEvents SelectNoneButton As System.Windows.Forms.Button
+    Friend WithEvents InfoToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents MapTypeComboBox As ComboBox
+    Friend WithEvents TableLayoutPanel4 As TableLayoutPanel
+    Friend WithEvents FromDateTimePicker As DateTimePicker
+    Friend WithEvents ToDateTimePicker As DateTimePicker
+End Class
