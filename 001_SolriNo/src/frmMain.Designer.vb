@@ -42,6 +42,16 @@ Partial Class frmMain
         Me.ToolsMenuDisplayDeviceStatus = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolsMenuDisplayMasterRecords = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolsMenuDisplayScoutRecords = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FileImportAlririaBBAFile = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FileMenuImportShapeVRT = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FileMenuConvertUSBToAirMarine = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SettingsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolsMenupHMapping = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolsMenupHMappingOldpHSystem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolsMenupHMappingEditColours = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolsMenupHMappingEditLimeProducts = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolsMenuCropSeason = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolsMenuRestoreLocalData = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuAbout = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuCheckForUpdates = New System.Windows.Forms.ToolStripMenuItem()
@@ -80,7 +90,7 @@ Partial Class frmMain
         '
         'FileMenu
         '
-        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenuNew, Me.ToolStripMenuItem2, Me.FileMenuPrepareBlackBoxCard, Me.FileMenuSyncBlackBox, Me.ToolStripMenuItem4, Me.FileMenuMappingOptions, Me.ToolStripMenuItem1, Me.FileMenuExit})
+        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenuNew, Me.ToolStripMenuItem2, Me.FileMenuPrepareBlackBoxCard, Me.FileMenuSyncBlackBox, Me.FileImportAlririaBBAFile, Me.FileMenuImportShapeVRT, Me.FileMenuConvertUSBToAirMarine, Me.ToolStripMenuItem4, Me.FileMenuMappingOptions, Me.SettingsToolStripMenuItem, Me.ToolStripMenuItem1, Me.FileMenuExit})
         Me.FileMenu.Name = "FileMenu"
         Me.FileMenu.Size = New System.Drawing.Size(37, 22)
         Me.FileMenu.Text = "&File"
@@ -138,6 +148,30 @@ Partial Class frmMain
         Me.FileMenuExit.Size = New System.Drawing.Size(192, 22)
         Me.FileMenuExit.Text = "E&xit"
         '
+        'FileImportAlririaBBAFile
+        '
+        Me.FileImportAlririaBBAFile.Name = "FileImportAlririaBBAFile"
+        Me.FileImportAlririaBBAFile.Size = New System.Drawing.Size(192, 22)
+        Me.FileImportAlririaBBAFile.Text = "Import Alriria BBA File"
+        '
+        'FileMenuImportShapeVRT
+        '
+        Me.FileMenuImportShapeVRT.Name = "FileMenuImportShapeVRT"
+        Me.FileMenuImportShapeVRT.Size = New System.Drawing.Size(192, 22)
+        Me.FileMenuImportShapeVRT.Text = "Import Shape VRT"
+        '
+        'FileMenuConvertUSBToAirMarine
+        '
+        Me.FileMenuConvertUSBToAirMarine.Name = "FileMenuConvertUSBToAirMarine"
+        Me.FileMenuConvertUSBToAirMarine.Size = New System.Drawing.Size(192, 22)
+        Me.FileMenuConvertUSBToAirMarine.Text = "Convert USB To Air Marine"
+        '
+        'SettingsToolStripMenuItem
+        '
+        Me.SettingsToolStripMenuItem.Name = "SettingsToolStripMenuItem"
+        Me.SettingsToolStripMenuItem.Size = New System.Drawing.Size(192, 22)
+        Me.SettingsToolStripMenuItem.Text = "Settings"
+        '
         'EditMenu
         '
         Me.EditMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EditMenuCopy})
@@ -153,7 +187,7 @@ Partial Class frmMain
         '
         'ToolsMenu
         '
-        Me.ToolsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsMenuDisplayJobSummary, Me.ToolsMenuDisplayDeviceStatus, Me.ToolsMenuDisplayMasterRecords, Me.ToolsMenuDisplayScoutRecords})
+        Me.ToolsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsMenuDisplayJobSummary, Me.ToolsMenuDisplayDeviceStatus, Me.ToolsMenuDisplayMasterRecords, Me.ToolsMenuDisplayScoutRecords, Me.ToolsMenupHMapping, Me.ToolsMenuCropSeason, Me.ToolsMenuRestoreLocalData})
         Me.ToolsMenu.Font = New System.Drawing.Font("Segoe UI", 9.0!)
         Me.ToolsMenu.Name = "ToolsMenu"
         Me.ToolsMenu.Size = New System.Drawing.Size(47, 22)
@@ -186,6 +220,43 @@ Partial Class frmMain
         Me.ToolsMenuDisplayScoutRecords.Name = "ToolsMenuDisplayScoutRecords"
         Me.ToolsMenuDisplayScoutRecords.Size = New System.Drawing.Size(196, 22)
         Me.ToolsMenuDisplayScoutRecords.Text = "Display Scout Records"
+        '
+        'ToolsMenupHMapping
+        '
+        Me.ToolsMenupHMapping.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsMenupHMappingOldpHSystem, Me.ToolsMenupHMappingEditColours, Me.ToolsMenupHMappingEditLimeProducts})
+        Me.ToolsMenupHMapping.Name = "ToolsMenupHMapping"
+        Me.ToolsMenupHMapping.Size = New System.Drawing.Size(196, 22)
+        Me.ToolsMenupHMapping.Text = "pH Mapping"
+        '
+        'ToolsMenupHMappingOldpHSystem
+        '
+        Me.ToolsMenupHMappingOldpHSystem.Name = "ToolsMenupHMappingOldpHSystem"
+        Me.ToolsMenupHMappingOldpHSystem.Size = New System.Drawing.Size(175, 22)
+        Me.ToolsMenupHMappingOldpHSystem.Text = "Old pH System"
+        '
+        'ToolsMenupHMappingEditColours
+        '
+        Me.ToolsMenupHMappingEditColours.Name = "ToolsMenupHMappingEditColours"
+        Me.ToolsMenupHMappingEditColours.Size = New System.Drawing.Size(175, 22)
+        Me.ToolsMenupHMappingEditColours.Text = "Edit Colours"
+        '
+        'ToolsMenupHMappingEditLimeProducts
+        '
+        Me.ToolsMenupHMappingEditLimeProducts.Name = "ToolsMenupHMappingEditLimeProducts"
+        Me.ToolsMenupHMappingEditLimeProducts.Size = New System.Drawing.Size(175, 22)
+        Me.ToolsMenupHMappingEditLimeProducts.Text = "Edit Lime Products"
+        '
+        'ToolsMenuCropSeason
+        '
+        Me.ToolsMenuCropSeason.Name = "ToolsMenuCropSeason"
+        Me.ToolsMenuCropSeason.Size = New System.Drawing.Size(196, 22)
+        Me.ToolsMenuCropSeason.Text = "Crop Season"
+        '
+        'ToolsMenuRestoreLocalData
+        '
+        Me.ToolsMenuRestoreLocalData.Name = "ToolsMenuRestoreLocalData"
+        Me.ToolsMenuRestoreLocalData.Size = New System.Drawing.Size(196, 22)
+        Me.ToolsMenuRestoreLocalData.Text = "Restore Local Data"
         '
         'HelpMenu
         '
@@ -375,4 +446,14 @@ Partial Class frmMain
     Friend WithEvents FileMenuSyncBlackBox As ToolStripMenuItem
     Friend WithEvents EditMenuCopy As ToolStripMenuItem
     Friend WithEvents VisitHelpCenterToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FileImportAlririaBBAFile As ToolStripMenuItem
+    Friend WithEvents FileMenuImportShapeVRT As ToolStripMenuItem
+    Friend WithEvents FileMenuConvertUSBToAirMarine As ToolStripMenuItem
+    Friend WithEvents SettingsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolsMenupHMapping As ToolStripMenuItem
+    Friend WithEvents ToolsMenupHMappingOldpHSystem As ToolStripMenuItem
+    Friend WithEvents ToolsMenupHMappingEditColours As ToolStripMenuItem
+    Friend WithEvents ToolsMenupHMappingEditLimeProducts As ToolStripMenuItem
+    Friend WithEvents ToolsMenuCropSeason As ToolStripMenuItem
+    Friend WithEvents ToolsMenuRestoreLocalData As ToolStripMenuItem
 End Class

@@ -156,7 +156,7 @@ Public Sub New()
     End Sub
 
 
-    Private Sub SettingsToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SettingsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SettingsToolStripMenuItem.Click
 
 
         frmSettings.ShowDialog()
@@ -169,7 +169,7 @@ Public Sub New()
         End
     End Sub
 
-    Private Sub FileMenuImportShapeVRT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FileMenuImportShapeVRT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileMenuImportShapeVRT.Click
         frmUploadShape.ShowDialog()
     End Sub
 
@@ -208,7 +208,7 @@ Public Sub New()
         frmDisplayScoutRecords.ShowDialog()
     End Sub
 
-    Private Sub ToolsMenupHMappingOldpHSystem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolsMenupHMappingOldpHSystem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsMenupHMappingOldpHSystem.Click
         ' The customer list is exported before the external program starts, and the job list waits
         ' until that program exits.
         CustomerData.ExportCustomerListForAddIn()
@@ -227,11 +227,11 @@ Public Sub New()
         End If
     End Sub
 
-    Private Sub ToolsMenupHMappingEditColours_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolsMenupHMappingEditColours_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsMenupHMappingEditColours.Click
         frmConfigColorRange.ShowDialog()
     End Sub
 
-    Private Sub ToolsMenupHMappingEditLimeProducts_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolsMenupHMappingEditLimeProducts_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsMenupHMappingEditLimeProducts.Click
         frmLimeProducts.ShowDialog()
     End Sub
 
@@ -239,11 +239,11 @@ Public Sub New()
         frmSettingsMappingOptions.ShowDialog()
     End Sub
 
-    Private Sub FileMenuConvertUSBToAirMarine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FileMenuConvertUSBToAirMarine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileMenuConvertUSBToAirMarine.Click
         frmConvertUSBToAirMarine.ShowDialog()
     End Sub
 
-    Private Sub ToolsMenuRestoreLocalData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolsMenuRestoreLocalData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsMenuRestoreLocalData.Click
         frmRestoreData.ShowDialog()
     End Sub
 
@@ -260,11 +260,11 @@ Public Sub New()
         MsgBox("The map has been copied to the clipboard", MsgBoxStyle.OkOnly, "Done")
     End Sub
 
-    Private Sub FileImportAlririaBBAFile_Click(sender As Object, e As EventArgs)
+    Private Sub FileImportAlririaBBAFile_Click(sender As Object, e As EventArgs) Handles FileImportAlririaBBAFile.Click
         frmUploadBBA.ShowDialog()
     End Sub
 
-    Private Sub ToolsMenuCropSeason_Click(sender As Object, e As EventArgs)
+    Private Sub ToolsMenuCropSeason_Click(sender As Object, e As EventArgs) Handles ToolsMenuCropSeason.Click
         CropSeasonDialog.dialog.Open()
     End Sub
 

@@ -1,0 +1,555 @@
+Imports System.ComponentModel
+Imports System.Linq
+Imports System.Web
+Imports Alriria.BlackBoxAPI.Client.Model
+
+''' <summary>
+''' Detailed PK report wizard step: picks the fields that have P, K, Mg, pH or OM results, previews
+''' their working boundaries and builds the farm report through FarmReportBuilder.
+''' </summary>
+Public Class FarmReportSelectFields
+    Implements IsWizardForm
+    Dim wizardForm As WizardView
+    Dim availableFields As New List(Of FieldBasic)
+    Dim selectedFieldIds As New List(Of Long)
+    Dim WithEvents mapDisplay As New MapFarmReport
+    Dim startPoint As New GMap.NET.PointLatLng
+    Dim startZoom As Double
+    Dim summaryRecords As List(Of ReportSummaryDTO)
+    Dim formLoading = True
+    Dim workingBoundariesForFarm As New List(Of MapDTO)
+    '****************************************************
+    Private Sub FarmReportSelectFields_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        '****************************************************
+        wizardForm = CType(Me.Parent, WizardView)
+        InitEvents()
+        InitForm()
+        ClearError()
+        MapTypeComboBox.SelectedIndex = 1
+        FromDateTimePicker.Value = DateAdd(DateInterval.Year, -1, Now)
+        InitMap(frmMain.MainLayout1.mainView.MainMapDisplay.Map.ViewArea.LocationMiddle, frmMain.MainLayout1.mainView.MainMapDisplay.Map.Zoom)
+        mapDisplay.StartPos = startPoint
+        mapDisplay.StartZoom = startZoom
+        mapDisplay.InitEvents()
+        mapDisplay.Init(MapPanel.Width, MapPanel.Height, CType(MapTypeComboBox.SelectedIndex, MapType), True)
+        mapDisplay.Map.Anchor = AnchorStyles.Top Or
+                AnchorStyles.Bottom Or AnchorStyles.Left Or
+                AnchorStyles.Right
+        MapPanel.Controls.Add(mapDisplay.Map)
+        Dim selectedCustomer = CustomerStoreAPI.GetState().selectedCustomer
+        Dim selectedFarm = CustomerStoreAPI.GetState().selectedFarm
+        ' we get the maps once in case the fields have been taken away in the list
+        workingBoundariesForFarm = MapHandler.GetWorkingBoundariesForFarm(selectedCustomer, selectedFarm)
+        render()
+    End Sub
+    '****************************************************
+    Sub InitEvents()
+        '****************************************************
+
+        AddHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
+    End Sub
+    '****************************************************
+    Private Sub DestroyEvents()
+        '****************************************************
+        RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
+    End Sub
+    '****************************************************
+    Sub InitForm()
+        '****************************************************
+        ButtonHelper.UpdateGeneralButtonStyle(SelectAllButton)
+        ButtonHelper.UpdateGeneralButtonStyle(SelectNoneButton)
+    End Sub
+    '****************************************************
+    Public Sub render()
+        '****************************************************
+        RenderLayout(CustomerStoreAPI.GetState())
+        frmMain.MainLayout1.mainView.CustomerView.TreeCustomerList.Enabled = False
+    End Sub
+    '****************************************************
+    Private Sub RenderLayout(customerState As CustomerAPIState)
+        '****************************************************
+        DialogHelper.CloseDialogs()
+        Me.Dock = DockStyle.Fill
+        If customerState.getSelectedType.Equals(CustomerSelectedAPIType.FARM) Then
+            PopulateFields()
+        End If
+        formLoading = False
+    End Sub
+    '****************************************************
+    Public Sub InitMap(startP As GMap.NET.PointLatLng, startZ As Double)
+        '****************************************************
+        startPoint.Lat = startP.Lat
+        startPoint.Lng = startP.Lng
+        startZoom = startZ
+    End Sub
+    Private Sub SelectAllButton_Click(sender As Object, e As EventArgs) Handles SelectAllButton.Click
+        For loopCounter = 0 To CheckedListBoxOfFields.Items.Count - 1
+            Me.CheckedListBoxOfFields.SetItemCheckState(loopCounter, CheckState.Checked)
+        Next
+        CheckBoxUpdated()
+    End Sub
+    Private Sub SelectNoneButton_Click(sender As Object, e As EventArgs) Handles SelectNoneButton.Click
+
+        For loopCounter = 0 To CheckedListBoxOfFields.Items.Count - 1
+            Me.CheckedListBoxOfFields.SetItemCheckState(loopCounter, CheckState.Unchecked)
+        Next
+        CheckBoxUpdated()
+    End Sub
+    Private Sub MapPanel_Resize(sender As Object, e As EventArgs) Handles MapPanel.Resize
+        If MapPanel.Height > MapPanel.Width Then
+            mapDisplay.Map.Width = MapPanel.Width
+            mapDisplay.Map.Height = MapPanel.Width
+        Else
+            mapDisplay.Map.Width = MapPanel.Height
+            mapDisplay.Map.Height = MapPanel.Height
+        End If
+    End Sub
+
+    '****************************************************
+    Private Sub HandleCustomerStateChange(customerState As CustomerAPIState)
+        '****************************************************
+        If Not formLoading Then
+            RenderLayout(customerState)
+        End If
+    End Sub
+    '****************************************************
+    Public Sub UpdateNextButton(ByRef nextButton As System.Windows.Forms.Button) Implements IsWizardForm.UpdateNextButton
+        '****************************************************
+        render()
+        nextButton.Text = "Build Report"
+    End Sub
+    '****************************************************
+    Private Function GetTestItemsIds() As List(Of Long)
+        '****************************************************
+
+        'Retrieve Api response payload
+        Dim apiResponseTestItemList As APIResponsePayload(Of List(Of TestItemDTO)) =
+            ExceptionHandling.HandleRequest(Of List(Of TestItemDTO))(
+                Function()
+                    Return BlackBoxAPI.testItemControllerApi.GetAllTestItems()
+                End Function, Nothing, True, True)
+
+        'Handle if not successful
+        If Not apiResponseTestItemList.isSuccessful Then Return New List(Of Long)
+
+        ' Only the nutrients chosen in the report options are asked for.
+        Dim settings = GetReportSettings()
+        Dim nutrients As New List(Of String) From {"P", "K", "Mg", "pH", "OM"}
+        If settings IsNot Nothing AndAlso settings.nutrients.Count > 0 Then nutrients = settings.nutrients
+
+        'Otherwise return Id's only
+        Return (From testItem As TestItemDTO In apiResponseTestItemList.getData
+                Where nutrients.Contains(testItem.Element)
+                Select testItem.Id).ToList
+
+    End Function
+
+    '****************************************************
+    Private Sub PopulateFields()
+        '****************************************************
+
+        Me.Cursor = Cursors.WaitCursor
+        Dim userCustomer As CustomerDTO = CustomerStoreAPI.GetState().selectedCustomer
+        Dim selectedFarm As FarmDTO = CustomerStoreAPI.GetState().selectedFarm
+
+        'Get list of fields from the farm
+        Dim fieldList = (From field In selectedFarm.Fields
+                         Select field.Id).ToList
+
+        'Get list of test item IDs
+        Dim testItemsIds As List(Of Long) = GetTestItemsIds()
+
+        'Request for all summary reports matching the fields
+        Dim apiResponse =
+            ExceptionHandling.HandleRequest(Of List(Of ReportSummaryDTO))(
+                Function()
+                    Return BlackBoxAPI.reportSummaryControllerApi.GetReportSummaries(userCustomer.Team.Id, selectedFarm.Id, testItemsIds, FromDateTimePicker.Value, ToDateTimePicker.Value)
+                End Function, Nothing, True, True)
+
+        If apiResponse.isSuccessful Then
+            availableFields.Clear()
+            'Get only the fields we need
+            summaryRecords = (From reportSummary As ReportSummaryDTO In apiResponse.getData
+                              Group By
+                                     fieldName = reportSummary.Field.Name,
+                                     testItem = reportSummary.ResultTestItem.TestItem.Element
+                                     Into ReportSummaryGroup = Group
+                              Select (From id In ReportSummaryGroup Order By id.SampleResultCreationDate Descending).First).ToList
+            ' look thru the summary records and create field basic records
+            For Each summaryRecord In summaryRecords
+                ' a field has a record for each nutrient, so it is listed once
+                Dim f = availableFields.Find(Function(field) summaryRecord.Field.Id = field.Id)
+                ' is there a working boundary for this? if there is not then we skip it completely.
+                Dim boundaryMap = workingBoundariesForFarm.Find(Function(map) map.FieldId = summaryRecord.Field.Id)
+                If f Is Nothing AndAlso boundaryMap IsNot Nothing Then
+                    Dim nf = New FieldBasic
+                    nf.Id = summaryRecord.Field.Id
+                    nf.Name = summaryRecord.Field.Name
+                    ' only show fields we have actualy done a report on
+                    If fieldList.Contains(nf.Id) Then
+                        availableFields.Add(nf)
+                    End If
+                End If
+            Next
+            availableFields.Sort(Function(x, y) x.Name.CompareTo(y.Name))
+            BuildFieldList()
+            Me.Cursor = Cursors.Default
+        End If
+
+    End Sub
+    '****************************************************
+    Private Sub BuildFieldList()
+        '****************************************************
+        CheckedListBoxOfFields.DisplayMember = "DisplayName"
+        CheckedListBoxOfFields.ValueMember = "Value"
+        CheckedListBoxOfFields.Items.Clear()
+        For Each availableField In availableFields
+            CheckedListBoxOfFields.Items.Add((availableField), True)
+        Next
+        CheckBoxUpdated()
+    End Sub
+    '****************************************************
+    Private Sub ClearError()
+        '****************************************************
+        ErrorLabel.Visible = False
+    End Sub
+    '****************************************************
+    Private Sub ShowError(ErrorText As String)
+        '****************************************************
+        ErrorLabel.Text = ErrorText
+        ErrorLabel.Visible = True
+    End Sub
+
+    '****************************************************
+    Private Sub CheckBoxUpdated()
+        '****************************************************
+        If Me.CheckedListBoxOfFields.CheckedItems.Count = 0 Then
+            mapDisplay.ClearOverlays("Boundary")
+            mapDisplay.Map.Position = startPoint
+            mapDisplay.Map.Zoom = startZoom
+        Else
+            BuildBoundaryMaps()
+        End If
+    End Sub
+
+    '****************************************************
+    Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged
+        '****************************************************
+        CheckBoxUpdated()
+    End Sub
+
+    '****************************************************
+    Private Sub BuildBoundaryMaps()
+        '****************************************************
+        Dim selectedCustomer = CustomerStoreAPI.GetState().selectedCustomer
+        Dim selectedFarm = CustomerStoreAPI.GetState().selectedFarm
+        mapDisplay.ClearOverlays("Boundary")
+        For loop1 As Long = 0 To CheckedListBoxOfFields.CheckedItems.Count - 1
+
+            Dim fieldItem As FieldBasic = CType(CheckedListBoxOfFields.CheckedItems.Item(CInt(loop1)), FieldBasic)
+            ' should we show the field?
+            Dim matchingField = selectedFarm.Fields.FirstOrDefault(Function(farmField As FieldDTO) farmField.Id = fieldItem.Id)
+            If Not matchingField Is Nothing Then
+                Dim boundaryMap = workingBoundariesForFarm.Find(Function(map) map.FieldId = fieldItem.Id)
+                If boundaryMap IsNot Nothing Then
+                    Dim fileName = APIFileIO.GetXMLFilenameForMap(boundaryMap)
+                    mapDisplay.AddBoundaryMapForReport(fieldItem.Name, fileName, boundaryMap.MapType.Value, CType(1, FarmDTO.DefaultAreaUnitEnum), Nothing)
+                End If
+            End If
+        Next loop1
+        mapDisplay.ZoomToExtents(mapDisplay.GetExtents())
+
+    End Sub
+    '****************************************************
+    Private Sub UpdateSelectedFieldIds()
+        '****************************************************
+        selectedFieldIds.Clear()
+        For loop1 As Long = 0 To CheckedListBoxOfFields.CheckedItems.Count - 1
+            Dim fieldItem As FieldBasic = CType(CheckedListBoxOfFields.CheckedItems.Item(CInt(loop1)), FieldBasic)
+            selectedFieldIds.Add(fieldItem.Id)
+        Next loop1
+
+    End Sub
+    '****************************************************
+    Private Sub DownloadAllFiles(customer As CustomerDTO, mapsToDownload As List(Of MapDTO), jobsToDownload As List(Of JobDTO))
+        '****************************************************
+        Dim mapsMissing = APIFileIO.GetMissingMaps(mapsToDownload)
+        Dim jobsMissing = APIFileIO.GetMissingJobs(jobsToDownload)
+        Dim counter As Integer = 0
+        Dim progressMax As Integer = mapsMissing.Count + jobsMissing.Count
+        If progressMax = 0 Then Return
+        frmStatus.UpdateProgressText("Downloading files")
+        frmStatus.SetProgressBarCount(CType(progressMax, Short))
+        frmStatus.TopMost = True
+        frmStatus.Show()
+        Application.DoEvents()
+        System.Threading.Thread.Sleep(10)
+        For Each map As MapDTO In mapsMissing
+            APIFileIO.DownloadMapFiles(customer, map)
+            counter += 1
+            frmStatus.SetProgressValue(CType(counter, Short))
+        Next
+        For Each job As JobDTO In jobsMissing
+            APIFileIO.DownloadJobFiles(customer, job)
+            counter += 1
+            frmStatus.SetProgressValue(CType(counter, Short))
+        Next
+        frmStatus.Hide()
+    End Sub
+    '****************************************************
+    Private Function GetSummarySample(result As ReportSummaryDTO) As List(Of ReportSamplesDTO)
+        '****************************************************
+        Dim samples = New List(Of ReportSamplesDTO)
+        ' add points
+        For Each point As ResultPointDTO In result.ResultTestItem.ResultPoints
+            Dim rpt = New ReportSamplesDTO(point.Longitude, point.Latitude, point.PointReference, CSng(point.PointValue), "")
+            samples.Add(rpt)
+        Next
+        Return samples
+    End Function
+    '****************************************************
+    Private Function GetpHResult(result As ReportSummaryDTO) As PhReportMapDTO
+        '****************************************************
+        Dim contourSummary = result.ContourSummary
+        Dim targetPh As Single
+        Dim limeInput As String
+        Dim limeMostUsed As VRTLimeSummaryDTO
+        Dim limeLeastUsed As VRTLimeSummaryDTO
+        For Each jsonSummary In result.VrtSummary
+            Dim vrtSummary = BlackBoxAPI.getApiClient.specifyType(Of VRTLimeSummaryDTO, Object)(jsonSummary)
+
+            targetPh = CType(vrtSummary.LimeTemplate.TargetPhValue, Single)
+            limeInput = vrtSummary.LimeTemplate.LimeInputName
+
+            If vrtSummary.Year = 1 Then
+                limeMostUsed = vrtSummary
+            End If
+            If vrtSummary.Year = 2 Then
+                limeLeastUsed = vrtSummary
+            End If
+        Next
+        Dim mapReport = New PhReportMapDTO("pH", limeInput) With {
+            .SampleDate = result.SampleResultCreationDate.ToShortDateString,
+            .Samples = GetSummarySample(result)}
+
+        If contourSummary IsNot Nothing Then
+            Dim nutrientMap = APIFileIO.GetXMLFilenameForMap(contourSummary.ContourMap)
+            mapReport.Nutrient = New pHReportNutrientMapDTO(nutrientMap, contourSummary.MinSample, contourSummary.MaxSample, contourSummary.AvgSample, targetPh, contourSummary.MinIndex, contourSummary.MaxIndex, contourSummary.AvgIndex)
+        End If
+        If limeMostUsed IsNot Nothing Then
+            Dim vrtMap = APIFileIO.GetXMLFilenameForJob(limeMostUsed.VrtJob)
+            mapReport.VRTYear1 = New pHReportVRTMapDTO(vrtMap, CType(limeMostUsed.TotalProduct, Single), CType(limeMostUsed.MinRate, Single), CType(limeMostUsed.MaxRate, Single), CType(limeMostUsed.AvgRate, Single), limeMostUsed.VrtJob.Description)
+        End If
+        If limeLeastUsed IsNot Nothing Then
+            Dim vrtMap = APIFileIO.GetXMLFilenameForJob(limeLeastUsed.VrtJob)
+            mapReport.VRTYear2 = New pHReportVRTMapDTO(vrtMap, CType(limeLeastUsed.TotalProduct, Single), CType(limeLeastUsed.MinRate, Single), CType(limeLeastUsed.MaxRate, Single), CType(limeLeastUsed.AvgRate, Single), limeLeastUsed.VrtJob.Description)
+        End If
+        Return mapReport
+    End Function
+    '****************************************************
+    Private Function GetReportSettings() As FarmSoilReportSettings
+        '****************************************************
+        If wizardForm Is Nothing OrElse wizardForm.wizardData.Count < 2 Then Return Nothing
+        Return TryCast(wizardForm.wizardData(1), FarmSoilReportSettings)
+    End Function
+    '****************************************************
+    Private Function GetIndexString(index As Double?) As String
+        '****************************************************
+        If Not index.HasValue Then Return ""
+        Return FarmReportBuilder.CalculateIndexString(CShort(Math.Round(index.Value)))
+    End Function
+    '****************************************************
+    Private Function GetNutrientResult(result As ReportSummaryDTO, nutrient As String, cropping As PKReportCroppingDTO()) As PKReportMapDTO
+        '****************************************************
+        Dim mapReport As New PKReportMapDTO(nutrient, "") With {
+            .SampleDate = result.SampleResultCreationDate.ToShortDateString,
+            .Samples = GetSummarySample(result)}
+        Dim contourSummary = result.ContourSummary
+        If contourSummary IsNot Nothing AndAlso contourSummary.ContourMap IsNot Nothing Then
+            Dim nutrientMap = APIFileIO.GetXMLFilenameForMap(contourSummary.ContourMap)
+            mapReport.Nutrient = New PKReportNutrientMapDTO(nutrientMap, CSng(contourSummary.MinSample.GetValueOrDefault), CSng(contourSummary.MaxSample.GetValueOrDefault), CSng(contourSummary.AvgSample.GetValueOrDefault), "",
+                                                            GetIndexString(contourSummary.MinIndex), GetIndexString(contourSummary.MaxIndex), GetIndexString(contourSummary.AvgIndex))
+        End If
+        For Each jsonSummary In result.VrtSummary
+            Dim vrtSummary = BlackBoxAPI.getApiClient.specifyType(Of VRTFertiliserSummaryDTO, Object)(jsonSummary)
+            If vrtSummary Is Nothing OrElse vrtSummary.VrtJob Is Nothing Then Continue For
+            If vrtSummary.FertiliserInputProduct IsNot Nothing Then
+                mapReport.VRTProductName = vrtSummary.FertiliserInputProduct.Name
+            End If
+            Dim vrtMap = New PKReportVRTMapDTO(APIFileIO.GetXMLFilenameForJob(vrtSummary.VrtJob), CSng(vrtSummary.TotalProduct), CSng(vrtSummary.MinRate), CSng(vrtSummary.MaxRate), CSng(vrtSummary.AvgRate), vrtSummary.VrtJob.Description)
+            Select Case vrtSummary.Year
+                Case 1
+                    mapReport.VRTYear1 = vrtMap
+                Case 2
+                    mapReport.VRTYear2 = vrtMap
+                Case 3
+                    mapReport.VRTYear3 = vrtMap
+                Case 4
+                    mapReport.VRTYear4 = vrtMap
+            End Select
+            ' The crop the recommendation was made for is the cropping of that year.
+            If vrtSummary.Year >= 1 AndAlso vrtSummary.Year <= 4 AndAlso cropping(vrtSummary.Year - 1) Is Nothing AndAlso vrtSummary.NutrientRecommendationValue IsNot Nothing Then
+                Dim recommendation = vrtSummary.NutrientRecommendationValue
+                Dim crop As New PKReportCroppingDTO With {
+                    .CropName = recommendation.CropName,
+                    .TargetYield = If(vrtSummary.ProjectedYield <> 0, vrtSummary.ProjectedYield, recommendation.Yield.GetValueOrDefault),
+                    .CropOption = If(recommendation.CropDescription1, "")}
+                If vrtSummary.OrganicInputProduct IsNot Nothing Then
+                    crop.OrganicInputName = vrtSummary.OrganicInputProduct.Name
+                    crop.OrganicApplicationRate = vrtSummary.OrganicApplicationRate.GetValueOrDefault
+                End If
+                cropping(vrtSummary.Year - 1) = crop
+            End If
+        Next
+        Return mapReport
+    End Function
+    '****************************************************
+    Private Function GetOMResult(result As ReportSummaryDTO) As OMReportDTO
+        '****************************************************
+        Dim omReport As New OMReportDTO With {.Samples = GetSummarySample(result)}
+        Dim contourSummary = result.ContourSummary
+        If contourSummary IsNot Nothing Then
+            omReport.MinimumValue = contourSummary.MinSample.GetValueOrDefault
+            omReport.MaximumValue = contourSummary.MaxSample.GetValueOrDefault
+            omReport.AverageValue = contourSummary.AvgSample.GetValueOrDefault
+            If contourSummary.ContourMap IsNot Nothing Then
+                omReport.ZoneMapFilename = APIFileIO.GetXMLFilenameForMap(contourSummary.ContourMap)
+            End If
+        ElseIf omReport.Samples.Count > 0 Then
+            omReport.MinimumValue = omReport.Samples.Min(Function(s) s.Result)
+            omReport.MaximumValue = omReport.Samples.Max(Function(s) s.Result)
+            omReport.AverageValue = omReport.Samples.Average(Function(s) s.Result)
+        End If
+        Return omReport
+    End Function
+    '****************************************************
+    Private Function GetSummaryRecordsForSelectedFields() As List(Of PKReportDTO)
+        '****************************************************
+        Dim fields As New List(Of PKReportDTO)
+        Dim selected = (From [record] As ReportSummaryDTO In summaryRecords Where selectedFieldIds.Contains([record].Field.Id)).ToList
+        Dim selectedCustomer = CustomerStoreAPI.GetState().selectedCustomer
+        ' work out all the maps we want to download: the field boundaries, contour maps and the
+        ' vrt jobs.
+        Dim mapsToDownload As New List(Of MapDTO)
+        Dim jobsToDownload As New List(Of JobDTO)
+        For Each fieldId In selectedFieldIds
+            Dim fieldResults = selected.FindAll(Function(r) r.Field.Id = fieldId)
+            If fieldResults.Count = 0 Then Continue For
+            Dim reportField = fieldResults.First.Field
+            Dim fieldMap = MapHandler.GetAllWorkingBoundariesForField(selectedCustomer, reportField).FirstOrDefault
+            If fieldMap Is Nothing Then Continue For
+            Dim fileName = APIFileIO.GetXMLFilenameForMap(fieldMap)
+            Dim workingSize = reportField.FieldSizes.Find(Function(size) size.SizeType = CType(2, FieldSizeDTO.SizeTypeEnum))
+            Dim fieldSize = If(workingSize Is Nothing, 0, Math.Round(workingSize.Size, 3))
+            Dim field = New PKReportDTO(CStr(reportField.Id), reportField.Name, fieldSize, fileName)
+            Dim cropping(3) As PKReportCroppingDTO
+            mapsToDownload.Add(fieldMap)
+            For Each result In fieldResults
+                Select Case result.ResultTestItem.TestItem.Element
+                    Case "P"
+                        field.P = GetNutrientResult(result, "P", cropping)
+                    Case "K"
+                        field.K = GetNutrientResult(result, "K", cropping)
+                    Case "Mg"
+                        field.Mg = GetNutrientResult(result, "Mg", cropping)
+                    Case "pH"
+                        field.pH = GetpHResult(result)
+                    Case "OM"
+                        field.OM = GetOMResult(result)
+                End Select
+                If result.ContourSummary IsNot Nothing AndAlso result.ContourSummary.ContourMap IsNot Nothing Then
+                    mapsToDownload.Add(result.ContourSummary.ContourMap)
+                End If
+                For Each jsonSummary In result.VrtSummary
+                    Dim vrtSummary = BlackBoxAPI.getApiClient.specifyType(Of VRTFertiliserSummaryDTO, Object)(jsonSummary)
+                    If vrtSummary IsNot Nothing AndAlso vrtSummary.VrtJob IsNot Nothing Then
+                        jobsToDownload.Add(vrtSummary.VrtJob)
+                    End If
+                Next
+            Next
+            field.CropYear1 = cropping(0)
+            field.CropYear2 = cropping(1)
+            field.CropYear3 = cropping(2)
+            field.CropYear4 = cropping(3)
+            fields.Add(field)
+        Next
+        fields.Sort(Function(x, y) x.FieldName.CompareTo(y.FieldName))
+        DownloadAllFiles(selectedCustomer, mapsToDownload, jobsToDownload)
+        Return fields
+    End Function
+    '****************************************************
+    Private Sub MapTypeComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles MapTypeComboBox.SelectedIndexChanged
+        '****************************************************
+        mapDisplay.UpdateMapType(CType(MapTypeComboBox.SelectedIndex, MapType))
+    End Sub
+    '****************************************************
+    Private Sub FromDateTimePicker_ValueChanged(sender As Object, e As EventArgs) Handles FromDateTimePicker.ValueChanged
+        '****************************************************
+
+        If Not formLoading Then
+            PopulateFields()
+        End If
+    End Sub
+    '****************************************************
+    Private Sub ToDateTimePicker_ValueChanged(sender As Object, e As EventArgs) Handles ToDateTimePicker.ValueChanged
+        '****************************************************
+
+        If Not formLoading Then
+            PopulateFields()
+        End If
+    End Sub
+    '*****************************************************
+    Public Sub ProcessCancelButton() Implements IsWizardForm.ProcessCancelButton
+        '*****************************************************
+
+        FarmReportBuilder.ReleaseDocument()
+        DestroyEvents()
+    End Sub
+    '*****************************************************
+    Public Function ProcessNextButton() As Boolean Implements IsWizardForm.ProcessNextButton
+        '*****************************************************
+        UpdateSelectedFieldIds()
+        If selectedFieldIds.Count = 0 Then
+            ShowError("Please select a field before building the report")
+
+            Return False
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        FileHelper.EmptyTempFolder()
+        ' get all data
+        UtilHelper.ShowPleaseWait("Retrieving data for report")
+        Dim fieldRecords = GetSummaryRecordsForSelectedFields()
+        UtilHelper.HidePleaseWait()
+        If fieldRecords.Count > 0 Then
+            UtilHelper.ShowPleaseWait("Building report")
+            Dim reportSettings = CType(wizardForm.wizardData(1), FarmSoilReportSettings)
+            If reportSettings.SectionFarmMap Then
+                FarmMapBuilder.BuildFarmBoundaryMap(mapDisplay, fieldRecords, reportSettings)
+            End If
+            If reportSettings.SectionFarmNutrientStatusMap Then
+                FarmMapBuilder.BuildNutrientFarmMaps(mapDisplay, fieldRecords, reportSettings)
+            End If
+            Dim selectedCustomer = CustomerStoreAPI.GetState().selectedCustomer
+            Dim selectedFarm = CustomerStoreAPI.GetState().selectedFarm
+            Dim fileName = (wizardForm.wizardData(0))
+            FarmReportBuilder.Build(fieldRecords, reportSettings, CStr(fileName), selectedCustomer, selectedFarm)
+            UtilHelper.HidePleaseWait()
+        End If
+        DestroyEvents()
+        Me.Cursor = Cursors.Default
+        Return True
+    End Function
+
+    '****************************************************
+    Private Sub TableLayoutPanel1_Resize(sender As Object, e As EventArgs) Handles TableLayoutPanel1.Resize
+        '****************************************************
+        TableLayoutPanel1.ColumnStyles(1) = New ColumnStyle(SizeType.Absolute, CSng(TableLayoutPanel1.Height))
+        If TableLayoutPanel1.Width - TableLayoutPanel1.Height >= 0 Then
+            TableLayoutPanel1.ColumnStyles(0) = New ColumnStyle(SizeType.Absolute, CSng(TableLayoutPanel1.Width - TableLayoutPanel1.Height))
+        Else
+            TableLayoutPanel1.ColumnStyles(0) = New ColumnStyle(SizeType.Absolute, 1)
+        End If
+    End Sub
+
+
+End Class
