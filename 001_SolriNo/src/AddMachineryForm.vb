@@ -82,7 +82,7 @@ Public Class AddMachineryForm
         Else
             Dim newMachineryDTO As Object = Serialize()
             Dim currentUser As Alriria.BlackBoxAPI.Client.Model.AppUserWithMoreDetailDTO = CoreSecurity.LoggedInUserContext()
-            Dim mCResponse As Alriria.BlackBoxAPI.Client.Model.MachineDTO = HandleRequest(Of Alriria.BlackBoxAPI.Client.Model.MachineDTO)(
+            Dim mCResponse As APIResponsePayload(Of Alriria.BlackBoxAPI.Client.Model.MachineDTO) = HandleRequest(Of Alriria.BlackBoxAPI.Client.Model.MachineDTO)(
                             Function()
                                 Return BlackBoxAPI.machineControllerApi.AddMachine(currentUser.Group.Id, CType(newMachineryDTO, Alriria.BlackBoxAPI.Client.Model.NewMachineDTO))
                             End Function, Nothing, True, True)

@@ -49,7 +49,7 @@ Public Class AddSoilAnalysisTemplate
 		Dim loggedinUser As AppUserWithMoreDetailDTO = CoreSecurity.LoggedInUserContext
 
 		Dim result As APIResponsePayload(Of List(Of TestItemDTO)) = HandleRequest(Function()
-																					  Return testItemControllerApi.GetTestItems(loggedinUser.Group.Id, False)
+																					  Return BlackBoxAPI.testItemControllerApi.GetTestItems(loggedinUser.Group.Id, False)
 																				  End Function, Nothing, True, True)
 
 		' On failure the caller receives Nothing.
@@ -111,7 +111,7 @@ Public Class AddSoilAnalysisTemplate
 		Dim loggedinUser As AppUserWithMoreDetailDTO = CoreSecurity.LoggedInUserContext
 
 		Dim result As APIResponsePayload(Of SoilAnalysisTemplateDTO) = HandleRequest(Function()
-																						 Return soilAnalysisTemplateControllerApi.AddSoilAnalysisTemplate(loggedinUser.Company.Id, loggedinUser.Group.Id, newSoilAnalysisTemplate)
+																						 Return BlackBoxAPI.soilAnalysisTemplateControllerApi.AddSoilAnalysisTemplate(loggedinUser.Company.Id, loggedinUser.Group.Id, newSoilAnalysisTemplate)
 																					 End Function, Nothing, True, True)
 		If Not (result.isSuccessful) Then
 			Return False

@@ -28,12 +28,8 @@ Partial Public Class BBCoreWSHelper
                                 City, County, Country, Postcode))
     End Function
 
-    ''' <summary>
-    ''' The last two arguments to the service are fixed values, so every farm added through this
-    ''' method gets the same ones. The caller cannot supply them.
-    ''' </summary>
     Public Shared Function AddFarm(CustomerGuid As String, FarmName As String) As String
-        Return ConnectionErrorUtil.withConnection(Function() BBCoreWSHelper.BlackBoxCoreWebService.AddFarm(BBCoreWSHelper.APIKey, BBCoreWSHelper.UserGuid, CustomerGuid, FarmName, 52.0#, 0.0#))
+        Return ConnectionErrorUtil.withConnection(Function() BBCoreWSHelper.BlackBoxCoreWebService.AddFarm(BBCoreWSHelper.APIKey, BBCoreWSHelper.UserGuid, CustomerGuid, FarmName))
     End Function
 
     Public Shared Function AddField(FarmGuid As String, FieldName As String) As String
@@ -186,26 +182,19 @@ Partial Public Class BBCoreWSHelper
     End Function
 
     Public Shared Sub DownloadNonZipFile(ByVal FullFilename As String, ShortFilename As String, Folder As String)
-        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.UploadFileToFolderNonZip(APIKey, UserGuid, FullFilename, ShortFilename, Folder))
+        ConnectionErrorUtil.withConnection(AddressOf New NonZipFileDownloadRequest With {.OutputFilename = FullFilename, .FileName = ShortFilename, .FolderName = Folder}.Execute)
     End Sub
 
     Public Shared Sub DownloadFile(ByVal FullFilename As String, ShortFilename As String, Folder As String)
-        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.UploadFileToFolder(APIKey, UserGuid, FullFilename, ShortFilename, Folder))
+        ConnectionErrorUtil.withConnection(AddressOf New ZipFileDownloadRequest With {.OutputFilename = FullFilename, .FileName = ShortFilename, .FolderName = Folder}.Execute)
     End Sub
 
-    ''' <summary>
-    ''' Only the API key and the file name are sent, with no user.
-    ''' </summary>
     Public Shared Sub DownloadDefsFile(Filename As String)
-        Call ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.DownloadDefsFile(APIKey, Filename))
+        Call ConnectionErrorUtil.withConnection(AddressOf New DefsFileDownloadRequest With {.OutputFilename = Filename}.Execute)
     End Sub
 
-    ''' <summary>
-    ''' The target folder is always XMLVRTFolder; the caller chooses only the file names and the
-    ''' device.
-    ''' </summary>
     Public Shared Sub DownloadDeviceFile(Fullfilename As String, ShortFilename As String, DeviceGuid As String)
-        ConnectionErrorUtil.withConnection(Sub() BlackBoxCoreWebService.DownloadDeviceFile(APIKey, UserGuid, DeviceGuid, Fullfilename, ShortFilename, SolriNoHelper.BBCoreWSHelper.XMLVRTFolder))
+        ConnectionErrorUtil.withConnection(AddressOf New DeviceZipFileDownloadRequest With {.OutputFilename = Fullfilename, .FileName = ShortFilename, .DeviceId = DeviceGuid}.Execute)
     End Sub
 
     Public Shared Sub RemoveXMLVRTFileFromDeviceFolder(JobFilename As String, DeviceGuid As String)

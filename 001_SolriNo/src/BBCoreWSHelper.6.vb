@@ -132,7 +132,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim content As Byte() = BlackBoxCoreWebService.DownloadNonZipFileFromFolder(APIKey, UserGuid, FolderName, FileName, sts, serr)
+                Dim content As Byte() = BlackBoxCoreWebService.DownloadNonZipFileFromFolder(APIKey, UserGuid, FileName, FolderName, sts, serr)
 
                 If sts = 0 Then
 
@@ -173,7 +173,7 @@ Partial Public Class BBCoreWSHelper
                 ' "C:\Jobs\field.zip". This assumes a three-letter extension, and Left throws if
                 ' the path is shorter than three characters.
                 Dim TempZipFilename = Left(OutputFilename, OutputFilename.Length - 3) & "zip"
-                Dim content As Byte() = BlackBoxCoreWebService.DownloadFileFromFolder(APIKey, UserGuid, FolderName, FileName, sts, serr)
+                Dim content As Byte() = BlackBoxCoreWebService.DownloadFileFromFolder(APIKey, UserGuid, FileName, FolderName, sts, serr)
                 If sts = 0 Then
 
                     Dim memstream As MemoryStream = New MemoryStream(content)
@@ -257,7 +257,7 @@ Partial Public Class BBCoreWSHelper
                 ' Same naming rule as the folder download: "...\job.xml" becomes "...\job.zip",
                 ' again assuming a three-letter extension.
                 Dim TempZipFilename = Left(OutputFilename, OutputFilename.Length - 3) & "zip"
-                Dim content As Byte() = BlackBoxCoreWebService.DownloadFileFromDeviceFolder(APIKey, UserGuid, DeviceId, FileName, sts, serr)
+                Dim content As Byte() = BlackBoxCoreWebService.DownloadFileFromDeviceFolder(APIKey, UserGuid, FileName, DeviceId, sts, serr)
 
                 If sts = 0 Then
 

@@ -702,7 +702,7 @@ Partial Public Class BBCoreWSHelper
   Public Shared Sub UpdateDeviceInfo(DeviceGuid As String)
     ConnectionErrorUtil.withConnection(
         Sub()
-            BlackBoxCoreWebService.AddDevice(APIKey, UserGuid, DeviceGuid)
+            BBGetDeviceInfo(DeviceGuid)
         End Sub)
 
   End Sub

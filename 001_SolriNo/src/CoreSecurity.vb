@@ -29,7 +29,7 @@ Public Class CoreSecurity
 
 
     Private Shared BlockedMessage = "There has been a problem trying to communicate with our domain service-portal.example, please try again. If the problem persists please contact your IT deptment."
-    Public Shared LoggedInUserContext As AppUserWithMoreDetailDTO = Nothing
+    Public Shared Property LoggedInUserContext As AppUserWithMoreDetailDTO = Nothing
 
     ' licensing
     Public Shared PHMappingContext As Boolean

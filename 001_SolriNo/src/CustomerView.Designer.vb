@@ -47,10 +47,14 @@ Partial Class CustomerView
         Me.FieldContextMenuImportBoundary = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem11 = New System.Windows.Forms.ToolStripSeparator()
         Me.FieldContextMenuViewAddSampleResults = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FieldContextMenuCreateSamplePlan = New System.Windows.Forms.ToolStripMenuItem()
+        Me.toolCustomer = New System.Windows.Forms.ToolStrip()
+        Me.toolCustomerRefresh = New System.Windows.Forms.ToolStripButton()
         Me.CustomerSearchPanel.SuspendLayout()
         Me.CustomerContextMenu.SuspendLayout()
         Me.FarmContextMenu.SuspendLayout()
         Me.FieldContextMenu.SuspendLayout()
+        Me.toolCustomer.SuspendLayout()
         Me.SuspendLayout()
         '
         'TreeCustomerList
@@ -70,7 +74,7 @@ Partial Class CustomerView
         Me.TreeCustomerList.Name = "TreeCustomerList"
         Me.TreeCustomerList.SelectedImageIndex = 9
         Me.TreeCustomerList.ShowLines = False
-        Me.TreeCustomerList.Size = New System.Drawing.Size(383, 492)
+        Me.TreeCustomerList.Size = New System.Drawing.Size(383, 467)
         Me.TreeCustomerList.TabIndex = 1
         '
         'ImageList1
@@ -213,9 +217,9 @@ Partial Class CustomerView
         'FieldContextMenu
         '
         Me.FieldContextMenu.ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.FieldContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FieldContextMenuEditField, Me.ToolStripMenuItem14, Me.FieldContextMenuDrawBoundary, Me.FieldContextMenuImportBoundary, Me.ToolStripMenuItem11, Me.FieldContextMenuViewAddSampleResults})
+        Me.FieldContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FieldContextMenuEditField, Me.ToolStripMenuItem14, Me.FieldContextMenuDrawBoundary, Me.FieldContextMenuImportBoundary, Me.FieldContextMenuCreateSamplePlan, Me.ToolStripMenuItem11, Me.FieldContextMenuViewAddSampleResults})
         Me.FieldContextMenu.Name = "ctxField"
-        Me.FieldContextMenu.Size = New System.Drawing.Size(209, 104)
+        Me.FieldContextMenu.Size = New System.Drawing.Size(209, 126)
         '
         'FieldContextMenuEditField
         '
@@ -240,6 +244,12 @@ Partial Class CustomerView
         Me.FieldContextMenuImportBoundary.Size = New System.Drawing.Size(208, 22)
         Me.FieldContextMenuImportBoundary.Text = "Import Boundary"
         '
+        'FieldContextMenuCreateSamplePlan
+        '
+        Me.FieldContextMenuCreateSamplePlan.Name = "FieldContextMenuCreateSamplePlan"
+        Me.FieldContextMenuCreateSamplePlan.Size = New System.Drawing.Size(208, 22)
+        Me.FieldContextMenuCreateSamplePlan.Text = "Create Sample Plan"
+        '
         'ToolStripMenuItem11
         '
         Me.ToolStripMenuItem11.Name = "ToolStripMenuItem11"
@@ -251,6 +261,24 @@ Partial Class CustomerView
         Me.FieldContextMenuViewAddSampleResults.Size = New System.Drawing.Size(208, 22)
         Me.FieldContextMenuViewAddSampleResults.Text = "View/Add Sample Results"
         '
+        'toolCustomer
+        '
+        Me.toolCustomer.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.toolCustomer.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.toolCustomer.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.toolCustomerRefresh})
+        Me.toolCustomer.Location = New System.Drawing.Point(0, 512)
+        Me.toolCustomer.Name = "toolCustomer"
+        Me.toolCustomer.Size = New System.Drawing.Size(389, 25)
+        Me.toolCustomer.TabIndex = 3
+        Me.toolCustomer.Text = "toolCustomer"
+        '
+        'toolCustomerRefresh
+        '
+        Me.toolCustomerRefresh.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.toolCustomerRefresh.Name = "toolCustomerRefresh"
+        Me.toolCustomerRefresh.Size = New System.Drawing.Size(50, 22)
+        Me.toolCustomerRefresh.Text = "Refresh"
+        '
         'CustomerView
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -258,6 +286,7 @@ Partial Class CustomerView
         Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.Controls.Add(Me.CustomerSearchPanel)
         Me.Controls.Add(Me.TreeCustomerList)
+        Me.Controls.Add(Me.toolCustomer)
         Me.Name = "CustomerView"
         Me.Size = New System.Drawing.Size(389, 537)
         Me.CustomerSearchPanel.ResumeLayout(False)
@@ -265,7 +294,10 @@ Partial Class CustomerView
         Me.CustomerContextMenu.ResumeLayout(False)
         Me.FarmContextMenu.ResumeLayout(False)
         Me.FieldContextMenu.ResumeLayout(False)
+        Me.toolCustomer.ResumeLayout(False)
+        Me.toolCustomer.PerformLayout()
         Me.ResumeLayout(False)
+        Me.PerformLayout()
 
     End Sub
     Friend WithEvents TreeCustomerList As System.Windows.Forms.TreeView
@@ -291,5 +323,8 @@ Partial Class CustomerView
     Friend WithEvents InputSearchBox As System.Windows.Forms.TextBox
     Friend WithEvents InputSearchButton As System.Windows.Forms.Button
     Friend WithEvents RefreshButton As System.Windows.Forms.Button
+    Friend WithEvents FieldContextMenuCreateSamplePlan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolCustomer As System.Windows.Forms.ToolStrip
+    Friend WithEvents toolCustomerRefresh As System.Windows.Forms.ToolStripButton
 
 End Class

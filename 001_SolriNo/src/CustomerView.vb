@@ -1091,7 +1091,7 @@ Public Class CustomerView
         frmMain.MainLayout1.mainView.tabMain.SelectedTab = frmMain.MainLayout1.mainView.tabDataExchange
     End Sub
 
-    Private Sub FieldContextMenuCreateSamplePlan_Click(sender As Object, e As EventArgs)
+    Private Sub FieldContextMenuCreateSamplePlan_Click(sender As Object, e As EventArgs) Handles FieldContextMenuCreateSamplePlan.Click
         Dim selectedCustomer = CustomerStoreAPI.GetState.selectedCustomer
         Dim selectedField = CustomerStoreAPI.GetState.selectedField
 
@@ -1201,7 +1201,7 @@ Public Class CustomerView
         Me.Cursor = Me.DefaultCursor
     End Sub
 
-    Private Sub toolCustomerRefresh_Click(sender As Object, e As EventArgs)
+    Private Sub toolCustomerRefresh_Click(sender As Object, e As EventArgs) Handles toolCustomerRefresh.Click
         CustomerStoreAPI.SetState(New CustomerAPIAction(CustomerActionAPIType.CLEAR_ALL, Nothing))
         Render()
     End Sub

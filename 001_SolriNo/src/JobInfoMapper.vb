@@ -83,7 +83,7 @@ Public Class JobInfoMapper
                 Return "-"
         End Select
     End Function
-    Private Function mapJobTypeValue(ByVal jobType As JobType) As String
+    Private Function mapJobTypeValue(ByVal jobType As RecordingWS.JobType) As String
         Select Case jobType
             Case RecordingWS.JobType.SPRAYING
                 Return "Spraying"
@@ -107,7 +107,7 @@ Public Class JobInfoMapper
     ''' Converts the service job type to the application's enum. An unlisted type returns the zero
     ''' value of JobTypeValue, which none of the shown cases return, so callers should expect it.
     ''' </summary>
-    Private Function mapJobType(ByVal jobType As JobType) As JobTypeValue
+    Private Function mapJobType(ByVal jobType As RecordingWS.JobType) As JobTypeValue
         Select Case jobType
             Case RecordingWS.JobType.SPRAYING
                 Return JobTypeValue.SPRAY_APPLICATION

@@ -349,7 +349,7 @@ Partial Public Class MainView
         End If
     End Function
 
-    Private Sub toolJobZoomLayer_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub toolJobZoomLayer_Click(sender As System.Object, e As System.EventArgs) Handles toolJobZoomLayer.Click
         Dim jobGuid As String = ""
         Dim s As Integer
         ' Only the first ticked row is used; the rest are ignored.
@@ -378,7 +378,7 @@ Partial Public Class MainView
         UpdateMapFromJobGrid(False)
     End Sub
 
-    Private Sub toolJobPrintReport_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub toolJobPrintReport_Click(sender As System.Object, e As System.EventArgs) Handles toolJobPrintReport.Click
         Dim oldW As Integer = MapHelper.MainMap.Width
         Dim oldH As Integer = MapHelper.MainMap.Height
 

@@ -197,7 +197,7 @@ Partial Public Class MainView
         UpdateTabs(False)
     End Sub
 
-    Private Sub toolJobEditBoundaryPoints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub toolJobEditBoundaryPoints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolJobEditBoundaryPoints.Click
 
         ' Boundary editing starts only when no point job mode is active (mode 0).
         If NewPointJob.CurrentPointMode <> 0 Then
@@ -228,7 +228,7 @@ Partial Public Class MainView
 
     End Sub
 
-    Private Sub toolJobCreateOffsetBoundary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub toolJobCreateOffsetBoundary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolJobCreateOffsetBoundary.Click
 
         For iCount As Integer = 0 To JobGrid.Rows.Count - 1
             If JobGrid.Rows(iCount).Cells(0).Value = True Then
@@ -307,7 +307,7 @@ Partial Public Class MainView
         MapTablePanel.MainMapDisplay.Refresh(False)
     End Sub
 
-    Private Sub toolJobCopyLayerToArchiveFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub toolJobCopyLayerToArchiveFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolJobCopyLayerToArchiveFolder.Click
 
         frmSelectDevices.ShowDialog()
 

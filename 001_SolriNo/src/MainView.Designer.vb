@@ -29,6 +29,11 @@ Partial Class MainView
         Me.SamplePlanToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ZoneMapToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ConductivityMapToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.toolJobZoomLayer = New System.Windows.Forms.ToolStripButton()
+        Me.toolJobPrintReport = New System.Windows.Forms.ToolStripButton()
+        Me.toolJobEditBoundaryPoints = New System.Windows.Forms.ToolStripButton()
+        Me.toolJobCreateOffsetBoundary = New System.Windows.Forms.ToolStripButton()
+        Me.toolJobCopyLayerToArchiveFolder = New System.Windows.Forms.ToolStripButton()
         Me.tabFieldRecords = New System.Windows.Forms.TabPage()
         Me.RecordingLayout = New SolriNo.RecordingLayout()
         Me.tabDataExchange = New System.Windows.Forms.TabPage()
@@ -178,7 +183,7 @@ Partial Class MainView
         'toolJob
         '
         Me.toolJob.ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.toolJob.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MultiSelectButton, Me.ToolStripSeparator5, Me.JobsByFieldOpButton, Me.CreateNewButton})
+        Me.toolJob.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MultiSelectButton, Me.ToolStripSeparator5, Me.JobsByFieldOpButton, Me.CreateNewButton, Me.toolJobZoomLayer, Me.toolJobPrintReport, Me.toolJobEditBoundaryPoints, Me.toolJobCreateOffsetBoundary, Me.toolJobCopyLayerToArchiveFolder})
         Me.toolJob.Location = New System.Drawing.Point(0, 0)
         Me.toolJob.Name = "toolJob"
         Me.toolJob.Size = New System.Drawing.Size(784, 27)
@@ -232,6 +237,41 @@ Partial Class MainView
         Me.JobsByFieldOpButton.Name = "JobsByFieldOpButton"
         Me.JobsByFieldOpButton.Size = New System.Drawing.Size(148, 24)
         Me.JobsByFieldOpButton.Text = "Jobs by Field Operator"
+        '
+        'toolJobZoomLayer
+        '
+        Me.toolJobZoomLayer.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.toolJobZoomLayer.Name = "toolJobZoomLayer"
+        Me.toolJobZoomLayer.Size = New System.Drawing.Size(80, 24)
+        Me.toolJobZoomLayer.Text = "Zoom Layer"
+        '
+        'toolJobPrintReport
+        '
+        Me.toolJobPrintReport.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.toolJobPrintReport.Name = "toolJobPrintReport"
+        Me.toolJobPrintReport.Size = New System.Drawing.Size(94, 24)
+        Me.toolJobPrintReport.Text = "Print Report"
+        '
+        'toolJobEditBoundaryPoints
+        '
+        Me.toolJobEditBoundaryPoints.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.toolJobEditBoundaryPoints.Name = "toolJobEditBoundaryPoints"
+        Me.toolJobEditBoundaryPoints.Size = New System.Drawing.Size(150, 24)
+        Me.toolJobEditBoundaryPoints.Text = "Edit Boundary Points"
+        '
+        'toolJobCreateOffsetBoundary
+        '
+        Me.toolJobCreateOffsetBoundary.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.toolJobCreateOffsetBoundary.Name = "toolJobCreateOffsetBoundary"
+        Me.toolJobCreateOffsetBoundary.Size = New System.Drawing.Size(164, 24)
+        Me.toolJobCreateOffsetBoundary.Text = "Create Offset Boundary"
+        '
+        'toolJobCopyLayerToArchiveFolder
+        '
+        Me.toolJobCopyLayerToArchiveFolder.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.toolJobCopyLayerToArchiveFolder.Name = "toolJobCopyLayerToArchiveFolder"
+        Me.toolJobCopyLayerToArchiveFolder.Size = New System.Drawing.Size(206, 24)
+        Me.toolJobCopyLayerToArchiveFolder.Text = "Copy Layer To Archive Folder"
         '
         'CreateNewButton
         '
@@ -431,5 +471,10 @@ Partial Class MainView
     Friend WithEvents RecordingLayout As SolriNo.RecordingLayout
     Friend WithEvents tabDataExchange As System.Windows.Forms.TabPage
     Friend WithEvents DataExchangeLayout As SolriNo.DataExchangeLayout
+    Friend WithEvents toolJobZoomLayer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolJobPrintReport As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolJobEditBoundaryPoints As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolJobCreateOffsetBoundary As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolJobCopyLayerToArchiveFolder As System.Windows.Forms.ToolStripButton
     Friend WithEvents tabReports As System.Windows.Forms.TabPage
 End Class

@@ -24,7 +24,7 @@ Public Class MoveFieldDialog
         Dim pageable As Pageable = New Pageable(0, Integer.MaxValue)
 
         Dim response = ExceptionHandling.HandleRequest(
-                Function() customerControllerApi.QueryCustomersByTeamId(teamIds, pageable), Nothing, True, True)
+                Function() BlackBoxAPI.customerControllerApi.QueryCustomersByTeamId(teamIds, pageable), Nothing, True, True)
         If response.isSuccessful Then
             Dim customers As List(Of CustomerDTO) = response.getData.Content
             CustomerCombo.DisplayMember = "Value"
@@ -61,7 +61,7 @@ Public Class MoveFieldDialog
         Dim teamIds As List(Of Long) = CoreSecurity.LoggedInUserContext.Teams.Select(Function(team) team.Id).ToList()
         Dim pageable As Pageable = New Pageable(0, Integer.MaxValue)
 
-        Dim response = ExceptionHandling.HandleRequest(Function() farmControllerApi.GetFarmsByCustomerId(currentCustomer.Team.Id, currentCustomer.Id), Nothing, True, True)
+        Dim response = ExceptionHandling.HandleRequest(Function() BlackBoxAPI.farmControllerApi.GetFarmsByCustomerId(currentCustomer.Team.Id, currentCustomer.Id), Nothing, True, True)
         If response.isSuccessful Then
             Dim farms As List(Of FarmDTO) = response.getData
             FarmCombo.DisplayMember = "Value"
@@ -94,7 +94,7 @@ Public Class MoveFieldDialog
 
             If result <> MsgBoxResult.No Then
                 Dim moveField As MoveFieldDTO = Serialize()
-                Dim response = ExceptionHandling.HandleRequest(Function() fieldControllerApi.MoveField(selectedCustomer.Team.Id, selecetdField.Id, moveField), Nothing, True, True)
+                Dim response = ExceptionHandling.HandleRequest(Function() BlackBoxAPI.fieldControllerApi.MoveField(selectedCustomer.Team.Id, selecetdField.Id, moveField), Nothing, True, True)
                 If response.isSuccessful() Then
                     ' The cache is cleared before Render so the view reloads and shows the field
                     ' under its new farm.

@@ -1,3 +1,4 @@
+Imports SolriNo.BlackBoxAPI
 Imports Alriria.BlackBoxAPI.Client
 Imports Alriria.BlackBoxAPI.Client.Model
 

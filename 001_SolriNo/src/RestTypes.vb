@@ -108,7 +108,7 @@ Public Class JobInfoForFarmMapper
     Private Function getReason(source As JobByFarmDTO)
 
         Select Case source.JobType
-            Case JobType.SPRAYING
+            Case RecordingWS.JobType.SPRAYING
                 ' Only the first product's reason is shown. Jobs with no products show "-".
                 Return If(source.Products.Count > 0, source.Products.First.Reason, "-")
 
@@ -124,17 +124,17 @@ Public Class JobInfoForFarmMapper
     ''' </summary>
     Private Function getProductName(source As JobByFarmDTO)
         Select Case source.JobType
-            Case JobType.SPRAYING
+            Case RecordingWS.JobType.SPRAYING
                 Return "Mix"
 
-            Case JobType.FERTILISER, JobType.ORGANIC_FERTILISER
+            Case RecordingWS.JobType.FERTILISER, RecordingWS.JobType.ORGANIC_FERTILISER
                 If source.Products.Count > 1 Then
                     Return "Mix"
                 ElseIf source.Products.Count = 1 Then
                     Return source.Products.First.Name
                 End If
 
-            Case JobType.PLANTING, JobType.HARVESTING
+            Case RecordingWS.JobType.PLANTING, RecordingWS.JobType.HARVESTING
                 Return source.CropName
 
         End Select
@@ -145,18 +145,18 @@ Public Class JobInfoForFarmMapper
     Private Function getRate(source As JobByFarmDTO)
 
         Select Case source.JobType
-            Case JobType.SPRAYING
+            Case RecordingWS.JobType.SPRAYING
                 Return source.WaterVolume
 
-            Case JobType.FERTILISER, JobType.ORGANIC_FERTILISER
+            Case RecordingWS.JobType.FERTILISER, RecordingWS.JobType.ORGANIC_FERTILISER
                 ' Fertiliser jobs need at least one product, because First throws on an empty
                 ' list.
                 Return source.Products.First.Rate
 
-            Case JobType.PLANTING
+            Case RecordingWS.JobType.PLANTING
                 Return source.SeedRate
 
-            Case JobType.HARVESTING
+            Case RecordingWS.JobType.HARVESTING
                 Return source.HarvestYield
 
 
@@ -167,18 +167,18 @@ Public Class JobInfoForFarmMapper
 
     Private Function getTotal(source As JobByFarmDTO)
         Select Case source.JobType
-            Case JobType.SPRAYING
+            Case RecordingWS.JobType.SPRAYING
                 ' Water volume times area, e.g. 100 * 2.345 = 234.5, rounded to 2 decimals.
                 Return Math.Round(source.WaterVolume * source.AreaCovered, 2)
 
-            Case JobType.FERTILISER, JobType.ORGANIC_FERTILISER
+            Case RecordingWS.JobType.FERTILISER, RecordingWS.JobType.ORGANIC_FERTILISER
                 ' First product's rate times its total, e.g. 2 * 3.456 = 6.912 gives 6.91.
                 Return Math.Round(source.Products.First.Rate * source.Products.First.Total, 2)
 
-            Case JobType.PLANTING
+            Case RecordingWS.JobType.PLANTING
                 Return source.SeedTotal
 
-            Case JobType.HARVESTING
+            Case RecordingWS.JobType.HARVESTING
                 Return source.HarvestTotal
 
 

@@ -48,6 +48,7 @@ Partial Class frmMinMaxHistogram
         Me.radAutoAgressiveDeep = New System.Windows.Forms.RadioButton()
         Me.radManualDeep = New System.Windows.Forms.RadioButton()
         Me.PreviewMapsButton = New System.Windows.Forms.Button()
+        Me.btnCancel = New System.Windows.Forms.Button()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.MinPolygonLabel = New System.Windows.Forms.Label()
         Me.chartAltitude = New System.Windows.Forms.DataVisualization.Charting.Chart()
@@ -238,6 +239,15 @@ Partial Class frmMinMaxHistogram
         Me.PreviewMapsButton.Text = "Preview Maps"
         Me.PreviewMapsButton.UseVisualStyleBackColor = False
         '
+        'btnCancel
+        '
+        Me.btnCancel.Location = New System.Drawing.Point(674, 728)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(207, 28)
+        Me.btnCancel.TabIndex = 59
+        Me.btnCancel.Text = "Cancel"
+        Me.btnCancel.UseVisualStyleBackColor = True
+        '
         'Label5
         '
         Me.Label5.AutoSize = True
@@ -333,12 +343,13 @@ Partial Class frmMinMaxHistogram
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
-        Me.ClientSize = New System.Drawing.Size(899, 730)
+        Me.ClientSize = New System.Drawing.Size(899, 764)
         Me.Controls.Add(Me.ShowAltitudeCheckBox)
         Me.Controls.Add(Me.sliderAltitude)
         Me.Controls.Add(Me.chartAltitude)
         Me.Controls.Add(Me.MinPolygonLabel)
         Me.Controls.Add(Me.PreviewMapsButton)
+        Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.Label5)
         Me.Controls.Add(Me.MinSizeSlider)
         Me.Controls.Add(Me.Panel4)
@@ -391,6 +402,7 @@ Partial Class frmMinMaxHistogram
     Friend WithEvents radAutoAgressiveDeep As RadioButton
     Friend WithEvents radManualDeep As RadioButton
     Friend WithEvents PreviewMapsButton As Button
+    Friend WithEvents btnCancel As Button
     Friend WithEvents Label5 As Label
     Friend WithEvents MinSizeSlider As SingleSlider
     Friend WithEvents MinPolygonLabel As Label

@@ -215,7 +215,7 @@ Public Class frmMinMaxHistogram
 
     End Sub
 
-    Private Sub btnCancel_Click(sender As Object, e As EventArgs)
+    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
         DialogResult = DialogResult.Cancel
         Close()
     End Sub

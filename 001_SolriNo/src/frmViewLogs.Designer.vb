@@ -25,6 +25,7 @@ Partial Class frmViewLogs
         Me.lstLogFiles = New System.Windows.Forms.ListBox()
         Me.btnView = New System.Windows.Forms.Button()
         Me.btnDelete = New System.Windows.Forms.Button()
+        Me.btnSelectAll = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'lstLogFiles
@@ -33,6 +34,7 @@ Partial Class frmViewLogs
         Me.lstLogFiles.ItemHeight = 16
         Me.lstLogFiles.Location = New System.Drawing.Point(13, 12)
         Me.lstLogFiles.Name = "lstLogFiles"
+        Me.lstLogFiles.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
         Me.lstLogFiles.Size = New System.Drawing.Size(306, 356)
         Me.lstLogFiles.TabIndex = 0
         '
@@ -54,11 +56,21 @@ Partial Class frmViewLogs
         Me.btnDelete.Text = "Delete"
         Me.btnDelete.UseVisualStyleBackColor = True
         '
+        'btnSelectAll
+        '
+        Me.btnSelectAll.Location = New System.Drawing.Point(325, 72)
+        Me.btnSelectAll.Name = "btnSelectAll"
+        Me.btnSelectAll.Size = New System.Drawing.Size(75, 23)
+        Me.btnSelectAll.TabIndex = 3
+        Me.btnSelectAll.Text = "Select All"
+        Me.btnSelectAll.UseVisualStyleBackColor = True
+        '
         'frmViewLogs
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(410, 383)
+        Me.Controls.Add(Me.btnSelectAll)
         Me.Controls.Add(Me.btnDelete)
         Me.Controls.Add(Me.btnView)
         Me.Controls.Add(Me.lstLogFiles)
@@ -73,4 +85,5 @@ Partial Class frmViewLogs
     Friend WithEvents lstLogFiles As System.Windows.Forms.ListBox
     Friend WithEvents btnView As System.Windows.Forms.Button
     Friend WithEvents btnDelete As System.Windows.Forms.Button
+    Friend WithEvents btnSelectAll As System.Windows.Forms.Button
 End Class

@@ -89,7 +89,7 @@ Public Class frmViewLogs
         End If
     End Sub
 
-    Private Sub btnSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectAll.Click
         Dim k As Integer
         For k = 0 To lstLogFiles.Items.Count - 1
             lstLogFiles.SetSelected(k, True)

@@ -203,11 +203,11 @@ Namespace BBCoreWS
         
         '''<remarks/>
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/AddPHSummaryRecord", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
-        Public Function AddPHSummaryRecord(ByVal APIKey As String, ByVal UserGuid As String, ByVal SampleJobIndex As Long, ByVal PHFilename As String, ByVal LimeFilename As String, ByVal FieldSize As Double, ByVal SamplePlanDate As Date, ByVal LimeProductName As String, ByVal TargetPh As Double, ByVal MinPH As Double, ByVal MaxPH As Double, ByVal AvPH As Double, ByVal TotalLime As Double) As Boolean
+        Public Function AddPHSummaryRecord(ByVal APIKey As String, ByVal UserGuid As String, ByVal SampleJobIndex As Long, ByVal PHFilename As String, ByVal LimeFilename As String, ByVal FieldSize As Double, ByVal SamplePlanDate As Date, ByVal LimeProductName As String, ByVal TargetPh As Double, ByVal MinPH As Double, ByVal MaxPH As Double, ByVal AvPH As Double, ByVal TotalLime As Double, ByVal LimeFilename2 As String, ByVal TotalLime2 As Double) As Boolean
             ' SampleJobIndex is sent as an xs:long and SamplePlanDate as an xs:dateTime. The Date
             ' value's Kind decides whether a time zone offset is written. No rule relating MinPH,
             ' AvPH and MaxPH is checked before sending.
-            Dim results() As Object = Me.Invoke("AddPHSummaryRecord", New Object() {APIKey, UserGuid, SampleJobIndex, PHFilename, LimeFilename, FieldSize, SamplePlanDate, LimeProductName, TargetPh, MinPH, MaxPH, AvPH, TotalLime})
+            Dim results() As Object = Me.Invoke("AddPHSummaryRecord", New Object() {APIKey, UserGuid, SampleJobIndex, PHFilename, LimeFilename, FieldSize, SamplePlanDate, LimeProductName, TargetPh, MinPH, MaxPH, AvPH, TotalLime, LimeFilename2, TotalLime2})
             Return CType(results(0),Boolean)
         End Function
         

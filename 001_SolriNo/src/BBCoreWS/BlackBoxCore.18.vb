@@ -435,10 +435,10 @@ Namespace BBCoreWS
         
         '''<remarks/>
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/EditLimeProduct", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
-        Public Function EditLimeProduct(ByVal APIKey As String, ByVal UserGuid As String, ByVal LimeProductId As Long, ByVal ProductName As String, ByVal AmountOfProductPerPointChange As Single, ByVal TargetpH As Single, ByVal RangeMethod As Short, ByVal HighestRate As Single) As Boolean
+        Public Function EditLimeProduct(ByVal APIKey As String, ByVal UserGuid As String, ByVal LimeProductId As Long, ByVal ProductName As String, ByVal AmountOfProductPerPointChange As Single, ByVal TargetpH As Single, ByVal RangeMethod As Short, ByVal HighestRate As Single, ByVal RangeValues As List(Of LimeProductsRange), ByVal CustomColours As Boolean) As Boolean
             ' LimeProductId is a Long, while AddLimeProduct returns an Integer. A value taken from
             ' AddLimeProduct widens to Long here without loss.
-            Dim results() As Object = Me.Invoke("EditLimeProduct", New Object() {APIKey, UserGuid, LimeProductId, ProductName, AmountOfProductPerPointChange, TargetpH, RangeMethod, HighestRate})
+            Dim results() As Object = Me.Invoke("EditLimeProduct", New Object() {APIKey, UserGuid, LimeProductId, ProductName, AmountOfProductPerPointChange, TargetpH, RangeMethod, HighestRate, RangeValues, CustomColours})
             ' The Boolean is returned exactly as the service sent it. When the call itself fails,
             ' an exception is thrown rather than False being returned.
             Return CType(results(0),Boolean)

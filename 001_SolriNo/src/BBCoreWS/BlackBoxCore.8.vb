@@ -343,10 +343,10 @@ Namespace BBCoreWS
         
         '''<remarks/>
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/EditJobDetails", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
-        Public Function EditJobDetails(ByVal APIKey As String, ByVal UserGuid As String, ByVal JobGuid As String, ByVal VehicleName As String, ByVal OperatorName As String, ByVal ImplementName As String, ByVal JobType As String, ByVal Width As Double) As Boolean
+        Public Function EditJobDetails(ByVal APIKey As String, ByVal UserGuid As String, ByVal JobGuid As String, ByVal VehicleName As String, ByVal OperatorName As String, ByVal ImplementName As String, ByVal JobType As String, ByVal Width As Double, ByVal LayerName As String, ByVal FillColour As String) As Boolean
             ' Width goes out as xsd:double, which the serializer writes in invariant form whatever
             ' the PC's culture, so 2.5 is sent as "2.5" even where the comma is the decimal mark.
-            Dim results() As Object = Me.Invoke("EditJobDetails", New Object() {APIKey, UserGuid, JobGuid, VehicleName, OperatorName, ImplementName, JobType, Width})
+            Dim results() As Object = Me.Invoke("EditJobDetails", New Object() {APIKey, UserGuid, JobGuid, VehicleName, OperatorName, ImplementName, JobType, Width, LayerName, FillColour})
             Return CType(results(0),Boolean)
         End Function
         

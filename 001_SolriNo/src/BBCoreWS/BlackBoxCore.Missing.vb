@@ -118,11 +118,6 @@ Namespace BBCoreWS
             Return CType(results(0),String)
         End Function
         
-        '''<remarks/>
-        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/UploadFileToFolderNonZip", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
-        Public Sub UploadFileToFolderNonZip(ByVal APIKey As String, ByVal UserGuid As String, ByVal FullFilename As String, ByVal ShortFilename As String, ByVal Folder As String)
-            Me.Invoke("UploadFileToFolderNonZip", New Object() {APIKey, UserGuid, FullFilename, ShortFilename, Folder})
-        End Sub
         
     End Class
     

@@ -92,7 +92,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// Gets or Sets IsUnlicensed
         /// </summary>
         [DataMember(Name = "isUnlicensed", EmitDefaultValue = false)]
-        public bool IsUnlicensed { get; set; }
+        public bool? IsUnlicensed { get; set; }
 
         /// <summary>
         /// Gets or Sets BoundaryCount

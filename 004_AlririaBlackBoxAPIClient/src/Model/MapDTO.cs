@@ -124,7 +124,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Initializes a new instance of the <see cref="MapDTO" /> class.
         /// </summary>
-        public MapDTO(double? area = default(double?), List<JobAssociationDTO> associatedJobs = default(List<JobAssociationDTO>), string createdBy = default(string), DateTime? creationDate = default(DateTime?), string description = default(string), DateTime? documentDate = default(DateTime?), ExternalLinkDTO externalLink = default(ExternalLinkDTO), long fieldId = default(long), string fieldName = default(string), long id = default(long), List<MapFileDTO> mapFiles = default(List<MapFileDTO>), string mapReference = default(string), MapTypeEnum? mapType = default(MapTypeEnum?), string metadata = default(string), string name = default(string), string notes = default(string), string objectType = default(string), string sourceForField = default(string), bool uploadCompleted = default(bool), long _version = default(long))
+        public MapDTO(double? area = default(double?), List<JobAssociationDTO> associatedJobs = default(List<JobAssociationDTO>), string createdBy = default(string), DateTime creationDate = default(DateTime), string description = default(string), DateTime? documentDate = default(DateTime?), ExternalLinkDTO externalLink = default(ExternalLinkDTO), long fieldId = default(long), string fieldName = default(string), long id = default(long), List<MapFileDTO> mapFiles = default(List<MapFileDTO>), string mapReference = default(string), MapTypeEnum? mapType = default(MapTypeEnum?), string metadata = default(string), string name = default(string), string notes = default(string), string objectType = default(string), string sourceForField = default(string), bool uploadCompleted = default(bool), long _version = default(long))
         {
             this.Area = area;
             this.AssociatedJobs = associatedJobs;
@@ -194,7 +194,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// Gets or Sets CreationDate
         /// </summary>
         [DataMember(Name = "creationDate", EmitDefaultValue = false)]
-        public DateTime? CreationDate { get; set; }
+        public DateTime CreationDate { get; set; }
 
         /// <summary>
         /// Gets or Sets DocumentDate

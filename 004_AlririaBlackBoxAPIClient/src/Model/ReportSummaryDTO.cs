@@ -41,7 +41,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// Gets or Sets SampleResultCreationDate
         /// </summary>
         [DataMember(Name = "sampleResultCreationDate", EmitDefaultValue = false)]
-        public DateTime? SampleResultCreationDate { get; set; }
+        public DateTime SampleResultCreationDate { get; set; }
 
         /// <summary>
         /// Gets or Sets ContourSummary

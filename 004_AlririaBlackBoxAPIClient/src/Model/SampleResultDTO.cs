@@ -22,7 +22,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// Gets or Sets CreationDate
         /// </summary>
         [DataMember(Name = "creationDate", EmitDefaultValue = false)]
-        public DateTime? CreationDate { get; set; }
+        public DateTime CreationDate { get; set; }
 
         /// <summary>
         /// Gets or Sets FieldId
