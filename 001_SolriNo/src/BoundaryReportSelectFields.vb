@@ -73,7 +73,7 @@ Public Class BoundaryReportSelectFields
         ' Satellite is only the starting type. RenderLayout applies the template's map type
         ' afterwards.
         MapDisplay.Init(MapPanel.Width, MapPanel.Height, MapType.Satellite, True)
-        MapDisplay.Map().Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right Or AnchorStyles.Bottom
+        MapDisplay.Map.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right Or AnchorStyles.Bottom
         MapPanel.Controls.Add(MapDisplay.Map)
 
     End Sub

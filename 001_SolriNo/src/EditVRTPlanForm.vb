@@ -43,7 +43,7 @@ Public Class EditVRTPlanForm
         Dim rates As New List(Of Double)
         For i As Long = 0 To pwx.PWXMLPolyVRTPolygonsCount - 1
             Dim polygon = pwx.PWXMLPolyVRTPolygons(CInt(i))
-            If polygon Is Nothing OrElse polygon.Rates Is Nothing OrElse polygon.Rates.Length = 0 Then Continue For
+            If polygon.Rates Is Nothing OrElse polygon.Rates.Length = 0 Then Continue For
             Dim rate As Double = polygon.Rates(0)
             If Not rates.Contains(rate) Then rates.Add(rate)
         Next
@@ -56,8 +56,8 @@ Public Class EditVRTPlanForm
         JobHandler.GetMissingJobFiles(customer, EditedVRTJob)
         vrtFilename = APIFileIO.GetXMLFilenameForJob(EditedVRTJob)
         RatesGrid.Rows.Clear()
-        For Each rate In ReadRates(vrtFilename)
-            RatesGrid.Rows.Add(rate.ToString("0.##"), rate.ToString("0.##"))
+        For Each vrtRate In ReadRates(vrtFilename)
+            RatesGrid.Rows.Add(vrtRate.ToString("0.##"), vrtRate.ToString("0.##"))
         Next
         btnSave.Enabled = RatesGrid.Rows.Count > 0
     End Sub
@@ -86,7 +86,9 @@ Public Class EditVRTPlanForm
         Dim job As JobDTO = JobHandler.GetJobByJobId(customer, EditedVRTJob.Id)
         ' The plan keeps the map it was made from.
         Dim associatedMap As MapDTO = Nothing
-        If job.AssociatedMaps IsNot Nothing AndAlso job.AssociatedMaps.Count > 0 Then associatedMap = job.AssociatedMaps(0).RelatedMap
+        If job.AssociatedMaps IsNot Nothing AndAlso job.AssociatedMaps.Count > 0 AndAlso job.AssociatedMaps(0).RelatedMap IsNot Nothing Then
+            associatedMap = MapHandler.GetMapByMapId(customer, job.AssociatedMaps(0).RelatedMap.Id)
+        End If
         JobHandler.ClearJobFiles(customer, job)
         Dim updatedJob As JobDTO = JobHandler.UpdateJobAndFiles(customer, job, filenames, LayerNameInput.Text, associatedMap)
         Cursor = Cursors.Default

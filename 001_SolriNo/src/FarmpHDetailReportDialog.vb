@@ -157,7 +157,7 @@ Public Class FarmpHDetailReportDialog
 					Dim snap As New Snapshot
 					' Only this call is guarded. The png must exist by the time the Bitmap below
 					' is created, or that line throws.
-					Snapshot.CreateSnapshotFromPWXMLUsingMercator(filename, "", 800, 800, True, "", Color.White, "", field.Samples)
+					Snapshot.CreateSnapshotFromPWXMLUsingMercator(filename, "", 800, 800, True, "", Color.White, "", field.Samples.Select(Function(s) New ReportSamplesDTO(s.Longitude, s.Latitude, s.SampleRef, s.pHResult)).ToList())
 				Catch ex As Exception
 				End Try
 

@@ -364,7 +364,7 @@ Public Class ImportHelper
     ''' CustomerStoreAPI state. The shared export fields are not touched.
     ''' </summary>
     Public Shared Function ConvertPWXMLToSoilSampleShape(ByVal PWXMLSourceFileName As String, ByVal OutputFolder As String) As Boolean
-        Dim state As State = CustomerStoreAPI.GetState()
+        Dim state As CustomerAPIState = CustomerStoreAPI.GetState()
         Dim thisClient As FieldDTO = state.selectedField
         Dim outputglob As Boolean = ShapeExportHelper.ExportIndividualSoilSamplesFile(PWXMLSourceFileName, OutputFolder, thisClient.Name)
         Return outputglob

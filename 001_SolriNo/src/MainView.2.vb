@@ -47,8 +47,8 @@ Partial Public Class MainView
     ''' Inits the states
     ''' </summary>
     Private Sub InitSoilData()
-        Dim stypes As List(Of SoilType) = Alriria.BlackBoxAPI.Client.SoilWS.GetSoilTypes
-        Dim stextures As List(Of SoilTexture) = Alriria.BlackBoxAPI.Client.SoilWS.GetSoilTextures
+        Dim stypes As List(Of SoilType) = SoilWS.GetSoilTypes
+        Dim stextures As List(Of SoilTexture) = SoilWS.GetSoilTextures
         SoilStore.SetSoilStates(stypes, stextures)
     End Sub
 

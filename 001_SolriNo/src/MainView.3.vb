@@ -56,8 +56,8 @@ Partial Public Class MainView
                                                                                Return jobTypeInFarm
                                                                            End Function).Distinct().ToList()
 
-            sortedUniqueMapTypesInFarm.ForEach(Sub(mapTypeInFarm) AddJobGridRowForFarm(False, mapTypeInFarm.Type, mapTypeInFarm, "MapTypeInFarm", mapTypeInFarm.Description))
-            sortedUniqueJobTypesInFarm.ForEach(Sub(jobTypeInFarm) AddJobGridRowForFarm(False, jobTypeInFarm.Type, jobTypeInFarm, "JobTypeInFarm", jobTypeInFarm.Description))
+            sortedUniqueMapTypesInFarm.ForEach(Sub(mapTypeInFarm) AddJobGridRowForFarm(False, mapTypeInFarm.Type, mapTypeInFarm, "MAP", mapTypeInFarm.Description))
+            sortedUniqueJobTypesInFarm.ForEach(Sub(jobTypeInFarm) AddJobGridRowForFarm(False, jobTypeInFarm.Type, jobTypeInFarm, "JOB", jobTypeInFarm.Description))
 
             JobGrid.Sort(JobGrid.Columns(1), ListSortDirection.Ascending)
             JobGrid.ClearSelection()

@@ -1100,7 +1100,7 @@ Public Class MapFieldBoundary
         If finished = True Then Exit Sub
 
         ' For the first point there is no "Marker" overlay yet to test for a hit.
-        If points.IsNullOrEmpty Then
+        If points Is Nothing OrElse points.Count = 0 Then
             AddPoint(latLngPosition)
             Exit Sub
         End If

@@ -282,7 +282,7 @@ Public Class MoveJobsandMapsDialog
                     End If
                 End If
                 'Call to reload the data for the map
-                CustomerStoreAPI.SetState(New CustomerAPIAction(CustomerActionAPIType.CLEAR_ALL))
+                CustomerStoreAPI.SetState(New CustomerAPIAction(CustomerActionAPIType.CLEAR_ALL, Nothing))
                 frmMain.MainLayout1.mainView.CustomerView.Render()
                 HideWaitCursor()
                 Me.Close()

@@ -11,7 +11,7 @@ Public Class PDFConvert
     Public Sub ConvertPDFToPNGs(ByVal pdfFilename As String, ByVal prefix As String)
 
         Dim binaryReader As BinaryReader = Nothing
-        Dim viewer As New PDFViewer()
+        Dim viewer As New Apitron.PDF.Controls.PDFViewer()
 
         Try
 

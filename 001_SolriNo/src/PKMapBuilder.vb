@@ -1355,9 +1355,9 @@ Public Class PKMapBuilder
                 Dim vrtPolygonNo As Integer = NutrientPWXML32.AddShapeVRTPolygon()
 
                 Dim j As Integer
-                For j = 0 To NutrientPWXML32.PWXMLContourMap.Polygons.Item(i).PointCount - 1
-                    NutrientPWXML32.AddShapeVRTPoint(vrtPolygonNo, NutrientPWXML32.PWXMLContourMap.Polygons.Item(i).Points.Item(j).Longitude _
-                                                                , NutrientPWXML32.PWXMLContourMap.Polygons.Item(i).Points.Item(j).Latitude)
+                For j = 0 To NutrientPWXML32.PWXMLContourMap.Polygons(i).PointCount - 1
+                    NutrientPWXML32.AddShapeVRTPoint(vrtPolygonNo, NutrientPWXML32.PWXMLContourMap.Polygons(i).Points(j).Longitude _
+                                                                , NutrientPWXML32.PWXMLContourMap.Polygons(i).Points(j).Latitude)
                 Next
 
                 'Add Rate to the Polygon

@@ -293,6 +293,25 @@ Partial Public Class PWXMLToGeoJson
             End If
         Next
     End Sub
+    Private Shared Sub FixSelfIntersectingPointsZone(ByRef pwxml As PWXML)
+        ' Each zone polyline is checked and rewritten on its own.
+        For zoneIndex As Integer = CInt(pwxml.PWXMLPolyLineCount) - 1 To 0 Step -1
+            Dim points As List(Of PointLatLng) = New List(Of PointLatLng)
+            For idx As Long = 0 To pwxml.PWXMLPolyLine(zoneIndex).NumPoints - 1
+                points.Add(New PointLatLng(pwxml.PWXMLPolyLine(zoneIndex).Points(idx).Latitude, pwxml.PWXMLPolyLine(zoneIndex).Points(idx).Longitude))
+            Next
+            Dim result = CheckForSelfIntersectingPoints(points)
+            Dim correctedPoints As List(Of PointLatLng) = result.Item1
+            If result.Item2 Then
+                pwxml.PWXMLPolyLine(zoneIndex).NumPoints = correctedPoints.Count
+                ReDim pwxml.PWXMLPolyLine(zoneIndex).Points(correctedPoints.Count - 1)
+                For idx As Integer = 0 To correctedPoints.Count - 1
+                    pwxml.PWXMLPolyLine(zoneIndex).Points(idx).Longitude = correctedPoints(idx).Lng
+                    pwxml.PWXMLPolyLine(zoneIndex).Points(idx).Latitude = correctedPoints(idx).Lat
+                Next
+            End If
+        Next
+    End Sub
 
     ''' <summary>
     ''' Despite the name, this only removes repeated coordinates; it never tests whether edges

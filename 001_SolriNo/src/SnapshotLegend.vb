@@ -56,12 +56,13 @@ Public Class SnapshotLegend
     End Function
 
     ''' <summary>
-    ''' The colour of the entry with this value; Color.Empty when the legend has no such value.
+    ''' The colour of the entry with this value as "RRGGBB" hex, as job files hold polygon colours;
+    ''' "000000" when the legend has no such value.
     ''' </summary>
-    Public Function GetColourForValue(ByVal value As Double) As Color
+    Public Function GetColourForValue(ByVal value As Double) As String
         Dim index As Integer = values.IndexOf(value)
-        If index < 0 OrElse index >= colors.Count Then Return Color.Empty
-        Return colors(index)
+        If index < 0 OrElse index >= colors.Count Then Return "000000"
+        Return colors(index).R.ToString("X2") & colors(index).G.ToString("X2") & colors(index).B.ToString("X2")
     End Function
 
     ''' <summary>

@@ -59,7 +59,7 @@ Friend Class SnapshotScene
             Dim polygon = pwxml.PWXMLPolyVRTPolygons(t)
             Dim fill As Color = ParseColour(polygon.Colour)
             If polygon.Rates IsNot Nothing AndAlso polygon.Rates.Length > 0 AndAlso legend.FindValue(polygon.Rates(0)) Then
-                fill = legend.GetColourForValue(polygon.Rates(0))
+                fill = ParseColour(legend.GetColourForValue(polygon.Rates(0)))
             End If
             Dim shape As New Shape With {.Fill = fill, .Stroke = Color.Black}
             For v As Integer = 0 To CInt(polygon.PointsCount) - 1

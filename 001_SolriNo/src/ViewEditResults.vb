@@ -794,7 +794,7 @@ Public Class ViewEditResults
                     Return False
                 End If
 
-            Case (TestItemDTO.UnitEnum.Value2, TestItemDTO.UnitEnum.Value3, TestItemDTO.UnitEnum.Value5, TestItemDTO.UnitEnum.Value7)
+            Case TestItemDTO.UnitEnum.Value2, TestItemDTO.UnitEnum.Value3, TestItemDTO.UnitEnum.Value5, TestItemDTO.UnitEnum.Value7
                 ' Single values just need to be a valid double
                 Dim value As Double
                 If Not Double.TryParse(cellValue, value) Then

@@ -1,3 +1,4 @@
+Imports Alriria.BlackBoxAPI.Client.Client
 Imports Alriria.BlackBoxAPI.Client.Model
 
 ''' <summary>
@@ -89,6 +90,8 @@ Public Class frmCreateSamplePlan
             NewPointJob.RotatedPoint2 = New GMap.NET.PointLatLng()
             NewPointJob.InitialiseRotatedGrid()
             NewPointJob.CurrentPointMode = If(chkZoneGrid.Checked, NewPointMode.RotatedGridWithZoneMap, NewPointMode.RotatedGrid)
+            ' The next two clicks inside the boundary place the grid's anchors.
+            NewPointJob.CurrentPointEditMode = PointEditMode.SelectFirstPoint
             Me.DialogResult = DialogResult.OK
             Me.Close()
             Return

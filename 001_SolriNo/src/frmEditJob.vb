@@ -271,7 +271,7 @@ Public Class frmEditJob
         'Make this the DB record
         'Blank the old
         'Blank the local file for the parent field
-        Dim CurrentField As Alriria.Libraries.Field = CustomerStore.GetState.selectedField
+        Dim CurrentField As Field = CustomerStore.GetState.selectedField
         If MsgBox("Are you sure you want to make this boundary the primary boundary?", MsgBoxStyle.YesNo, "Are you sure?") = MsgBoxResult.Yes Then
             ' If either guid is empty nothing happens and the dialog stays open.
             If (CurrentField.Guid <> "" And SelectedJobGuid <> "") Then

@@ -128,7 +128,7 @@ Public Class frmEditPointJob
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        CancelTemporaryPointJob()
+        NewPointJob.CancelTemporaryPointJob()
 
         'Reset Point Mode
         NewPointJob.CurrentPointMode = NewPointMode.None

@@ -9,6 +9,16 @@ Public Class IndicyType
     Public UpperValue As Double
     Public RangeColor As Color
     Public Text As String = ""
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal rangeColor As Color, ByVal lowerValue As Double, ByVal upperValue As Double, ByVal text As String)
+        Me.RangeColor = rangeColor
+        Me.LowerValue = lowerValue
+        Me.UpperValue = upperValue
+        Me.Text = text
+    End Sub
 End Class
 
 ''' <summary>

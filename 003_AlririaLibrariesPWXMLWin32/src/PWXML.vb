@@ -487,6 +487,7 @@ Public Class PWXML
                 p.SwitchStatus = CByte(Math.Max(0, Math.Min(255, Dbl(node, "implementStatus"))))
                 p.TargetRate = Dbl(node, "targetRate")
                 p.ActualRate = Dbl(node, "actualRate")
+                p.Use = True
                 Dim cores As XmlNodeList = node.SelectNodes("coreSample")
                 If cores.Count > 0 Then
                     p.CoreSamples = New List(Of PWXMLCoreSampleType)
@@ -678,6 +679,7 @@ Public Class PWXML
         p.Text = Text
         p.Completed = "No"
         p.TimeStamp = ConvertNowToISODateandTime()
+        p.Use = True
         PWXMLPoints(CInt(PWXMLPointCount - 1)) = p
         Return PWXMLPointCount - 1
     End Function

@@ -58,16 +58,19 @@ Public Class PWXML_HEADER_TYPE
 End Class
 
 ''' <summary>
-''' A longitude/latitude pair with a label.
+''' A longitude/latitude pair with a label, and its map (grid) position where a caller works it out.
 ''' </summary>
 Public Structure PWXMLSimplePointType
     Public Longitude As Double
     Public Latitude As Double
     Public Text As String
+    Public MapX As Double
+    Public MapY As Double
 End Structure
 
 ''' <summary>
-''' A job point: position, map (grid) position, recorded state and its core samples.
+''' A job point: position, map (grid) position, recorded state and its core samples. Use is True
+''' for points added or read in (a caller may clear it to leave a point out).
 ''' </summary>
 Public Structure PWXMLPointType
     Public Longitude As Double
@@ -83,6 +86,7 @@ Public Structure PWXMLPointType
     Public TargetRate As Double
     Public ActualRate As Double
     Public CoreSamples As List(Of PWXMLCoreSampleType)
+    Public Use As Boolean
 End Structure
 
 ''' <summary>

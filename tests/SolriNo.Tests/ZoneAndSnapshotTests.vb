@@ -121,8 +121,8 @@ Public Class ZoneAndSnapshotTests
 
         Dim readBack As New SnapshotLegend(file)
         Assert.Equal({"100", "200"}, readBack.text.ToArray())
-        Assert.Equal(Color.Blue.ToArgb(), readBack.GetColourForValue(200).ToArgb())
-        Assert.True(readBack.GetColourForValue(150).IsEmpty)
+        Assert.Equal("0000FF", readBack.GetColourForValue(200))
+        Assert.Equal("000000", readBack.GetColourForValue(150))
     End Sub
 
     ' A VRT job of two 100 m squares side by side: rate 100 in red to the west, 200 in blue east.

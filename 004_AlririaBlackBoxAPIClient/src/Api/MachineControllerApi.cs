@@ -85,5 +85,12 @@ namespace Alriria.BlackBoxAPI.Client.Api
                 .Path("groupId", groupId).Path("machineId", machineId);
             return Execute<MachineDTO>("UpdateMachine", request).Data;
         }
+
+        public PageMachineDTO QueryMachinesByGroupId(long groupId, Pageable pageable, string nameSearch = null)
+        {
+            var request = NewRequest(Method.GET, "/api/groups/{groupId}/machines")
+                .Path("groupId", groupId).Query("pageable", pageable).Query("nameSearch", nameSearch);
+            return Execute<PageMachineDTO>("QueryMachinesByGroupId", request).Data;
+        }
     }
 }

@@ -21,7 +21,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Initializes a new instance of the <see cref="PhBandDTO" /> class.
         /// </summary>
-        public PhBandDTO(string colour = default(string), double? value = default(double?))
+        public PhBandDTO(string colour = default(string), double value = default(double))
         {
             this.Colour = colour;
             this.Value = value;
@@ -37,6 +37,6 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// Gets or Sets Value
         /// </summary>
         [DataMember(Name = "value", EmitDefaultValue = false)]
-        public double? Value { get; set; }
+        public double Value { get; set; }
     }
 }

@@ -19,6 +19,18 @@ namespace Alriria.BlackBoxAPI.Client.Model
         public long Id { get; set; }
 
         /// <summary>
+        /// Gets or Sets Name
+        /// </summary>
+        [DataMember(Name = "name", EmitDefaultValue = false)]
+        public string Name { get; set; }
+
+        /// <summary>
+        /// Gets or Sets TestItemIds
+        /// </summary>
+        [DataMember(Name = "testItemIds", EmitDefaultValue = false)]
+        public List<long> TestItemIds { get; set; }
+
+        /// <summary>
         /// Gets or Sets _Version
         /// </summary>
         [DataMember(Name = "_version", EmitDefaultValue = false)]

@@ -21,7 +21,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Initializes a new instance of the <see cref="VRTBandDTO" /> class.
         /// </summary>
-        public VRTBandDTO(string colour = default(string), long id = default(long), double? phValue = default(double?), double? rate = default(double?), long _version = default(long))
+        public VRTBandDTO(string colour = default(string), long id = default(long), double phValue = default(double), double? rate = default(double?), long _version = default(long))
         {
             this.Colour = colour;
             this.Id = id;
@@ -46,7 +46,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// Gets or Sets PhValue
         /// </summary>
         [DataMember(Name = "phValue", EmitDefaultValue = false)]
-        public double? PhValue { get; set; }
+        public double PhValue { get; set; }
 
         /// <summary>
         /// Gets or Sets Rate

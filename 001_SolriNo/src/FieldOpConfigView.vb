@@ -1,0 +1,26 @@
+Imports Alriria.BlackBoxAPI.Client.Model
+
+''' <summary>
+''' Settings page listing the field operators of the user's teams as cards. A card opens the
+''' operator's app settings (FieldOpSettingsForm), which only group administrators may change.
+''' </summary>
+Public Class FieldOpConfigView
+    Implements CanRender
+
+    Public Sub render() Implements CanRender.render
+        Dim response = ExceptionHandling.HandleRequest(Of PageAppUserDTO)(Function() BlackBoxAPI.appUserControllerApi.GetFieldOperatorsInTeams(TemplateHandler.GetPageableById(0, 1000), Nothing), Nothing, True, True)
+        Dim operators As List(Of AppUserDTO) = If(response.isSuccessful AndAlso response.getData.Content IsNot Nothing, response.getData.Content, New List(Of AppUserDTO))
+        ConfigViewHelper.ShowCards(CardLayoutPanel, "No field operators available",
+                                   operators.Select(Function(fieldOp) New ConfigCard(fieldOp.FirstName & " " & fieldOp.LastName, fieldOp.Email, False) With {.Tag = fieldOp}).ToList(),
+                                   AddressOf FieldOpCardClicked)
+    End Sub
+
+    Private Sub FieldOpCardClicked(sender As ConfigCard, e As EventArgs)
+        Dim fieldOp As AppUserDTO = sender.Tag
+        ' The settings form needs the operator's teams, which only the detailed user carries.
+        Dim detailResponse = ExceptionHandling.HandleRequest(Of Object)(Function() BlackBoxAPI.appUserControllerApi.GetUserById(fieldOp.Id, "com.alririagps.blackboxapi.model.appuser.AppUserWithMoreDetailDTO"), Nothing, True, True)
+        If Not detailResponse.isSuccessful Then Return
+        Dim detailedFieldOp As AppUserWithMoreDetailDTO = detailResponse.getData
+        ConfigViewHelper.FindConfigView(Me).ShowFormView(New FieldOpSettingsForm(detailedFieldOp), "Field Operator Settings", {"Configuration", "Field Operators"}, False, False, Nothing, True, True, True)
+    End Sub
+End Class

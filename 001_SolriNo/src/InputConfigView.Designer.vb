@@ -1,0 +1,84 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class InputConfigView
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.CardLayoutPanel = New System.Windows.Forms.FlowLayoutPanel()
+        Me.TopPanel = New System.Windows.Forms.Panel()
+        Me.AddInputButton = New System.Windows.Forms.Button()
+        Me.TypeFilterCombo = New System.Windows.Forms.ComboBox()
+        Me.CardLayoutPanel.SuspendLayout()
+        Me.TopPanel.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'CardLayoutPanel
+        '
+        Me.CardLayoutPanel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.CardLayoutPanel.AutoScroll = True
+        Me.CardLayoutPanel.Size = New System.Drawing.Size(800, 552)
+        Me.CardLayoutPanel.Name = "CardLayoutPanel"
+        '
+        'TopPanel
+        '
+        Me.TopPanel.Dock = System.Windows.Forms.DockStyle.Top
+        Me.TopPanel.Size = New System.Drawing.Size(800, 48)
+        Me.TopPanel.Name = "TopPanel"
+        '
+        'AddInputButton
+        '
+        Me.TopPanel.Controls.Add(Me.AddInputButton)
+        Me.AddInputButton.Text = "Add Input"
+        Me.AddInputButton.Location = New System.Drawing.Point(12, 8)
+        Me.AddInputButton.Size = New System.Drawing.Size(130, 32)
+        Me.AddInputButton.UseVisualStyleBackColor = True
+        Me.AddInputButton.Name = "AddInputButton"
+        '
+        'TypeFilterCombo
+        '
+        Me.TopPanel.Controls.Add(Me.TypeFilterCombo)
+        Me.TypeFilterCombo.Location = New System.Drawing.Point(160, 14)
+        Me.TypeFilterCombo.Size = New System.Drawing.Size(160, 21)
+        Me.TypeFilterCombo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.TypeFilterCombo.Name = "TypeFilterCombo"
+        '
+        'InputConfigView
+        '
+        Me.Controls.Add(Me.CardLayoutPanel)
+        Me.Controls.Add(Me.TopPanel)
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Size = New System.Drawing.Size(800, 600)
+        Me.Name = "InputConfigView"
+        Me.CardLayoutPanel.ResumeLayout(False)
+        Me.CardLayoutPanel.PerformLayout()
+        Me.TopPanel.ResumeLayout(False)
+        Me.TopPanel.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents CardLayoutPanel As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents TopPanel As System.Windows.Forms.Panel
+    Friend WithEvents AddInputButton As System.Windows.Forms.Button
+    Friend WithEvents TypeFilterCombo As System.Windows.Forms.ComboBox
+End Class
