@@ -110,20 +110,24 @@ public partial class BlackBoxServer
         lock (gate)
             paid[companyId] = new JObject
             {
-                ["hasExpired"] = false, ["enterprise"] = true, ["totalFieldAreaInAccount"] = 1000000.0,
-                ["farmArea"] = 0.0, ["totalFarmsInAccount"] = 100000, ["farms"] = 0,
+                ["hasExpired"] = false, ["enterprise"] = true, ["farmArea"] = 100000.0, ["farms"] = 1000,
                 ["modules"] = new JArray(modules.Select(m => new JObject { ["moduleType"] = JToken.FromObject(m) }))
             };
     }
 
+    /// <summary>The company's plan (limits: farms, farmArea) with its use counted from the store.</summary>
     private JObject Subscription(long companyId)
     {
-        if (paid.TryGetValue(companyId, out var sub)) return (JObject) sub.DeepClone();
-        return new JObject
+        var sub = paid.TryGetValue(companyId, out var plan) ? (JObject) plan.DeepClone() : new JObject
         {
-            ["hasExpired"] = true, ["enterprise"] = false, ["modules"] = new JArray(), ["totalFieldAreaInAccount"] = 0.0,
-            ["farmArea"] = 0.0, ["totalFarmsInAccount"] = 0, ["farms"] = 0
+            ["hasExpired"] = true, ["enterprise"] = false, ["modules"] = new JArray(), ["farmArea"] = 0.0, ["farms"] = 0
         };
+        var groups = Rows("groups").Where(g => (long) g["companyId"] == companyId).Select(g => (long) g["id"]).ToList();
+        var teams = Rows("teams").Where(t => groups.Contains((long) t["groupId"])).Select(t => (long) t["id"]).ToList();
+        var farms = Rows("farms").Where(f => teams.Contains((long) f["teamId"])).Select(f => (long) f["id"]).ToList();
+        sub["totalFarmsInAccount"] = farms.Count;
+        sub["totalFieldAreaInAccount"] = Rows("fields").Where(f => farms.Contains((long) f["farmId"])).Sum(f => (double?) f["fieldWorkArea"] ?? 0.0);
+        return sub;
     }
 
     private void Handle(HttpListenerContext c)

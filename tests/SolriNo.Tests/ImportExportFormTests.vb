@@ -1,6 +1,3 @@
-' Needs the project reference to 001 (SolriNo); define HAS_SOLRINO_APP (or drop this guard)
-' once 001 compiles and is referenced.
-#If HAS_SOLRINO_APP Then
 Imports System.IO
 Imports SolriNo
 
@@ -66,4 +63,3 @@ Public Class ImportExportFormTests
         Assert.Equal({"Longitude", "Latitude"}, CSVFileSelectOptions.ColumnsForType(CSVFileType.Boundary))
     End Sub
 End Class
-#End If

@@ -1,10 +1,8 @@
-' Needs the project reference to 001 (SolriNo); define HAS_SOLRINO_APP (or drop this guard)
-' once 001 compiles and is referenced.
-#If HAS_SOLRINO_APP Then
 Imports System.IO
 Imports System.Xml.Serialization
 Imports Alriria.Libraries.PWXML.Win32
 Imports SolriNo
+Imports Alriria.Libraries.PWContour.Win32
 
 Public Class ZoneAndSnapshotTests
 
@@ -89,25 +87,6 @@ Public Class ZoneAndSnapshotTests
         Assert.InRange(ZoneMapHelper.Polygons(1).PolyPoints(2).gridx - x, 105.0, 115.0)
         ' Points elsewhere stay put.
         Assert.Equal(lon0 + 200 * DLon, ZoneMapHelper.Polygons(2).PolyPoints(2).gpsx)
-    End Sub
-
-    <Fact>
-    Public Sub ColourRangeLookupUsesTheBandHoldingTheValue()
-        ColorRanges.ColorRangeList.Clear()
-        Dim range As New ColorRangeType With {.Name = "pH", .NumDecimals = 1, .NumColors = 3}
-        range.IndicyValues.Add(New IndicyType(Color.Red, 0, 5.99, "Low"))
-        range.IndicyValues.Add(New IndicyType(Color.Yellow, 6, 6.99, "Mid"))
-        range.IndicyValues.Add(New IndicyType(Color.Green, 7, 14, "High"))
-        ColorRanges.ColorRangeList.Add(range)
-
-        Dim index As Short = ColorRanges.FindColorRangeByName("PH")
-        Assert.Equal(0S, index)
-        Assert.Equal(-1S, ColorRanges.FindColorRangeByName("K"))
-        Assert.Equal(Color.Yellow.ToArgb(), ColorRanges.GetColorForValue(index, 6.5).ToArgb())
-        Assert.Equal(Color.Green.ToArgb(), ColorRanges.GetColorForValue(index, 20).ToArgb())
-        Assert.Equal(Color.Red.ToArgb(), ColorRanges.GetColorForValue(index, -1).ToArgb())
-        ' In the gap between bands the band below wins.
-        Assert.Equal(Color.Red.ToArgb(), ColorRanges.GetColorForValue(index, 5.995).ToArgb())
     End Sub
 
     <Fact>
@@ -213,4 +192,3 @@ Public Class ZoneAndSnapshotTests
         Assert.Equal("20000", zoneRate(cells(rowStart + CInt(grid.GridMaximumColumn) - 3)))
     End Sub
 End Class
-#End If

@@ -1,0 +1,54 @@
+Imports System.IO
+Imports System.Reflection
+Imports Alriria.BlackBoxAPI.Client.Model
+Imports SolriNo
+
+''' <summary>
+''' The stand-in back-end, started once in this process on a free port, with the program's REST
+''' client (the Debug base URL) and its SOAP proxies (My.Settings) pointed at it.
+''' </summary>
+Public Module BackEnd
+
+    Private _server As BlackBoxServer.BlackBoxServer
+
+    Public ReadOnly Property Server As BlackBoxServer.BlackBoxServer
+        Get
+            If _server Is Nothing Then
+                _server = BlackBoxServer.BlackBoxServer.StartOnFreePort(Path.Combine(Path.GetTempPath(), "solrino_server_" & Guid.NewGuid().ToString("N")))
+                Dim url = _server.Url.TrimEnd("/"c)
+                GetType(CoreSecurity).GetField("localEnvUrl", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, url)
+                BlackBoxAPI.buildConfiguration(CoreSecurity.getBaseURLPath)
+                For Each service In {"BBCoreWS_BlackBoxCore", "BlackBoxWS_BlackBox", "RecordingWS_Recording", "ReportingWS_Reporting", "DataExchangeImportExport_DataExchangeImportExport"}
+                    SolriNo.My.MySettings.Default("BlackBox_Core_" & service) = url & "/" & service.Substring(service.IndexOf("_"c) + 1) & ".asmx"
+                Next
+                SolriNo.My.MySettings.Default("RPAWSBaseURL") = url & "/rpa"
+                ' The folders an earlier install leaves, which the program's start moves files from.
+                For Each folder In {"templates", "gstat"}
+                    Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "alriria", "BlackBoxCore", folder))
+                Next
+            End If
+            Return _server
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Signs a new user in through CoreSecurity as the sign-in form does, sets the company's
+    ''' subscription paid (all modules) by the test's own call unless unpaid is asked for, and loads
+    ''' the user and the licensed modules. The SOAP side signs in with the same account.
+    ''' </summary>
+    Public Function SignIn(Optional paid As Boolean = True) As AppUserWithMoreDetailDTO
+        Dim s = Server
+        Dim email = "user" & Guid.NewGuid().ToString("N").Substring(0, 8) & "@farm.example"
+        Assert.NotNull(CoreSecurity.AttemptLogin(email, "secret").Item1)
+        Dim who = CoreSecurity.AttemptWhoAmi()
+        If paid Then s.SetPaidSubscription(who.Company.Id, 1, 2, 11, 12)
+        CoreSecurity.LoggedInUserContext = who
+        CoreSecurity.GetLicensedModules()
+        CoreSecurity.FetchGroupSettings()
+        SolriNo.Settings.username = email
+        SolriNo.Settings.password = "secret"
+        BBCoreWSHelper.UserGuid = ""
+        Return who
+    End Function
+
+End Module
