@@ -65,7 +65,7 @@ Public Class AddMachineryForm
         ' The constructor arguments only fill required parameters. The With block then sets the
         ' real type, group, capacity and registration number.
         Return New Alriria.BlackBoxAPI.Client.Model.NewMachineDTO(0, 0L, CType(0, Alriria.BlackBoxAPI.Client.Model.NewMachineDTO.MachineTypeEnum), MachineNameInput.Text, Nothing, Nothing, Nothing) With {
-            .MachineType = MachineTypeCombo.SelectedValue,
+            .MachineType = CType(MachineTypeCombo.SelectedValue, Alriria.BlackBoxAPI.Client.Model.NewMachineDTO.MachineTypeEnum),
             .GroupId = currentUser.Group.Id,
             .Capacity = CapacityNumericEntry.Value,
             .RegistrationNumber = RegNumberInput.Text

@@ -224,7 +224,7 @@ Partial Public Class BBCoreWSHelper
                     FromValue = Convert.ToSingle(Item(2))
                     ToValue = Convert.ToSingle(Item(3))
                     Colour = Item(4)
-                    Dim o As New LimeProductsRange(RangeValue, FromValue, ToValue, Colour)
+                    Dim o As New LimeProductsRange(FromValue, ToValue, RangeValue, Colour)
                     ListOfLimeProductsRanges.Add(o)
                 End If
             Next

@@ -36,10 +36,10 @@ Public Class ContinueAsUserForm
 
     Private Sub SignOutButton_Click(sender As Object, e As EventArgs) Handles SignOutButton.Click
         CoreSecurity.AttemptLogout()
+        closingApp = False
         Me.DialogResult = DialogResult.Abort
         ' Cleared before Dispose so a close raised from here does not end the application in the
         ' Closed handler.
-        closingApp = False
         Me.Dispose()
     End Sub
 
@@ -51,8 +51,9 @@ Public Class ContinueAsUserForm
             ShowError(result.Item1)
             Return
         End If
-        Me.DialogResult = DialogResult.OK
+        ' Cleared first: setting DialogResult may close the form at once (as under Mono).
         closingApp = False
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     ''' <summary>

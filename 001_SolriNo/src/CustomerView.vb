@@ -545,13 +545,17 @@ Public Class CustomerView
         ' nodes keep the colour from GetFieldNodeColour; other nodes that are neither selected nor
         ' unlicensed are set to black.
         e.DrawDefault = True
+        Dim foreColour As Color = e.Node.ForeColor
         If e.Node.IsSelected Then
-            e.Node.ForeColor = Color.White
+            foreColour = Color.White
         ElseIf isNodeUnlicensed(e.Node) Then
-            e.Node.ForeColor = DisabledNodeColour
+            foreColour = DisabledNodeColour
         ElseIf Not TypeOf e.Node.Tag Is FieldDTO Then
-            e.Node.ForeColor = Color.Black
+            foreColour = Color.Black
         End If
+        ' Setting ForeColor repaints the node (under Mono even with the same colour), which would
+        ' draw it again without end, so it is set only when it changes.
+        If e.Node.ForeColor <> foreColour Then e.Node.ForeColor = foreColour
     End Sub
 
     Private Function isNodeUnlicensed(node As TreeNode) As Boolean

@@ -79,7 +79,7 @@ Public Class EditFieldForm
                                   GetAreaHectares(),
                                   If(workArea Is Nothing, 0, workArea.Size),
                                   existingField.Id,
-                                  existingField.IsUnlicensed,
+                                  existingField.IsUnlicensed.GetValueOrDefault(),
                                   If(Me.MapReferenceInput.Text.Trim() = "", Nothing, Me.MapReferenceInput.Text.Trim()),
                                   Me.FieldNameInput.Text.Trim(),
                                   Nothing,

@@ -39,7 +39,7 @@ Public Class FieldRecordingView
         If field.SoilTexture IsNot Nothing Then lines.Add("Soil texture: " & field.SoilTexture.Name)
         DetailsLabel.Text = String.Join(vbNewLine, lines)
         ' An unlicensed field can be looked at but not changed.
-        Dim canEdit As Boolean = Not field.IsUnlicensed
+        Dim canEdit As Boolean = Not field.IsUnlicensed.GetValueOrDefault()
         EditFieldButton.Enabled = canEdit
         DrawBoundaryButton.Enabled = canEdit
         MoveFieldButton.Enabled = canEdit
@@ -55,7 +55,7 @@ Public Class FieldRecordingView
         Dim season As CropSeason = CropSeasonStore.GetCropSeasonStateForForm(CropSeasonFormName)
         CroppingGrid.Rows.Clear()
         croppingFields = New List(Of CroppingField)
-        AddCroppingButton.Enabled = season IsNot Nothing AndAlso Not field.IsUnlicensed
+        AddCroppingButton.Enabled = season IsNot Nothing AndAlso Not field.IsUnlicensed.GetValueOrDefault()
         If season Is Nothing Then
             CroppingLabel.Text = "Croppings (choose a crop season under Tools)"
             Return

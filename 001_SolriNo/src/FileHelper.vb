@@ -37,6 +37,8 @@ Public Class FileHelper
             DataFolder = SetRootDataFolder()
 
             LocalStorage = DataFolder + "localstorage\"
+            ' The REST client saves downloaded map and job files into this same local storage.
+            Alriria.BlackBoxAPI.Client.Client.FileUtils.setFileDownloadLocation(BlackBoxAPI.getApiClient(), LocalStorage)
             TempFolder = DataFolder + "temp\"
             GStatFolder = DataFolder + "gstat\"
             ExportFolder = DataFolder + "export\"

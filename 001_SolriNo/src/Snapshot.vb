@@ -114,8 +114,9 @@ Public Class Snapshot
 
     Private Shared Sub Save(ByVal scene As SnapshotScene, ByVal filename As String, ByVal outputFilename As String)
         Dim target As String = If(String.IsNullOrEmpty(outputFilename), SnapShotFileNameFromFilename(filename), outputFilename)
-        Using image As Bitmap = scene.Render()
-            image.Save(target, ImageFormat.Png)
+        ' Saved through a managed stream: GDI+ would take the folder's backslashes literally.
+        Using image As Bitmap = scene.Render(), stream As New IO.FileStream(target, IO.FileMode.Create)
+            image.Save(stream, ImageFormat.Png)
         End Using
         Dim extents As New SnapshotExtents With {.MinX = scene.MinLon, .MinY = scene.MinLat, .MaxX = scene.MaxLon, .MaxY = scene.MaxLat}
         extents.WriteExtentsFile(filename)

@@ -72,10 +72,9 @@ Public Class SupportSessionForm
 
 
         CoreSecurity.AttemptLogout()
-        ' When the form is shown with ShowDialog, setting DialogResult closes it only after this
-        ' handler returns, so closingApp is already False when Closed runs.
-        Me.DialogResult = DialogResult.Abort
+        ' Cleared first: setting DialogResult may close the form at once (as under Mono).
         closingApp = False
+        Me.DialogResult = DialogResult.Abort
         Me.Dispose()
     End Sub
 
@@ -91,8 +90,8 @@ Public Class SupportSessionForm
             Return
         End If
 
-        Me.DialogResult = DialogResult.OK
         closingApp = False
+        Me.DialogResult = DialogResult.OK
 
     End Sub
 
@@ -205,7 +204,7 @@ Public Class SupportSessionForm
         CoreSecurity.AttemptWhoAmi()
         CoreSecurity.AmIAlreadyLoggedIn()
 
-        Me.DialogResult = DialogResult.OK
         closingApp = False
+        Me.DialogResult = DialogResult.OK
     End Sub
 End Class

@@ -62,7 +62,8 @@ public partial class BlackBoxServer
             if ((c.Request.ContentType ?? "").Contains("json") && ctx.Raw.Length > 0)
                 ctx.Body = JToken.Parse(Encoding.UTF8.GetString(ctx.Raw));
             me = path == "/api/auth/login" ? null : SessionUser(c);
-            if (me == null && path != "/api/auth/login")
+            // Signing out of a session that has already ended still succeeds.
+            if (me == null && path != "/api/auth/login" && path != "/api/auth/logout")
                 throw new ApiError(401, "You are not signed in", "UserLoggedOutException");
             var result = route.Handler(ctx);
             if (c.Request.HttpMethod != "GET") Save();
@@ -93,7 +94,7 @@ public partial class BlackBoxServer
         var team = Add("teams", new JObject { ["name"] = name, ["groupId"] = group["id"] });
         user = Add("users", new JObject
         {
-            ["email"] = email.Trim(), ["password"] = password, ["firstName"] = name, ["lastName"] = "",
+            ["email"] = email.Trim(), ["password"] = password, ["firstName"] = name, ["lastName"] = email.Trim().Split('@').Last().Split('.')[0],
             ["companyId"] = company["id"], ["groupId"] = group["id"], ["teamIds"] = new JArray(team["id"]), ["role"] = "ANYUSER"
         });
         Save();
@@ -408,6 +409,8 @@ public partial class BlackBoxServer
         o["resultTestItem"] = item;
         o["sampleResultCreationDate"] = sample["creationDate"];
         o["year"] = sample["creationDate"]?.Type == JTokenType.Date ? ((DateTime) sample["creationDate"]).Year : DateTime.Now.Year;
+        // A summary saved without VRT summaries answers an empty list, as the back-end's does.
+        if (!(o["vrtSummary"] is JArray)) o["vrtSummary"] = new JArray();
         foreach (JObject v in o["vrtSummary"] as JArray ?? new JArray())
             if (v["objectType"] == null) v["objectType"] = v["limeTemplateId"] != null || v["limeTemplate"] != null ? "VRTLimeSummary" : "VRTFertiliserSummary";
         return o;
@@ -530,7 +533,10 @@ public partial class BlackBoxServer
         R("POST", "/api/teams/{teamId}/customers/{customerId}/farms", x =>
         {
             Get("customers", x.L("customerId"));
-            return Out("farms", Add("farms", x.Body, new JObject { ["teamId"] = x.L("teamId"), ["customerId"] = x.L("customerId") }));
+            var farm = Add("farms", x.Body, new JObject { ["teamId"] = x.L("teamId"), ["customerId"] = x.L("customerId") });
+            // A farm added without an area unit counts in hectares.
+            if (farm["defaultAreaUnit"]?.Type != JTokenType.String) farm["defaultAreaUnit"] = "HECTARES";
+            return Out("farms", farm);
         });
         R("GET", "/api/teams/{teamId}/customers/{customerId}/farms", x => Outs("farms", Rows("farms").Where(f => (long) f["customerId"] == x.L("customerId"))));
         R("GET", "/api/teams/{teamId}/farms/{farmId}", x => Out("farms", Get("farms", x.L("farmId"))));

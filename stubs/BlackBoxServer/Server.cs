@@ -115,6 +115,20 @@ public partial class BlackBoxServer
             };
     }
 
+    /// <summary>
+    /// Turns a company's paid subscription into a standard (not Enterprise) plan with these limits
+    /// of farms and working area (ha). Test use only, after SetPaidSubscription.
+    /// </summary>
+    public void SetPlanLimits(long companyId, int farms, double farmArea)
+    {
+        lock (gate)
+        {
+            paid[companyId]["enterprise"] = false;
+            paid[companyId]["farms"] = farms;
+            paid[companyId]["farmArea"] = farmArea;
+        }
+    }
+
     /// <summary>The company's plan (limits: farms, farmArea) with its use counted from the store.</summary>
     private JObject Subscription(long companyId)
     {

@@ -217,6 +217,19 @@ public partial class BlackBoxServer
         return file == null ? null : ReadFile(file);
     }
 
+    /// <summary>A stored file as the zip the helpers unpack (a stored zip goes as it is).</summary>
+    private static byte[] Zipped(string name, byte[] data)
+    {
+        if (data == null || (data.Length > 1 && data[0] == (byte) 'P' && data[1] == (byte) 'K')) return data;
+        using (var zip = new ZipFile())
+        using (var ms = new MemoryStream())
+        {
+            zip.AddEntry(Path.GetFileName(name), data);
+            zip.Save(ms);
+            return ms.ToArray();
+        }
+    }
+
     private bool Move(string fromOwner, string toOwner, string name)
     {
         var file = FileOf(fromOwner, "", Path.GetFileName(name ?? ""));
@@ -365,13 +378,18 @@ public partial class BlackBoxServer
         return into;
     }
 
+    /// <summary>The guid of a soil type (kind 1) or soil texture (kind 2) of the reference data, and back.</summary>
+    private static string RefGuid(long id, int kind) => "00000000-0000-0000-000" + kind + "-" + id.ToString("D12", Inv);
+    private static long RefId(string guid, int kind) =>
+        (guid ?? "").StartsWith("00000000-0000-0000-000" + kind + "-", StringComparison.OrdinalIgnoreCase) && long.TryParse(guid.Substring(24), out var id) ? id : 0;
+
     private IEnumerable<XElement> FieldInfoOut(JObject i) => Fields("pkFieldInfoId fkFieldId fkSoilTypeId fkSoilTextureId FieldRef FieldLat FieldLng", i);
 
     private JObject FieldInfoIn(SoapCall s, JObject field, JObject rec)
     {
         rec["fkFieldId"] = field["id"];
-        rec["fkSoilTypeId"] = long.TryParse((s["SoilTypeGuid"] ?? "").Replace("soiltype-", ""), out var st) ? st : 0;
-        rec["fkSoilTextureId"] = long.TryParse((s["SoilTextureGuid"] ?? "").Replace("soiltexture-", ""), out var sx) ? sx : 0;
+        rec["fkSoilTypeId"] = RefId(s["SoilTypeGuid"], 1);
+        rec["fkSoilTextureId"] = RefId(s["SoilTextureGuid"], 2);
         rec["FieldRef"] = s["FieldRef"];
         rec["Area"] = s.D("Area");
         rec["FieldLat"] = s.D("Latitude");
@@ -510,6 +528,7 @@ public partial class BlackBoxServer
         {
             var job = Need("jobs", s["JobGuid"]);
             foreach (var n in "VehicleName OperatorName ImplementName Width OperationSubType FillColour".Split(' ')) if (s[n] != null) job[n] = s[n];
+            if (s["LayerName"] != null) job["layerName"] = s["LayerName"];
             if (s["JobType"] != null) job["description"] = s["JobType"];
             return true;
         });
@@ -591,11 +610,13 @@ public partial class BlackBoxServer
             d.Remove();
             return true;
         });
-        S("GetListOfDevices", s => Csv(new object[] { Own(s, "devices").Count() }.Concat(Own(s, "devices").SelectMany(d => new[] { d["name"], d["type"], d["track"], d["model"], d["lastUpdate"] }))));
+        S("GetListOfDevices", s => Csv(new object[] { Own(s, "devices").Count() }.Concat(Own(s, "devices").SelectMany(d => new[] { d["name"], d["type"], d["track"], d["model"], d["guid"] }))));
         S("GetDeviceInfo", s => Mine(s, "devices", s["DeviceGuid"]) is JObject d ? Csv(new[] { d["guid"], d["name"], d["type"], 0, 0, 0, d["lastUpdate"] }) + ";" : "ERROR");
-        S("GetListOfDeviceTypes", s => Csv(new object[] { refData["deviceTypes"].Count() }.Concat(refData["deviceTypes"].SelectMany(t => new[] { t["id"], t["name"] }))));
-        S("GetListOfDeviceModels", s => Csv(new object[] { refData["deviceModels"].Count() }.Concat(refData["deviceModels"].SelectMany(t => new[] { t["id"], t["name"] }))));
-        S("GetListOfDeviceLocations", s => string.Join(";", Own(s, "devices").Select(d => Csv(new[] { d["guid"], d["name"], d["latitude"] ?? 0, d["longitude"] ?? 0, d["lastUpdate"] }))));
+        S("GetListOfDeviceTypes", s => string.Concat(refData["deviceTypes"].OrderBy(t => (long) t["id"]).Select(t => (string) t["name"] + ",")));
+        S("GetListOfDeviceModels", s => string.Concat(refData["deviceModels"].OrderBy(t => (long) t["id"]).Select(t => (string) t["name"] + ",")));
+        // id, guid, name, speed, heading, latitude, longitude, location, last update (dd/MM/yyyy HH:mm:ss), target, actual, implement down, 4 spare, position trail
+        S("GetListOfDeviceLocations", s => string.Join(";", Own(s, "devices").Select(d => Csv(new[] { d["id"], d["guid"], d["name"], d["speed"] ?? 0, d["heading"] ?? 0,
+            d["latitude"] ?? 0, d["longitude"] ?? 0, d["location"] ?? "", d["lastUpdate"], d["targetRate"] ?? 0, d["actualRate"] ?? 0, "False", 0, 0, 0, 0, d["trail"] ?? "" }))));
         foreach (var sub in new[] { "Planned", "BBA", "ShapeVRT", "Completed", "Archive" })
             S("GetListOfFilesFromDeviceFolder" + sub, s => Listing(DeviceFolder(s["DeviceGuid"], sub)));
         S("UploadFileToDeviceFolder", s =>
@@ -607,7 +628,7 @@ public partial class BlackBoxServer
         S("DownloadFileFromDeviceFolder", s =>
         {
             foreach (var sub in new[] { "planned", "bba", "shapevrt", "completed", "archive", "xmlvrt" })
-                if (FileOf(DeviceFolder(s["DeviceGuid"], sub), "", s["Filename"]) != null) return Take(s, DeviceFolder(s["DeviceGuid"], sub), s["Filename"]);
+                if (FileOf(DeviceFolder(s["DeviceGuid"], sub), "", s["Filename"]) != null) return Zipped(s["Filename"], Take(s, DeviceFolder(s["DeviceGuid"], sub), s["Filename"]));
             return Take(s, DeviceFolder(s["DeviceGuid"], "planned"), s["Filename"]);
         });
         S("DownloadDeviceFile", s =>
@@ -677,7 +698,8 @@ public partial class BlackBoxServer
             s.Out["Message"] = "";
             return Put(Folder(s, s["Folder"]), s["Filename"], s.Bytes("Data"));
         });
-        S("DownloadFileFromFolder DownloadNonZipFileFromFolder", s => Take(s, Folder(s, s["Folder"]), s["Filename"]));
+        S("DownloadNonZipFileFromFolder", s => Take(s, Folder(s, s["Folder"]), s["Filename"]));
+        S("DownloadFileFromFolder", s => Zipped(s["Filename"], Take(s, Folder(s, s["Folder"]), s["Filename"])));
         S("UploadFileToFolderNonZip DownloadZipFile", s => { WriteLocal(Folder(s, s["Folder"]), s["ShortFilename"], s["FullFilename"]); return Void; });
         S("DownloadDefsFile", s =>
         {
@@ -721,7 +743,14 @@ public partial class BlackBoxServer
             var p = Own(s, "limeProducts").FirstOrDefault(r => (long) r["id"] == s.L("LimeProductId"));
             if (p == null) return false;
             p["name"] = s["ProductName"]; p["perPoint"] = s.D("AmountOfProductPerPointChange"); p["targetpH"] = s.D("TargetpH");
-            p["rangeMethod"] = s.L("RangeMethod"); p["highestRate"] = s.D("HighestRate"); p["ranges"] = new JArray();
+            p["rangeMethod"] = s.L("RangeMethod"); p["highestRate"] = s.D("HighestRate"); p["customColours"] = s.B("CustomColours");
+            p["ranges"] = new JArray((s.Req.Element(Tns + "RangeValues")?.Elements() ?? new XElement[0]).Select(r => new JObject
+            {
+                ["id"] = NextId(), ["rate"] = double.TryParse(r.Element(Tns + "Rate")?.Value, NumberStyles.Float, Inv, out var rate) ? rate : 0,
+                ["from"] = double.TryParse(r.Element(Tns + "Lower")?.Value, NumberStyles.Float, Inv, out var lower) ? lower : 0,
+                ["to"] = double.TryParse(r.Element(Tns + "Higher")?.Value, NumberStyles.Float, Inv, out var higher) ? higher : 0,
+                ["colour"] = r.Element(Tns + "Colour")?.Value ?? ""
+            }));
             return true;
         });
         S("DeleteLimeProduct", s => Own(s, "limeProducts").FirstOrDefault(r => (long) r["id"] == s.L("LimeProductId")) is JObject p && Delete("limeProducts", (long) p["id"]) > 0);
@@ -784,6 +813,7 @@ public partial class BlackBoxServer
             foreach (var n in rec.Properties().Select(p => p.Name).ToList())
                 if (double.TryParse((string) rec[n], NumberStyles.Float, Inv, out var d) && !n.EndsWith("Filename") && !n.EndsWith("Name")) rec[n] = d;
             rec["SamplePlanDate"] = s.T("SamplePlanDate");
+            if (rec["LimeFilename2"] != null) { rec["Lime2Filename"] = (string) rec["LimeFilename2"]; rec.Remove("LimeFilename2"); }
             rec["companyId"] = s.Company;
             rec["fieldId"] = FieldOfJob(s.L("SampleJobIndex"))?["id"];
             if (rec["fieldId"] == null) throw new SoapFault("No sample job " + s["SampleJobIndex"]);
@@ -863,8 +893,8 @@ public partial class BlackBoxServer
         });
         S("Recording:EditFieldInfo", s =>
         {
-            var field = Need("fields", s["FieldGuid"]);
-            var rec = Rows("fieldInfo").FirstOrDefault(i => (long) i["fkFieldId"] == (long) field["id"]);
+            var field = ByGuid("fields", s["FieldGuid"]);
+            var rec = field == null ? null : Rows("fieldInfo").FirstOrDefault(i => (long) i["fkFieldId"] == (long) field["id"]);
             return rec == null ? Resp(null, "NOT_FOUND") : Resp(FieldInfoOut(FieldInfoIn(s, field, rec)));
         });
         S("Recording:GetFieldInfoByFieldGUID", s => ByGuid("fields", s["FieldGuid"]) is JObject f && Rows("fieldInfo").FirstOrDefault(i => (long) i["fkFieldId"] == (long) f["id"]) is JObject i
@@ -880,9 +910,9 @@ public partial class BlackBoxServer
             return Resp(Fields("HanddrawnSize GPSSize", n => n == "HanddrawnSize" ? f["fieldArea"] : f["fieldWorkArea"]));
         });
         S("Recording:GetSoilTypes", s => Resp(Many("SoilType_RecordDef", refData["soilTypes"].Select(t => Fields("pkSoilTypeId SoilType SoilTypeGUID",
-            n => n == "pkSoilTypeId" ? t["id"] : n == "SoilType" ? t["name"] : "soiltype-" + t["id"])))));
+            n => n == "pkSoilTypeId" ? t["id"] : n == "SoilType" ? t["name"] : RefGuid((long) t["id"], 1))))));
         S("Recording:GetSoilTextures", s => Resp(Many("SoilTexture_RecordDef", refData["soilTextures"].Select(t => Fields("pkSoilTextureId SoilTexture SoilTextureGuid",
-            n => n == "pkSoilTextureId" ? t["id"] : n == "SoilTexture" ? t["name"] : "soiltexture-" + t["id"])))));
+            n => n == "pkSoilTextureId" ? t["id"] : n == "SoilTexture" ? t["name"] : RefGuid((long) t["id"], 2))))));
         S("Recording:GetCropListByUserGUID", s => Resp(Many("Crop_RecordDef", refData["crops"].Select(CropOut))));
         S("Recording:AddCropSeasonForCompany", s =>
         {

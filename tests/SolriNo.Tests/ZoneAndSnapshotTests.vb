@@ -181,7 +181,12 @@ Public Class ZoneAndSnapshotTests
         Dim grid = task.Grids(0)
         Assert.Equal(1, grid.GridType)
         Assert.Equal(100L, grid.GridMaximumRow)
-        Assert.InRange(grid.GridMaximumColumn, 190L, 210L)
+        ' Columns follow the extent's UTM corners (south-west and north-east), which the grid
+        ' convergence 2 degrees off the zone's meridian skews from the field's 2:1 shape.
+        Dim westX, southY, eastX, northY As Double
+        GPSHelper.ConvertGPSToMap(-1.0, 52.0, westX, southY)
+        GPSHelper.ConvertGPSToMap(-1.0 + 200 * DLon, 52.0 + 100 * DLat, eastX, northY)
+        Assert.Equal(CLng(Math.Floor(100 * (eastX - westX) / (northY - southY))), grid.GridMaximumColumn)
 
         Dim cells() As Byte = IO.File.ReadAllBytes(outputFolder & grid.Filename & ".BIN")
         Assert.Equal(CInt(grid.GridMaximumColumn * grid.GridMaximumRow), cells.Length)

@@ -298,7 +298,7 @@ Namespace BBCoreWS
             ' This is a separate SOAP action from AddNewSamplingJob. It takes one extra argument,
             ' ZoneMapJobGuid, at the end of the list, so both calls must keep their own argument
             ' order.
-            Dim results() As Object = Me.Invoke("AddMzaXbqgitciKupVrr2313", New Object() {APIKey, UserGuid, CustomerGuid, FarmGuid, FieldGuid, BoundaryJobGuid, SamplePlanJobGuid, SampleResultsJobGuid, ZoneMapJobGuid})
+            Dim results() As Object = Me.Invoke("AddNewSamplingJobFeb2021", New Object() {APIKey, UserGuid, CustomerGuid, FarmGuid, FieldGuid, BoundaryJobGuid, SamplePlanJobGuid, SampleResultsJobGuid, ZoneMapJobGuid})
             Return CType(results(0),Long)
         End Function
         
@@ -314,7 +314,7 @@ Namespace BBCoreWS
             End If
             ' Keeps ZoneMapJobGuid as the last element so the order matches the synchronous
             ' AddMzaXbqgitciKupVrr2313.
-            Me.InvokeAsync("AddMzaXbqgitciKupVrr2313", New Object() {APIKey, UserGuid, CustomerGuid, FarmGuid, FieldGuid, BoundaryJobGuid, SamplePlanJobGuid, SampleResultsJobGuid, ZoneMapJobGuid}, Me.AddNewSamplingJobFeb2021OperationCompleted, userState)
+            Me.InvokeAsync("AddNewSamplingJobFeb2021", New Object() {APIKey, UserGuid, CustomerGuid, FarmGuid, FieldGuid, BoundaryJobGuid, SamplePlanJobGuid, SampleResultsJobGuid, ZoneMapJobGuid}, Me.AddNewSamplingJobFeb2021OperationCompleted, userState)
         End Sub
         
         Private Sub OnAddNewSamplingJobFeb2021OperationCompleted(ByVal arg As Object)

@@ -1,0 +1,209 @@
+Imports Alriria.BlackBoxAPI.Client.Model
+Imports SolriNo
+
+''' <summary>
+''' Sign-in, session and the settings pages (Account Settings → ConfigView) against the stand-in.
+''' </summary>
+Public Class AccountAndSettingsTests
+
+    ''' <summary>Signs a new paid user in and opens the main window through continue-as-user.</summary>
+    Private Shared Function OpenMain() As frmMain
+        Dim who = SignIn()
+        ' An account with a customer: with none the tree's placeholder keeps Mono's message queue busy.
+        BlackBoxAPI.customerControllerApi.AddCustomer(who.Teams.First().Id, New NewCustomerDTO() With {.Name = "Hill Farm Ltd"})
+        Dialogs.OnShown(Of ContinueAsUserForm)(Sub(form) form.ContinueAsButton.PerformClick())
+        Dim main = SolriNo.My.MyProject.Forms.frmMain
+        main.Show()
+        Application.DoEvents()
+        Return main
+    End Function
+
+    ''' <summary>Opens Account Settings from the banner and the page of the given menu button.</summary>
+    Private Shared Function OpenSettings(main As frmMain, Optional button As Button = Nothing) As ConfigView
+        main.AccountSettings.AccountSettingsButton.PerformClick()
+        Dim config = main.MainLayout1.configView
+        button?.PerformClick()
+        Return config
+    End Function
+
+    Private Shared Sub ClickCard(card As ConfigCard)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(card, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Page(Of T As Control)(config As ConfigView) As T
+        Return config.ConfigPanel.Controls.OfType(Of T)().First()
+    End Function
+
+    Private Shared Function Form(Of T As Control)(config As ConfigView) As T
+        Return config.formView.formContent.Controls.OfType(Of T)().First()
+    End Function
+
+    <Fact>
+    Public Sub ContinueAsTheRememberedUserOpensTheMainWindow()
+        Dim main = OpenMain()
+        Try
+            Assert.True(main.Visible)
+            Assert.Contains("@farm.example", CoreSecurity.LoggedInUserContext.Email)
+            Assert.Contains("Hill Farm Ltd", main.MainLayout1.mainView.CustomerView.TreeCustomerList.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+            Assert.True(CoreSecurity.PHMappingContext)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ContinueRefusesAnExpiredSubscriptionAndSignOutLeadsToSignIn()
+        Dim who = SignIn(paid:=False)
+        Dim messages As New List(Of String)
+        Dialogs.OnShown(Of ContinueAsUserForm)(Sub(form)
+                                                   form.ContinueAsButton.PerformClick()
+                                                   messages.Add(form.ErrorLabel.Text)
+                                                   Dialogs.OnShown(Of LoginForm)(Sub(login)
+                                                                                     messages.Add(CoreSecurity.AmIAlreadyLoggedIn().ToString())
+                                                                                     login.EmailInput.Text = who.Email
+                                                                                     login.PasswordInput.Text = "wrong"
+                                                                                     login.LoginButton.PerformClick()
+                                                                                     messages.Add(login.ErrorLabel.Text)
+                                                                                     Server.SetPaidSubscription(who.Company.Id, 1)
+                                                                                     login.PasswordInput.Text = "secret"
+                                                                                     login.LoginButton.PerformClick()
+                                                                                 End Sub)
+                                                   form.SignOutButton.PerformClick()
+                                               End Sub)
+        Dim main = SolriNo.My.MyProject.Forms.frmMain
+        Try
+            Assert.Contains("subscription has expired", messages(0))
+            Assert.Equal("False", messages(1))
+            Assert.NotEqual("", messages(2))
+            Assert.Equal(who.Id, CoreSecurity.LoggedInUserContext.Id)
+            Assert.True(CoreSecurity.AmIAlreadyLoggedIn())
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AccountSettingsOpensOnTheFieldOperators()
+        Dim main = OpenMain()
+        Try
+            Dim config = OpenSettings(main)
+            Assert.True(config.Visible)
+            Dim operators = Page(Of FieldOpConfigView)(config)
+            Assert.Contains(operators.CardLayoutPanel.Controls.OfType(Of ConfigCard)(), Function(card) card.Tag.Email = CoreSecurity.LoggedInUserContext.Email)
+            Assert.True(config.GroupSettingsButton.Visible)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OnlyGroupAdminsChangeFieldOperatorAndGroupSettings()
+        Dim main = OpenMain()
+        Try
+            Dim config = OpenSettings(main)
+            ClickCard(Page(Of FieldOpConfigView)(config).CardLayoutPanel.Controls.OfType(Of ConfigCard)().First())
+            Assert.IsType(Of FieldOpSettingsForm)(config.formView.formContent.Controls(0))
+            Assert.False(config.formView.Enabled)
+
+            config.GroupSettingsButton.PerformClick()
+            Dim settings = Form(Of GroupSettingsForm)(config)
+            Assert.False(settings.HighlightFieldsCheckBox.Enabled)
+            Assert.False(config.formView.ButtonPanel.Visible)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MachineryIsAddedAndEdited()
+        Dim main = OpenMain()
+        Try
+            Dim config = OpenSettings(main)
+            config.MachineryButton.PerformClick()
+            Page(Of MachineryConfigView)(config).AddMachineryButton.PerformClick()
+            Dim add = Form(Of AddMachineryForm)(config)
+            add.MachineNameInput.Text = "Spreader 1"
+            add.MachineTypeCombo.SelectedIndex = 1
+            config.formView.SaveButton.PerformClick()
+            Dim groupId = CoreSecurity.LoggedInUserContext.Group.Id
+            Dim machine = BlackBoxAPI.machineControllerApi.QueryMachinesByGroupId(groupId, TemplateHandler.GetPageableByName(0, 100), Nothing).Content.Single()
+            Assert.Equal("Spreader 1", machine.Name)
+
+            ClickCard(Page(Of MachineryConfigView)(config).CardLayoutPanel.Controls.OfType(Of ConfigCard)().Single())
+            Form(Of EditMachineryForm)(config).MachineNameInput.Text = "Spreader 2"
+            config.formView.SaveButton.PerformClick()
+            Assert.Equal("Spreader 2", BlackBoxAPI.machineControllerApi.QueryMachinesByGroupId(groupId, TemplateHandler.GetPageableByName(0, 100), Nothing).Content.Single().Name)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OperationTypeIsAdded()
+        Dim main = OpenMain()
+        Try
+            Dim config = OpenSettings(main)
+            config.OperationTypesButton.PerformClick()
+            Page(Of OperationTypesView)(config).AddOperationButton.PerformClick()
+            Dim add = Form(Of AddOperationForm)(config)
+            add.OperationNameInput.Text = "Liming"
+            add.TaskTypeCombo.SelectedIndex = 1
+            config.formView.SaveButton.PerformClick()
+            Dim cards = Page(Of OperationTypesView)(config).CardLayoutPanel.Controls.OfType(Of ConfigCard)()
+            Assert.Equal("Liming", cards.Single().Tag.Name)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub InputIsAdded()
+        Dim main = OpenMain()
+        Try
+            Dim config = OpenSettings(main)
+            config.InputsButton.PerformClick()
+            Page(Of InputConfigView)(config).AddInputButton.PerformClick()
+            Dim add = Form(Of AddInputForm)(config)
+            add.InputNameInput.Text = "Calcium lime"
+            add.LimeNVInput.Value = 52
+            config.formView.SaveButton.PerformClick()
+            Dim user = CoreSecurity.LoggedInUserContext
+            Dim stored = BlackBoxAPI.inputProductControllerApi.QueryInputProductsByGroupId(user.Group.Id, TemplateHandler.GetPageableByName(0, 100), Nothing, Nothing).Content.Single()
+            Assert.Equal("Calcium lime", stored.Name)
+            Assert.Equal(InputProductDTOType.InputTypeEnum.Lime, stored.InputType)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SoilAnalysisTemplateIsAddedAndEdited()
+        Dim main = OpenMain()
+        Try
+            Dim config = OpenSettings(main)
+            config.TemplateButton.PerformClick()
+            Dim templates = config.ConfigPanel.Controls.OfType(Of TemplateView)().Single()
+            Dim list = templates.MainTemplateView.Controls.OfType(Of SoilAnalysisTemplateView)().Single()
+            list.AddTemplateButton.PerformClick()
+            Dim add = Form(Of AddSoilAnalysisTemplate)(config)
+            add.TemplateNameInput.Text = "Standard"
+            add.AvailableTestItemsBox.SelectedIndex = 0
+            add.AddTestItemButton.PerformClick()
+            config.formView.SaveButton.PerformClick()
+            Dim user = CoreSecurity.LoggedInUserContext
+            Dim stored = BlackBoxAPI.soilAnalysisTemplateControllerApi.QuerySoilAnalysisTemplates(user.Group.Id, TemplateHandler.GetPageableById(0, 100), Nothing, False).Content.Single(Function(t) t.Name = "Standard")
+            Assert.Single(stored.TestItems)
+
+            list = templates.MainTemplateView.Controls.OfType(Of SoilAnalysisTemplateView)().Single()
+            ClickCard(list.CardLayoutPanel.Controls.OfType(Of ConfigCard)().Single(Function(c) c.Tag.Name = "Standard"))
+            Dim edit = Form(Of EditSoilAnalysisTemplate)(config)
+            edit.TemplateNameInput.Text = "Standard 2"
+            config.formView.SaveButton.PerformClick()
+            Assert.Contains(BlackBoxAPI.soilAnalysisTemplateControllerApi.QuerySoilAnalysisTemplates(user.Group.Id, TemplateHandler.GetPageableById(0, 100), Nothing, False).Content, Function(t) t.Name = "Standard 2")
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+
+End Class

@@ -1,0 +1,144 @@
+Imports System.IO
+Imports System.Reflection
+Imports Alriria.BlackBoxAPI.Client.Model
+Imports SolriNo
+
+''' <summary>
+''' The import and export jobs of the Data Exchange tab, each from its ImportView / ExportView tile
+''' through the wizard pages to what the server stored or the files written.
+''' </summary>
+Public Class ImportExportTests
+
+    ''' <summary>
+    ''' Opens the main window for a new signed-in user (continue as) and selects a new farm, with
+    ''' one field when a name is given.
+    ''' </summary>
+    Private Shared Function OpenMainWithFarm(ByRef customer As CustomerDTO, ByRef farm As FarmDTO, Optional fieldName As String = Nothing) As frmMain
+        Dim who = SignIn()
+        Dim team = who.Teams.First()
+        customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Exchange Farms Ltd"})
+        farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, customer.Id, New NewFarmDTO(name:="Vale Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
+        If fieldName IsNot Nothing Then BlackBoxAPI.fieldControllerApi.AddField(team.Id, farm.Id, FieldHandler.BuildNewFieldDTO(fieldName, 0))
+        farm = BlackBoxAPI.farmControllerApi.GetFarmById(team.Id, farm.Id)
+        SignInOnStart()
+        Dim main = SolriNo.My.MyProject.Forms.frmMain
+        main.Show()
+        Application.DoEvents()
+        Dim view = main.MainLayout1.mainView.CustomerView
+        view.TreeCustomerList.Nodes.Find(customer.Id, False).First().Expand()
+        Application.DoEvents()
+        view.selectFarmNode(customer, farm)
+        Application.DoEvents()
+        Return main
+    End Function
+
+    ''' <summary>
+    ''' Answers the start's sign-in dialog: continue as the remembered user, or sign in again when
+    ''' the start asks for the e-mail and password.
+    ''' </summary>
+    Private Shared Sub SignInOnStart()
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim shown = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso (TypeOf f Is ContinueAsUserForm OrElse TypeOf f Is LoginForm))
+                                   If shown Is Nothing Then Return
+                                   timer.Stop()
+                                   timer.Dispose()
+                                   Dim login = TryCast(shown, LoginForm)
+                                   If login Is Nothing Then
+                                       CType(shown, ContinueAsUserForm).ContinueAsButton.PerformClick()
+                                   Else
+                                       login.EmailInput.Text = SolriNo.Settings.username
+                                       login.PasswordInput.Text = SolriNo.Settings.password
+                                       login.LoginButton.PerformClick()
+                                   End If
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Clicks a tile (a PictureBox) of an import or export page as the user does.</summary>
+    Private Shared Sub ClickTile(tile As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tile, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Answers the next message box (Mono's MessageBox is a Form) and keeps its text.</summary>
+    Private Shared Sub AnswerMessageBox(answer As DialogResult, Optional texts As List(Of String) = Nothing)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
+                                   If box Is Nothing Then Return
+                                   timer.Stop()
+                                   timer.Dispose()
+                                   texts?.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(box)))
+                                   box.DialogResult = answer
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>A GeoJSON land-parcel feature of a 100 m square near 52N.</summary>
+    Private Shared Function Parcel(sbi As String, sheet As String, parcelId As String, lon As Double) As String
+        Dim dLat = 100 / 111250.0, dLon = 100 / (111320.0 * Math.Cos(52 * Math.PI / 180))
+        Dim ring = String.Format(Globalization.CultureInfo.InvariantCulture, "[[{0},52],[{1},52],[{1},{2}],[{0},{2}],[{0},52]]", lon, lon + dLon, 52 + dLat)
+        Return "{""type"":""Feature"",""geometry"":{""type"":""Polygon"",""coordinates"":[" & ring & "]},""properties"":{""SBI"":""" & sbi &
+            """,""SHEET_ID"":""" & sheet & """,""PARCEL_ID"":""" & parcelId & """,""AREA_HA"":1.0,""LAND_COVER_CLASS_CODE"":110,""DESCRIPTION"":""Arable Land""}}"
+    End Function
+
+    <Fact>
+    Public Sub RpaImportCreatesFieldsWithBoundariesForTheSbi()
+        File.WriteAllText(Path.Combine(Server.DataFolder, "rpa_parcels.json"), "{""type"":""FeatureCollection"",""features"":[" &
+            Parcel("106123456", "SP1234", "5511", -1.0) & "," & Parcel("106123456", "SP1234", "6622", -0.99) & "," & Parcel("999", "SK1", "1", -2.0) & "]}")
+        Dim customer As CustomerDTO = Nothing, farm As FarmDTO = Nothing
+        Dim main = OpenMainWithFarm(customer, farm)
+        Try
+            ClickTile(New ImportView().RPAButton)
+            Dim wizard = main.MainLayout1.mainView.DataExchangeLayout.wizardView
+            Dim licence = wizard.FormPanel.Controls.OfType(Of RPALicenseForm)().Single()
+            Assert.False(wizard.NextButton.Enabled)
+            licence.SBINumber.Text = "106123456"
+            licence.CheckSBIButton.PerformClick()
+            Assert.StartsWith("2 land parcels", licence.StatusLabel.Text)
+            licence.AllFieldsAsRPAMapReferenceCheckBox.Checked = True
+            licence.AcceptTermsCheckBox.Checked = True
+            Assert.True(wizard.NextButton.Enabled)
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Assert.Single(wizard.Controls.OfType(Of RPAMapForm)())
+
+            Dim messages As New List(Of String)
+            AnswerMessageBox(DialogResult.OK, messages)
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Assert.Contains("2 new fields", messages.Single())
+
+            Dim teamId = CoreSecurity.LoggedInUserContext.Teams.First().Id
+            Dim fields = BlackBoxAPI.fieldControllerApi.GetFieldsByFarmId(teamId, farm.Id)
+            Assert.Equal({"SP1234 5511", "SP1234 6622"}, fields.Select(Function(f) f.Name).OrderBy(Function(n) n))
+            For Each field In fields
+                Dim maps = BlackBoxAPI.mapControllerApi.GetMapsByFieldId(teamId, field.Id)
+                Assert.Single(maps, Function(m) m.MapType = MapDTO.MapTypeEnum.FieldBoundary)
+            Next
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RpaRequestFiltersBySbiAndCategoryAndNamesTheLargerOfTwinParcels()
+        Dim twin = Parcel("200300", "SP1", "10", -1.0).Replace("""AREA_HA"":1.0", """AREA_HA"":2.5")
+        Dim grass = Parcel("200300", "SP1", "20", -1.01).Replace("""LAND_COVER_CLASS_CODE"":110", """LAND_COVER_CLASS_CODE"":130")
+        File.WriteAllText(Path.Combine(Server.DataFolder, "rpa_parcels.json"), "{""type"":""FeatureCollection"",""features"":[" &
+            Parcel("200300", "SP1", "10", -1.02) & "," & twin & "," & grass & "," & Parcel("555", "SK1", "1", -2.0) & "]}")
+
+        Assert.Equal(3, RPAWSHelper.RPARequest("200300").Count)
+        Assert.Empty(RPAWSHelper.RPARequest("123"))
+
+        Dim arable = RPAWSHelper.RPARequest("200300", New List(Of Integer) From {110}, True)
+        Assert.Equal(2, arable.Count)
+        ' Both parcels carry reference "SP1 10": only the larger one keeps the name and is imported.
+        Dim kept = arable.Single(Function(b) b.import)
+        Assert.Equal("SP1 10", kept.bbFieldName)
+        Assert.Equal(2.5, kept.fieldArea)
+        Assert.Equal("", arable.Single(Function(b) Not b.import).bbFieldName)
+    End Sub
+
+End Class

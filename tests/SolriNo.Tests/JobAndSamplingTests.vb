@@ -1,0 +1,74 @@
+Imports Alriria.BlackBoxAPI.Client.Model
+Imports SolriNo
+
+''' <summary>
+''' The jobs of a field: sample plans, point-job edits, allocations, VRT plans and sample results.
+''' </summary>
+Public Class JobAndSamplingTests
+
+    ' Metres to degrees near 52N.
+    Private Shared ReadOnly DLat As Double = 1 / 111250.0
+    Private Shared ReadOnly DLon As Double = 1 / (111320.0 * Math.Cos(52 * Math.PI / 180))
+
+    Private Class FieldContext
+        Public Customer As CustomerDTO
+        Public Farm As FarmDTO
+        Public Field As FieldDTO
+        Public Main As frmMain
+    End Class
+
+    ''' <summary>
+    ''' Signs in, opens the main window, adds a customer, farm and field with a 100 m square
+    ''' working boundary and selects the field as the customer tree does.
+    ''' </summary>
+    Private Shared Function OpenFieldWithBoundary() As FieldContext
+        Dim who = SignIn()
+        Dim team = who.Teams.First()
+        If CoreSecurity.AmIAlreadyLoggedIn() Then
+            Dialogs.OnShown(Of ContinueAsUserForm)(Sub(form) form.ContinueAsButton.PerformClick())
+        Else
+            Dialogs.OnShown(Of LoginForm)(Sub(form)
+                                              form.EmailInput.Text = SolriNo.Settings.username
+                                              form.PasswordInput.Text = "secret"
+                                              form.LoginButton.PerformClick()
+                                          End Sub)
+        End If
+        Dim c As New FieldContext
+        c.Customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Hill Farm Ltd"})
+        c.Farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, c.Customer.Id, New NewFarmDTO(name:="Home Farm"))
+        c.Field = BlackBoxAPI.fieldControllerApi.AddField(team.Id, c.Farm.Id, FieldHandler.BuildNewFieldDTO("Long Field", 1))
+        c.Farm.Fields = New List(Of FieldDTO) From {c.Field}
+        FileHelper.SetupProgramDirectories()
+        ' A 100 m square working boundary near 52N, 1W, stored locally and on the server.
+        Dim folder As String = IO.Path.Combine(FileHelper.LocalStorage, "wb_" & c.Field.Id)
+        IO.Directory.CreateDirectory(folder)
+        Dim boundary As New Alriria.Libraries.PWXML.Win32.PWXML
+        boundary.PWXMLHeader.FieldName = c.Field.Name
+        For Each corner In {New Double() {0, 0}, New Double() {100, 0}, New Double() {100, 100}, New Double() {0, 100}, New Double() {0, 0}}
+            boundary.AddPointToJob(-1.0 + corner(0) * DLon, 52.0 + corner(1) * DLat)
+        Next
+        Dim filename As String = IO.Path.Combine(folder, "wb_" & c.Field.Id & ".xml")
+        boundary.WriteXMLDataToDisk(filename, "BBCore", True, "WT3")
+        Assert.NotNull(APIFileIO.AddMapJobAndFiles(c.Customer, c.Field, New List(Of String) From {filename}, MapDTO.MapTypeEnum.WorkingBoundary, 1, "wb_" & c.Field.Id))
+        ' The main window is built (its start signs in) but not shown: the jobs run through its views.
+        c.Main = SolriNo.My.MyProject.Forms.frmMain
+        CustomerStoreAPI.SetState(New CustomerAPIAction(CustomerActionAPIType.UPDATE_SELECTED_FIELD, New CustomerAPIPayload(c.Customer, c.Farm, c.Field)))
+        Return c
+    End Function
+
+    <Fact>
+    Public Sub GridSpacingSetsTheNumberOfSamplePointsInsideTheBoundary()
+        Dim c = OpenFieldWithBoundary()
+        Try
+            Dim boundary = MapHandler.GetAllWorkingBoundariesForField(c.Customer, c.Field).Single()
+            ' A 100 m square: 25 m cells give 4 x 4 points, 50 m cells 2 x 2.
+            frmCreateSamplePlan.BuildGrid(0, 25, boundary)
+            Assert.Equal(16, NewPointJob.NewPointJobPoints.Count)
+            frmCreateSamplePlan.BuildGrid(0, 50, boundary)
+            Assert.Equal(4, NewPointJob.NewPointJobPoints.Count)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+End Class

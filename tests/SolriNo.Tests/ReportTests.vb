@@ -1,0 +1,111 @@
+Imports System.IO
+Imports System.Reflection
+Imports Alriria.BlackBoxAPI.Client.Model
+Imports SolriNo
+
+''' <summary>
+''' The report jobs of the Reports tab: each wizard from its AllReportView tile to the PDF written.
+''' </summary>
+Public Class ReportTests
+
+    ''' <summary>
+    ''' Opens the main window for the signed-in user and selects a
+    ''' new farm with one field in the customer tree.
+    ''' </summary>
+    Private Shared Function OpenMainWithFarm(ByRef customer As CustomerDTO, ByRef farm As FarmDTO, ByRef field As FieldDTO) As frmMain
+        Dim who = SignIn()
+        Dim team = who.Teams.First()
+        ' The start offers "continue as" or asks for the sign-in again, as the saved cookie says.
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim login = Application.OpenForms.OfType(Of LoginForm)().FirstOrDefault(Function(f) f.Visible)
+                                   Dim continueAs = Application.OpenForms.OfType(Of ContinueAsUserForm)().FirstOrDefault(Function(f) f.Visible)
+                                   If login Is Nothing AndAlso continueAs Is Nothing Then Return
+                                   timer.Stop()
+                                   timer.Dispose()
+                                   If continueAs IsNot Nothing Then
+                                       continueAs.ContinueAsButton.PerformClick()
+                                   Else
+                                       login.EmailInput.Text = SolriNo.Settings.username
+                                       login.PasswordInput.Text = "secret"
+                                       login.LoginButton.PerformClick()
+                                   End If
+                               End Sub
+        timer.Start()
+        Dim main = SolriNo.My.MyProject.Forms.frmMain
+        main.Show()
+        Application.DoEvents()
+        ' Made once the window is up, as the user does, and shown by the tree's Refresh.
+        customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Report Farms Ltd"})
+        farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, customer.Id, New NewFarmDTO(name:="Hill Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
+        field = BlackBoxAPI.fieldControllerApi.AddField(team.Id, farm.Id, FieldHandler.BuildNewFieldDTO("Long Meadow", 0))
+        farm = BlackBoxAPI.farmControllerApi.GetFarmById(team.Id, farm.Id)
+        main.MainLayout1.mainView.CustomerView.RefreshButton.PerformClick()
+        Application.DoEvents()
+        Dim view = main.MainLayout1.mainView.CustomerView
+        view.TreeCustomerList.Nodes.Find(customer.Id, False).First().Expand()
+        Application.DoEvents()
+        view.selectFarmNode(customer, farm)
+        Application.DoEvents()
+        Return main
+    End Function
+
+    ''' <summary>A 100 m by 200 m field near 52N, as lat/lng corners.</summary>
+    Private Shared Function Rectangle() As List(Of GMap.NET.PointLatLng)
+        Dim dLat = 1 / 111250.0, dLon = 1 / (111320.0 * Math.Cos(52 * Math.PI / 180))
+        Return New List(Of GMap.NET.PointLatLng) From {
+            New GMap.NET.PointLatLng(52.0, -1.0), New GMap.NET.PointLatLng(52.0, -1.0 + 200 * dLon),
+            New GMap.NET.PointLatLng(52.0 + 100 * dLat, -1.0 + 200 * dLon), New GMap.NET.PointLatLng(52.0 + 100 * dLat, -1.0)}
+    End Function
+
+    ''' <summary>Clicks a tile of the Reports tab as the user does.</summary>
+    Private Shared Sub ClickTile(main As frmMain, tileName As String)
+        main.MainLayout1.mainView.tabMain.SelectedTab = main.MainLayout1.mainView.tabReports
+        Application.DoEvents()
+        Dim layout = main.MainLayout1.mainView.ReportLayout
+        Dim reportView = GetType(ReportLayout).GetField("reportView", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(layout)
+        Dim tile = CType(GetType(AllReportView).GetProperty(tileName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(reportView), Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tile, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function PdfPages(filename As String) As Integer
+        Using doc = PdfSharp.Pdf.IO.PdfReader.Open(filename, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+            Return doc.PageCount
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub BoundaryReportIsBuiltForTheSelectedFarm()
+        Dim customer As CustomerDTO = Nothing, farm As FarmDTO = Nothing, field As FieldDTO = Nothing
+        Dim main = OpenMainWithFarm(customer, farm, field)
+        Try
+            MapBuilder.UploadBoundary(customer, farm, field, Rectangle(), MapDTO.MapTypeEnum.FieldBoundary)
+            ' The field stays selected after the upload; the report's page moves the tree to its farm.
+            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(customer, farm, field.Id)
+            Application.DoEvents()
+            ClickTile(main, "FarmBoundaryReportTable")
+            Dim wizard = main.MainLayout1.mainView.ReportLayout.wizardView
+            Assert.Equal("Boundary Report for Hill Farm", wizard.titleLabel.Text)
+            ' With no boundary kind ticked there is nothing to build; the user ticks field boundaries.
+            Dim page = wizard.FormPanel.Controls.OfType(Of BoundaryReportSelectFields)().Single()
+            page.ReportOptions.SetItemChecked(0, False)
+            page.ReportOptions.SetItemChecked(1, False)
+            page.ReportOptions.SelectedIndex = 0
+            Assert.False(wizard.NextButton.Visible)
+            page.ReportOptions.SetItemChecked(1, True)
+            page.ReportOptions.SelectedIndex = 1
+            Assert.True(wizard.NextButton.Visible)
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim pdf = CStr(wizard.wizardData(0))
+            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
+            ' Closing the viewer lets go of the file.
+            wizard.WizardCancelButton.PerformClick()
+            Assert.Equal(1, PdfPages(pdf))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+End Class
