@@ -33,6 +33,7 @@ Public Class RPAWSHelper
                 rpaBoundaries = MapRPABoundary(BAMCIS.GeoJSON.FeatureCollection.FromJson(geoJson), chosenParcelCodes, UseRPAAsFieldName)
 
             End If
+            webResponse.Close()
         Catch ex As Exception
             Return Nothing
         End Try

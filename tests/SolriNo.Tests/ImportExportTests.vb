@@ -90,6 +90,8 @@ Public Class ImportExportTests
         Dim customer As CustomerDTO = Nothing, farm As FarmDTO = Nothing
         Dim main = OpenMainWithFarm(customer, farm)
         Try
+            main.MainLayout1.mainView.tabMain.SelectedTab = main.MainLayout1.mainView.tabDataExchange
+            Application.DoEvents()
             ClickTile(New ImportView().RPAButton)
             Dim wizard = main.MainLayout1.mainView.DataExchangeLayout.wizardView
             Dim licence = wizard.FormPanel.Controls.OfType(Of RPALicenseForm)().Single()
@@ -115,7 +117,7 @@ Public Class ImportExportTests
             Assert.Equal({"SP1234 5511", "SP1234 6622"}, fields.Select(Function(f) f.Name).OrderBy(Function(n) n))
             For Each field In fields
                 Dim maps = BlackBoxAPI.mapControllerApi.GetMapsByFieldId(teamId, field.Id)
-                Assert.Single(maps, Function(m) m.MapType = MapDTO.MapTypeEnum.FieldBoundary)
+                Assert.Equal(MapDTO.MapTypeEnum.FieldBoundary, maps.Single().MapType.Value)
             Next
         Finally
             main.Dispose()
