@@ -71,4 +71,39 @@ Public Class JobAndSamplingTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub GridSamplePlanFromTheFieldMenuIsStoredWithItsPoints()
+        Dim c = OpenFieldWithBoundary()
+        Try
+            c.Main.Show()
+            Application.DoEvents()
+            Dim view = c.Main.MainLayout1.mainView.CustomerView
+            Dim customerNode = view.TreeCustomerList.Nodes.Find(c.Customer.Id, False).First()
+            customerNode.Expand()
+            Application.DoEvents()
+            customerNode.Nodes.Find(c.Farm.Id, False).First().Expand()
+            Application.DoEvents()
+            view.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+            Application.DoEvents()
+            Dialogs.OnShown(Of frmCreateSamplePlan)(Sub(form)
+                                                       form.rbGrid.Checked = True
+                                                       form.nudGridSize.Value = 25
+                                                       form.btnOK.PerformClick()
+                                                   End Sub)
+            view.FieldContextMenuCreateSamplePlan.PerformClick()
+            Application.DoEvents()
+            Application.OpenForms.OfType(Of frmEditPointJob)().Single(Function(f) f.Visible).btnSave.PerformClick()
+            Application.DoEvents()
+            Dim plan = BlackBoxAPI.jobControllerApi.GetJobsByFieldId(c.Customer.Team.Id, c.Field.Id).Single()
+            ' The saved files are fetched afresh from the server and hold the 4 x 4 grid.
+            APIFileIO.DeleteJobDirectory(plan)
+            APIFileIO.DownloadJobFiles(c.Customer, plan)
+            Dim stored As New Alriria.Libraries.PWXML.Win32.PWXML
+            Assert.True(stored.LoadXMLFile(APIFileIO.GetXMLFilenameForJob(plan)))
+            Assert.Equal(16, CInt(stored.PWXMLPointCount))
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
 End Class
