@@ -33,7 +33,8 @@ Public Class FileHelper
 
             ' This is the working directory at the time of the call, not necessarily the folder
             ' the executable is in, so gstat.exe is looked for there.
-            ProgramFolder = CurDir() + "\"
+            ' The separator is the platform's: images are loaded from here by native code (libgdiplus).
+            ProgramFolder = CurDir() + IO.Path.DirectorySeparatorChar
             DataFolder = SetRootDataFolder()
 
             LocalStorage = DataFolder + "localstorage\"

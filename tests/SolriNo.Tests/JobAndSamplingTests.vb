@@ -92,14 +92,18 @@ Public Class JobAndSamplingTests
                                                    End Sub)
             view.FieldContextMenuCreateSamplePlan.PerformClick()
             Application.DoEvents()
-            Application.OpenForms.OfType(Of frmEditPointJob)().Single(Function(f) f.Visible).btnSave.PerformClick()
+            Dim editor = Application.OpenForms.OfType(Of frmEditPointJob)().Single(Function(f) f.Visible)
+            editor.btnSave.PerformClick()
             Application.DoEvents()
+            ' Save stores the edited points and closes the editor.
+            Assert.True(editor.IsDisposed)
             Dim plan = BlackBoxAPI.jobControllerApi.GetJobsByFieldId(c.Customer.Team.Id, c.Field.Id).Single()
             ' The saved files are fetched afresh from the server and hold the 4 x 4 grid.
             APIFileIO.DeleteJobDirectory(plan)
             APIFileIO.DownloadJobFiles(c.Customer, plan)
             Dim stored As New Alriria.Libraries.PWXML.Win32.PWXML
             Assert.True(stored.LoadXMLFile(APIFileIO.GetXMLFilenameForJob(plan)))
+            stored.ReadPointJob()
             Assert.Equal(16, CInt(stored.PWXMLPointCount))
         Finally
             c.Main.Dispose()
