@@ -350,22 +350,24 @@ Partial Public Class MainView
     End Function
 
     Private Sub toolJobZoomLayer_Click(sender As System.Object, e As System.EventArgs) Handles toolJobZoomLayer.Click
-        Dim jobGuid As String = ""
+        Dim fileName As String = ""
         Dim s As Integer
         ' Only the first ticked row is used; the rest are ignored.
         For s = 0 To JobGrid.Rows.Count - 1 Step 1
             If JobGrid.Rows(s).Cells(0).Value = True Then
-                jobGuid = CType(JobGrid.Rows(s).Cells(6).Value, String)
+                Dim item As Object = JobGrid.Rows(s).Cells(6).Value
+                fileName = If(TypeOf item Is JobDTO, APIFileIO.GetXMLFilenameForJob(item), APIFileIO.GetXMLFilenameForMap(item))
                 Exit For
             End If
         Next
 
-        ' An empty GUID means nothing was ticked, so there is nothing to zoom to.
-        If jobGuid = "" Then Exit Sub
-        Dim idx As Long = CustomerData.FindJobIndexByGuid(jobGuid)
-
-        Dim fileName As String = FileHelper.LocalStorage & CustomerData.Jobs(CInt(idx)).XMLFilename
-        MapHelper.ZoomToMinMaxLayer(fileName)
+        ' An empty file name means nothing was ticked, so there is nothing to zoom to.
+        If fileName = "" Then Exit Sub
+        Dim mypwxml As New Alriria.Libraries.PWXML.Win32.PWXML
+        If Not mypwxml.LoadXMLFile(fileName) Then Exit Sub
+        mypwxml.ReadWholeJob()
+        mypwxml.CalMinMaxOfPoints()
+        MapTablePanel.MainMapDisplay.ZoomToExtents(New MapExtents(mypwxml.PWXMLHeader.MinX, mypwxml.PWXMLHeader.MinY, mypwxml.PWXMLHeader.MaxX, mypwxml.PWXMLHeader.MaxY))
 
     End Sub
 

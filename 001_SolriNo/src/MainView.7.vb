@@ -319,21 +319,22 @@ Partial Public Class MainView
 
         For iCount As Integer = 0 To JobGrid.Rows.Count - 1
             If JobGrid.Rows(iCount).Cells(0).Value = True Then
-                Dim jobguid As String = JobGrid.Rows(iCount).Cells(6).Value
+                Dim item As Object = JobGrid.Rows(iCount).Cells(6).Value
+                Dim fileName As String = If(TypeOf item Is JobDTO, APIFileIO.GetXMLFilenameForJob(item), APIFileIO.GetXMLFilenameForMap(item))
 
                 ' Each checked job is copied to every chosen device: 2 jobs and 3 devices give 6
                 ' copies.
                 For i As Integer = 0 To frmSelectDevices.SelectedDeviceGuids.Count - 1
-                    Dim jobIndex As Integer = CustomerData.FindJobIndexByGuid(jobguid)
-                    Dim customerName As String = CustomerStore.GetState().selectedCustomer.CompanyName
+                    Dim customerName As String = CustomerStoreAPI.GetState().selectedCustomer.Name
 
                     ' The job's local file is checked against the selected customer's name and
                     ' Guid before each copy.
-                    FileHelper.CheckLocalFileForCustomerDetails(FileHelper.LocalStorage &
-                    CustomerData.Jobs(jobIndex).XMLFilename, customerName,
-                    CustomerStore.GetState().selectedCustomer.Guid)
+                    FileHelper.CheckLocalFileForCustomerDetails(fileName, customerName,
+                    CustomerStoreAPI.GetState().selectedCustomer.Id)
 
-                    BBCoreWSHelper.CopyJobWithDeviceArchiveFolder(jobguid, frmSelectDevices.SelectedDeviceGuids(i))
+                    ' The grid's jobs and maps carry no guid the old copy service knows, so the
+                    ' layer's local file is sent to the device's archive folder.
+                    BBCoreWSHelper.UploadFileToDeviceFolder(fileName, IO.Path.GetFileName(fileName), "archive", frmSelectDevices.SelectedDeviceGuids(i))
                 Next
             End If
         Next

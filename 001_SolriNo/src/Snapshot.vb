@@ -12,7 +12,8 @@ Imports Alriria.Libraries.PWXML.Win32
 Public Class Snapshot
 
     Public Shared Function SnapShotFileNameFromFilename(ByVal filename As String) As String
-        Return Path.ChangeExtension(filename, ".png")
+        ' Bitmap(filename) hands the path to GDI+, which takes backslashes literally.
+        Return Path.ChangeExtension(filename, ".png").Replace("\"c, Path.DirectorySeparatorChar)
     End Function
 
     ''' <summary>

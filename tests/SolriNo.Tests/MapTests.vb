@@ -15,62 +15,143 @@ Public Class MapTests
             New GMap.NET.PointLatLng(52.0 + dLat, lon + dLon), New GMap.NET.PointLatLng(52.0 + dLat, lon)}
     End Function
 
+    Private Class FieldWithMaps
+        Public Team As TeamDTO
+        Public Main As frmMain
+        Public View As MainView
+        Public North As FieldDTO
+        Public South As FieldDTO
+        Public MapRows As List(Of DataGridViewRow)
+    End Class
+
+    ''' <summary>
+    ''' Signs in, shows the main window, adds a farm with fields North and South, gives North two
+    ''' boundary maps (squares at 1W and 0.99W) and selects North in the customer tree.
+    ''' </summary>
+    Private Shared Function OpenFieldWithMaps() As FieldWithMaps
+        Dim c As New FieldWithMaps
+        Dim team = SignIn().Teams.First()
+        c.Team = team
+        Dim soapUser = SolriNo.Settings.username
+        Dialogs.OnShown(Of ContinueAsUserForm)(Sub(form) form.ContinueAsButton.PerformClick())
+        c.Main = SolriNo.My.MyProject.Forms.frmMain
+        c.Main.Show()
+        Application.DoEvents()
+        ' The start reads the settings file, which empties the SOAP login SignIn set.
+        SolriNo.Settings.username = soapUser
+        SolriNo.Settings.password = "secret"
+        Dim customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Transfer Farms Ltd"})
+        Dim farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, customer.Id, New NewFarmDTO(name:="Ridge Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
+        c.North = BlackBoxAPI.fieldControllerApi.AddField(team.Id, farm.Id, FieldHandler.BuildNewFieldDTO("North", 0))
+        c.South = BlackBoxAPI.fieldControllerApi.AddField(team.Id, farm.Id, FieldHandler.BuildNewFieldDTO("South", 0))
+        farm = BlackBoxAPI.farmControllerApi.GetFarmById(team.Id, farm.Id)
+        c.View = c.Main.MainLayout1.mainView
+        Dim tree = c.View.CustomerView
+        tree.RefreshButton.PerformClick()
+        Application.DoEvents()
+        tree.TreeCustomerList.Nodes.Find(customer.Id, False).First().Expand()
+        Application.DoEvents()
+        tree.selectFarmNode(customer, farm)
+        Application.DoEvents()
+        MapBuilder.UploadBoundary(customer, farm, c.North, Square(-1.0), MapDTO.MapTypeEnum.OtherBoundary)
+        MapBuilder.UploadBoundary(customer, farm, c.North, Square(-0.99), MapDTO.MapTypeEnum.OtherBoundary)
+        tree.selectFieldNodeByFieldId(customer, farm, c.North.Id)
+        Application.DoEvents()
+        c.MapRows = c.View.JobGrid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) CStr(r.Cells(5).Value) = "Map").ToList()
+        Return c
+    End Function
+
+    ''' <summary>Answers the next message box the program shows (Yes, or its only button).</summary>
+    Private Shared Sub AnswerNextMessageBox()
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
+                                   If box Is Nothing Then Return
+                                   timer.Stop()
+                                   timer.Dispose()
+                                   box.DialogResult = DialogResult.Yes
+                               End Sub
+        timer.Start()
+    End Sub
+
     <Fact>
     Public Sub TransferSelectedMovesTheTickedMapsToTheChosenField()
-        Dim team = SignIn().Teams.First()
-        Dialogs.OnShown(Of ContinueAsUserForm)(Sub(form) form.ContinueAsButton.PerformClick())
-        Dim main = SolriNo.My.MyProject.Forms.frmMain
-        main.Show()
-        Application.DoEvents()
+        Dim c = OpenFieldWithMaps()
         Try
-            Dim customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Transfer Farms Ltd"})
-            Dim farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, customer.Id, New NewFarmDTO(name:="Ridge Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
-            Dim north = BlackBoxAPI.fieldControllerApi.AddField(team.Id, farm.Id, FieldHandler.BuildNewFieldDTO("North", 0))
-            Dim south = BlackBoxAPI.fieldControllerApi.AddField(team.Id, farm.Id, FieldHandler.BuildNewFieldDTO("South", 0))
-            farm = BlackBoxAPI.farmControllerApi.GetFarmById(team.Id, farm.Id)
-            Dim mainView = main.MainLayout1.mainView
-            Dim tree = mainView.CustomerView
-            tree.RefreshButton.PerformClick()
-            Application.DoEvents()
-            tree.TreeCustomerList.Nodes.Find(customer.Id, False).First().Expand()
-            Application.DoEvents()
-            tree.selectFarmNode(customer, farm)
-            Application.DoEvents()
-            MapBuilder.UploadBoundary(customer, farm, north, Square(-1.0), MapDTO.MapTypeEnum.OtherBoundary)
-            MapBuilder.UploadBoundary(customer, farm, north, Square(-0.99), MapDTO.MapTypeEnum.OtherBoundary)
-            tree.selectFieldNodeByFieldId(customer, farm, north.Id)
-            Application.DoEvents()
-
-            Dim mapRows = mainView.JobGrid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) CStr(r.Cells(5).Value) = "Map").ToList()
-            Assert.Equal(2, mapRows.Count)
-            For Each row In mapRows
+            Assert.Equal(2, c.MapRows.Count)
+            For Each row In c.MapRows
                 row.Cells(0).Value = True
             Next
-            mainView.UpdateJobToolBar()
+            c.View.UpdateJobToolBar()
 
             Dialogs.OnShown(Of MoveJobsandMapsDialog)(
                 Sub(dialog)
                     dialog.IncludeFieldBoundaryCheckBox.Checked = False
                     dialog.IncludeWorkingBoundaryCheckBox.Checked = False
                     dialog.FieldCombo.SelectedIndex = dialog.FieldCombo.Items.Cast(Of KeyValuePair(Of FieldDTO, String))().ToList().FindIndex(Function(item) item.Value = "South")
-                    Dim timer As New Timer With {.Interval = 50}
-                    AddHandler timer.Tick, Sub()
-                                               Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
-                                               If box Is Nothing Then Return
-                                               timer.Stop()
-                                               timer.Dispose()
-                                               box.DialogResult = DialogResult.Yes
-                                           End Sub
-                    timer.Start()
+                    AnswerNextMessageBox()
                     dialog.ConfirmButton.PerformClick()
                 End Sub)
-            mainView.TransferSelectedToolStripMenuItem.PerformClick()
+            c.View.TransferSelectedToolStripMenuItem.PerformClick()
             Application.DoEvents()
 
-            Assert.Empty(BlackBoxAPI.mapControllerApi.GetMapsByFieldId(team.Id, north.Id))
-            Assert.Equal(2, BlackBoxAPI.mapControllerApi.GetMapsByFieldId(team.Id, south.Id).Where(Function(m) m.MapType.Value = MapDTO.MapTypeEnum.OtherBoundary).Count())
+            Assert.Empty(BlackBoxAPI.mapControllerApi.GetMapsByFieldId(c.Team.Id, c.North.Id))
+            Assert.Equal(2, BlackBoxAPI.mapControllerApi.GetMapsByFieldId(c.Team.Id, c.South.Id).Where(Function(m) m.MapType.Value = MapDTO.MapTypeEnum.OtherBoundary).Count())
         Finally
-            main.Dispose()
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ZoomLayerZoomsTheMapOnScreenToTheTickedMap()
+        Dim c = OpenFieldWithMaps()
+        Try
+            Dim map = c.View.MapTablePanel.MainMapDisplay.Map
+            map.Position = New GMap.NET.PointLatLng(10.0, 10.0)
+            map.Zoom = 3
+            c.MapRows.First().Cells(0).Value = True
+            c.View.UpdateJobToolBar()
+            c.View.toolJobZoomLayer.PerformClick()
+            Application.DoEvents()
+
+            ' The view centres on one of the two 100 m squares (1W to 0.9885W, 52N) and spans well under a few km.
+            Assert.InRange(map.Position.Lng, -1.0, -0.988)
+            Assert.InRange(map.Position.Lat, 52.0, 52.001)
+            Assert.True(map.ViewArea.WidthLng < 0.05, "view spans " & map.ViewArea.WidthLng & " degrees")
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CopyLayerToArchiveFolderSendsTheTickedMapsFileToTheChosenDevice()
+        Dim c = OpenFieldWithMaps()
+        Try
+            ' The SOAP proxy may exist before BackEnd set its URL (as in DeviceAndSyncTests); an
+            ' earlier test's SOAP session is dropped so this user signs in.
+            EndPoints.GetBlackBoxCoreService().Url = SolriNo.My.MySettings.Default.BlackBox_Core_BBCoreWS_BlackBoxCore
+            BBCoreWSHelper.UserGuid = ""
+            BBCoreWSHelper.GetCompanyId()
+            BBCoreWSHelper.AddDevice("Spreader", 1, 0, 0)
+            CustomerData.Devices.Clear()
+            BBCoreWSHelper.UpdateListOfDevices()
+            Dim deviceGuid = CustomerData.Devices.Single().Guid
+            Dim row = c.MapRows.First()
+            row.Cells(0).Value = True
+            c.View.UpdateJobToolBar()
+
+            Dialogs.OnShown(Of frmSelectDevices)(Sub(form)
+                                                     form.lstDevices.SetSelected(0, True)
+                                                     AnswerNextMessageBox()
+                                                     form.btnOK.PerformClick()
+                                                 End Sub)
+            c.View.toolJobCopyLayerToArchiveFolder.PerformClick()
+            Application.DoEvents()
+
+            Dim expected = IO.Path.GetFileName(APIFileIO.GetXMLFilenameForMap(CType(row.Cells(6).Value, MapDTO)))
+            Assert.Equal({expected}, BBCoreWSHelper.GetListOfFilesArchive(deviceGuid))
+        Finally
+            c.Main.Dispose()
         End Try
     End Sub
 

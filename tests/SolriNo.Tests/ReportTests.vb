@@ -108,4 +108,34 @@ Public Class ReportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub PhSummaryReportFallsBackToTheWorkingBoundaryWithoutAContour()
+        Dim customer As CustomerDTO = Nothing, farm As FarmDTO = Nothing, field As FieldDTO = Nothing
+        Dim main = OpenMainWithFarm(customer, farm, field)
+        Try
+            MapBuilder.UploadBoundary(customer, farm, field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
+            Dim teamId = customer.Team.Id
+            Dim pH = BlackBoxAPI.testItemControllerApi.GetAllTestItems().First(Function(t) t.Element = "pH")
+            Dim at = Rectangle()(0)
+            Dim point = New NewResultPointDTO(New NewLocationDTO(at.Lat + 0.0004, at.Lng + 0.001), "1", "6.4")
+            Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResult(teamId, New NewSampleResultDTO(Now.AddDays(-1), field.Id,
+                New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, New List(Of NewResultPointDTO) From {point}, pH.Id)}))
+            ' A summary with no contour map: the report draws the working boundary in its place.
+            BlackBoxAPI.reportSummaryControllerApi.AddReportSummary(teamId, result.ResultTestItems(0).Id, New NewReportSummaryDTO())
+            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(customer, farm, field.Id)
+            Application.DoEvents()
+            ClickTile(main, "pHFarmSummaryReportTable")
+            Dim wizard = main.MainLayout1.mainView.ReportLayout.wizardView
+            Assert.Equal("Summary pH Report for Hill Farm", wizard.titleLabel.Text)
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim pdf = CStr(wizard.wizardData(0))
+            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
+            wizard.WizardCancelButton.PerformClick()
+            Assert.Equal(1, PdfPages(pdf))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
 End Class
