@@ -138,4 +138,68 @@ Public Class ReportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub FarmSoilReportSavesTheNamedTemplateAndBuildsThePdf()
+        Dim customer As CustomerDTO = Nothing, farm As FarmDTO = Nothing, field As FieldDTO = Nothing
+        Dim main = OpenMainWithFarm(customer, farm, field)
+        Try
+            MapBuilder.UploadBoundary(customer, farm, field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
+            Dim teamId = customer.Team.Id
+            Dim p = BlackBoxAPI.testItemControllerApi.GetAllTestItems().First(Function(t) t.Element = "P")
+            Dim at = Rectangle()(0)
+            Dim point = New NewResultPointDTO(New NewLocationDTO(at.Lat + 0.0004, at.Lng + 0.001), "1", "18")
+            Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResult(teamId, New NewSampleResultDTO(Now.AddDays(-1), field.Id,
+                New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, New List(Of NewResultPointDTO) From {point}, p.Id)}))
+            BlackBoxAPI.reportSummaryControllerApi.AddReportSummary(teamId, result.ResultTestItems(0).Id, New NewReportSummaryDTO())
+            ' No saved templates: the options are saved under the name the user types.
+            Dim templates = FileHelper.TemplateFolder & "PKReport.json"
+            If File.Exists(templates) Then File.Delete(templates)
+            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(customer, farm, field.Id)
+            Application.DoEvents()
+            ClickTile(main, "PKFarmReportTable")
+            Dim wizard = main.MainLayout1.mainView.ReportLayout.wizardView
+            Assert.Equal("Detailed Soil Sample Report for Hill Farm", wizard.titleLabel.Text)
+            Dim options = wizard.FormPanel.Controls.OfType(Of FarmSoilReportOptions)().Single()
+            options.pCheckBox.Checked = True
+            options.FarmMapCheckBox.Checked = True
+            Assert.Equal("Save As & Next", wizard.NextButton.Text)
+            ' Mono's InputBox is a form: the user types the name and presses OK.
+            Dim timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick, Sub()
+                                       Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = "Options")
+                                       If box Is Nothing Then Return
+                                       timer.Stop()
+                                       timer.Dispose()
+                                       Dim all = AllControls(box)
+                                       all.OfType(Of TextBox)().First().Text = "Spring P"
+                                       all.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                   End Sub
+            timer.Start()
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Assert.Contains("Spring P", File.ReadAllText(templates))
+            ' Pages after the first sit in the wizard itself.
+            Dim page = wizard.Controls.OfType(Of FarmReportSelectFields)().Single()
+            Assert.Equal(1, page.CheckedListBoxOfFields.CheckedItems.Count)
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim pdf = CStr(wizard.wizardData(0))
+            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
+            wizard.WizardCancelButton.PerformClick()
+            ' The farm map is the one section ticked.
+            Assert.Equal(1, PdfPages(pdf))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Function AllControls(parent As Control) As List(Of Control)
+        Dim found As New List(Of Control)
+        For Each child As Control In parent.Controls
+            found.Add(child)
+            found.AddRange(AllControls(child))
+        Next
+        Return found
+    End Function
+
 End Class
