@@ -125,7 +125,6 @@ Partial Class KSoilBandsView
         Me.kDataGrid.Name = "kDataGrid"
         Me.kDataGrid.RowHeadersVisible = False
         Me.kDataGrid.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        Me.kDataGrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         Me.kDataGrid.Size = New System.Drawing.Size(549, 345)
         Me.kDataGrid.TabIndex = 5
         '
@@ -166,6 +165,7 @@ Partial Class KSoilBandsView
         Me.Colour.ReadOnly = True
         Me.Colour.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         Me.Colour.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.kDataGrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         '
         'ResetButton
         '

@@ -72,7 +72,6 @@ Partial Class MgSoilBandsView
         Me.mgDataGrid.Name = "mgDataGrid"
         Me.mgDataGrid.RowHeadersVisible = False
         Me.mgDataGrid.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        Me.mgDataGrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         Me.mgDataGrid.Size = New System.Drawing.Size(549, 345)
         Me.mgDataGrid.TabIndex = 5
         '
@@ -113,6 +112,7 @@ Partial Class MgSoilBandsView
         Me.Colour.ReadOnly = True
         Me.Colour.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         Me.Colour.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.mgDataGrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         '
         'Panel2
         '

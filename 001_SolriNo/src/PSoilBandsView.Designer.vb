@@ -126,7 +126,6 @@ Partial Class PSoilBandsView
         Me.pDataGrid.Name = "pDataGrid"
         Me.pDataGrid.RowHeadersVisible = False
         Me.pDataGrid.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        Me.pDataGrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         Me.pDataGrid.Size = New System.Drawing.Size(549, 345)
         Me.pDataGrid.TabIndex = 5
         '
@@ -167,6 +166,7 @@ Partial Class PSoilBandsView
         Me.Colour.ReadOnly = True
         Me.Colour.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         Me.Colour.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.pDataGrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         '
         'ResetButton
         '

@@ -113,7 +113,6 @@ Partial Class PhMappingSettingsView
         Me.phDataGrid.Name = "phDataGrid"
         Me.phDataGrid.RowHeadersVisible = False
         Me.phDataGrid.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        Me.phDataGrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         Me.phDataGrid.Size = New System.Drawing.Size(480, 345)
         Me.phDataGrid.TabIndex = 5
         '
@@ -142,6 +141,7 @@ Partial Class PhMappingSettingsView
         Me.Colour.ReadOnly = True
         Me.Colour.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         Me.Colour.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.phDataGrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.ColumnHeaderSelect
         '
         'ResetButton
         '

@@ -38,6 +38,10 @@ Public Class AccountAndSettingsTests
         Return config.formView.formContent.Controls.OfType(Of T)().First()
     End Function
 
+    Private Shared Sub ClickLink(link As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(Nothing)})
+    End Sub
+
     <Fact>
     Public Sub ContinueAsTheRememberedUserOpensTheMainWindow()
         Dim main = OpenMain()
@@ -205,5 +209,69 @@ Public Class AccountAndSettingsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub HelpAboutShowsTheProgramsVersion()
+        Dim main = OpenMain()
+        Try
+            Dim shown As New List(Of String)
+            Dialogs.OnShown(Of AboutForm)(Sub(about)
+                                              shown.Add(about.TitleLabel.Text)
+                                              shown.Add(about.VersionLabel.Text)
+                                              about.OKButton.PerformClick()
+                                          End Sub)
+            main.HelpMenu.ShowDropDown()
+            main.HelpMenuAbout.PerformClick()
+            Assert.NotEqual("", shown(0))
+            Assert.Equal("Version " & GetType(AboutForm).Assembly.GetName().Version.ToString(), shown(1))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub VRLimeTemplateIsAdded()
+        Dim main = OpenMain()
+        Try
+            Dim user = CoreSecurity.LoggedInUserContext
+            BlackBoxAPI.inputProductControllerApi.AddLimeInput(user.Group.Id, New NewLimeInputDTO(0, 0, "Calcium lime", New NewNutrientElementsDTO(), Nothing) With {.LimeNV = 52})
+            Dim config = OpenSettings(main)
+            config.TemplateButton.PerformClick()
+            Dim templates = config.ConfigPanel.Controls.OfType(Of TemplateView)().Single()
+            ClickLink(templates.FilterLinksView.GetFilterLinks().Single(Function(link) link.Text = "VR Lime"))
+            templates.MainTemplateView.Controls.OfType(Of VRTemplateView)().Single().AddTemplateButton.PerformClick()
+            Dim add = Form(Of AddVRTemplateForm)(config)
+            add.TemplateNameInput.Text = "Chalk"
+            add.LimeInputDropDown.SelectedIndex = 1
+            add.NumberOfBands.Value = 3
+            add.UpdateButton.PerformClick()
+            add.phDataGrid.Rows(1).Cells(0).Value = "6.00"
+            add.phDataGrid.Rows(1).Cells(1).Value = 2
+            add.phDataGrid.Rows(2).Cells(1).Value = 4
+            config.formView.SaveButton.PerformClick()
+            Dim stored = BlackBoxAPI.vrtControllerApi.QueryVRTemplatesByGroupId(user.Company.Id, user.Group.Id, TemplateHandler.GetPageableByName(0, 100), Nothing).Content.Single()
+            Assert.Equal("Calcium lime", stored.LimeInputName)
+            Assert.Equal({6.5, 6.0, 0.0}, stored.VrtBands.Select(Function(b) b.PhValue))
+
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ColourBandingsShowTheGroupsPhBands()
+        Dim main = OpenMain()
+        Try
+            Dim config = OpenSettings(main)
+            config.ColourBandingsButton.PerformClick()
+            Dim bandings = config.ConfigPanel.Controls.OfType(Of ColourBandingsView)().Single()
+            Dim ph = bandings.MainBandingsView.Controls.OfType(Of FormView)().Single().formContent.Controls.OfType(Of PhMappingSettingsView)().Single()
+            Dim user = CoreSecurity.LoggedInUserContext
+            Dim bands = BlackBoxAPI.phControllerApi.GetDefaultPhValues(user.Company.Id, user.Group.Id)
+            Assert.Equal(bands.Count, ph.phDataGrid.Rows.Count)
+            Assert.Equal("> " & Math.Round(bands(0).Value, 2).ToString(), ph.phDataGrid.Rows(0).Cells(1).Value)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
 
 End Class
