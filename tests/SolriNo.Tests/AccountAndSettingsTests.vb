@@ -11,11 +11,7 @@ Public Class AccountAndSettingsTests
         Dim who = SignIn()
         ' An account with a customer: with none the tree's placeholder keeps Mono's message queue busy.
         BlackBoxAPI.customerControllerApi.AddCustomer(who.Teams.First().Id, New NewCustomerDTO() With {.Name = "Hill Farm Ltd"})
-        Dialogs.OnShown(Of ContinueAsUserForm)(Sub(form) form.ContinueAsButton.PerformClick())
-        Dim main = SolriNo.My.MyProject.Forms.frmMain
-        main.Show()
-        Application.DoEvents()
-        Return main
+        Return BackEnd.OpenMain()
     End Function
 
     ''' <summary>Opens Account Settings from the banner and the page of the given menu button.</summary>

@@ -51,4 +51,19 @@ Public Module BackEnd
         Return who
     End Function
 
+    ''' <summary>
+    ''' Shows the main window as the start does, answering its sign-in dialog. The start reads the
+    ''' settings file, which empties the SOAP login SignIn set, so that login is set again.
+    ''' </summary>
+    Public Function OpenMain() As frmMain
+        Dim username = SolriNo.Settings.username, password = SolriNo.Settings.password
+        AnswerStart()
+        Dim main = SolriNo.My.MyProject.Forms.frmMain
+        main.Show()
+        Application.DoEvents()
+        SolriNo.Settings.username = username
+        SolriNo.Settings.password = password
+        Return main
+    End Function
+
 End Module

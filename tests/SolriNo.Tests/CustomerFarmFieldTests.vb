@@ -10,11 +10,7 @@ Public Class CustomerFarmFieldTests
 
     Private Shared Function OpenMain() As frmMain
         SignIn()
-        Dialogs.OnShown(Of ContinueAsUserForm)(Sub(form) form.ContinueAsButton.PerformClick())
-        Dim main = SolriNo.My.MyProject.Forms.frmMain
-        main.Show()
-        Application.DoEvents()
-        Return main
+        Return BackEnd.OpenMain()
     End Function
 
     Private Shared Function Team() As TeamDTO
@@ -31,20 +27,6 @@ Public Class CustomerFarmFieldTests
 
     Private Shared Sub Save(main As frmMain)
         main.MainLayout1.mainView.RecordingLayout.formView.SaveButton.PerformClick()
-    End Sub
-
-    ''' <summary>Answers the next message box (Mono's MessageBox is a Form) and keeps its text.</summary>
-    Private Shared Sub AnswerMessageBox(answer As DialogResult, Optional texts As List(Of String) = Nothing)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
-                                   If box Is Nothing Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   texts?.Add(CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(box)))
-                                   box.DialogResult = answer
-                               End Sub
-        timer.Start()
     End Sub
 
     ''' <summary>A customer with a farm and a field made on the server; the tree shows them after Refresh.</summary>

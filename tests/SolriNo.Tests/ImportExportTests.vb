@@ -20,10 +20,7 @@ Public Class ImportExportTests
         farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, customer.Id, New NewFarmDTO(name:="Vale Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
         If fieldName IsNot Nothing Then BlackBoxAPI.fieldControllerApi.AddField(team.Id, farm.Id, FieldHandler.BuildNewFieldDTO(fieldName, 0))
         farm = BlackBoxAPI.farmControllerApi.GetFarmById(team.Id, farm.Id)
-        SignInOnStart()
-        Dim main = SolriNo.My.MyProject.Forms.frmMain
-        main.Show()
-        Application.DoEvents()
+        Dim main = BackEnd.OpenMain()
         Dim view = main.MainLayout1.mainView.CustomerView
         view.TreeCustomerList.Nodes.Find(customer.Id, False).First().Expand()
         Application.DoEvents()
@@ -32,47 +29,10 @@ Public Class ImportExportTests
         Return main
     End Function
 
-    ''' <summary>
-    ''' Answers the start's sign-in dialog: continue as the remembered user, or sign in again when
-    ''' the start asks for the e-mail and password.
-    ''' </summary>
-    Private Shared Sub SignInOnStart()
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim shown = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso (TypeOf f Is ContinueAsUserForm OrElse TypeOf f Is LoginForm))
-                                   If shown Is Nothing Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   Dim login = TryCast(shown, LoginForm)
-                                   If login Is Nothing Then
-                                       CType(shown, ContinueAsUserForm).ContinueAsButton.PerformClick()
-                                   Else
-                                       login.EmailInput.Text = SolriNo.Settings.username
-                                       login.PasswordInput.Text = SolriNo.Settings.password
-                                       login.LoginButton.PerformClick()
-                                   End If
-                               End Sub
-        timer.Start()
-    End Sub
-
     ''' <summary>Clicks a tile (a PictureBox) of an import or export page as the user does.</summary>
     Private Shared Sub ClickTile(tile As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tile, {EventArgs.Empty})
         Application.DoEvents()
-    End Sub
-
-    ''' <summary>Answers the next message box (Mono's MessageBox is a Form) and keeps its text.</summary>
-    Private Shared Sub AnswerMessageBox(answer As DialogResult, Optional texts As List(Of String) = Nothing)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
-                                   If box Is Nothing Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   texts?.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(box)))
-                                   box.DialogResult = answer
-                               End Sub
-        timer.Start()
     End Sub
 
     ''' <summary>A GeoJSON land-parcel feature of a 100 m square near 52N.</summary>

@@ -24,15 +24,7 @@ Public Class JobAndSamplingTests
     Private Shared Function OpenFieldWithBoundary() As FieldContext
         Dim who = SignIn()
         Dim team = who.Teams.First()
-        If CoreSecurity.AmIAlreadyLoggedIn() Then
-            Dialogs.OnShown(Of ContinueAsUserForm)(Sub(form) form.ContinueAsButton.PerformClick())
-        Else
-            Dialogs.OnShown(Of LoginForm)(Sub(form)
-                                              form.EmailInput.Text = SolriNo.Settings.username
-                                              form.PasswordInput.Text = "secret"
-                                              form.LoginButton.PerformClick()
-                                          End Sub)
-        End If
+        AnswerStart()
         Dim c As New FieldContext
         c.Customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Hill Farm Ltd"})
         c.Farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, c.Customer.Id, New NewFarmDTO(name:="Home Farm"))

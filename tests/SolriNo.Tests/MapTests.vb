@@ -32,14 +32,7 @@ Public Class MapTests
         Dim c As New FieldWithMaps
         Dim team = SignIn().Teams.First()
         c.Team = team
-        Dim soapUser = SolriNo.Settings.username
-        Dialogs.OnShown(Of ContinueAsUserForm)(Sub(form) form.ContinueAsButton.PerformClick())
-        c.Main = SolriNo.My.MyProject.Forms.frmMain
-        c.Main.Show()
-        Application.DoEvents()
-        ' The start reads the settings file, which empties the SOAP login SignIn set.
-        SolriNo.Settings.username = soapUser
-        SolriNo.Settings.password = "secret"
+        c.Main = BackEnd.OpenMain()
         Dim customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Transfer Farms Ltd"})
         Dim farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, customer.Id, New NewFarmDTO(name:="Ridge Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
         c.North = BlackBoxAPI.fieldControllerApi.AddField(team.Id, farm.Id, FieldHandler.BuildNewFieldDTO("North", 0))
@@ -61,19 +54,6 @@ Public Class MapTests
         Return c
     End Function
 
-    ''' <summary>Answers the next message box the program shows (Yes, or its only button).</summary>
-    Private Shared Sub AnswerNextMessageBox()
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
-                                   If box Is Nothing Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   box.DialogResult = DialogResult.Yes
-                               End Sub
-        timer.Start()
-    End Sub
-
     <Fact>
     Public Sub TransferSelectedMovesTheTickedMapsToTheChosenField()
         Dim c = OpenFieldWithMaps()
@@ -89,7 +69,7 @@ Public Class MapTests
                     dialog.IncludeFieldBoundaryCheckBox.Checked = False
                     dialog.IncludeWorkingBoundaryCheckBox.Checked = False
                     dialog.FieldCombo.SelectedIndex = dialog.FieldCombo.Items.Cast(Of KeyValuePair(Of FieldDTO, String))().ToList().FindIndex(Function(item) item.Value = "South")
-                    AnswerNextMessageBox()
+                    AnswerMessageBox(DialogResult.Yes)
                     dialog.ConfirmButton.PerformClick()
                 End Sub)
             c.View.TransferSelectedToolStripMenuItem.PerformClick()
@@ -142,7 +122,7 @@ Public Class MapTests
 
             Dialogs.OnShown(Of frmSelectDevices)(Sub(form)
                                                      form.lstDevices.SetSelected(0, True)
-                                                     AnswerNextMessageBox()
+                                                     AnswerMessageBox(DialogResult.Yes)
                                                      form.btnOK.PerformClick()
                                                  End Sub)
             c.View.toolJobCopyLayerToArchiveFolder.PerformClick()

@@ -15,26 +15,7 @@ Public Class ReportTests
     Private Shared Function OpenMainWithFarm(ByRef customer As CustomerDTO, ByRef farm As FarmDTO, ByRef field As FieldDTO) As frmMain
         Dim who = SignIn()
         Dim team = who.Teams.First()
-        ' The start offers "continue as" or asks for the sign-in again, as the saved cookie says.
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim login = Application.OpenForms.OfType(Of LoginForm)().FirstOrDefault(Function(f) f.Visible)
-                                   Dim continueAs = Application.OpenForms.OfType(Of ContinueAsUserForm)().FirstOrDefault(Function(f) f.Visible)
-                                   If login Is Nothing AndAlso continueAs Is Nothing Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   If continueAs IsNot Nothing Then
-                                       continueAs.ContinueAsButton.PerformClick()
-                                   Else
-                                       login.EmailInput.Text = SolriNo.Settings.username
-                                       login.PasswordInput.Text = "secret"
-                                       login.LoginButton.PerformClick()
-                                   End If
-                               End Sub
-        timer.Start()
-        Dim main = SolriNo.My.MyProject.Forms.frmMain
-        main.Show()
-        Application.DoEvents()
+        Dim main = BackEnd.OpenMain()
         ' Made once the window is up, as the user does, and shown by the tree's Refresh.
         customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Report Farms Ltd"})
         farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, customer.Id, New NewFarmDTO(name:="Hill Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
