@@ -108,8 +108,9 @@ Public Class ClipperHelper
 
     ''' <summary>
     ''' Makes a new boundary job for the field from a boundary job file in local storage, moved
-    ''' out by distanceM metres (in where negative), and sends it to the inbox. Where an inward
-    ''' offset splits the field the largest part is kept; where nothing is left, nothing is sent.
+    ''' out by distanceM metres (in where negative), and adds it to the selected field as another
+    ''' boundary map. Where an inward offset splits the field the largest part is kept; where
+    ''' nothing is left, nothing is sent.
     ''' </summary>
     Public Shared Sub BuildOffsetBoundary(ByVal xmlFilename As String, ByVal distanceM As Double, ByVal busGuid As String, ByVal farmGuid As String, ByVal fieldGuid As String)
         If Not WebSync.CheckLocalFileAndDownload(xmlFilename, False) Then Exit Sub
@@ -162,9 +163,8 @@ Public Class ClipperHelper
         Dim newFilename As String = offsetXml.CreateXMLFileNameOnly()
         Dim newPath As String = FileHelper.TempFolder & newFilename
         offsetXml.WriteXMLDataToDisk(newPath, "BBCore", True, "WT3")
-        BBCoreWSHelper.UploadFileToInbox(newPath, newFilename)
-        BBCoreWSHelper.ProcessInbox(True)
-        FileHelper.DeleteFile(newPath)
+        APIFileIO.AddMapJobAndFiles(CustomerStoreAPI.GetState().selectedCustomer, CustomerStoreAPI.GetState().selectedField, New List(Of String) From {newFilename},
+                                    Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum.OtherBoundary, CSng(offsetXml.CalcAreaOfPolygon()), IO.Path.GetFileNameWithoutExtension(newFilename))
     End Sub
 
     Private Shared Function GroupKey(ByVal polygon As PWXMLPolyVRTPoly) As String

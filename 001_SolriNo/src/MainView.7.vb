@@ -204,14 +204,14 @@ Partial Public Class MainView
             Exit Sub
         End If
 
-        ' Every checked row opens the boundary edit dialog in turn with its own job index.
+        ' Every checked row opens the boundary edit dialog in turn with its own map.
         For iCount As Integer = 0 To JobGrid.Rows.Count - 1
             If JobGrid.Rows(iCount).Cells(0).Value = True Then
-                Dim jobGuid As String = JobGrid.Rows(iCount).Cells(6).Value
-                Dim jobIndex As Integer = CustomerData.FindJobIndexByGuid(jobGuid)
+                ' Boundaries are the grid's maps; the map's local file is named from local storage.
+                Dim map As MapDTO = JobGrid.Rows(iCount).Cells(6).Value
 
                 MapHelper.ClearEditBoundaryOverlay()
-                MapHelper.AddFieldBoundaryOverlayFromLocalJobFileForEdit(CustomerData.Jobs(jobIndex).XMLFilename)
+                MapHelper.AddFieldBoundaryOverlayFromLocalJobFileForEdit(APIFileIO.GetXMLFilenameForMap(map).Substring(FileHelper.LocalStorage.Length))
                 NewBoundary.CurrentBoundaryMode = NewBoundaryMode.Editing
                 SelectedBoundaryPoint = -1
                 UpdateJobToolBar()
@@ -220,7 +220,7 @@ Partial Public Class MainView
                 Dim MapPosStart As Point = MapHelper.MainMap.PointToScreen(New Point(0, 0))
                 MapPosStart = Me.PointToClient(MapPosStart)
 
-                frmEditBoundary.SelectedBoundaryJobIndex = jobIndex
+                frmEditBoundary.SelectedBoundaryMap = map
                 frmEditBoundary.dialog.Open(Me)
 
             End If
@@ -232,10 +232,7 @@ Partial Public Class MainView
 
         For iCount As Integer = 0 To JobGrid.Rows.Count - 1
             If JobGrid.Rows(iCount).Cells(0).Value = True Then
-                Dim jobGuid As String = JobGrid.Rows(iCount).Cells(6).Value
-                Dim jobIndex As Integer = CustomerData.FindJobIndexByGuid(jobGuid)
-
-                frmAddOffsetBoundary.SelectedBoundaryJobIndex = jobIndex
+                frmAddOffsetBoundary.SelectedBoundaryMap = JobGrid.Rows(iCount).Cells(6).Value
                 frmAddOffsetBoundary.ShowDialog()
             End If
         Next

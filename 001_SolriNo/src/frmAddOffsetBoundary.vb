@@ -1,5 +1,7 @@
+Imports Alriria.BlackBoxAPI.Client.Model
+
 Public Class frmAddOffsetBoundary
-    Public SelectedBoundaryJobIndex As Long = -1
+    Public SelectedBoundaryMap As MapDTO
     Public dialog As ModalHelper = New ModalHelper(Me) With {
         .anchorScope = frmMain.MainLayout1.mainView
     }
@@ -26,7 +28,7 @@ Public Class frmAddOffsetBoundary
         End If
         If radInside.Checked Then dDistance *= -1
 
-        ClipperHelper.BuildOffsetBoundary(CustomerData.Jobs(SelectedBoundaryJobIndex).XMLFilename, dDistance,
+        ClipperHelper.BuildOffsetBoundary(APIFileIO.GetXMLFilenameForMap(SelectedBoundaryMap).Substring(FileHelper.LocalStorage.Length), dDistance,
                                           sBusGuid, sFarmGuid, sFieldGuid)
         Close()
     End Sub
