@@ -31,12 +31,6 @@ Public Class MapEditTests
             Return BlackBoxAPI.mapControllerApi.GetMapsByFieldId(Team.Id, Field.Id)
         End Function
 
-        ''' <summary>Selects the field again in the customer tree, which rebuilds the job grid.</summary>
-        Public Sub ShowField()
-            View.CustomerView.selectFieldNodeByFieldId(Customer, Farm, Field.Id)
-            Application.DoEvents()
-        End Sub
-
         ''' <summary>Ticks the grid row holding the map or job with this id, and only that row.</summary>
         Public Function Tick(id As Long) As DataGridViewRow
             Dim ticked As DataGridViewRow = Nothing
@@ -72,7 +66,8 @@ Public Class MapEditTests
         Application.DoEvents()
         MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Square(), boundaryType)
         c.Field = BlackBoxAPI.fieldControllerApi.GetFieldById(c.Team.Id, c.Field.Id)
-        c.ShowField()
+        tree.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+        Application.DoEvents()
         Return c
     End Function
 
@@ -135,6 +130,82 @@ Public Class MapEditTests
             Dim lons = Enumerable.Range(0, CInt(points.PWXMLPointCount)).Select(Function(i) points.PWXMLPoints(i).Longitude).ToList()
             Assert.Equal(-1.0 - 10 * DLon, lons.Min(), 6)
             Assert.Equal(-1.0 + 110 * DLon, lons.Max(), 6)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Adds a VRT plan to the field, as a VRT map import does: two 100 m squares side by side,
+    ''' rate 100 to the west and 200 to the east.
+    ''' </summary>
+    Private Shared Function AddVrtPlan(c As FieldWithBoundary) As JobDTO
+        Dim pw As New Alriria.Libraries.PWXML.Win32.PWXML
+        pw.PWXMLHeader.FieldName = c.Field.Name
+        pw.PWXMLHeader.OptypeId = 7
+        pw.PWXMLHeader.OpTypeName = "VRT- Potash"
+        For Each part In {New With {.West = 0.0, .Rate = 100.0}, New With {.West = 100.0, .Rate = 200.0}}
+            Dim poly As Integer = pw.AddShapeVRTPolygon()
+            For Each corner In {New Double() {0, 0}, New Double() {100, 0}, New Double() {100, 100}, New Double() {0, 100}, New Double() {0, 0}}
+                pw.AddShapeVRTPoint(poly, -1.0 + (part.West + corner(0)) * DLon, 52.0 + corner(1) * DLat)
+            Next
+            pw.AddRateToShapeVRTPolygon(poly, part.Rate, poly, 0, 0, 0, 0)
+        Next
+        Dim filename As String = pw.CreateXMLFileNameOnly()
+        Assert.True(pw.WriteXMLDataToDisk(FileHelper.TempFolder & filename, "BBCore", True, "WT3"))
+        Return MapBuilder.UploadVRTMap(c.Customer, c.Farm, c.Field, New List(Of String) From {filename}, "Potash plan")
+    End Function
+
+    <Fact>
+    Public Sub DeleteSelectedRemovesTheTickedMapAndJobFromTheServer()
+        Dim c = OpenField(MapDTO.MapTypeEnum.OtherBoundary)
+        Try
+            AddVrtPlan(c)
+            c.View.UpdateJobGrid()
+            For Each row As DataGridViewRow In c.View.JobGrid.Rows
+                row.Cells(0).Value = True
+            Next
+            c.View.UpdateJobToolBar()
+
+            Dim listed As New List(Of String)
+            Dialogs.OnShown(Of JobMapDeleteDialog)(Sub(dialog)
+                                                      listed.AddRange(dialog.lstItems.Items.Cast(Of String)())
+                                                      dialog.btnDelete.PerformClick()
+                                                  End Sub)
+            c.View.DeleteSelectedToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+
+            Assert.Equal(2, listed.Count)
+            Assert.Empty(c.Maps())
+            Assert.Empty(BlackBoxAPI.jobControllerApi.GetJobsByFieldId(c.Team.Id, c.Field.Id))
+            Assert.Equal(0, c.View.JobGrid.Rows.Count)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditVrtPlanStoresTheChangedRate()
+        Dim c = OpenField(MapDTO.MapTypeEnum.OtherBoundary)
+        Try
+            Dim plan = AddVrtPlan(c)
+            c.View.UpdateJobGrid()
+            Dim row = c.View.JobGrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) TypeOf r.Cells(6).Value Is JobDTO)
+            c.View.StartVRTJobEditMode(CType(row.Cells(6).Value, JobDTO))
+            Application.DoEvents()
+
+            Dim editor = Application.OpenForms.OfType(Of EditVRTPlanForm)().Single(Function(f) f.Visible)
+            Assert.Equal({"100", "200"}, editor.RatesGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
+            editor.RatesGrid.Rows(1).Cells(1).Value = "250"
+            editor.btnSave.PerformClick()
+            Application.DoEvents()
+
+            Assert.True(editor.IsDisposed)
+            Dim stored = BlackBoxAPI.jobControllerApi.GetJobsByFieldId(c.Team.Id, c.Field.Id).Single()
+            Assert.Equal(plan.Id, stored.Id)
+            APIFileIO.DeleteJobDirectory(stored)
+            APIFileIO.DownloadJobFiles(c.Customer, stored)
+            Assert.Equal({100.0, 250.0}, EditVRTPlanForm.ReadRates(APIFileIO.GetXMLFilenameForJob(stored)).ToArray())
         Finally
             c.Main.Dispose()
         End Try
