@@ -667,6 +667,10 @@ Public Class NewPointJob
          ' before.
          If pwxmlBoundary.LoadXMLFile(boundaryFilename) Then
             pwxmlBoundary.ReadWholeJob()
+            ' BuildRotatedGrid tests its grid positions against the boundary in map coordinates.
+            For i As Long = 0 To pwxmlBoundary.PWXMLPointCount - 1
+               GPSHelper.ConvertGPSToMap(pwxmlBoundary.PWXMLPoints(i).Longitude, pwxmlBoundary.PWXMLPoints(i).Latitude, pwxmlBoundary.PWXMLPoints(i).GridX, pwxmlBoundary.PWXMLPoints(i).GridY)
+            Next
          End If
       End If
    End Sub

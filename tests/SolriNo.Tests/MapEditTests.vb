@@ -46,10 +46,13 @@ Public Class MapEditTests
 
     ''' <summary>
     ''' Signs in, shows the main window, adds a customer, farm and field with a 100 m square
-    ''' boundary map of the given type and selects the field in the customer tree.
+    ''' boundary map of each given type and selects the field in the customer tree.
     ''' </summary>
-    Private Shared Function OpenField(boundaryType As MapDTO.MapTypeEnum) As FieldWithBoundary
+    Private Shared Function OpenField(ParamArray boundaryTypes As MapDTO.MapTypeEnum()) As FieldWithBoundary
         Dim c As New FieldWithBoundary
+        ' An edit mode left by an earlier failed test would turn the clicks and buttons away.
+        NewPointJob.CurrentPointMode = NewPointMode.None
+        ZoneMapHelper.CurrentEditZoneMapMode = EditZoneMapMode.None
         c.Team = SignIn().Teams.First()
         c.Main = BackEnd.OpenMain()
         c.View = c.Main.MainLayout1.mainView
@@ -64,12 +67,30 @@ Public Class MapEditTests
         Application.DoEvents()
         tree.selectFarmNode(c.Customer, c.Farm)
         Application.DoEvents()
-        MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Square(), boundaryType)
+        For Each boundaryType In boundaryTypes
+            MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Square(), boundaryType)
+        Next
         c.Field = BlackBoxAPI.fieldControllerApi.GetFieldById(c.Team.Id, c.Field.Id)
         tree.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
         Application.DoEvents()
         Return c
     End Function
+
+    ''' <summary>
+    ''' Centres the main map on the field's square and clicks the left button at a point given in
+    ''' metres east and north of its south-west corner, as the user does.
+    ''' </summary>
+    Private Shared Sub ClickMap(c As FieldWithBoundary, east As Double, north As Double)
+        Dim map = c.View.MainMapDisplay.Map
+        map.Position = New GMap.NET.PointLatLng(52.0 + 50 * DLat, -1.0 + 50 * DLon)
+        map.Zoom = 17
+        Dim local = map.FromLatLngToLocal(New GMap.NET.PointLatLng(52.0 + north * DLat, -1.0 + east * DLon))
+        Dim args As New MouseEventArgs(MouseButtons.Left, 1, CInt(local.X), CInt(local.Y), 0)
+        For Each handler In {"OnMouseDown", "OnMouseUp"}
+            GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(map, {args})
+        Next
+        Application.DoEvents()
+    End Sub
 
     ''' <summary>The points of the map's stored file, fetched afresh from the server.</summary>
     Private Shared Function StoredPoints(c As FieldWithBoundary, map As MapDTO) As Alriria.Libraries.PWXML.Win32.PWXML
@@ -206,6 +227,43 @@ Public Class MapEditTests
             APIFileIO.DeleteJobDirectory(stored)
             APIFileIO.DownloadJobFiles(c.Customer, stored)
             Assert.Equal({100.0, 250.0}, EditVRTPlanForm.ReadRates(APIFileIO.GetXMLFilenameForJob(stored)).ToArray())
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RotatedGridSamplePlanIsPlacedByTwoMapClicksAndStored()
+        Dim c = OpenField(MapDTO.MapTypeEnum.FieldBoundary, MapDTO.MapTypeEnum.WorkingBoundary)
+        Try
+            Dialogs.OnShown(Of frmCreateSamplePlan)(Sub(form)
+                                                       form.rbRotatedGrid.Checked = True
+                                                       form.nudGridSize.Value = 25
+                                                       form.btnOK.PerformClick()
+                                                   End Sub)
+            c.View.SamplePlanToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            ' The grid runs along the line from the first click to the second, about 31 degrees
+            ' off north-south.
+            ClickMap(c, 30, 20)
+            ClickMap(c, 60, 70)
+            Assert.NotEmpty(NewPointJob.NewPointJobPoints)
+            SolriNo.My.MyProject.Forms.frmRotateGrid.SaveButton.PerformClick()
+            Application.DoEvents()
+
+            Dim plan = BlackBoxAPI.jobControllerApi.GetJobsByFieldId(c.Team.Id, c.Field.Id).Single()
+            Assert.Equal("Grid Based", plan.Description)
+            APIFileIO.DeleteJobDirectory(plan)
+            APIFileIO.DownloadJobFiles(c.Customer, plan)
+            Dim stored As New Alriria.Libraries.PWXML.Win32.PWXML
+            Assert.True(stored.LoadXMLFile(APIFileIO.GetXMLFilenameForJob(plan)))
+            stored.ReadPointJob()
+            ' About one point per 25 m cell of the hectare, inside the square; a grid square to
+            ' the field would give 4 distinct longitudes.
+            Assert.InRange(CInt(stored.PWXMLPointCount), 12, 20)
+            Dim lons = Enumerable.Range(0, CInt(stored.PWXMLPointCount)).Select(Function(i) stored.PWXMLPoints(i).Longitude).ToList()
+            Assert.All(lons, Sub(lon) Assert.InRange(lon, -1.0, -1.0 + 100 * DLon))
+            Assert.True(lons.Select(Function(lon) Math.Round(lon, 7)).Distinct().Count() > 4)
         Finally
             c.Main.Dispose()
         End Try
