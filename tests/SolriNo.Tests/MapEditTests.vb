@@ -269,4 +269,41 @@ Public Class MapEditTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub NewZoneMapSplitInTheEditorIsStoredWithTwoZones()
+        Dim c = OpenField(MapDTO.MapTypeEnum.WorkingBoundary)
+        Try
+            c.View.ZoneMapToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Dim zoneMap = c.Maps().Single(Function(m) m.MapType.Value = MapDTO.MapTypeEnum.ZoneMap)
+            Dim editor = SolriNo.My.MyProject.Forms.frmEditZoneMap
+            Assert.True(editor.Visible)
+            Assert.Equal(1L, ZoneMapHelper.PolygonsCount)
+
+            ' A split from the south edge through the middle to the north edge.
+            editor.SplitZoneButton.PerformClick()
+            ClickMap(c, 50, 1)
+            ClickMap(c, 50, 50)
+            ClickMap(c, 50, 98)
+            Dim endSplit = editor.SplitZonePanel.Controls.OfType(Of TableLayoutPanel)().Single().Controls.OfType(Of Button)().Single(Function(b) b.Text = "End Split")
+            endSplit.PerformClick()
+            Assert.Equal(2L, ZoneMapHelper.PolygonsCount)
+            editor.ZoneMapNameInput.Text = "East and west"
+            editor.SaveButton.PerformClick()
+            Application.DoEvents()
+
+            Dim stored = c.Maps().Single(Function(m) m.MapType.Value = MapDTO.MapTypeEnum.ZoneMap)
+            Assert.Equal(zoneMap.Id, stored.Id)
+            Assert.Equal("East and west", stored.Description)
+            APIFileIO.DeleteMapDirectory(stored)
+            APIFileIO.DownloadMapFiles(c.Customer, stored)
+            Dim zones As New Alriria.Libraries.PWXML.Win32.PWXML
+            Assert.True(zones.LoadXMLFile(APIFileIO.GetXMLFilenameForMap(stored)))
+            zones.ReadWholeJob()
+            Assert.Equal(2L, zones.PWXMLPolyLineCount)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
 End Class
