@@ -1,11 +1,12 @@
 ''' <summary>
-''' What a shape file being imported holds.
+''' What a shape file being imported holds, in the order of ShapeImportSelectOptions'
+''' DataTypeListBox items.
 ''' </summary>
 Public Enum ShapeFileType
     FieldBoundary
     MultiBoundary
-    SamplePoints
     ZoneMap
+    SamplePoints
     VariableRate
     ECPointValues
     EMIPointValues

@@ -39,9 +39,9 @@ Public Class ShapeImportHelper
             Dim existingMaps As List(Of Alriria.BlackBoxAPI.Client.Model.MapDTO) = MapHandler.GetAllWorkingBoundariesForField(selectedCustomer, selectedField)
 
             ' The subscription check runs before anything is deleted, so a refused import
-            ' leaves the current boundary in place. With no existing boundary the first
-            ' argument is Nothing.
-            If Not CoreSecurity.checkFieldsInSubscription(existingMaps.FirstOrDefault?.Area, fieldSize) Then
+            ' leaves the current boundary in place. With no existing boundary the current
+            ' area counts as 0.
+            If Not CoreSecurity.checkFieldsInSubscription(If(existingMaps.FirstOrDefault?.Area, 0), fieldSize) Then
                 Exit Sub
             End If
 

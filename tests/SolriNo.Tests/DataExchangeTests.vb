@@ -1,0 +1,377 @@
+Imports System.IO
+Imports System.Reflection
+Imports Alriria.BlackBoxAPI.Client.Model
+Imports SolriNo
+
+''' <summary>
+''' The Data Exchange tab: CSV and shapefile imports, shapefile and ISOXML exports from their
+''' ImportView / ExportView tiles through the wizard pages, the job grid's single-map export and
+''' the template pages' paging.
+''' </summary>
+Public Class DataExchangeTests
+
+    Private Class Opened
+        Public Main As frmMain
+        Public Customer As CustomerDTO
+        Public Farm As FarmDTO
+        Public Field As FieldDTO
+        Public TeamId As Long
+        Public ReadOnly Property Wizard As WizardView
+            Get
+                Return Main.MainLayout1.mainView.DataExchangeLayout.wizardView
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>
+    ''' Opens the main window for a new paid user with a customer, farm and field, selects the
+    ''' field (or the farm) and brings the Data Exchange tab to the front.
+    ''' </summary>
+    Private Shared Function OpenField(Optional selectFarm As Boolean = False, Optional boundary As MapDTO.MapTypeEnum? = Nothing) As Opened
+        Dim c As New Opened
+        c.TeamId = SignIn().Teams.First().Id
+        c.Customer = BlackBoxAPI.customerControllerApi.AddCustomer(c.TeamId, New NewCustomerDTO() With {.Name = "Exchange Farms Ltd"})
+        c.Farm = BlackBoxAPI.farmControllerApi.AddFarm(c.TeamId, c.Customer.Id, New NewFarmDTO(name:="Vale Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
+        c.Field = BlackBoxAPI.fieldControllerApi.AddField(c.TeamId, c.Farm.Id, FieldHandler.BuildNewFieldDTO("Top Field", 0))
+        c.Farm = BlackBoxAPI.farmControllerApi.GetFarmById(c.TeamId, c.Farm.Id)
+        c.Main = BackEnd.OpenMain()
+        Dim view = c.Main.MainLayout1.mainView.CustomerView
+        view.TreeCustomerList.Nodes.Find(c.Customer.Id, False).First().Expand()
+        Application.DoEvents()
+        view.selectFarmNode(c.Customer, c.Farm)
+        Application.DoEvents()
+        If boundary.HasValue Then MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, SquarePoints(-1.0), boundary.Value)
+        view.TreeCustomerList.Nodes.Find(c.Customer.Id, False).First().Nodes.Find(c.Farm.Id, False).First().Expand()
+        Application.DoEvents()
+        view.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+        Application.DoEvents()
+        If selectFarm Then
+            view.selectFarmNode(c.Customer, c.Farm)
+            Application.DoEvents()
+        End If
+        c.Main.MainLayout1.mainView.tabMain.SelectedTab = c.Main.MainLayout1.mainView.tabDataExchange
+        Application.DoEvents()
+        Return c
+    End Function
+
+    ''' <summary>Clicks a tile (a PictureBox) of an import or export page as the user does.</summary>
+    Private Shared Sub ClickTile(tile As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tile, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next showing of a file or folder dialog (Mono draws these in its own form) with
+    ''' the given path and OK.
+    ''' </summary>
+    Private Shared Sub AnswerPathDialog(dialog As CommonDialog, path As String)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim form = TryCast(GetType(CommonDialog).GetField("form", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), Form)
+                                   If form Is Nothing OrElse Not form.Visible Then Return
+                                   timer.Stop()
+                                   timer.Dispose()
+                                   If TypeOf dialog Is FolderBrowserDialog Then
+                                       GetType(FolderBrowserDialog).GetField("selectedPath", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(dialog, path)
+                                       form.DialogResult = DialogResult.OK
+                                   Else
+                                       ' The user types the name into the dialog's name box and presses Open.
+                                       CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox).Text = path
+                                       GetType(FileDialog).GetMethod("OnClickOpenSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dialog, {Nothing, EventArgs.Empty})
+                                   End If
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Types the name into the next InputBox (Mono's is a form) and presses OK.</summary>
+    Private Shared Sub AnswerInputBox(name As String)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = "Options")
+                                   If box Is Nothing Then Return
+                                   timer.Stop()
+                                   timer.Dispose()
+                                   Dim all As New List(Of Control)
+                                   Dim walk As Action(Of Control) = Sub(parent)
+                                                                        For Each child As Control In parent.Controls
+                                                                            all.Add(child)
+                                                                            walk(child)
+                                                                        Next
+                                                                    End Sub
+                                   walk(box)
+                                   all.OfType(Of TextBox)().First().Text = name
+                                   all.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                               End Sub
+        timer.Start()
+    End Sub
+
+    Private Shared Function TempFolder() As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "exchange_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    ''' <summary>The corners of a 100 m square near 52N as (longitude, latitude).</summary>
+    Private Shared Function Square(lon As Double) As (Double, Double)()
+        Dim dLat = 100 / 111250.0, dLon = 100 / (111320.0 * Math.Cos(52 * Math.PI / 180))
+        Return {(lon, 52.0), (lon + dLon, 52.0), (lon + dLon, 52 + dLat), (lon, 52 + dLat)}
+    End Function
+
+    Private Shared Function Maps(c As Opened) As List(Of MapDTO)
+        Return BlackBoxAPI.mapControllerApi.GetMapsByFieldId(c.TeamId, c.Field.Id)
+    End Function
+
+    Private Shared Function Jobs(c As Opened) As List(Of JobDTO)
+        Return BlackBoxAPI.jobControllerApi.GetJobsByFieldId(c.TeamId, c.Field.Id)
+    End Function
+
+    Private Shared Function Invariant(value As Double) As String
+        Return value.ToString(Globalization.CultureInfo.InvariantCulture)
+    End Function
+
+    Private Shared Function SquarePoints(lon As Double) As List(Of GMap.NET.PointLatLng)
+        Return Square(lon).Select(Function(p) New GMap.NET.PointLatLng(p.Item2, p.Item1)).ToList()
+    End Function
+
+    <Fact>
+    Public Sub CsvBoundaryImportStoresTheFieldBoundaryAndSavesTheTemplate()
+        Dim folder = TempFolder()
+        Dim csv = Path.Combine(folder, "boundary.csv")
+        File.WriteAllLines(csv, {"lat,lon"}.Concat(Square(-1.0).Select(Function(p) Invariant(p.Item2) & "," & Invariant(p.Item1))))
+        Dim c = OpenField()
+        Try
+            ClickTile(New ImportView().CSVFileButton)
+            Dim pick = c.Wizard.FormPanel.Controls.OfType(Of CSVFileSelect)().Single()
+            pick.FilenameText.Text = csv
+            pick.DataTypeListBox.SelectedIndex = Array.IndexOf(CSVFileSelect.FileTypes, CSVFileType.Boundary)
+            pick.FirstRowAsHeaderCheckBox.Checked = True
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim options = c.Wizard.Controls.OfType(Of CSVFileSelectOptions)().Single()
+            options.LongitudeComboBox.SelectedIndex = 2
+            options.LatitudeComboBox.SelectedIndex = 1
+            options.FieldBoundaryRadioButton.Checked = True
+            options.SaveTemplateCheckBox.Checked = True
+            options.TemplateNameText.Text = "Lat first"
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+
+            Dim boundary = Maps(c).Single()
+            Assert.Equal(MapDTO.MapTypeEnum.FieldBoundary, boundary.MapType.Value)
+            CSVImportTemplateHelper.Load()
+            Dim saved = CSVImportTemplateHelper.CSVImportTemplates.Last(Function(t) t.TemplateName = "Lat first")
+            Assert.Equal({1S, 0S}, {saved.LongitudeColumn, saved.LatitudeColumn})
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CsvSampleImportWithASavedTemplateStoresTheSampleJob()
+        Dim folder = TempFolder()
+        Dim csv = Path.Combine(folder, "samples.csv")
+        Dim corners = Square(-1.0)
+        File.WriteAllLines(csv, {"A1,x," & Invariant(corners(0).Item1 + 0.0003) & "," & Invariant(corners(0).Item2 + 0.0003), "A2,x," & Invariant(corners(0).Item1 + 0.0006) & "," & Invariant(corners(0).Item2 + 0.0006)})
+        CSVImportTemplateHelper.Load()
+        CSVImportTemplateHelper.Add(New CSVImportTemplate With {.TemplateName = "Lab " & Guid.NewGuid().ToString("N"), .CSVFileType = CSVFileType.SamplePoints, .SampleNumber = 0, .LongitudeColumn = 2, .LatitudeColumn = 3})
+        Dim c = OpenField()
+        Try
+            ClickTile(New ImportView().CSVFileButton)
+            Dim pick = c.Wizard.FormPanel.Controls.OfType(Of CSVFileSelect)().Single()
+            pick.FilenameText.Text = csv
+            pick.DataTypeListBox.SelectedIndex = Array.IndexOf(CSVFileSelect.FileTypes, CSVFileType.SamplePoints)
+            pick.TemplateComboBox.SelectedIndex = pick.TemplateComboBox.Items.Count - 1
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+
+            Dim job = Jobs(c).Single()
+            Assert.Equal(JobDTO.JobTypeEnum.PointJob, job.JobType.Value)
+            JobHandler.GetMissingJobFiles(c.Customer, job)
+            Dim xml = File.ReadAllText(APIFileIO.GetXMLFilenameForJob(job))
+            Assert.Contains("A1", xml)
+            Assert.Contains("A2", xml)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ShapefileBoundaryImportStoresTheWorkingBoundary()
+        Dim c = OpenField()
+        Try
+            ' The input is a boundary written by the program's own shapefile export.
+            Dim folder = TempFolder()
+            Dim xml = MapBuilder.BuildBoundaryPWXML(c.Customer, c.Farm, c.Field, SquarePoints(-1.0)).First()
+            Assert.True(ImportHelper.ConvertPWXMLToBoundaryShape(FileHelper.TempFolder & xml, folder & Path.DirectorySeparatorChar))
+            Dim shapefile = Directory.GetFiles(folder, "*.shp").Single()
+            ClickTile(New ImportView().ShapeFileButton)
+            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeImportSelectOptions)().Single()
+            AnswerPathDialog(options.OpenFileDialog, shapefile)
+            options.BrowseButton.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(shapefile, options.ShapeFilenameTextBox.Text)
+            options.DataTypeListBox.SelectedIndex = 0
+            Assert.True(c.Wizard.NextButton.Enabled)
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+
+            Assert.Equal(MapDTO.MapTypeEnum.WorkingBoundary, Maps(c).Single().MapType.Value)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ShapefileSamplePointsImportStoresANumberedSampleJob()
+        Dim c = OpenField()
+        Try
+            ' The input is a sample plan written by the program's own shapefile export.
+            Dim folder = TempFolder()
+            Dim points = Enumerable.Range(1, 3).Select(Function(i) New SamplePointLatLng(-1.0 + i * 0.0003, 52.0 + i * 0.0002, i.ToString())).ToList()
+            Dim xml = JobBuilder.BuildSamplePWXML(c.Customer, c.Farm, c.Field, points, "Grid Based").First()
+            Assert.True(ShapeExportHelper.ExportIndividualSoilSamplesFile(FileHelper.TempFolder & xml, folder & Path.DirectorySeparatorChar, c.Field.Name))
+            Dim shapefile = Directory.GetFiles(folder, "*.shp").Single()
+            ClickTile(New ImportView().ShapeFileButton)
+            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeImportSelectOptions)().Single()
+            AnswerPathDialog(options.OpenFileDialog, shapefile)
+            options.BrowseButton.PerformClick()
+            Application.DoEvents()
+            options.DataTypeListBox.SelectedItem = "Sample Points"
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+
+            Dim job = Jobs(c).Single()
+            Assert.Equal(JobDTO.JobTypeEnum.PointJob, job.JobType.Value)
+            JobHandler.GetMissingJobFiles(c.Customer, job)
+            Dim pwxml As New Alriria.Libraries.PWXML.Win32.PWXML
+            Assert.True(pwxml.LoadXMLFile(APIFileIO.GetXMLFilenameForJob(job)))
+            pwxml.ReadXMLHeaderRecord()
+            pwxml.ReadWholeJob()
+            Assert.Equal(3, pwxml.PWXMLPointCount)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub JobGridExportSelectedWritesTheSamplePlanAsShapefile()
+        Dim c = OpenField()
+        Try
+            Dim points = Enumerable.Range(1, 3).Select(Function(i) New SamplePointLatLng(-1.0 + i * 0.0003, 52.0 + i * 0.0002, i.ToString())).ToList()
+            JobBuilder.UploadSampleJob(c.Customer, c.Farm, c.Field, points, "Grid Based")
+            Dim view = c.Main.MainLayout1.mainView
+            view.tabMain.SelectedTab = view.tabMap
+            view.CustomerView.selectFarmNode(c.Customer, c.Farm)
+            Application.DoEvents()
+            view.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+            Application.DoEvents()
+            view.JobGrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(5).Value) = "Job").Cells(0).Value = True
+            view.UpdateJobToolBar()
+            Dim folder = TempFolder()
+            Dialogs.OnShown(Of ExportFormatDialog)(Sub(dialog)
+                                                       AnswerPathDialog(c.Main.FolderBrowserDialog1, folder)
+                                                       AnswerMessageBox(DialogResult.OK)
+                                                       dialog.ShapefileButton.PerformClick()
+                                                   End Sub)
+            view.ExportSelectedToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+
+            Dim written = Directory.GetFiles(folder, "*.shp").Single()
+            Assert.Equal("TopField-Samples.shp", Path.GetFileName(written))
+            Dim shape As New PWShape
+            Assert.True(shape.ReadShapeFile(written))
+            Assert.Equal(3, shape.PWShapePoints.Count)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ShapefileExportWritesTheFarmsWorkingBoundaries()
+        Dim c = OpenField(selectFarm:=True, boundary:=MapDTO.MapTypeEnum.WorkingBoundary)
+        Try
+            ClickTile(New ExportView().ShapeFileButton)
+            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeExportSelectOptions)().Single()
+            options.WorkingBoundariesCheckBox.Checked = True
+            AnswerInputBox("Boundaries")
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim fields = c.Wizard.Controls.OfType(Of ShapeExportSelectFields)().Single()
+            Dim folder = TempFolder()
+            fields.ExportFolderText.Text = folder
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+
+            Dim written = Directory.GetFiles(folder, "*.shp").Single()
+            Assert.Equal("Vale Farm-Boundaries.shp", Path.GetFileName(written))
+            Dim shape As New PWShape
+            Assert.True(shape.ReadShapeFile(written))
+            Assert.True(shape.PWShapePolygons.Single().PWShapePoints.Count >= 4)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub IsoXmlExportWritesTheTaskDataOfTheFarmsBoundaries()
+        Dim c = OpenField(selectFarm:=True, boundary:=MapDTO.MapTypeEnum.WorkingBoundary)
+        Try
+            ClickTile(New ExportView().ISOXMLButton)
+            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ISOXMLExportSelectOptions)().Single()
+            options.ExportBoundaryCheckBox.Checked = True
+            options.ExportVRTCheckBox.Checked = False
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim fields = c.Wizard.Controls.OfType(Of ISOXMLExportSelectFields)().Single()
+            Dim folder = TempFolder()
+            AnswerPathDialog(fields.FolderBrowserDialog, folder)
+            fields.ExportFolderButton.PerformClick()
+            Application.DoEvents()
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+
+            ' Boundaries go into the task data only with the VRT tasks they belong to.
+            Dim taskData = Directory.GetFiles(folder, "TASKDATA.XML", SearchOption.AllDirectories).Single()
+            Assert.Contains("ISO11783_TaskData", File.ReadAllText(taskData))
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TemplatePagesMoveToTheNextLastAndFirstPage()
+        Dim who = SignIn()
+        BlackBoxAPI.customerControllerApi.AddCustomer(who.Teams.First().Id, New NewCustomerDTO() With {.Name = "Hill Farm Ltd"})
+        Dim lime = BlackBoxAPI.inputProductControllerApi.AddLimeInput(who.Group.Id, New NewLimeInputDTO(0, 0, "Calcium lime", New NewNutrientElementsDTO(), Nothing) With {.LimeNV = 52})
+        For i = 1 To 27
+            BlackBoxAPI.vrtControllerApi.AddVRTemplate(who.Company.Id, who.Group.Id, New NewVRTemplateDTO(lime.Id, 5, "T" & i.ToString("00"), 6.5, New List(Of NewVRTBandDTO) From {New NewVRTBandDTO("#F9DA78", 6.0, 2)}))
+        Next
+        Dim main = BackEnd.OpenMain()
+        Try
+            main.AccountSettings.AccountSettingsButton.PerformClick()
+            Dim config = main.MainLayout1.configView
+            config.TemplateButton.PerformClick()
+            Dim templates = config.ConfigPanel.Controls.OfType(Of TemplateView)().Single()
+            Dim link = templates.FilterLinksView.GetFilterLinks().Single(Function(l) l.Text = "VR Lime")
+            GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(Nothing)})
+            Dim view = templates.MainTemplateView.Controls.OfType(Of VRTemplateView)().Single()
+            Dim pager = view.PaginationPanel.Controls.OfType(Of Pagination)().Single()
+            Dim names = Function() view.CardLayoutPanel.Controls.OfType(Of ConfigCard)().Select(Function(card) CType(card.Tag, VRTemplateDTO).Name).ToArray()
+            Assert.Equal(25, names().Length)
+
+            pager.nextPage.PerformClick()
+            Assert.Equal({"T26", "T27"}, names())
+            pager.firstPage.PerformClick()
+            Assert.Equal("T01", names().First())
+            pager.lastPage.PerformClick()
+            Assert.Equal({"T26", "T27"}, names())
+            pager.previousPage.PerformClick()
+            Assert.Equal(25, names().Length)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+End Class
