@@ -27,12 +27,27 @@ Public Class DataExchangeTests
     ''' Opens the main window for a new paid user with a customer, farm and field, selects the
     ''' field (or the farm) and brings the Data Exchange tab to the front.
     ''' </summary>
-    Private Shared Function OpenField(Optional selectFarm As Boolean = False, Optional boundary As MapDTO.MapTypeEnum? = Nothing) As Opened
+    Private Shared Function OpenField(Optional selectFarm As Boolean = False, Optional boundary As MapDTO.MapTypeEnum? = Nothing, Optional externalId As String = Nothing) As Opened
         Dim c As New Opened
         c.TeamId = SignIn().Teams.First().Id
-        c.Customer = BlackBoxAPI.customerControllerApi.AddCustomer(c.TeamId, New NewCustomerDTO() With {.Name = "Exchange Farms Ltd"})
-        c.Farm = BlackBoxAPI.farmControllerApi.AddFarm(c.TeamId, c.Customer.Id, New NewFarmDTO(name:="Vale Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
-        c.Field = BlackBoxAPI.fieldControllerApi.AddField(c.TeamId, c.Farm.Id, FieldHandler.BuildNewFieldDTO("Top Field", 0))
+        If externalId Is Nothing Then
+            c.Customer = BlackBoxAPI.customerControllerApi.AddCustomer(c.TeamId, New NewCustomerDTO() With {.Name = "Exchange Farms Ltd"})
+            c.Farm = BlackBoxAPI.farmControllerApi.AddFarm(c.TeamId, c.Customer.Id, New NewFarmDTO(name:="Vale Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
+            c.Field = BlackBoxAPI.fieldControllerApi.AddField(c.TeamId, c.Farm.Id, FieldHandler.BuildNewFieldDTO("Top Field", 0))
+        Else
+            ' Records linked to an outside system come in through the recording service with its references.
+            Dim settings = SolriNo.My.MySettings.Default
+            EndPoints.GetBlackBoxCoreService().Url = settings.BlackBox_Core_BBCoreWS_BlackBoxCore
+            EndPoints.GetRecordingService().Url = settings.BlackBox_Core_RecordingWS_Recording
+            BBCoreWSHelper.LogOut()
+            BBCoreWSHelper.GetCompanyId()
+            Dim customer = CustomerInfoWS.AddCustomerWithExternalId("Exchange Farms Ltd", "C" & externalId)
+            Dim farm = FarmInfoWS.AddFarmWithExternalId(customer.data.CustomerGuid, "Vale Farm", "F" & externalId)
+            FieldInfoWS.AddFieldWithExternalId(farm.data.FarmGuid, "Top Field", "L" & externalId)
+            c.Customer = BlackBoxAPI.customerControllerApi.GetCustomerByExternalReferenceId(c.TeamId, "C" & externalId)
+            c.Farm = BlackBoxAPI.farmControllerApi.GetFarmByExternalReferenceId(c.TeamId, "F" & externalId)
+            c.Field = BlackBoxAPI.fieldControllerApi.GetFieldByExternalReferenceId(c.TeamId, "L" & externalId)
+        End If
         c.Farm = BlackBoxAPI.farmControllerApi.GetFarmById(c.TeamId, c.Farm.Id)
         c.Main = BackEnd.OpenMain()
         Dim view = c.Main.MainLayout1.mainView.CustomerView
@@ -336,6 +351,49 @@ Public Class DataExchangeTests
             Dim taskData = Directory.GetFiles(folder, "TASKDATA.XML", SearchOption.AllDirectories).Single()
             Assert.Contains("ISO11783_TaskData", File.ReadAllText(taskData))
         Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FenviliaExportWritesGeoJsonAndTriesTheAccountsFtpServer()
+        FileHelper.SetupProgramDirectories()
+        Dim config = FileHelper.DataFolder & "FenviliaConfig.txt"
+        ' The account's server is this machine, on a port where no FTP server answers.
+        File.WriteAllLines(config, {SolriNo.Settings.base64Encode("127.0.0.1:1"), SolriNo.Settings.base64Encode("op"), SolriNo.Settings.base64Encode("pw"), "North Operator"})
+        Dim messages As New List(Of String)
+        Dim answering As New Timer With {.Interval = 50}
+        AddHandler answering.Tick, Sub()
+                                       Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
+                                       If box Is Nothing Then Return
+                                       messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                                       box.DialogResult = DialogResult.OK
+                                   End Sub
+        Dim c = OpenField(externalId:=Guid.NewGuid().ToString("N").Substring(0, 6))
+        Try
+            Dim files = MapBuilder.BuildBoundaryPWXML(c.Customer, c.Farm, c.Field, SquarePoints(-1.0))
+            Dim name = "TeamA-Cust-TopField-Boundary"
+            For Each f In files
+                File.Move(FileHelper.TempFolder & f, FileHelper.TempFolder & name & Path.GetExtension(f))
+            Next
+            APIFileIO.AddMapJobAndFiles(c.Customer, c.Field, files.Select(Function(f) name & Path.GetExtension(f)).ToList(), MapDTO.MapTypeEnum.FieldBoundary, 1, name)
+            Dim export As New ExportView
+            Assert.True(FenviliaSettings.IsFenviliaAccount())
+            ClickTile(export.FenviliaButton)
+            Dim page = c.Wizard.FormPanel.Controls.OfType(Of FenviliaExport)().Single()
+            Assert.Equal(1, page.ListOfFiles.Items.Count)
+            answering.Start()
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+
+            Dim json = File.ReadAllText(FileHelper.ExportFolder & "TeamA-Cust-TopField-Boundary.json")
+            Assert.Contains("FeatureCollection", json)
+            Assert.Contains("""L" & c.Field.ExternalLink.ReferenceId.Substring(1) & """", json)
+            Assert.StartsWith("Unable to connect to the Fenvilia server", messages(0))
+            Assert.Equal("1 files have been created", messages(1))
+        Finally
+            answering.Dispose()
+            File.Delete(config)
             c.Main.Dispose()
         End Try
     End Sub
