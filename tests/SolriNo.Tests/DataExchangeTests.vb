@@ -271,6 +271,50 @@ Public Class DataExchangeTests
     End Sub
 
     <Fact>
+    Public Sub ShapefileMultiFieldImportCreatesANamedFieldPerPolygon()
+        Dim folder = TempFolder()
+        Dim shape As New PWShape(1000, 5, -1.0, 52.0, -0.98, 52.001, 0, 0, 0, 0)
+        Dim table As New PWDBase(DBFFILETYPE.e_dBaseIII, 2026, 1, 1)
+        table.AddDBFField("FIELD", FieldType.Charactor, 30, 0)
+        For Each named In {(0, "North", -1.0), (1, "South", -0.99)}
+            Dim corners = Square(named.Item3)
+            shape.AddPolygonObject(corners(0).Item1, corners(0).Item2, corners(2).Item1, corners(2).Item2)
+            shape.AddPWShapeRecord(named.Item1 + 1, ShapeType.POLYGON)
+            For Each p In corners
+                shape.AddPointToPolygonObject(named.Item1, p.Item1, p.Item2)
+            Next
+            table.SetRecordValueForColumnForText(0, table.AddDBFRecord(), named.Item2, 30)
+        Next
+        Dim shapefile = Path.Combine(folder, "fields.shp")
+        shape.WriteShapeFile(shapefile)
+        shape.WriteShxFile(Path.ChangeExtension(shapefile, "shx"))
+        table.DBFWriteFile(Path.ChangeExtension(shapefile, "dbf"))
+        Dim c = OpenField()
+        Try
+            ClickTile(New ImportView().ShapeFileButton)
+            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeImportSelectOptions)().Single()
+            AnswerPathDialog(options.OpenFileDialog, shapefile)
+            options.BrowseButton.PerformClick()
+            Application.DoEvents()
+            ' A multi-field import works on the field's farm.
+            options.DataTypeListBox.SelectedItem = "Multi Field Boundary"
+            Application.DoEvents()
+            Assert.Equal("Farm: Vale Farm", options.SelectedFarmLabel.Text)
+            options.Column1ComboBox.SelectedItem = "FIELD"
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+
+            Dim fields = BlackBoxAPI.fieldControllerApi.GetFieldsByFarmId(c.TeamId, c.Farm.Id)
+            Assert.Equal({"North", "South", "Top Field"}, fields.Select(Function(f) f.Name).OrderBy(Function(n) n))
+            For Each field In fields.Where(Function(f) f.Name <> "Top Field")
+                Assert.Equal(MapDTO.MapTypeEnum.WorkingBoundary, BlackBoxAPI.mapControllerApi.GetMapsByFieldId(c.TeamId, field.Id).Single().MapType.Value)
+            Next
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub JobGridExportSelectedWritesTheSamplePlanAsShapefile()
         Dim c = OpenField()
         Try
