@@ -27,7 +27,7 @@ Public Class AddResults
     ''' True when the chosen template has any Cyst item.
     ''' </summary>
     Dim pcn As Boolean = False
-    Public Event ExitAddScreen(sender As Object, e As MouseEventArgs)
+    Public Event ExitAddScreen(sender As Object, e As EventArgs)
 
     Private WithEvents editingControl As TextBox
 
@@ -218,7 +218,7 @@ Public Class AddResults
     ''' </summary>
     Private Sub ResizeGrid()
         ' Adjust the size of the grid and scroll bars to stretch to the size needed but no wider, only appear when needed, and stay within the window
-        Dim myColumnCount = SampleGrid.Columns.GetColumnCount(DataGridViewElementStates.None)
+        Dim myColumnCount = SampleGrid.Columns.Count
         SampleGrid.Width = columnWidth * myColumnCount + 3
         If SampleGrid.Rows.Count > 10 Then SampleGrid.Width += 17
 
@@ -561,7 +561,7 @@ Public Class AddResults
                     Sub(point)
 
                         SampleGrid.Rows.Add(1)
-                        Dim newRow As DataGridViewRow = SampleGrid.Rows(SampleGrid.Rows.GetLastRow(DataGridViewElementStates.None))
+                        Dim newRow As DataGridViewRow = SampleGrid.Rows(SampleGrid.Rows.Count - 1)
 
                         newRow.Cells(0).Tag = point
                         newRow.Cells(0).Value = point.Text
@@ -610,7 +610,7 @@ Public Class AddResults
                 .Latitude = fieldCenter.Y
             }
             SampleGrid.Rows.Add(1)
-            Dim newRow As DataGridViewRow = SampleGrid.Rows(SampleGrid.Rows.GetLastRow(DataGridViewElementStates.None))
+            Dim newRow As DataGridViewRow = SampleGrid.Rows(SampleGrid.Rows.Count - 1)
             newRow.Cells(0).Tag = average
             newRow.Cells(0).Value = "Avg Result"
             newRow.Cells(0).ReadOnly = True

@@ -35,11 +35,11 @@ Public Class EnterResultsDialog
         ResultsPanel.Controls.Add(viewEditResults)
     End Sub
 
-    Private Sub AddButtonClicked(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub AddButtonClicked(sender As Object, e As EventArgs)
         showAddResults()
     End Sub
 
-    Private Sub ExitAddScreen(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ExitAddScreen(sender As Object, e As EventArgs)
         showViewEditResults()
     End Sub
 

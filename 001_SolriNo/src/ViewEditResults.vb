@@ -154,6 +154,8 @@ Public Class ViewEditResults
     Private Function GetLimeTemplateFromSelectedResults() As Long?
 
         Dim resultId As Long? = pHResultId()
+        ' A field with no results has no summary to read.
+        If resultId Is Nothing Then Return Nothing
         Dim reportSummary As ReportSummaryDTO = ExceptionHandling.HandleRequest(Function() BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItemWithDataShare(selectedCustomer.Team.Id, selectedField.Id, resultId.Value), Nothing, True, False).getData
         Dim selectedLimeTemplate As Long? = Nothing
         If reportSummary IsNot Nothing AndAlso DirectCast(reportSummary.VrtSummary, List(Of Object)).Count <> 0 Then
@@ -182,7 +184,7 @@ Public Class ViewEditResults
 
 
     ' Add Result
-    Public Event AddButtonClicked(sender As Object, e As MouseEventArgs)
+    Public Event AddButtonClicked(sender As Object, e As EventArgs)
     ''' <summary>
     ''' Adding a result is left to the host through AddButtonClicked.
     ''' </summary>
@@ -504,7 +506,7 @@ Public Class ViewEditResults
                     samplePoints.ForEach(Sub(point)
                                              SampleGrid.Rows.Add(1)
 
-                                             Dim row As DataGridViewRow = SampleGrid.Rows(SampleGrid.Rows.GetLastRow(DataGridViewElementStates.None))
+                                             Dim row As DataGridViewRow = SampleGrid.Rows(SampleGrid.Rows.Count - 1)
 
                                              row.Cells(0).Tag = point
                                              row.Cells(0).Value = point.Text
@@ -623,7 +625,7 @@ Public Class ViewEditResults
 
             SampleGrid.Rows.Add(1)
 
-            Dim avgRow As DataGridViewRow = SampleGrid.Rows(SampleGrid.Rows.GetLastRow(DataGridViewElementStates.None))
+            Dim avgRow As DataGridViewRow = SampleGrid.Rows(SampleGrid.Rows.Count - 1)
 
             avgRow.Cells(0).Tag = avgPoint
             avgRow.Cells(0).Value = "Avg Result"
@@ -670,7 +672,7 @@ Public Class ViewEditResults
     Private Sub resizeGrid()
 
         'Might need to change this "priority" slightly to accomodate window resize etc
-        Dim columnCount As Integer = SampleGrid.Columns.GetColumnCount(DataGridViewElementStates.None)
+        Dim columnCount As Integer = SampleGrid.Columns.Count
 
         ' Each column takes 106 px, plus 3 for borders and 17 for the vertical scrollbar past 10
         ' rows. For example, 5 columns give 533 px and fit the 562 px panel, while 6 columns give

@@ -361,6 +361,12 @@ public partial class BlackBoxServer
     {
         var o = (JObject) r.DeepClone();
         o["limeInputName"] = r["limeInputId"]?.Type == JTokenType.Integer ? Find("inputs", (long) r["limeInputId"])?["name"] : null;
+        // The client leaves zero values out; the back-end's bands hold them as 0.
+        foreach (JObject band in o["vrtBands"] as JArray ?? new JArray())
+        {
+            if (band["rate"] == null) band["rate"] = 0;
+            if (band["phValue"] == null) band["phValue"] = 0.0;
+        }
         return o;
     }
 
@@ -401,6 +407,8 @@ public partial class BlackBoxServer
         throw new ApiError(404, "Result test item " + id + " not found", "EntityNotFoundException");
     }
 
+    private JObject Ref(string table, JToken id) => id?.Type == JTokenType.Integer ? Find(table, (long) id) : null;
+
     private JObject SummaryOut(JObject r)
     {
         var (sample, item) = ResultTestItem((long) r["resultTestItemId"]);
@@ -412,7 +420,18 @@ public partial class BlackBoxServer
         // A summary saved without VRT summaries answers an empty list, as the back-end's does.
         if (!(o["vrtSummary"] is JArray)) o["vrtSummary"] = new JArray();
         foreach (JObject v in o["vrtSummary"] as JArray ?? new JArray())
+        {
             if (v["objectType"] == null) v["objectType"] = v["limeTemplateId"] != null || v["limeTemplate"] != null ? "VRTLimeSummary" : "VRTFertiliserSummary";
+            // The summaries are saved with ids and read with the records they name.
+            v["vrtJob"] = Out("jobs", Ref("jobs", v["vrtJobId"]));
+            v["limeTemplate"] = Ref("vrTemplates", v["limeTemplateId"]) is JObject t ? VrtOut(t) : null;
+            v["fertiliserInputProduct"] = Ref("inputs", v["fertiliserInputProductId"]) is JObject f ? InputOut(f) : null;
+            v["organicInputProduct"] = Ref("inputs", v["organicInputProductId"]) is JObject g ? InputOut(g) : null;
+            v["nutrientRecommendationValue"] = refData["crops"].SelectMany(c => c["recommendations"])
+                .FirstOrDefault(r => (long?) v["nutrientRecommendationValueId"] == (long) r["id"]);
+        }
+        if (o["contourSummary"] is JObject contour)
+            contour["contourMap"] = Out("maps", Ref("maps", contour["contourMapId"]));
         return o;
     }
 

@@ -345,9 +345,12 @@ public partial class BlackBoxServer
         n == "FieldId" ? f["id"] : n == "FieldName" ? f["name"] : n == "FieldGuid" ? f["guid"] : f["externalLink"]?["referenceId"]);
 
     private IEnumerable<XElement> CropOut(JToken c) => Fields("pkCropId CropName Variety Colour fkCompanyId CropGuid", n =>
-        n == "pkCropId" ? c["id"] : n == "CropName" ? c["cropName"] : n == "Colour" ? c["colour"] : n == "CropGuid" ? "crop-" + c["id"] : n == "Variety" ? "" : null);
+        n == "pkCropId" ? c["id"] : n == "CropName" ? c["cropName"] : n == "Colour" ? c["colour"] : n == "CropGuid" ? CropGuid(c) : n == "Variety" ? "" : null);
 
-    private JToken CropByGuid(string guid) => refData["crops"].FirstOrDefault(c => "crop-" + c["id"] == guid);
+    // The program parses crop guids (CropMapper), so each crop's guid is a GUID made from its id.
+    private static string CropGuid(JToken c) => c["id"] == null ? null : new Guid((int) c["id"], 0, 0, new byte[8]).ToString();
+
+    private JToken CropByGuid(string guid) => refData["crops"].FirstOrDefault(c => Eq(CropGuid(c), guid));
 
     private IEnumerable<XElement> CroppingOut(JObject cf) => new[]
     {

@@ -1,0 +1,147 @@
+Imports System.IO
+Imports System.Reflection
+Imports Alriria.BlackBoxAPI.Client.Model
+Imports SolriNo
+
+''' <summary>
+''' Sample results of a field (entered by hand, imported from a lab CSV, edited, deleted) with the
+''' maps and recommendations built from them, and the reports built from stored results.
+''' </summary>
+Public Class ResultsAndReportTests
+
+    ' Metres to degrees near 52N.
+    Private Shared ReadOnly DLat As Double = 1 / 111250.0
+    Private Shared ReadOnly DLon As Double = 1 / (111320.0 * Math.Cos(52 * Math.PI / 180))
+
+    Private Class FieldContext
+        Public Customer As CustomerDTO
+        Public Farm As FarmDTO
+        Public Field As FieldDTO
+        Public Main As frmMain
+        Public Plan As JobDTO
+        Public Template As SoilAnalysisTemplateDTO
+    End Class
+
+    ''' <summary>
+    ''' Signs in, shows the main window, adds a farm with a 100 m square field and its working
+    ''' boundary, a 25 m grid sample plan (16 points), a pH/P/K analysis template, a VR lime
+    ''' template and P and K fertilisers, and selects the field in the customer tree.
+    ''' </summary>
+    Private Shared Function OpenFieldWithPlan() As FieldContext
+        Dim who = SignIn()
+        Dim team = who.Teams.First()
+        ' The SOAP proxies may exist before BackEnd set their URLs (see MapTests).
+        EndPoints.GetBlackBoxCoreService().Url = SolriNo.My.MySettings.Default.BlackBox_Core_BBCoreWS_BlackBoxCore
+        EndPoints.GetRecordingService().Url = SolriNo.My.MySettings.Default.BlackBox_Core_RecordingWS_Recording
+        Dim c As New FieldContext
+        c.Main = BackEnd.OpenMain()
+        c.Customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Results Farms Ltd"})
+        c.Farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, c.Customer.Id, New NewFarmDTO(name:="Vale Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
+        c.Field = BlackBoxAPI.fieldControllerApi.AddField(team.Id, c.Farm.Id, FieldHandler.BuildNewFieldDTO("Top Field", 1))
+        c.Farm = BlackBoxAPI.farmControllerApi.GetFarmById(team.Id, c.Farm.Id)
+        Dim tree = c.Main.MainLayout1.mainView.CustomerView
+        tree.RefreshButton.PerformClick()
+        Application.DoEvents()
+        tree.TreeCustomerList.Nodes.Find(c.Customer.Id, False).First().Expand()
+        Application.DoEvents()
+        tree.selectFarmNode(c.Customer, c.Farm)
+        Application.DoEvents()
+        Dim square As New List(Of GMap.NET.PointLatLng) From {
+            New GMap.NET.PointLatLng(52.0, -1.0), New GMap.NET.PointLatLng(52.0, -1.0 + 100 * DLon),
+            New GMap.NET.PointLatLng(52.0 + 100 * DLat, -1.0 + 100 * DLon), New GMap.NET.PointLatLng(52.0 + 100 * DLat, -1.0)}
+        MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, square, MapDTO.MapTypeEnum.WorkingBoundary)
+        Dim boundary = MapHandler.GetAllWorkingBoundariesForField(c.Customer, c.Field).Single()
+        MapHandler.GetMissingMapFiles(c.Customer, boundary)
+        frmCreateSamplePlan.BuildGrid(0, 25, boundary)
+        c.Plan = JobBuilder.UploadSampleJob(c.Customer, c.Farm, c.Field, NewPointJob.NewPointJobPoints, "Grid Based")
+        tree.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+        Application.DoEvents()
+
+        Dim user = CoreSecurity.LoggedInUserContext
+        c.Template = BlackBoxAPI.soilAnalysisTemplateControllerApi.AddSoilAnalysisTemplate(user.Company.Id, user.Group.Id, New NewSoilAnalysisTemplateDTO("pH P K", New List(Of Long) From {1, 2, 3}))
+        Dim lime = BlackBoxAPI.inputProductControllerApi.AddLimeInput(user.Group.Id, New NewLimeInputDTO(Nothing, 52, "Calcium lime", New NewNutrientElementsDTO()))
+        BlackBoxAPI.vrtControllerApi.AddVRTemplate(user.Company.Id, user.Group.Id, New NewVRTemplateDTO(lime.Id, 5, "Chalk", 6.5,
+            New List(Of NewVRTBandDTO) From {New NewVRTBandDTO("#FF0000", 6.5, 0), New NewVRTBandDTO("#FFFF00", 6.0, 2), New NewVRTBandDTO("#00FF00", 0, 4)}))
+        BlackBoxAPI.inputProductControllerApi.AddFertiliserInput(user.Group.Id, New NewFertiliserInputDTO(Nothing, "Triple super phosphate", New NewNutrientElementsDTO(p2O5:=46)))
+        BlackBoxAPI.inputProductControllerApi.AddFertiliserInput(user.Group.Id, New NewFertiliserInputDTO(Nothing, "Muriate of potash", New NewNutrientElementsDTO(k2O:=60)))
+        Return c
+    End Function
+
+    ''' <summary>Types a value into a grid cell through the grid's editing box, as the user does.</summary>
+    Private Shared Sub Type(grid As DataGridView, row As Integer, column As Integer, text As String)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
+        grid.BeginEdit(True)
+        CType(grid.EditingControl, TextBox).Text = text
+        grid.EndEdit()
+    End Sub
+
+    Private Shared Function Combo(Of T)(box As ComboBox, label As String) As Integer
+        Return box.Items.Cast(Of KeyValuePair(Of T, String))().ToList().FindIndex(Function(item) item.Value.StartsWith(label))
+    End Function
+
+    <Fact>
+    Public Sub ResultsEnteredByHandAreSavedWithContourMapsAndRecommendations()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim cropping As New List(Of String)
+            Dim typed As Integer
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().AddResultsButton.PerformClick()
+                    Dim add = dialog.ResultsPanel.Controls.OfType(Of AddResults)().Single()
+                    add.SamplePlanComboBox.SelectedIndex = Combo(Of JobDTO)(add.SamplePlanComboBox, "Grid Based")
+                    add.SoilAnalysisTemplateComboBox.SelectedIndex = Combo(Of SoilAnalysisTemplateDTO)(add.SoilAnalysisTemplateComboBox, "pH P K")
+                    Dim grid = add.SampleGrid
+                    typed = grid.Rows.Count - 1
+                    For row = 0 To typed - 1
+                        Type(grid, row, 1, (5.6 + 0.1 * row).ToString())
+                        Type(grid, row, 2, (10 + 2 * row).ToString())
+                        Type(grid, row, 3, (100 + 10 * row).ToString())
+                    Next
+                    add.CreateContourMapsCheckBox.Checked = True
+                    add.CreateVRRecommendationsCheckBox.Checked = True
+                    ' P/K recommendations ask for the cropping and the products.
+                    Dialogs.OnShown(Of PKCroppingDialog)(
+                        Sub(pk)
+                            pk.Year1CropView.CropComboBox.SelectedIndex = Combo(Of CropDTO)(pk.Year1CropView.CropComboBox, "Spring Barley")
+                            cropping.Add(pk.Year1CropView.ProjectedYieldTextBox.Text)
+                            pk.Year1CropView.Option1ComboBox.SelectedIndex = 1
+                            pk.Year1CropView.Option2ComboBox.SelectedIndex = 1
+                            pk.PProductCombo.SelectedIndex = Combo(Of Object)(pk.PProductCombo, "Triple")
+                            pk.KProductCombo.SelectedIndex = Combo(Of Object)(pk.KProductCombo, "Muriate")
+                            pk.LimeTemplateCombo.SelectedIndex = 1
+                            pk.OKButton.PerformClick()
+                        End Sub)
+                    add.SaveButton.PerformClick()
+                    Application.DoEvents()
+                    dialog.Close()
+                End Sub)
+            c.Main.MainLayout1.mainView.CustomerView.FieldContextMenuViewAddSampleResults.PerformClick()
+            Application.DoEvents()
+
+            ' The crop's recommended yield is offered.
+            Assert.Equal({"5.5"}, cropping)
+            Dim teamId = c.Customer.Team.Id
+            Dim stored = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id).Single()
+            Assert.Equal(c.Plan.Id, stored.SamplePlanJobId)
+            Assert.Equal({"pH", "P", "K"}, stored.ResultTestItems.Select(Function(i) i.TestItem.Element))
+            ' One point per sample row (the average row is not saved as a point).
+            Assert.Equal(typed, stored.ResultTestItems(0).ResultPoints.Count)
+            ' Each item's summary holds its contour map and its VR jobs.
+            Dim maps = BlackBoxAPI.mapControllerApi.GetMapsByFieldId(teamId, c.Field.Id)
+            Dim jobs = BlackBoxAPI.jobControllerApi.GetJobsByFieldId(teamId, c.Field.Id)
+            For Each item In stored.ResultTestItems
+                Dim summary = BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItem(teamId, item.Id)
+                Assert.Contains(maps, Function(m) m.Id = summary.ContourSummary.ContourMap.Id)
+                Assert.Equal(CDbl(item.ResultPoints(0).PointValue), CDbl(summary.ContourSummary.MinSample), 2)
+                Assert.NotEmpty(summary.VrtSummary)
+                For Each vrt In summary.VrtSummary
+                    Assert.Contains(jobs, Function(j) j.Id = vrt.VrtJob.Id)
+                Next
+            Next
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+End Class
