@@ -774,7 +774,14 @@ public partial class BlackBoxServer
             R("DELETE", prefix, x =>
             {
                 foreach (var i in Get("sampleResults", x.L("id"))["resultTestItems"])
-                    foreach (var s in Rows("reportSummaries").Where(s => (long) s["resultTestItemId"] == (long) i["id"]).ToList()) s.Remove();
+                    foreach (var s in Rows("reportSummaries").Where(s => (long) s["resultTestItemId"] == (long) i["id"]).ToList())
+                    {
+                        // The contour map and VR jobs built from the result go with it.
+                        if (Ref("maps", s["contourSummary"]?["contourMapId"]) != null) DropItem("maps", (long) s["contourSummary"]["contourMapId"]);
+                        foreach (var v in s["vrtSummary"] as JArray ?? new JArray())
+                            if (Ref("jobs", v["vrtJobId"]) != null) DropItem("jobs", (long) v["vrtJobId"]);
+                        s.Remove();
+                    }
                 return Delete("sampleResults", x.L("id"));
             });
         }

@@ -79,6 +79,28 @@ Public Class ResultsAndReportTests
         Return box.Items.Cast(Of KeyValuePair(Of T, String))().ToList().FindIndex(Function(item) item.Value.StartsWith(label))
     End Function
 
+    ''' <summary>
+    ''' Answers the next showing of a file dialog (Mono draws it in its own form): the user types
+    ''' the name into the dialog's name box and presses Open.
+    ''' </summary>
+    Private Shared Sub AnswerFileDialog(dialog As FileDialog, path As String)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim form = TryCast(GetType(CommonDialog).GetField("form", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), Form)
+                                   If form Is Nothing OrElse Not form.Visible Then Return
+                                   timer.Stop()
+                                   timer.Dispose()
+                                   CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox).Text = path
+                                   GetType(FileDialog).GetMethod("OnClickOpenSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dialog, {Nothing, EventArgs.Empty})
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Clicks a control that has no PerformClick (a panel), as the user does.</summary>
+    Private Shared Sub Click(target As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
+    End Sub
+
     <Fact>
     Public Sub ResultsEnteredByHandAreSavedWithContourMapsAndRecommendations()
         Dim c = OpenFieldWithPlan()
@@ -139,6 +161,98 @@ Public Class ResultsAndReportTests
                     Assert.Contains(jobs, Function(j) j.Id = vrt.VrtJob.Id)
                 Next
             Next
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LabResultsImportedFromCsvFillTheGridAndAreSaved()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim csv = Path.Combine(FileHelper.TempFolder.Replace("\"c, Path.DirectorySeparatorChar), "lab_" & c.Field.Id & ".csv")
+            Dim warnings As New List(Of String)
+            Dim grid As New List(Of String)
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().AddResultsButton.PerformClick()
+                    Dim add = dialog.ResultsPanel.Controls.OfType(Of AddResults)().Single()
+                    add.SamplePlanComboBox.SelectedIndex = Combo(Of JobDTO)(add.SamplePlanComboBox, "Grid Based")
+                    add.SoilAnalysisTemplateComboBox.SelectedIndex = Combo(Of SoilAnalysisTemplateDTO)(add.SoilAnalysisTemplateComboBox, "pH P K")
+                    ' A lab file in the plan's point order, with Mg and OM the template lacks.
+                    Dim lines As New List(Of String) From {"Sample Ref,pH,P,K,Mg,OM,OM LOI"}
+                    For row = 0 To add.SampleGrid.Rows.Count - 2
+                        lines.Add(String.Format("{0},{1},{2},{3},80,3.1,", row + 1, 6 + row / 10, 20 + row, 150 + row))
+                    Next
+                    File.WriteAllLines(csv, lines)
+                    AnswerFileDialog(add.openFile, csv)
+                    AnswerMessageBox(DialogResult.Yes, warnings)
+                    Click(add.ImportResultsPanel)
+                    grid.AddRange(add.SampleGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell)().Skip(1).Select(Function(cell) CStr(cell.Value)))))
+                    add.CreateContourMapsCheckBox.Checked = False
+                    add.CreateVRRecommendationsCheckBox.Checked = False
+                    add.SaveButton.PerformClick()
+                    Application.DoEvents()
+                    dialog.Close()
+                End Sub)
+            c.Main.MainLayout1.mainView.CustomerView.FieldContextMenuViewAddSampleResults.PerformClick()
+            Application.DoEvents()
+
+            Assert.Contains("Mg", warnings.Single())
+            ' Each sample row holds its file row; the average row the column means.
+            Assert.Equal("6 20 150", grid(0))
+            Assert.Equal("6.1 21 151", grid(1))
+            Dim stored = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(c.Customer.Team.Id, c.Field.Id).Single()
+            Assert.Equal({"6", "6.1"}, stored.ResultTestItems(0).ResultPoints.Take(2).Select(Function(p) p.PointValue))
+            Assert.Equal(grid.Count - 1, stored.ResultTestItems(2).ResultPoints.Count)
+            ' No maps were asked for: the summary holds none.
+            Assert.Null(BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItem(c.Customer.Team.Id, stored.ResultTestItems(0).Id).ContourSummary)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SavedResultsAreEditedWithANewContourMapAndThenDeletedWithIt()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim teamId = c.Customer.Team.Id
+            ' A pH result for the plan's points as the lab returned it.
+            Dim points = NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (6 + i / 10).ToString())).ToList()
+            BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(teamId, c.Field.Id, New NewSampleResultDTO(Nothing, Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 1)}, c.Plan.Id, "pH") With {.CreationDate = Date.Today.AddDays(-3)})
+            Dim messages As New List(Of String)
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    Dim view = dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single()
+                    Type(view.SampleGrid, 0, 1, "5.2")
+                    view.CreateContourMapsCheckBox.Checked = True
+                    view.SaveButton.PerformClick()
+                    Application.DoEvents()
+                    dialog.Close()
+                End Sub)
+            Dim menu = c.Main.MainLayout1.mainView.CustomerView.FieldContextMenuViewAddSampleResults
+            menu.PerformClick()
+            Application.DoEvents()
+
+            Dim stored = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id).Single()
+            Assert.Equal("5.2", stored.ResultTestItems(0).ResultPoints(0).PointValue)
+            Dim contour = BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItem(teamId, stored.ResultTestItems(0).Id).ContourSummary
+            Assert.Equal(5.2, CDbl(contour.MinSample), 2)
+            Assert.Contains(BlackBoxAPI.mapControllerApi.GetMapsByFieldId(teamId, c.Field.Id), Function(m) m.Id = contour.ContourMap.Id)
+
+            ' Deleting the result (after the warning) takes its contour map with it.
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    AnswerMessageBox(DialogResult.Yes, messages)
+                    dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().DeleteButton.PerformClick()
+                    Application.DoEvents()
+                    dialog.Close()
+                End Sub)
+            menu.PerformClick()
+            Application.DoEvents()
+            Assert.StartsWith("Any contour maps", messages.Single())
+            Assert.Empty(BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id))
+            Assert.DoesNotContain(BlackBoxAPI.mapControllerApi.GetMapsByFieldId(teamId, c.Field.Id), Function(m) m.Id = contour.ContourMap.Id)
         Finally
             c.Main.Dispose()
         End Try
