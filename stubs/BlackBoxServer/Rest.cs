@@ -444,7 +444,25 @@ public partial class BlackBoxServer
         else Update("reportSummaries", (long) rec["id"], x.Body);
         foreach (JObject v in rec["vrtSummary"] as JArray ?? new JArray())
             if (v["id"] == null) v["id"] = NextId();
+        // The back-end works out the soil indices of P, K and Mg samples from the group's bands
+        // (pH has none).
+        if (rec["contourSummary"] is JObject contour)
+        {
+            var element = (string) ResultTestItem(itemId).item["testItem"]?["element"];
+            var kind = element == "P" ? "p" : element == "K" ? "k" : element == "Mg" ? "mg" : null;
+            var bands = kind == null ? null : Bands((long) Get("teams", x.L("teamId"))["groupId"], kind);
+            foreach (var n in new[] { "min", "max", "avg" })
+                contour[n + "Index"] = bands == null ? 0.0 : SoilIndex(bands, (double?) contour[n + "Sample"] ?? 0.0);
+        }
         return SummaryOut(rec);
+    }
+
+    /// <summary>The index of the first band (by upper value) holding the value: "2-" and "2+" count as 2.</summary>
+    private static double SoilIndex(JToken bands, double value)
+    {
+        var sorted = bands.OrderBy(b => (double) b["value"]).ToList();
+        var band = sorted.FirstOrDefault(b => value <= (double) b["value"]) ?? sorted.Last();
+        return double.TryParse(new string(((string) band["index"] ?? "").TakeWhile(char.IsDigit).ToArray()), out var index) ? index : 0.0;
     }
 
     private JObject AllocatedOut(JObject job)

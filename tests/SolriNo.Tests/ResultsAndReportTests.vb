@@ -101,6 +101,49 @@ Public Class ResultsAndReportTests
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Clicks a tile of the Reports tab as the user does; returns the wizard.</summary>
+    Private Shared Function ClickReportTile(main As frmMain, tileName As String) As WizardView
+        main.MainLayout1.mainView.tabMain.SelectedTab = main.MainLayout1.mainView.tabReports
+        Application.DoEvents()
+        Dim layout = main.MainLayout1.mainView.ReportLayout
+        Dim reportView = GetType(ReportLayout).GetField("reportView", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(layout)
+        Click(CType(GetType(AllReportView).GetProperty(tileName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(reportView), Control))
+        Application.DoEvents()
+        Return layout.wizardView
+    End Function
+
+    ''' <summary>Types the name into the next InputBox (Mono's is a form titled as asked) and presses OK.</summary>
+    Private Shared Sub AnswerInputBox(title As String, name As String)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = title)
+                                   If box Is Nothing Then Return
+                                   timer.Stop()
+                                   timer.Dispose()
+                                   Dim all As New List(Of Control)
+                                   Dim walk As Action(Of Control) = Sub(parent)
+                                                                        For Each child As Control In parent.Controls
+                                                                            all.Add(child)
+                                                                            walk(child)
+                                                                        Next
+                                                                    End Sub
+                                   walk(box)
+                                   all.OfType(Of TextBox)().First().Text = name
+                                   all.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>The text of a PDF, read by pdftotext.</summary>
+    Private Shared Function PdfText(pdf As String) As String
+        Dim info As New Diagnostics.ProcessStartInfo("pdftotext", """" & pdf.Replace("\"c, Path.DirectorySeparatorChar) & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using run = Diagnostics.Process.Start(info)
+            Dim text = run.StandardOutput.ReadToEnd()
+            run.WaitForExit()
+            Return text
+        End Using
+    End Function
+
     <Fact>
     Public Sub ResultsEnteredByHandAreSavedWithContourMapsAndRecommendations()
         Dim c = OpenFieldWithPlan()
@@ -253,6 +296,45 @@ Public Class ResultsAndReportTests
             Assert.StartsWith("Any contour maps", messages.Single())
             Assert.Empty(BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id))
             Assert.DoesNotContain(BlackBoxAPI.mapControllerApi.GetMapsByFieldId(teamId, c.Field.Id), Function(m) m.Id = contour.ContourMap.Id)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DetailedPhReportIsBuiltFromTheStoredResultAndItsMaps()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim teamId = c.Customer.Team.Id
+            Dim user = CoreSecurity.LoggedInUserContext
+            ' A pH result with its contour map and lime plan, as results entry builds them.
+            Dim points = NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (5.5 + i / 10).ToString())).ToList()
+            Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(teamId, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 1)}, c.Plan.Id, "pH"))
+            Dim lime = BlackBoxAPI.vrtControllerApi.QueryVRTemplatesByGroupId(user.Company.Id, user.Group.Id, TemplateHandler.GetPageableByName(0, 10), Nothing).Content.Single()
+            BuildMaps.Init()
+            BuildMaps.ProcesspH(c.Customer, c.Farm, c.Field, c.Plan, result.ResultTestItems(0), True, True, lime)
+            BuildMaps.Final(c.Customer)
+            Dim templates = FileHelper.TemplateFolder & "pHReport.json"
+            If File.Exists(templates) Then File.Delete(templates)
+
+            Dim wizard = ClickReportTile(c.Main, "pHFarmReportTable")
+            Assert.Equal("Detailed pH Report for Vale Farm", wizard.titleLabel.Text)
+            Dim options = wizard.FormPanel.Controls.OfType(Of FarmSoilReportOptions)().Single()
+            For Each section In {options.FarmMapCheckBox, options.FarmNutrientStatusCheckBox, options.FieldNutrientStatusCheckBox, options.ApplicationMapsCheckBox, options.Year1CheckBox, options.SummartCheckBox}
+                section.Checked = True
+            Next
+            AnswerInputBox("Options", "Field pH")
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim page = wizard.Controls.OfType(Of FarmReportpHOnlySelectFields)().Single()
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim pdf = CStr(wizard.wizardData(0))
+            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
+            wizard.WizardCancelButton.PerformClick()
+            Dim text = PdfText(pdf)
+            Assert.Contains("Top Field", text)
+            Assert.Contains("5.5", text)
         Finally
             c.Main.Dispose()
         End Try
