@@ -589,7 +589,7 @@ Public Class PCNReportBuilder
         ' If no snapshot file exists, the page still gets its frame, range legend and summary, but
         ' no map.
         If mapFilename <> "" AndAlso System.IO.File.Exists(mapFilename) Then
-            PCNReportBuilder.images.Add(New Bitmap(mapFilename))
+            PCNReportBuilder.images.Add(New Bitmap(mapFilename.Replace("\"c, System.IO.Path.DirectorySeparatorChar)))
             ' The map is a square placed inside the frame. On A4 (width about 595, margin about
             ' 30) it is drawn at x about 119 and y about 208, with a side of about 357.
             doc.DrawImage(PCNReportBuilder.images.Last, New Rectangle(margin * 4, pageWidth * 0.35, pageWidth - margin * 8, pageWidth - margin * 8), ContentAlignment.TopLeft, ImageSizeModeEnum.Scale)

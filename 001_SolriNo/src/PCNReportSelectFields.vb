@@ -141,7 +141,7 @@ Public Class PCNReportSelectFields
         Dim testItems As List(Of TestItemDTO) = responsePayload.getData
 
         ' make certain it is the correct category 
-        Dim testItemsPCN As List(Of TestItemDTO) = testItems.Where(Function(testItem) testItem.Category.Equals(TestItemDTO.CategoryEnum.SOIL)).ToList()
+        Dim testItemsPCN As List(Of TestItemDTO) = testItems.Where(Function(testItem) testItem.Category.Equals(TestItemDTO.CategoryEnum.PCN)).ToList()
         ' An item is kept only if its element matches none of the five names.
         Return testItemsPCN.Where(Function(items)
                                       If Not LCase(items.Element).Equals(LCase("Globodera - Viable Cysts")) Then

@@ -67,7 +67,10 @@ Public Class Snapshot
     Public Shared Sub CreateSnapshotFromPWXMLUsingMercatorForPCNNoZoneMap(ByVal boundaryFilename As String, ByVal width As Integer, ByVal height As Integer, ByVal result As PCNResult, ByVal outputFilename As String)
         Dim bitmap As Bitmap = RenderResultPoints(boundaryFilename, Nothing, width, height, result?.ResultPoints)
         If bitmap IsNot Nothing Then
-            bitmap.Save(outputFilename, ImageFormat.Png)
+            ' Saved through a managed stream: GDI+ would take the folder's backslashes literally.
+            Using stream As New IO.FileStream(outputFilename, IO.FileMode.Create)
+                bitmap.Save(stream, ImageFormat.Png)
+            End Using
             bitmap.Dispose()
         End If
     End Sub
@@ -75,7 +78,9 @@ Public Class Snapshot
     Public Shared Sub CreateSnapshotFromPWXMLUsingMercatorForPCN(ByVal zoneFilename As String, ByVal width As Integer, ByVal height As Integer, ByVal result As PCNResult, ByVal outputFilename As String, ByVal boundaryFilename As String)
         Dim bitmap As Bitmap = RenderResultPoints(boundaryFilename, zoneFilename, width, height, result?.ResultPoints)
         If bitmap IsNot Nothing Then
-            bitmap.Save(outputFilename, ImageFormat.Png)
+            Using stream As New IO.FileStream(outputFilename, IO.FileMode.Create)
+                bitmap.Save(stream, ImageFormat.Png)
+            End Using
             bitmap.Dispose()
         End If
     End Sub

@@ -144,6 +144,20 @@ Public Class ResultsAndReportTests
         End Using
     End Function
 
+    ''' <summary>
+    ''' Stores a PCN result for the plan's points (eggs, cysts and the two species of cyst) as
+    ''' a lab returns it, and opens the Reports tab's wizard of the tile.
+    ''' </summary>
+    Private Shared Function StorePcnResultAndOpen(c As FieldContext, tileName As String) As WizardView
+        Dim items As New List(Of NewResultTestItemDTO)
+        For Each testItem In {7L, 9L, 10L, 11L, 12L, 13L, 14L, 15L, 16L}
+            Dim itemId = testItem
+            items.Add(New NewResultTestItemDTO(False, NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (itemId + i Mod 4).ToString())).ToList(), itemId))
+        Next
+        BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(c.Customer.Team.Id, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, items, c.Plan.Id, "PCN"))
+        Return ClickReportTile(c.Main, tileName)
+    End Function
+
     <Fact>
     Public Sub ResultsEnteredByHandAreSavedWithContourMapsAndRecommendations()
         Dim c = OpenFieldWithPlan()
@@ -335,6 +349,55 @@ Public Class ResultsAndReportTests
             Dim text = PdfText(pdf)
             Assert.Contains("Top Field", text)
             Assert.Contains("5.5", text)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PcnReportIsBuiltFromTheStoredPcnResult()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim templates = Path.Combine(Alriria.BlackBoxAPI.Client.Client.FileUtils.getAlririaDirectory, "BlackBoxCore", "templates", "PCNReport.json")
+            If File.Exists(templates) Then File.Delete(templates)
+            Dim wizard = StorePcnResultAndOpen(c, "PCNReportTable")
+            Dim options = wizard.FormPanel.Controls.OfType(Of PCNReportOptions)().Single()
+            For Each section In {options.FarmMapCheckBox, options.ResultSummaryCheckBox, options.SummaryDeadCheckBox, options.FieldPCNMapsCheckBox, options.PCNEggsCheckBox, options.PCNCystsCheckBox}
+                section.Checked = True
+            Next
+            AnswerInputBox("Options", "PCN spring")
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim page = wizard.Controls.OfType(Of PCNReportSelectFields)().Single()
+            Assert.Equal(1, page.CheckedListBoxOfFields.CheckedItems.Count)
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim pdf = CStr(wizard.wizardData(0))
+            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
+            wizard.WizardCancelButton.PerformClick()
+            Dim text = PdfText(pdf)
+            Assert.Contains("Top Field", text)
+            Assert.Contains("PCN spring", File.ReadAllText(templates))
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PcnSpeciesReportIsBuiltFromTheStoredPcnResult()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim wizard = StorePcnResultAndOpen(c, "PCNSpeciesReportTable")
+            Dim page = wizard.FormPanel.Controls.OfType(Of PCNSpeciesReportSelectFields)().Single()
+            Assert.Equal(1, page.CheckedListBoxOfFields.CheckedItems.Count)
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim pdf = CStr(wizard.wizardData(0))
+            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
+            wizard.WizardCancelButton.PerformClick()
+            Dim text = PdfText(pdf)
+            Assert.Contains("Top Field", text)
+            Assert.Contains("Globodera", text)
         Finally
             c.Main.Dispose()
         End Try
