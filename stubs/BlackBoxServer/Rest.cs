@@ -361,6 +361,12 @@ public partial class BlackBoxServer
     {
         var o = (JObject) r.DeepClone();
         o["limeInputName"] = r["limeInputId"]?.Type == JTokenType.Integer ? Find("inputs", (long) r["limeInputId"])?["name"] : null;
+        // The client leaves zero values out; the back-end's bands hold them as 0.
+        foreach (JObject band in o["vrtBands"] as JArray ?? new JArray())
+        {
+            if (band["rate"] == null) band["rate"] = 0;
+            if (band["phValue"] == null) band["phValue"] = 0.0;
+        }
         return o;
     }
 
@@ -401,6 +407,8 @@ public partial class BlackBoxServer
         throw new ApiError(404, "Result test item " + id + " not found", "EntityNotFoundException");
     }
 
+    private JObject Ref(string table, JToken id) => id?.Type == JTokenType.Integer ? Find(table, (long) id) : null;
+
     private JObject SummaryOut(JObject r)
     {
         var (sample, item) = ResultTestItem((long) r["resultTestItemId"]);
@@ -412,7 +420,18 @@ public partial class BlackBoxServer
         // A summary saved without VRT summaries answers an empty list, as the back-end's does.
         if (!(o["vrtSummary"] is JArray)) o["vrtSummary"] = new JArray();
         foreach (JObject v in o["vrtSummary"] as JArray ?? new JArray())
+        {
             if (v["objectType"] == null) v["objectType"] = v["limeTemplateId"] != null || v["limeTemplate"] != null ? "VRTLimeSummary" : "VRTFertiliserSummary";
+            // The summaries are saved with ids and read with the records they name.
+            v["vrtJob"] = Out("jobs", Ref("jobs", v["vrtJobId"]));
+            v["limeTemplate"] = Ref("vrTemplates", v["limeTemplateId"]) is JObject t ? VrtOut(t) : null;
+            v["fertiliserInputProduct"] = Ref("inputs", v["fertiliserInputProductId"]) is JObject f ? InputOut(f) : null;
+            v["organicInputProduct"] = Ref("inputs", v["organicInputProductId"]) is JObject g ? InputOut(g) : null;
+            v["nutrientRecommendationValue"] = refData["crops"].SelectMany(c => c["recommendations"])
+                .FirstOrDefault(r => (long?) v["nutrientRecommendationValueId"] == (long) r["id"]);
+        }
+        if (o["contourSummary"] is JObject contour)
+            contour["contourMap"] = Out("maps", Ref("maps", contour["contourMapId"]));
         return o;
     }
 
@@ -425,7 +444,25 @@ public partial class BlackBoxServer
         else Update("reportSummaries", (long) rec["id"], x.Body);
         foreach (JObject v in rec["vrtSummary"] as JArray ?? new JArray())
             if (v["id"] == null) v["id"] = NextId();
+        // The back-end works out the soil indices of P, K and Mg samples from the group's bands
+        // (pH has none).
+        if (rec["contourSummary"] is JObject contour)
+        {
+            var element = (string) ResultTestItem(itemId).item["testItem"]?["element"];
+            var kind = element == "P" ? "p" : element == "K" ? "k" : element == "Mg" ? "mg" : null;
+            var bands = kind == null ? null : Bands((long) Get("teams", x.L("teamId"))["groupId"], kind);
+            foreach (var n in new[] { "min", "max", "avg" })
+                contour[n + "Index"] = bands == null ? 0.0 : SoilIndex(bands, (double?) contour[n + "Sample"] ?? 0.0);
+        }
         return SummaryOut(rec);
+    }
+
+    /// <summary>The index of the first band (by upper value) holding the value: "2-" and "2+" count as 2.</summary>
+    private static double SoilIndex(JToken bands, double value)
+    {
+        var sorted = bands.OrderBy(b => (double) b["value"]).ToList();
+        var band = sorted.FirstOrDefault(b => value <= (double) b["value"]) ?? sorted.Last();
+        return double.TryParse(new string(((string) band["index"] ?? "").TakeWhile(char.IsDigit).ToArray()), out var index) ? index : 0.0;
     }
 
     private JObject AllocatedOut(JObject job)
@@ -755,7 +792,14 @@ public partial class BlackBoxServer
             R("DELETE", prefix, x =>
             {
                 foreach (var i in Get("sampleResults", x.L("id"))["resultTestItems"])
-                    foreach (var s in Rows("reportSummaries").Where(s => (long) s["resultTestItemId"] == (long) i["id"]).ToList()) s.Remove();
+                    foreach (var s in Rows("reportSummaries").Where(s => (long) s["resultTestItemId"] == (long) i["id"]).ToList())
+                    {
+                        // The contour map and VR jobs built from the result go with it.
+                        if (Ref("maps", s["contourSummary"]?["contourMapId"]) != null) DropItem("maps", (long) s["contourSummary"]["contourMapId"]);
+                        foreach (var v in s["vrtSummary"] as JArray ?? new JArray())
+                            if (Ref("jobs", v["vrtJobId"]) != null) DropItem("jobs", (long) v["vrtJobId"]);
+                        s.Remove();
+                    }
                 return Delete("sampleResults", x.L("id"));
             });
         }

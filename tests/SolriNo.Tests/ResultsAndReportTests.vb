@@ -1,0 +1,406 @@
+Imports System.IO
+Imports System.Reflection
+Imports Alriria.BlackBoxAPI.Client.Model
+Imports SolriNo
+
+''' <summary>
+''' Sample results of a field (entered by hand, imported from a lab CSV, edited, deleted) with the
+''' maps and recommendations built from them, and the reports built from stored results.
+''' </summary>
+Public Class ResultsAndReportTests
+
+    ' Metres to degrees near 52N.
+    Private Shared ReadOnly DLat As Double = 1 / 111250.0
+    Private Shared ReadOnly DLon As Double = 1 / (111320.0 * Math.Cos(52 * Math.PI / 180))
+
+    Private Class FieldContext
+        Public Customer As CustomerDTO
+        Public Farm As FarmDTO
+        Public Field As FieldDTO
+        Public Main As frmMain
+        Public Plan As JobDTO
+        Public Template As SoilAnalysisTemplateDTO
+    End Class
+
+    ''' <summary>
+    ''' Signs in, shows the main window, adds a farm with a 100 m square field and its working
+    ''' boundary, a 25 m grid sample plan (16 points), a pH/P/K analysis template, a VR lime
+    ''' template and P and K fertilisers, and selects the field in the customer tree.
+    ''' </summary>
+    Private Shared Function OpenFieldWithPlan() As FieldContext
+        Dim who = SignIn()
+        Dim team = who.Teams.First()
+        ' The SOAP proxies may exist before BackEnd set their URLs (see MapTests).
+        EndPoints.GetBlackBoxCoreService().Url = SolriNo.My.MySettings.Default.BlackBox_Core_BBCoreWS_BlackBoxCore
+        EndPoints.GetRecordingService().Url = SolriNo.My.MySettings.Default.BlackBox_Core_RecordingWS_Recording
+        Dim c As New FieldContext
+        c.Main = BackEnd.OpenMain()
+        c.Customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Results Farms Ltd"})
+        c.Farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, c.Customer.Id, New NewFarmDTO(name:="Vale Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
+        c.Field = BlackBoxAPI.fieldControllerApi.AddField(team.Id, c.Farm.Id, FieldHandler.BuildNewFieldDTO("Top Field", 1))
+        c.Farm = BlackBoxAPI.farmControllerApi.GetFarmById(team.Id, c.Farm.Id)
+        Dim tree = c.Main.MainLayout1.mainView.CustomerView
+        tree.RefreshButton.PerformClick()
+        Application.DoEvents()
+        tree.TreeCustomerList.Nodes.Find(c.Customer.Id, False).First().Expand()
+        Application.DoEvents()
+        tree.selectFarmNode(c.Customer, c.Farm)
+        Application.DoEvents()
+        Dim square As New List(Of GMap.NET.PointLatLng) From {
+            New GMap.NET.PointLatLng(52.0, -1.0), New GMap.NET.PointLatLng(52.0, -1.0 + 100 * DLon),
+            New GMap.NET.PointLatLng(52.0 + 100 * DLat, -1.0 + 100 * DLon), New GMap.NET.PointLatLng(52.0 + 100 * DLat, -1.0)}
+        MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, square, MapDTO.MapTypeEnum.WorkingBoundary)
+        Dim boundary = MapHandler.GetAllWorkingBoundariesForField(c.Customer, c.Field).Single()
+        MapHandler.GetMissingMapFiles(c.Customer, boundary)
+        frmCreateSamplePlan.BuildGrid(0, 25, boundary)
+        c.Plan = JobBuilder.UploadSampleJob(c.Customer, c.Farm, c.Field, NewPointJob.NewPointJobPoints, "Grid Based")
+        tree.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+        Application.DoEvents()
+
+        Dim user = CoreSecurity.LoggedInUserContext
+        c.Template = BlackBoxAPI.soilAnalysisTemplateControllerApi.AddSoilAnalysisTemplate(user.Company.Id, user.Group.Id, New NewSoilAnalysisTemplateDTO("pH P K", New List(Of Long) From {1, 2, 3}))
+        Dim lime = BlackBoxAPI.inputProductControllerApi.AddLimeInput(user.Group.Id, New NewLimeInputDTO(Nothing, 52, "Calcium lime", New NewNutrientElementsDTO()))
+        BlackBoxAPI.vrtControllerApi.AddVRTemplate(user.Company.Id, user.Group.Id, New NewVRTemplateDTO(lime.Id, 5, "Chalk", 6.5,
+            New List(Of NewVRTBandDTO) From {New NewVRTBandDTO("#FF0000", 6.5, 0), New NewVRTBandDTO("#FFFF00", 6.0, 2), New NewVRTBandDTO("#00FF00", 0, 4)}))
+        BlackBoxAPI.inputProductControllerApi.AddFertiliserInput(user.Group.Id, New NewFertiliserInputDTO(Nothing, "Triple super phosphate", New NewNutrientElementsDTO(p2O5:=46)))
+        BlackBoxAPI.inputProductControllerApi.AddFertiliserInput(user.Group.Id, New NewFertiliserInputDTO(Nothing, "Muriate of potash", New NewNutrientElementsDTO(k2O:=60)))
+        Return c
+    End Function
+
+    ''' <summary>Types a value into a grid cell through the grid's editing box, as the user does.</summary>
+    Private Shared Sub Type(grid As DataGridView, row As Integer, column As Integer, text As String)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
+        grid.BeginEdit(True)
+        CType(grid.EditingControl, TextBox).Text = text
+        grid.EndEdit()
+    End Sub
+
+    Private Shared Function Combo(Of T)(box As ComboBox, label As String) As Integer
+        Return box.Items.Cast(Of KeyValuePair(Of T, String))().ToList().FindIndex(Function(item) item.Value.StartsWith(label))
+    End Function
+
+    ''' <summary>
+    ''' Answers the next showing of a file dialog (Mono draws it in its own form): the user types
+    ''' the name into the dialog's name box and presses Open.
+    ''' </summary>
+    Private Shared Sub AnswerFileDialog(dialog As FileDialog, path As String)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim form = TryCast(GetType(CommonDialog).GetField("form", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), Form)
+                                   If form Is Nothing OrElse Not form.Visible Then Return
+                                   timer.Stop()
+                                   timer.Dispose()
+                                   CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox).Text = path
+                                   GetType(FileDialog).GetMethod("OnClickOpenSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dialog, {Nothing, EventArgs.Empty})
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Clicks a control that has no PerformClick (a panel), as the user does.</summary>
+    Private Shared Sub Click(target As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Clicks a tile of the Reports tab as the user does; returns the wizard.</summary>
+    Private Shared Function ClickReportTile(main As frmMain, tileName As String) As WizardView
+        main.MainLayout1.mainView.tabMain.SelectedTab = main.MainLayout1.mainView.tabReports
+        Application.DoEvents()
+        Dim layout = main.MainLayout1.mainView.ReportLayout
+        Dim reportView = GetType(ReportLayout).GetField("reportView", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(layout)
+        Click(CType(GetType(AllReportView).GetProperty(tileName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(reportView), Control))
+        Application.DoEvents()
+        Return layout.wizardView
+    End Function
+
+    ''' <summary>Types the name into the next InputBox (Mono's is a form titled as asked) and presses OK.</summary>
+    Private Shared Sub AnswerInputBox(title As String, name As String)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = title)
+                                   If box Is Nothing Then Return
+                                   timer.Stop()
+                                   timer.Dispose()
+                                   Dim all As New List(Of Control)
+                                   Dim walk As Action(Of Control) = Sub(parent)
+                                                                        For Each child As Control In parent.Controls
+                                                                            all.Add(child)
+                                                                            walk(child)
+                                                                        Next
+                                                                    End Sub
+                                   walk(box)
+                                   all.OfType(Of TextBox)().First().Text = name
+                                   all.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>The text of a PDF, read by pdftotext.</summary>
+    Private Shared Function PdfText(pdf As String) As String
+        Dim info As New Diagnostics.ProcessStartInfo("pdftotext", """" & pdf.Replace("\"c, Path.DirectorySeparatorChar) & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using run = Diagnostics.Process.Start(info)
+            Dim text = run.StandardOutput.ReadToEnd()
+            run.WaitForExit()
+            Return text
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Stores a PCN result for the plan's points (eggs, cysts and the two species of cyst) as
+    ''' a lab returns it, and opens the Reports tab's wizard of the tile.
+    ''' </summary>
+    Private Shared Function StorePcnResultAndOpen(c As FieldContext, tileName As String) As WizardView
+        Dim items As New List(Of NewResultTestItemDTO)
+        For Each testItem In {7L, 9L, 10L, 11L, 12L, 13L, 14L, 15L, 16L}
+            Dim itemId = testItem
+            items.Add(New NewResultTestItemDTO(False, NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (itemId + i Mod 4).ToString())).ToList(), itemId))
+        Next
+        BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(c.Customer.Team.Id, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, items, c.Plan.Id, "PCN"))
+        Return ClickReportTile(c.Main, tileName)
+    End Function
+
+    <Fact>
+    Public Sub ResultsEnteredByHandAreSavedWithContourMapsAndRecommendations()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim cropping As New List(Of String)
+            Dim typed As Integer
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().AddResultsButton.PerformClick()
+                    Dim add = dialog.ResultsPanel.Controls.OfType(Of AddResults)().Single()
+                    add.SamplePlanComboBox.SelectedIndex = Combo(Of JobDTO)(add.SamplePlanComboBox, "Grid Based")
+                    add.SoilAnalysisTemplateComboBox.SelectedIndex = Combo(Of SoilAnalysisTemplateDTO)(add.SoilAnalysisTemplateComboBox, "pH P K")
+                    Dim grid = add.SampleGrid
+                    typed = grid.Rows.Count - 1
+                    For row = 0 To typed - 1
+                        Type(grid, row, 1, (5.6 + 0.1 * row).ToString())
+                        Type(grid, row, 2, (10 + 2 * row).ToString())
+                        Type(grid, row, 3, (100 + 10 * row).ToString())
+                    Next
+                    add.CreateContourMapsCheckBox.Checked = True
+                    add.CreateVRRecommendationsCheckBox.Checked = True
+                    ' P/K recommendations ask for the cropping and the products.
+                    Dialogs.OnShown(Of PKCroppingDialog)(
+                        Sub(pk)
+                            pk.Year1CropView.CropComboBox.SelectedIndex = Combo(Of CropDTO)(pk.Year1CropView.CropComboBox, "Spring Barley")
+                            cropping.Add(pk.Year1CropView.ProjectedYieldTextBox.Text)
+                            pk.Year1CropView.Option1ComboBox.SelectedIndex = 1
+                            pk.Year1CropView.Option2ComboBox.SelectedIndex = 1
+                            pk.PProductCombo.SelectedIndex = Combo(Of Object)(pk.PProductCombo, "Triple")
+                            pk.KProductCombo.SelectedIndex = Combo(Of Object)(pk.KProductCombo, "Muriate")
+                            pk.LimeTemplateCombo.SelectedIndex = 1
+                            pk.OKButton.PerformClick()
+                        End Sub)
+                    add.SaveButton.PerformClick()
+                    Application.DoEvents()
+                    dialog.Close()
+                End Sub)
+            c.Main.MainLayout1.mainView.CustomerView.FieldContextMenuViewAddSampleResults.PerformClick()
+            Application.DoEvents()
+
+            ' The crop's recommended yield is offered.
+            Assert.Equal({"5.5"}, cropping)
+            Dim teamId = c.Customer.Team.Id
+            Dim stored = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id).Single()
+            Assert.Equal(c.Plan.Id, stored.SamplePlanJobId)
+            Assert.Equal({"pH", "P", "K"}, stored.ResultTestItems.Select(Function(i) i.TestItem.Element))
+            ' One point per sample row (the average row is not saved as a point).
+            Assert.Equal(typed, stored.ResultTestItems(0).ResultPoints.Count)
+            ' Each item's summary holds its contour map and its VR jobs.
+            Dim maps = BlackBoxAPI.mapControllerApi.GetMapsByFieldId(teamId, c.Field.Id)
+            Dim jobs = BlackBoxAPI.jobControllerApi.GetJobsByFieldId(teamId, c.Field.Id)
+            For Each item In stored.ResultTestItems
+                Dim summary = BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItem(teamId, item.Id)
+                Assert.Contains(maps, Function(m) m.Id = summary.ContourSummary.ContourMap.Id)
+                Assert.Equal(CDbl(item.ResultPoints(0).PointValue), CDbl(summary.ContourSummary.MinSample), 2)
+                Assert.NotEmpty(summary.VrtSummary)
+                For Each vrt In summary.VrtSummary
+                    Assert.Contains(jobs, Function(j) j.Id = vrt.VrtJob.Id)
+                Next
+            Next
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LabResultsImportedFromCsvFillTheGridAndAreSaved()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim csv = Path.Combine(FileHelper.TempFolder.Replace("\"c, Path.DirectorySeparatorChar), "lab_" & c.Field.Id & ".csv")
+            Dim warnings As New List(Of String)
+            Dim grid As New List(Of String)
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().AddResultsButton.PerformClick()
+                    Dim add = dialog.ResultsPanel.Controls.OfType(Of AddResults)().Single()
+                    add.SamplePlanComboBox.SelectedIndex = Combo(Of JobDTO)(add.SamplePlanComboBox, "Grid Based")
+                    add.SoilAnalysisTemplateComboBox.SelectedIndex = Combo(Of SoilAnalysisTemplateDTO)(add.SoilAnalysisTemplateComboBox, "pH P K")
+                    ' A lab file in the plan's point order, with Mg and OM the template lacks.
+                    Dim lines As New List(Of String) From {"Sample Ref,pH,P,K,Mg,OM,OM LOI"}
+                    For row = 0 To add.SampleGrid.Rows.Count - 2
+                        lines.Add(String.Format("{0},{1},{2},{3},80,3.1,", row + 1, 6 + row / 10, 20 + row, 150 + row))
+                    Next
+                    File.WriteAllLines(csv, lines)
+                    AnswerFileDialog(add.openFile, csv)
+                    AnswerMessageBox(DialogResult.Yes, warnings)
+                    Click(add.ImportResultsPanel)
+                    grid.AddRange(add.SampleGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell)().Skip(1).Select(Function(cell) CStr(cell.Value)))))
+                    add.CreateContourMapsCheckBox.Checked = False
+                    add.CreateVRRecommendationsCheckBox.Checked = False
+                    add.SaveButton.PerformClick()
+                    Application.DoEvents()
+                    dialog.Close()
+                End Sub)
+            c.Main.MainLayout1.mainView.CustomerView.FieldContextMenuViewAddSampleResults.PerformClick()
+            Application.DoEvents()
+
+            Assert.Contains("Mg", warnings.Single())
+            ' Each sample row holds its file row; the average row the column means.
+            Assert.Equal("6 20 150", grid(0))
+            Assert.Equal("6.1 21 151", grid(1))
+            Dim stored = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(c.Customer.Team.Id, c.Field.Id).Single()
+            Assert.Equal({"6", "6.1"}, stored.ResultTestItems(0).ResultPoints.Take(2).Select(Function(p) p.PointValue))
+            Assert.Equal(grid.Count - 1, stored.ResultTestItems(2).ResultPoints.Count)
+            ' No maps were asked for: the summary holds none.
+            Assert.Null(BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItem(c.Customer.Team.Id, stored.ResultTestItems(0).Id).ContourSummary)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SavedResultsAreEditedWithANewContourMapAndThenDeletedWithIt()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim teamId = c.Customer.Team.Id
+            ' A pH result for the plan's points as the lab returned it.
+            Dim points = NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (6 + i / 10).ToString())).ToList()
+            BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(teamId, c.Field.Id, New NewSampleResultDTO(Nothing, Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 1)}, c.Plan.Id, "pH") With {.CreationDate = Date.Today.AddDays(-3)})
+            Dim messages As New List(Of String)
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    Dim view = dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single()
+                    Type(view.SampleGrid, 0, 1, "5.2")
+                    view.CreateContourMapsCheckBox.Checked = True
+                    view.SaveButton.PerformClick()
+                    Application.DoEvents()
+                    dialog.Close()
+                End Sub)
+            Dim menu = c.Main.MainLayout1.mainView.CustomerView.FieldContextMenuViewAddSampleResults
+            menu.PerformClick()
+            Application.DoEvents()
+
+            Dim stored = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id).Single()
+            Assert.Equal("5.2", stored.ResultTestItems(0).ResultPoints(0).PointValue)
+            Dim contour = BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItem(teamId, stored.ResultTestItems(0).Id).ContourSummary
+            Assert.Equal(5.2, CDbl(contour.MinSample), 2)
+            Assert.Contains(BlackBoxAPI.mapControllerApi.GetMapsByFieldId(teamId, c.Field.Id), Function(m) m.Id = contour.ContourMap.Id)
+
+            ' Deleting the result (after the warning) takes its contour map with it.
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    AnswerMessageBox(DialogResult.Yes, messages)
+                    dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().DeleteButton.PerformClick()
+                    Application.DoEvents()
+                    dialog.Close()
+                End Sub)
+            menu.PerformClick()
+            Application.DoEvents()
+            Assert.StartsWith("Any contour maps", messages.Single())
+            Assert.Empty(BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id))
+            Assert.DoesNotContain(BlackBoxAPI.mapControllerApi.GetMapsByFieldId(teamId, c.Field.Id), Function(m) m.Id = contour.ContourMap.Id)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DetailedPhReportIsBuiltFromTheStoredResultAndItsMaps()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim teamId = c.Customer.Team.Id
+            Dim user = CoreSecurity.LoggedInUserContext
+            ' A pH result with its contour map and lime plan, as results entry builds them.
+            Dim points = NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (5.5 + i / 10).ToString())).ToList()
+            Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(teamId, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 1)}, c.Plan.Id, "pH"))
+            Dim lime = BlackBoxAPI.vrtControllerApi.QueryVRTemplatesByGroupId(user.Company.Id, user.Group.Id, TemplateHandler.GetPageableByName(0, 10), Nothing).Content.Single()
+            BuildMaps.Init()
+            BuildMaps.ProcesspH(c.Customer, c.Farm, c.Field, c.Plan, result.ResultTestItems(0), True, True, lime)
+            BuildMaps.Final(c.Customer)
+            Dim templates = FileHelper.TemplateFolder & "pHReport.json"
+            If File.Exists(templates) Then File.Delete(templates)
+
+            Dim wizard = ClickReportTile(c.Main, "pHFarmReportTable")
+            Assert.Equal("Detailed pH Report for Vale Farm", wizard.titleLabel.Text)
+            Dim options = wizard.FormPanel.Controls.OfType(Of FarmSoilReportOptions)().Single()
+            For Each section In {options.FarmMapCheckBox, options.FarmNutrientStatusCheckBox, options.FieldNutrientStatusCheckBox, options.ApplicationMapsCheckBox, options.Year1CheckBox, options.SummartCheckBox}
+                section.Checked = True
+            Next
+            AnswerInputBox("Options", "Field pH")
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim page = wizard.Controls.OfType(Of FarmReportpHOnlySelectFields)().Single()
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim pdf = CStr(wizard.wizardData(0))
+            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
+            wizard.WizardCancelButton.PerformClick()
+            Dim text = PdfText(pdf)
+            Assert.Contains("Top Field", text)
+            Assert.Contains("5.5", text)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PcnReportIsBuiltFromTheStoredPcnResult()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim templates = Path.Combine(Alriria.BlackBoxAPI.Client.Client.FileUtils.getAlririaDirectory, "BlackBoxCore", "templates", "PCNReport.json")
+            If File.Exists(templates) Then File.Delete(templates)
+            Dim wizard = StorePcnResultAndOpen(c, "PCNReportTable")
+            Dim options = wizard.FormPanel.Controls.OfType(Of PCNReportOptions)().Single()
+            For Each section In {options.FarmMapCheckBox, options.ResultSummaryCheckBox, options.SummaryDeadCheckBox, options.FieldPCNMapsCheckBox, options.PCNEggsCheckBox, options.PCNCystsCheckBox}
+                section.Checked = True
+            Next
+            AnswerInputBox("Options", "PCN spring")
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim page = wizard.Controls.OfType(Of PCNReportSelectFields)().Single()
+            Assert.Equal(1, page.CheckedListBoxOfFields.CheckedItems.Count)
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim pdf = CStr(wizard.wizardData(0))
+            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
+            wizard.WizardCancelButton.PerformClick()
+            Dim text = PdfText(pdf)
+            Assert.Contains("Top Field", text)
+            Assert.Contains("PCN spring", File.ReadAllText(templates))
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PcnSpeciesReportIsBuiltFromTheStoredPcnResult()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim wizard = StorePcnResultAndOpen(c, "PCNSpeciesReportTable")
+            Dim page = wizard.FormPanel.Controls.OfType(Of PCNSpeciesReportSelectFields)().Single()
+            Assert.Equal(1, page.CheckedListBoxOfFields.CheckedItems.Count)
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim pdf = CStr(wizard.wizardData(0))
+            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
+            wizard.WizardCancelButton.PerformClick()
+            Dim text = PdfText(pdf)
+            Assert.Contains("Top Field", text)
+            Assert.Contains("Globodera", text)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+End Class
