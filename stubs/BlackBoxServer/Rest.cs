@@ -108,13 +108,20 @@ public partial class BlackBoxServer
         return new JObject
         {
             ["id"] = u["id"], ["firstName"] = u["firstName"], ["lastName"] = u["lastName"], ["email"] = u["email"],
-            ["status"] = "ACTIVE", ["enabled"] = true, ["roles"] = new JArray(new JObject { ["name"] = u["role"] }),
+            ["status"] = "ACTIVE", ["enabled"] = true, ["roles"] = new JArray(new[] { u["role"] }.Concat(alririaAdmins.Contains((long) u["id"]) ? new JToken[] { "ALRIRIAADMIN" } : new JToken[0])
+                .Select(role => new JObject { ["name"] = role })),
             ["teams"] = new JArray(u["teamIds"].Select(t => Find("teams", (long) t)).Where(t => t != null)
                 .Select(t => new JObject { ["id"] = t["id"], ["name"] = t["name"] })),
             ["group"] = new JObject { ["id"] = group["id"], ["name"] = group["name"] },
             ["company"] = new JObject { ["id"] = company["id"], ["name"] = company["name"], ["mainAddress"] = company["mainAddress"] },
             ["otl"] = false, ["objectType"] = objectType
         };
+    }
+
+    /// <summary>Refuses a user without the ALRIRIAADMIN role.</summary>
+    private void RequireAdmin()
+    {
+        if (!alririaAdmins.Contains((long) me["id"])) throw new ApiError(403, "Access is denied", "AccessDeniedException");
     }
 
     private static string ProjectionType(Ctx x, string fallback)
@@ -460,7 +467,38 @@ public partial class BlackBoxServer
             return null;
         });
         R("POST", "/api/auth/refresh", x => null);
-        R("GET", "/api/users/me", x => UserOut(me, ProjectionType(x, "AppUserWithMoreDetail")));
+        R("GET", "/api/users/me", x =>
+        {
+            var o = UserOut(me, ProjectionType(x, "AppUserWithMoreDetail"));
+            o["otl"] = Rows("sessions").Any(s => (string) s["token"] == x.H.Request.Cookies["SESSION"]?.Value && (bool?) s["otl"] == true);
+            return o;
+        });
+        // Alriria administrators: find a user, make a one-time login for them and sign in with it
+        // (a new session, marked otl, whose cookie replaces the administrator's).
+        R("GET", "/api/admin/users", x =>
+        {
+            RequireAdmin();
+            return UserOut(Rows("users").FirstOrDefault(u => Eq((string) u["email"], x.Q["email"]))
+                           ?? throw new ApiError(404, "No user with this e-mail address", "EntityNotFoundException"), "AppUser");
+        });
+        R("POST", "/api/admin/users/{userId}/one-time-login", x =>
+        {
+            RequireAdmin();
+            var token = Guid.NewGuid().ToString("N");
+            Add("oneTimeLogins", new JObject { ["token"] = token, ["userId"] = Get("users", x.L("userId"))["id"] });
+            return token;
+        });
+        R("POST", "/api/admin/one-time-login", x =>
+        {
+            RequireAdmin();
+            var otl = Rows("oneTimeLogins").FirstOrDefault(o => (string) o["token"] == (string) x.Body?["token"])
+                      ?? throw new ApiError(400, "The one-time login is not valid", "InvalidTokenException");
+            otl.Remove();
+            var token = Guid.NewGuid().ToString("N");
+            Add("sessions", new JObject { ["token"] = token, ["userId"] = otl["userId"], ["otl"] = true });
+            x.H.Response.AddHeader("Set-Cookie", "SESSION=" + token + "; Path=/; HttpOnly");
+            return null;
+        });
         R("GET", "/api/users/{userId}", x => UserOut(Get("users", x.L("userId")), ProjectionType(x, "AppUser")));
         R("GET", "/api/teams/{teamId}/users", x => Page(x, "users", Rows("users").Where(u => u["teamIds"].Any(t => (long) t == x.L("teamId"))),
             u => UserOut(u, ProjectionType(x, "AppUser"))));

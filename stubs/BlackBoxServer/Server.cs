@@ -44,6 +44,7 @@ public partial class BlackBoxServer
 {
     private readonly object gate = new object();
     private readonly Dictionary<long, JObject> paid = new Dictionary<long, JObject>();
+    private readonly HashSet<long> alririaAdmins = new HashSet<long>();
     private HttpListener listener;
     private Thread thread;
     private JObject db;
@@ -113,6 +114,15 @@ public partial class BlackBoxServer
                 ["hasExpired"] = false, ["enterprise"] = true, ["farmArea"] = 100000.0, ["farms"] = 1000,
                 ["modules"] = new JArray(modules.Select(m => new JObject { ["moduleType"] = JToken.FromObject(m) }))
             };
+    }
+
+    /// <summary>
+    /// Gives a user the ALRIRIAADMIN role (kept in memory only). Test use only: nothing in the
+    /// running server calls this.
+    /// </summary>
+    public void SetAlririaAdmin(long userId)
+    {
+        lock (gate) alririaAdmins.Add(userId);
     }
 
     /// <summary>

@@ -1,0 +1,160 @@
+Imports System.Reflection
+Imports Alriria.BlackBoxAPI.Client.Model
+Imports SolriNo
+
+''' <summary>
+''' Support login, crop seasons, VR template edit and the Field Records pages' dialogs (farm and
+''' field recording views) against the stand-in.
+''' </summary>
+Public Class RecordingAndDialogTests
+
+    ''' <summary>Signs a new paid user in (with one customer) and opens the main window and the SOAP session.</summary>
+    Private Shared Function OpenMain(Optional ByRef who As AppUserWithMoreDetailDTO = Nothing) As frmMain
+        who = SignIn()
+        ' With no customer the tree's placeholder keeps Mono's message queue busy.
+        BlackBoxAPI.customerControllerApi.AddCustomer(who.Teams.First().Id, New NewCustomerDTO() With {.Name = "Vale Farms"})
+        Dim main = BackEnd.OpenMain()
+        ' Mono may create the shared proxies before BackEnd sets their URLs.
+        EndPoints.GetRecordingService().Url = SolriNo.My.MySettings.Default.BlackBox_Core_RecordingWS_Recording
+        EndPoints.GetBlackBoxCoreService().Url = SolriNo.My.MySettings.Default.BlackBox_Core_BBCoreWS_BlackBoxCore
+        BBCoreWSHelper.LogOut()
+        Return main
+    End Function
+
+    ''' <summary>Adds a farm with one 5 ha field to the customer and selects the farm in the tree.</summary>
+    Private Shared Function SelectNewFarm(main As frmMain, who As AppUserWithMoreDetailDTO, ByRef customer As CustomerDTO, ByRef field As FieldDTO) As FarmDTO
+        Dim team = who.Teams.First()
+        customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Hill Farms Ltd"})
+        Dim farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, customer.Id, New NewFarmDTO(name:="Hill Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
+        field = BlackBoxAPI.fieldControllerApi.AddField(team.Id, farm.Id, FieldHandler.BuildNewFieldDTO("Long Meadow", 5, 5))
+        farm = BlackBoxAPI.farmControllerApi.GetFarmById(team.Id, farm.Id)
+        Dim view = main.MainLayout1.mainView.CustomerView
+        view.RefreshButton.PerformClick()
+        Application.DoEvents()
+        view.TreeCustomerList.Nodes.Find(customer.Id, False).First().Expand()
+        Application.DoEvents()
+        main.MainLayout1.mainView.tabMain.SelectedTab = main.MainLayout1.mainView.tabFieldRecords
+        view.selectFarmNode(customer, farm)
+        Application.DoEvents()
+        Return farm
+    End Function
+
+    Private Shared Function Page(Of T As Control)(main As frmMain) As T
+        Return main.MainLayout1.mainView.RecordingLayout.Controls.OfType(Of T)().Single()
+    End Function
+
+    <Fact>
+    Public Sub SupportLoginSignsTheAdministratorInAsAnotherUser()
+        Dim other = SignIn()
+        BlackBoxAPI.customerControllerApi.AddCustomer(other.Teams.First().Id, New NewCustomerDTO() With {.Name = "Other Farms"})
+        Dim admin = SignIn()
+        Server.SetAlririaAdmin(admin.Id)
+        BlackBoxAPI.customerControllerApi.AddCustomer(admin.Teams.First().Id, New NewCustomerDTO() With {.Name = "Support Farms"})
+        Dim main = BackEnd.OpenMain()
+        Try
+            Assert.True(main.OneTimeLoginToolStripMenuItem.Available)
+            Dim errors As New List(Of String)
+            Dialogs.OnShown(Of OTLDialog)(Sub(dialog)
+                                              dialog.EmailInput.Text = other.Email
+                                              dialog.SearchButton.PerformClick()
+                                              dialog.LoginAsButton.PerformClick()
+                                              If dialog.DialogResult <> DialogResult.OK Then
+                                                  errors.Add(dialog.ErrorLabel.Text)
+                                                  dialog.CloseButton.PerformClick()
+                                              End If
+                                          End Sub)
+            main.HelpMenu.ShowDropDown()
+            main.OneTimeLoginToolStripMenuItem.PerformClick()
+            Assert.Empty(errors)
+            Assert.Equal(other.Id, CoreSecurity.LoggedInUserContext.Id)
+            Assert.True(CoreSecurity.AttemptWhoAmi().Otl)
+            Assert.Contains("Other Farms", main.MainLayout1.mainView.CustomerView.TreeCustomerList.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CropSeasonIsAddedAndChosenForRecording()
+        Dim main = OpenMain()
+        Try
+            Dim name = "Harvest " & Guid.NewGuid().ToString("N").Substring(0, 6)
+            Dialogs.OnShown(Of CropSeasonDialog)(Sub(dialog)
+                                                     dialog.NameInput.Text = name
+                                                     dialog.AddSeasonButton.PerformClick()
+                                                     dialog.SelectButton.PerformClick()
+                                                     If dialog.DialogResult <> DialogResult.OK Then dialog.CloseButton.PerformClick()
+                                                 End Sub)
+            main.ToolsMenu.ShowDropDown()
+            main.ToolsMenuCropSeason.PerformClick()
+            Dim chosen = CropSeasonStore.GetCropSeasonStateForForm(FieldRecordingView.CropSeasonFormName)
+            Assert.Equal(name, chosen.Name)
+            Dim stored = CropSeasonWS.recordingWS.GetCropSeasonByUserGUID(BBCoreWSHelper.APIKey, BBCoreWSHelper.UserGuidCheck.ToString()).data
+            Assert.Contains(stored, Function(season) season.Name = name AndAlso Guid.Parse(season.CropSeasonGUID) = chosen.Guid)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub VRLimeTemplateIsEdited()
+        Dim who As AppUserWithMoreDetailDTO = Nothing
+        Dim main = OpenMain(who)
+        Try
+            Dim lime = BlackBoxAPI.inputProductControllerApi.AddLimeInput(who.Group.Id, New NewLimeInputDTO(0, 0, "Calcium lime", New NewNutrientElementsDTO(), Nothing) With {.LimeNV = 52})
+            main.AccountSettings.AccountSettingsButton.PerformClick()
+            Dim config = main.MainLayout1.configView
+            config.TemplateButton.PerformClick()
+            Dim templates = config.ConfigPanel.Controls.OfType(Of TemplateView)().Single()
+            Dim link = templates.FilterLinksView.GetFilterLinks().Single(Function(l) l.Text = "VR Lime")
+            GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(Nothing)})
+            templates.MainTemplateView.Controls.OfType(Of VRTemplateView)().Single().AddTemplateButton.PerformClick()
+            Dim add = config.formView.formContent.Controls.OfType(Of AddVRTemplateForm)().Single()
+            add.TemplateNameInput.Text = "Chalk"
+            add.LimeInputDropDown.SelectedIndex = 1
+            add.NumberOfBands.Value = 3
+            add.UpdateButton.PerformClick()
+            config.formView.SaveButton.PerformClick()
+
+            Dim card = templates.MainTemplateView.Controls.OfType(Of VRTemplateView)().Single().CardLayoutPanel.Controls.OfType(Of ConfigCard)().Single()
+            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(card, {EventArgs.Empty})
+            Dim edit = config.formView.formContent.Controls.OfType(Of EditVRTemplateForm)().Single()
+            Assert.Equal(3, edit.phDataGrid.Rows.Count)
+            edit.TemplateNameInput.Text = "Chalk 2"
+            edit.phDataGrid.Rows(1).Cells(1).Value = 3
+            config.formView.SaveButton.PerformClick()
+            Dim stored = BlackBoxAPI.vrtControllerApi.QueryVRTemplatesByGroupId(who.Company.Id, who.Group.Id, TemplateHandler.GetPageableByName(0, 100), Nothing).Content.Single()
+            Assert.Equal("Chalk 2", stored.Name)
+            Assert.Equal(3.0, stored.VrtBands(1).Rate)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DuplicateFarmStoresTheNewFarmWithItsFields()
+        Dim who As AppUserWithMoreDetailDTO = Nothing
+        Dim main = OpenMain(who)
+        Try
+            Dim customer As CustomerDTO = Nothing, field As FieldDTO = Nothing
+            Dim farm = SelectNewFarm(main, who, customer, field)
+            Dim errors As New List(Of String)
+            Dialogs.OnShown(Of DuplicateFarm)(Sub(dialog)
+                                                  dialog.NewFarmNameTextBox.Text = "Hill Farm 2"
+                                                  dialog.SaveButton.PerformClick()
+                                                  If dialog.ErrorLabel.Visible Then
+                                                      errors.Add(dialog.ErrorLabel.Text)
+                                                      dialog.CloseButton.PerformClick()
+                                                  End If
+                                              End Sub)
+            Page(Of FarmRecordingView)(main).DuplicateFarmButton.PerformClick()
+            Assert.Empty(errors)
+            Dim farms = BlackBoxAPI.farmControllerApi.GetFarmsByCustomerId(customer.Team.Id, customer.Id)
+            Dim copy = farms.Single(Function(f) f.Name = "Hill Farm 2")
+            Assert.Equal({"Long Meadow"}, BlackBoxAPI.farmControllerApi.GetFarmById(customer.Team.Id, copy.Id).Fields.Select(Function(f) f.Name))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+End Class
