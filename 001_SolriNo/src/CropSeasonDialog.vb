@@ -41,7 +41,7 @@ Public Class CropSeasonDialog
             MessageBox.Show("Please enter a name for the crop season.", "Crop Season", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
         End If
-        If FormValidation.isDateGreaterThan(FromDatePicker.Value.Date, ToDatePicker.Value.Date) Then
+        If FormValidation.isDateGreaterThan(ToDatePicker.Value.Date, FromDatePicker.Value.Date) Then
             MessageBox.Show("The season must end after it starts.", "Crop Season", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
         End If
