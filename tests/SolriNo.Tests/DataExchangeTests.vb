@@ -148,6 +148,30 @@ Public Class DataExchangeTests
         Return Square(lon).Select(Function(p) New GMap.NET.PointLatLng(p.Item2, p.Item1)).ToList()
     End Function
 
+    ''' <summary>
+    ''' Writes a shapefile of 100 m squares side by side, one per value, with the values in a
+    ''' column of its table, through the program's own shapefile writers.
+    ''' </summary>
+    Private Shared Function WritePolygons(column As String, type As FieldType, values As String()) As String
+        Dim shape As New PWShape(1000, 5, -1.0, 52.0, -0.98, 52.001, 0, 0, 0, 0)
+        Dim table As New PWDBase(DBFFILETYPE.e_dBaseIII, 2026, 1, 1)
+        table.AddDBFField(column, type, 30, 0)
+        For i = 0 To values.Length - 1
+            Dim corners = Square(-1.0 + i * 0.0015)
+            shape.AddPolygonObject(corners(0).Item1, corners(0).Item2, corners(2).Item1, corners(2).Item2)
+            shape.AddPWShapeRecord(i + 1, ShapeType.POLYGON)
+            For Each p In corners
+                shape.AddPointToPolygonObject(i, p.Item1, p.Item2)
+            Next
+            table.SetRecordValueForColumnForText(0, table.AddDBFRecord(), values(i), 30)
+        Next
+        Dim shapefile = Path.Combine(TempFolder(), "polygons.shp")
+        shape.WriteShapeFile(shapefile)
+        shape.WriteShxFile(Path.ChangeExtension(shapefile, "shx"))
+        table.DBFWriteFile(Path.ChangeExtension(shapefile, "dbf"))
+        Return shapefile
+    End Function
+
     <Fact>
     Public Sub CsvBoundaryImportStoresTheFieldBoundaryAndSavesTheTemplate()
         Dim folder = TempFolder()
@@ -272,23 +296,7 @@ Public Class DataExchangeTests
 
     <Fact>
     Public Sub ShapefileMultiFieldImportCreatesANamedFieldPerPolygon()
-        Dim folder = TempFolder()
-        Dim shape As New PWShape(1000, 5, -1.0, 52.0, -0.98, 52.001, 0, 0, 0, 0)
-        Dim table As New PWDBase(DBFFILETYPE.e_dBaseIII, 2026, 1, 1)
-        table.AddDBFField("FIELD", FieldType.Charactor, 30, 0)
-        For Each named In {(0, "North", -1.0), (1, "South", -0.99)}
-            Dim corners = Square(named.Item3)
-            shape.AddPolygonObject(corners(0).Item1, corners(0).Item2, corners(2).Item1, corners(2).Item2)
-            shape.AddPWShapeRecord(named.Item1 + 1, ShapeType.POLYGON)
-            For Each p In corners
-                shape.AddPointToPolygonObject(named.Item1, p.Item1, p.Item2)
-            Next
-            table.SetRecordValueForColumnForText(0, table.AddDBFRecord(), named.Item2, 30)
-        Next
-        Dim shapefile = Path.Combine(folder, "fields.shp")
-        shape.WriteShapeFile(shapefile)
-        shape.WriteShxFile(Path.ChangeExtension(shapefile, "shx"))
-        table.DBFWriteFile(Path.ChangeExtension(shapefile, "dbf"))
+        Dim shapefile = WritePolygons("FIELD", FieldType.Charactor, {"North", "South"})
         Dim c = OpenField()
         Try
             ClickTile(New ImportView().ShapeFileButton)
@@ -300,7 +308,7 @@ Public Class DataExchangeTests
             options.DataTypeListBox.SelectedItem = "Multi Field Boundary"
             Application.DoEvents()
             Assert.Equal("Farm: Vale Farm", options.SelectedFarmLabel.Text)
-            options.Column1ComboBox.SelectedItem = "FIELD"
+            options.Column1ComboBox.SelectedIndex = 0
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
 
@@ -309,6 +317,60 @@ Public Class DataExchangeTests
             For Each field In fields.Where(Function(f) f.Name <> "Top Field")
                 Assert.Equal(MapDTO.MapTypeEnum.WorkingBoundary, BlackBoxAPI.mapControllerApi.GetMapsByFieldId(c.TeamId, field.Id).Single().MapType.Value)
             Next
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ShapefileZoneMapImportStoresOneZoneMapOfAllPolygons()
+        Dim shapefile = WritePolygons("ZONE", FieldType.Charactor, {"A", "B"})
+        Dim c = OpenField()
+        Try
+            ClickTile(New ImportView().ShapeFileButton)
+            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeImportSelectOptions)().Single()
+            AnswerPathDialog(options.OpenFileDialog, shapefile)
+            options.BrowseButton.PerformClick()
+            Application.DoEvents()
+            options.DataTypeListBox.SelectedItem = "Zone Map"
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+
+            Dim zones = Maps(c).Single()
+            Assert.Equal(MapDTO.MapTypeEnum.ZoneMap, zones.MapType.Value)
+            MapHandler.GetMissingMapFiles(c.Customer, zones)
+            Dim pwxml As New Alriria.Libraries.PWXML.Win32.PWXML
+            Assert.True(pwxml.LoadXMLFile(APIFileIO.GetXMLFilenameForMap(zones)))
+            pwxml.ReadXMLHeaderRecord()
+            pwxml.ReadWholeJob()
+            Assert.Equal(6, pwxml.PWXMLHeader.OptypeId)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ShapefileVrtImportStoresASeedPlanWithTheRates()
+        Dim shapefile = WritePolygons("RATE", FieldType.Numeric, {"150", "180"})
+        Dim c = OpenField()
+        Try
+            ClickTile(New ImportView().ShapeFileButton)
+            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeImportSelectOptions)().Single()
+            AnswerPathDialog(options.OpenFileDialog, shapefile)
+            options.BrowseButton.PerformClick()
+            Application.DoEvents()
+            options.DataTypeListBox.SelectedItem = "VRT Map"
+            options.Column1ComboBox.SelectedIndex = 0
+            options.Column2ComboBox.SelectedItem = "Seed VRT"
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+
+            Dim plan = Jobs(c).Single()
+            Assert.Equal("Seed", plan.Description)
+            JobHandler.GetMissingJobFiles(c.Customer, plan)
+            Dim xml = File.ReadAllText(APIFileIO.GetXMLFilenameForJob(plan))
+            Assert.Contains("150", xml)
+            Assert.Contains("180", xml)
         Finally
             c.Main.Dispose()
         End Try
