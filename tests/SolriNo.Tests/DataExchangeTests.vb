@@ -492,6 +492,7 @@ Public Class DataExchangeTests
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
 
+            Assert.True(File.Exists(FileHelper.ExportFolder & "TeamA-Cust-TopField-Boundary.json"), String.Join(" / ", messages))
             Dim json = File.ReadAllText(FileHelper.ExportFolder & "TeamA-Cust-TopField-Boundary.json")
             Assert.Contains("FeatureCollection", json)
             Assert.Contains("""L" & c.Field.ExternalLink.ReferenceId.Substring(1) & """", json)
