@@ -5,8 +5,8 @@ Imports SolriNo
 
 ''' <summary>
 ''' The Data Exchange tab: CSV and shapefile imports, shapefile and ISOXML exports from their
-''' ImportView / ExportView tiles through the wizard pages, the job grid's single-map export and
-''' the template pages' paging.
+''' ImportView / ExportView tiles through the wizard pages, the job grid's Export Selected, the
+''' Fenvilia export and the template pages' paging.
 ''' </summary>
 Public Class DataExchangeTests
 
@@ -99,7 +99,7 @@ Public Class DataExchangeTests
     End Sub
 
     ''' <summary>Types the name into the next InputBox (Mono's is a form) and presses OK.</summary>
-    Private Shared Sub AnswerInputBox(name As String)
+    Private Shared Function AnswerInputBox(name As String) As Timer
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = "Options")
@@ -118,7 +118,8 @@ Public Class DataExchangeTests
                                    all.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
                                End Sub
         timer.Start()
-    End Sub
+        Return timer
+    End Function
 
     Private Shared Function TempFolder() As String
         Dim folder = Path.Combine(Path.GetTempPath(), "exchange_" & Guid.NewGuid().ToString("N"))
@@ -226,7 +227,7 @@ Public Class DataExchangeTests
             Application.DoEvents()
 
             Dim job = Jobs(c).Single()
-            Assert.Equal(JobDTO.JobTypeEnum.PointJob, job.JobType.Value)
+            Assert.Equal("Grid Based", job.Description)
             JobHandler.GetMissingJobFiles(c.Customer, job)
             Dim xml = File.ReadAllText(APIFileIO.GetXMLFilenameForJob(job))
             Assert.Contains("A1", xml)
@@ -282,7 +283,7 @@ Public Class DataExchangeTests
             Application.DoEvents()
 
             Dim job = Jobs(c).Single()
-            Assert.Equal(JobDTO.JobTypeEnum.PointJob, job.JobType.Value)
+            Assert.Equal("Grid Based", job.Description)
             JobHandler.GetMissingJobFiles(c.Customer, job)
             Dim pwxml As New Alriria.Libraries.PWXML.Win32.PWXML
             Assert.True(pwxml.LoadXMLFile(APIFileIO.GetXMLFilenameForJob(job)))
@@ -411,12 +412,16 @@ Public Class DataExchangeTests
 
     <Fact>
     Public Sub ShapefileExportWritesTheFarmsWorkingBoundaries()
+        ' No saved templates: the options are saved under the name the user types.
         Dim c = OpenField(selectFarm:=True, boundary:=MapDTO.MapTypeEnum.WorkingBoundary)
+        File.Delete(FileHelper.TemplateFolder & "ShapeExport.tem")
+        ShapeExportTemplateHelper.ShapeExportTemplates.Clear()
+        Dim naming As Timer = Nothing
         Try
             ClickTile(New ExportView().ShapeFileButton)
             Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeExportSelectOptions)().Single()
             options.WorkingBoundariesCheckBox.Checked = True
-            AnswerInputBox("Boundaries")
+            naming = AnswerInputBox("Boundaries")
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
             Dim fields = c.Wizard.Controls.OfType(Of ShapeExportSelectFields)().Single()
@@ -430,13 +435,15 @@ Public Class DataExchangeTests
             Dim shape As New PWShape
             Assert.True(shape.ReadShapeFile(written))
             Assert.True(shape.PWShapePolygons.Single().PWShapePoints.Count >= 4)
+            Assert.Contains("""Boundaries""", File.ReadAllText(FileHelper.TemplateFolder & "ShapeExport.tem"))
         Finally
+            naming?.Dispose()
             c.Main.Dispose()
         End Try
     End Sub
 
     <Fact>
-    Public Sub IsoXmlExportWritesTheTaskDataOfTheFarmsBoundaries()
+    Public Sub IsoXmlExportWritesTheTaskDataFileInTheChosenFolder()
         Dim c = OpenField(selectFarm:=True, boundary:=MapDTO.MapTypeEnum.WorkingBoundary)
         Try
             ClickTile(New ExportView().ISOXMLButton)
