@@ -5,8 +5,8 @@ Imports SolriNo
 
 ''' <summary>
 ''' The Data Exchange tab: CSV and shapefile imports, shapefile and ISOXML exports from their
-''' ImportView / ExportView tiles through the wizard pages, the job grid's single-map export and
-''' the template pages' paging.
+''' ImportView / ExportView tiles through the wizard pages, the job grid's Export Selected, the
+''' Fenvilia export and the template pages' paging.
 ''' </summary>
 Public Class DataExchangeTests
 
@@ -99,7 +99,7 @@ Public Class DataExchangeTests
     End Sub
 
     ''' <summary>Types the name into the next InputBox (Mono's is a form) and presses OK.</summary>
-    Private Shared Sub AnswerInputBox(name As String)
+    Private Shared Function AnswerInputBox(name As String) As Timer
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = "Options")
@@ -118,7 +118,8 @@ Public Class DataExchangeTests
                                    all.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
                                End Sub
         timer.Start()
-    End Sub
+        Return timer
+    End Function
 
     Private Shared Function TempFolder() As String
         Dim folder = Path.Combine(Path.GetTempPath(), "exchange_" & Guid.NewGuid().ToString("N"))
@@ -146,6 +147,30 @@ Public Class DataExchangeTests
 
     Private Shared Function SquarePoints(lon As Double) As List(Of GMap.NET.PointLatLng)
         Return Square(lon).Select(Function(p) New GMap.NET.PointLatLng(p.Item2, p.Item1)).ToList()
+    End Function
+
+    ''' <summary>
+    ''' Writes a shapefile of 100 m squares side by side, one per value, with the values in a
+    ''' column of its table, through the program's own shapefile writers.
+    ''' </summary>
+    Private Shared Function WritePolygons(column As String, type As FieldType, values As String()) As String
+        Dim shape As New PWShape(1000, 5, -1.0, 52.0, -0.98, 52.001, 0, 0, 0, 0)
+        Dim table As New PWDBase(DBFFILETYPE.e_dBaseIII, 2026, 1, 1)
+        table.AddDBFField(column, type, 30, 0)
+        For i = 0 To values.Length - 1
+            Dim corners = Square(-1.0 + i * 0.0015)
+            shape.AddPolygonObject(corners(0).Item1, corners(0).Item2, corners(2).Item1, corners(2).Item2)
+            shape.AddPWShapeRecord(i + 1, ShapeType.POLYGON)
+            For Each p In corners
+                shape.AddPointToPolygonObject(i, p.Item1, p.Item2)
+            Next
+            table.SetRecordValueForColumnForText(0, table.AddDBFRecord(), values(i), 30)
+        Next
+        Dim shapefile = Path.Combine(TempFolder(), "polygons.shp")
+        shape.WriteShapeFile(shapefile)
+        shape.WriteShxFile(Path.ChangeExtension(shapefile, "shx"))
+        table.DBFWriteFile(Path.ChangeExtension(shapefile, "dbf"))
+        Return shapefile
     End Function
 
     <Fact>
@@ -202,7 +227,7 @@ Public Class DataExchangeTests
             Application.DoEvents()
 
             Dim job = Jobs(c).Single()
-            Assert.Equal(JobDTO.JobTypeEnum.PointJob, job.JobType.Value)
+            Assert.Equal("Grid Based", job.Description)
             JobHandler.GetMissingJobFiles(c.Customer, job)
             Dim xml = File.ReadAllText(APIFileIO.GetXMLFilenameForJob(job))
             Assert.Contains("A1", xml)
@@ -258,7 +283,7 @@ Public Class DataExchangeTests
             Application.DoEvents()
 
             Dim job = Jobs(c).Single()
-            Assert.Equal(JobDTO.JobTypeEnum.PointJob, job.JobType.Value)
+            Assert.Equal("Grid Based", job.Description)
             JobHandler.GetMissingJobFiles(c.Customer, job)
             Dim pwxml As New Alriria.Libraries.PWXML.Win32.PWXML
             Assert.True(pwxml.LoadXMLFile(APIFileIO.GetXMLFilenameForJob(job)))
@@ -272,23 +297,7 @@ Public Class DataExchangeTests
 
     <Fact>
     Public Sub ShapefileMultiFieldImportCreatesANamedFieldPerPolygon()
-        Dim folder = TempFolder()
-        Dim shape As New PWShape(1000, 5, -1.0, 52.0, -0.98, 52.001, 0, 0, 0, 0)
-        Dim table As New PWDBase(DBFFILETYPE.e_dBaseIII, 2026, 1, 1)
-        table.AddDBFField("FIELD", FieldType.Charactor, 30, 0)
-        For Each named In {(0, "North", -1.0), (1, "South", -0.99)}
-            Dim corners = Square(named.Item3)
-            shape.AddPolygonObject(corners(0).Item1, corners(0).Item2, corners(2).Item1, corners(2).Item2)
-            shape.AddPWShapeRecord(named.Item1 + 1, ShapeType.POLYGON)
-            For Each p In corners
-                shape.AddPointToPolygonObject(named.Item1, p.Item1, p.Item2)
-            Next
-            table.SetRecordValueForColumnForText(0, table.AddDBFRecord(), named.Item2, 30)
-        Next
-        Dim shapefile = Path.Combine(folder, "fields.shp")
-        shape.WriteShapeFile(shapefile)
-        shape.WriteShxFile(Path.ChangeExtension(shapefile, "shx"))
-        table.DBFWriteFile(Path.ChangeExtension(shapefile, "dbf"))
+        Dim shapefile = WritePolygons("FIELD", FieldType.Charactor, {"North", "South"})
         Dim c = OpenField()
         Try
             ClickTile(New ImportView().ShapeFileButton)
@@ -300,7 +309,7 @@ Public Class DataExchangeTests
             options.DataTypeListBox.SelectedItem = "Multi Field Boundary"
             Application.DoEvents()
             Assert.Equal("Farm: Vale Farm", options.SelectedFarmLabel.Text)
-            options.Column1ComboBox.SelectedItem = "FIELD"
+            options.Column1ComboBox.SelectedIndex = 0
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
 
@@ -309,6 +318,60 @@ Public Class DataExchangeTests
             For Each field In fields.Where(Function(f) f.Name <> "Top Field")
                 Assert.Equal(MapDTO.MapTypeEnum.WorkingBoundary, BlackBoxAPI.mapControllerApi.GetMapsByFieldId(c.TeamId, field.Id).Single().MapType.Value)
             Next
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ShapefileZoneMapImportStoresOneZoneMapOfAllPolygons()
+        Dim shapefile = WritePolygons("ZONE", FieldType.Charactor, {"A", "B"})
+        Dim c = OpenField()
+        Try
+            ClickTile(New ImportView().ShapeFileButton)
+            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeImportSelectOptions)().Single()
+            AnswerPathDialog(options.OpenFileDialog, shapefile)
+            options.BrowseButton.PerformClick()
+            Application.DoEvents()
+            options.DataTypeListBox.SelectedItem = "Zone Map"
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+
+            Dim zones = Maps(c).Single()
+            Assert.Equal(MapDTO.MapTypeEnum.ZoneMap, zones.MapType.Value)
+            MapHandler.GetMissingMapFiles(c.Customer, zones)
+            Dim pwxml As New Alriria.Libraries.PWXML.Win32.PWXML
+            Assert.True(pwxml.LoadXMLFile(APIFileIO.GetXMLFilenameForMap(zones)))
+            pwxml.ReadXMLHeaderRecord()
+            pwxml.ReadWholeJob()
+            Assert.Equal(6, pwxml.PWXMLHeader.OptypeId)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ShapefileVrtImportStoresASeedPlanWithTheRates()
+        Dim shapefile = WritePolygons("RATE", FieldType.Numeric, {"150", "180"})
+        Dim c = OpenField()
+        Try
+            ClickTile(New ImportView().ShapeFileButton)
+            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeImportSelectOptions)().Single()
+            AnswerPathDialog(options.OpenFileDialog, shapefile)
+            options.BrowseButton.PerformClick()
+            Application.DoEvents()
+            options.DataTypeListBox.SelectedItem = "VRT Map"
+            options.Column1ComboBox.SelectedIndex = 0
+            options.Column2ComboBox.SelectedItem = "Seed VRT"
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+
+            Dim plan = Jobs(c).Single()
+            Assert.Equal("Seed", plan.Description)
+            JobHandler.GetMissingJobFiles(c.Customer, plan)
+            Dim xml = File.ReadAllText(APIFileIO.GetXMLFilenameForJob(plan))
+            Assert.Contains("150", xml)
+            Assert.Contains("180", xml)
         Finally
             c.Main.Dispose()
         End Try
@@ -349,12 +412,16 @@ Public Class DataExchangeTests
 
     <Fact>
     Public Sub ShapefileExportWritesTheFarmsWorkingBoundaries()
+        ' No saved templates: the options are saved under the name the user types.
         Dim c = OpenField(selectFarm:=True, boundary:=MapDTO.MapTypeEnum.WorkingBoundary)
+        File.Delete(FileHelper.TemplateFolder & "ShapeExport.tem")
+        ShapeExportTemplateHelper.ShapeExportTemplates.Clear()
+        Dim naming As Timer = Nothing
         Try
             ClickTile(New ExportView().ShapeFileButton)
             Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeExportSelectOptions)().Single()
             options.WorkingBoundariesCheckBox.Checked = True
-            AnswerInputBox("Boundaries")
+            naming = AnswerInputBox("Boundaries")
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
             Dim fields = c.Wizard.Controls.OfType(Of ShapeExportSelectFields)().Single()
@@ -368,13 +435,15 @@ Public Class DataExchangeTests
             Dim shape As New PWShape
             Assert.True(shape.ReadShapeFile(written))
             Assert.True(shape.PWShapePolygons.Single().PWShapePoints.Count >= 4)
+            Assert.Contains("""Boundaries""", File.ReadAllText(FileHelper.TemplateFolder & "ShapeExport.tem"))
         Finally
+            naming?.Dispose()
             c.Main.Dispose()
         End Try
     End Sub
 
     <Fact>
-    Public Sub IsoXmlExportWritesTheTaskDataOfTheFarmsBoundaries()
+    Public Sub IsoXmlExportWritesTheTaskDataFileInTheChosenFolder()
         Dim c = OpenField(selectFarm:=True, boundary:=MapDTO.MapTypeEnum.WorkingBoundary)
         Try
             ClickTile(New ExportView().ISOXMLButton)
@@ -430,6 +499,7 @@ Public Class DataExchangeTests
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
 
+            Assert.True(File.Exists(FileHelper.ExportFolder & "TeamA-Cust-TopField-Boundary.json"), String.Join(" / ", messages))
             Dim json = File.ReadAllText(FileHelper.ExportFolder & "TeamA-Cust-TopField-Boundary.json")
             Assert.Contains("FeatureCollection", json)
             Assert.Contains("""L" & c.Field.ExternalLink.ReferenceId.Substring(1) & """", json)
