@@ -304,7 +304,7 @@ Partial Public Class BBCoreWSHelper
                             x += 1
                             Job_Guid = FarmFieldRow(x)
 
-                            CustomerData.AddJobAndCustomerFarmField(CustomerName, FarmName, FieldName, Title, Timestamp, DurationSec, Area_Acres, PlannedDate, Job_Guid, Farm_Field_Guid, CustomerGuid, FarmGuid)
+                            CustomerData.AddJobAndCustomerFarmField(Job_Guid, "", "", Title, Timestamp, 0, Area_Acres, PlannedDate, "", CustomerName, FarmName, FieldName)
                         End If
                     Next
                 Next
@@ -379,7 +379,7 @@ Partial Public Class BBCoreWSHelper
                         x += 1
                         Job_Guid = FarmFieldRow(x)
 
-                        CustomerData.AddJobAndCustomerFarmField(CustomerName, FarmName, FieldName, Title, Timestamp, DurationSec, Area_Acres, PlannedDate, Job_Guid, Farm_Field_Guid, CustomerGuid, FarmGuid)
+                        CustomerData.AddJobAndCustomerFarmField(Job_Guid, "", "", Title, Timestamp, 0, Area_Acres, PlannedDate, "", CustomerName, FarmName, FieldName)
                     End If
                 Next
             End If

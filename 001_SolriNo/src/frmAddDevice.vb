@@ -16,6 +16,8 @@ Public Class frmAddDevice
     Private Sub frmAddDevice_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Lists are cleared before filling so a reloaded dialog does not duplicate items.
         txtDeviceName.Text = ""
+        BBCoreWSHelper.UpdateListOfDeviceTypes()
+        BBCoreWSHelper.UpdateListOfDeviceModels()
         comDeviceType.Items.Clear()
 
         For i = 0 To CustomerData.DeviceTypes.Count - 1

@@ -23,6 +23,8 @@ Public Class frmDisplayMasterRecord
 
     Private Sub UpdateListOfFiles()
         lstFiles.Items.Clear()
+        ' The device names shown for a record come from the device list.
+        BBCoreWSHelper.UpdateListOfDevices()
         Dim files() As String = BBCoreWSHelper.GetListOfMasterRecordFiles()
         If files Is Nothing Then Exit Sub
         For Each filename In files

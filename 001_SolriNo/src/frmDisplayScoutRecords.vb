@@ -22,6 +22,7 @@ Public Class frmDisplayScoutRecords
     End Sub
 
     Private Sub FillDevices()
+        BBCoreWSHelper.UpdateListOfDevices()
         drpDevice.DataSource = Nothing
         drpDevice.Items.Clear()
         drpDevice.DisplayMember = "DeviceDisplayName"

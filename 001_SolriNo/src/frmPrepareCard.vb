@@ -26,6 +26,7 @@ Public Class frmPrepareCard
     End Sub
 
     Private Sub FillDevices()
+        BBCoreWSHelper.UpdateListOfDevices()
         drpDevice.DataSource = Nothing
         drpDevice.Items.Clear()
         drpDevice.DisplayMember = "DeviceDisplayName"

@@ -15,6 +15,10 @@ Public Class frmSettingsScoutDevice
 
         ' The lists are filled before the settings are applied. On a DropDownList combo, setting
         ' Text only selects an entry already in Items.
+        BBCoreWSHelper.UpdateListOfVehicles()
+        BBCoreWSHelper.UpdateListOfOperators()
+        BBCoreWSHelper.UpdateListOfImplements()
+        BBCoreWSHelper.UpdateListOfJobTypes()
         UpdateVehicles()
         UpdateOperators()
         UpdateImplements()

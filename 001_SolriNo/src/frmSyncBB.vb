@@ -59,6 +59,8 @@ Public Class frmSyncBB
         progDownloadPlans.Value = 0
         progDownloadShapeVRT.Value = 0
 
+        ' A card is only taken when its device is one of the account's devices.
+        BBCoreWSHelper.UpdateListOfDevices()
         WebSync.BuildListOfAvailableDevices()
         If WebSync.DeviceGuidsFound.Count = 0 Then
             If MsgBox("No available device were found. Please prepare a device first. Prepare card now?", MsgBoxStyle.YesNo, "No card found") = MsgBoxResult.Yes Then

@@ -400,7 +400,7 @@ public partial class BlackBoxServer
     private void InitSoap()
     {
         // sign-in and account
-        S("Login", s => (string) SignIn(s["Username"], s["Password"])?["guid"] ?? "");
+        S("Login", s => SignIn(s["Username"], s["Password"]) != null ? "True" : "False");
         S("LoginNew", s =>
         {
             var user = SignIn(s["Username"], s["Password"]);
@@ -411,9 +411,10 @@ public partial class BlackBoxServer
         S("ChangePassword", s =>
         {
             var user = Rows("users").FirstOrDefault(u => Eq((string) u["email"], s["Username"]));
-            if (user == null || string.IsNullOrEmpty(s["NewPassword"])) return "False";
+            if (user == null) return "Unknown user";
+            if (string.IsNullOrEmpty(s["NewPassword"])) return "The new password cannot be blank";
             user["password"] = s["NewPassword"];
-            return "True";
+            return "OK";
         });
         S("GetCompanyIdFromUserGuid", s => s.Company);
         S("CheckModulesUnlocked", s => string.Join(",", Subscription(s.Company)["modules"].Select(m => (string) m["moduleType"])));
@@ -491,7 +492,16 @@ public partial class BlackBoxServer
             return Csv(new object[] { j["guid"], JobFile(j), Find("customers", (long) farm["customerId"])["name"], farm["name"], field["name"], j["description"], j["startDate"] });
         };
         S("GetListOfJobsForThisDate GetListOfJobsForThisDateNew", s => string.Join(";", jobsInRange(s).Select(jobLine)));
-        S("GetListOfJobsForDay", s => string.Join(";", jobsInRange(s).Skip((int) (Math.Max(1, s.L("ThisPage")) - 1) * (int) Math.Max(1, s.L("PageSize"))).Take((int) Math.Max(1, s.L("PageSize"))).Select(jobLine)));
+        // field guid, customer guid, farm guid, customer, field, farm, title, time, duration (s), area, planned date, job guid
+        Func<JObject, string> dayLine = j =>
+        {
+            var field = Find("fields", (long) j["fieldId"]);
+            var farm = Find("farms", (long) field["farmId"]);
+            var customer = Find("customers", (long) farm["customerId"]);
+            var start = ((DateTime?) j["startDate"] ?? DateTime.MinValue).ToString("yyyy-MM-ddTHH:mm:ss", Inv);
+            return Csv(new object[] { field["guid"], customer["guid"], farm["guid"], customer["name"], field["name"], farm["name"], j["layerName"] ?? j["name"], start, 0, j["size"] ?? 0, start, j["guid"] });
+        };
+        S("GetListOfJobsForDay", s => string.Join(";", jobsInRange(s).Skip((int) (Math.Max(1, s.L("ThisPage")) - 1) * (int) Math.Max(1, s.L("PageSize"))).Take((int) Math.Max(1, s.L("PageSize"))).Select(dayLine)));
         S("GetNumberOfJobsForDay", s => (long) jobsInRange(s).Count());
         S("GetListOfJobsForDayByZip", s =>
         {
@@ -662,8 +672,9 @@ public partial class BlackBoxServer
         S("ProcessInbox", s => new Typed { Type = "xsd:int", Value = ProcessInbox(s).ToString(Inv) });
         S("GetNoOfFilesInMasterRecordFolderZip", s => (long) Listing("masterzip:" + s.U["guid"]).Length);
         S("GetNoOfFilesInMasterRecordFolderTxt", s => (long) Listing("mastertxt:" + s.U["guid"]).Length);
-        S("GetListOfMasterRecordFiles", s => string.Join(";", Listing("mastertxt:" + s.U["guid"])));
-        S("GetMasterRecordFile", s => FileOf("mastertxt:" + s.U["guid"], "", s["Filename"]) is JObject f ? Encoding.UTF8.GetString(ReadFile(f)) : "");
+        // master records waiting to be processed and those processed (kept for display)
+        S("GetListOfMasterRecordFiles", s => string.Join("|", Listing("mastertxt:" + s.U["guid"]).Concat(Listing("masterdone:" + s.U["guid"])).Distinct().OrderBy(n => n)));
+        S("GetMasterRecordFile", s => (FileOf("mastertxt:" + s.U["guid"], "", s["Filename"]) ?? FileOf("masterdone:" + s.U["guid"], "", s["Filename"])) is JObject f ? Encoding.UTF8.GetString(ReadFile(f)) : "");
         S("ProcessMasterRecordsZip", s =>
         {
             var names = new List<string>();
@@ -686,6 +697,7 @@ public partial class BlackBoxServer
         {
             var f = FilesOf("mastertxt:" + s.U["guid"], "").FirstOrDefault();
             if (f == null) return "";
+            Put("masterdone:" + s.U["guid"], (string) f["fileName"], ReadFile(f));
             Move("mastertxt:" + s.U["guid"], Folder(s, "completed"), (string) f["fileName"]);
             return (string) f["fileName"];
         });
@@ -712,10 +724,11 @@ public partial class BlackBoxServer
 
         // logs and scout settings of devices
         S("RequestLogStatus", s => { if (Mine(s, "devices", s["DeviceGuid"]) is JObject d) d["logRequested"] = true; return Mine(s, "devices", s["DeviceGuid"]) != null; });
-        S("GetListOfLogFiles", s => Listing(DeviceFolder(s["DeviceGuid"], "logs")));
+        // time received, a dash, then the file name (the key the program reads after the dash)
+        S("GetListOfLogFiles", s => FilesOf(DeviceFolder(s["DeviceGuid"], "logs"), "").Select(f => ((DateTime) f["date"]).ToString("yyyyMMddHHmmss", Inv) + "-" + (string) f["fileName"]).OrderBy(n => n).ToArray());
         S("ReadLastLog", s => FilesOf(DeviceFolder(s["DeviceGuid"], "logs"), "").OrderBy(f => (DateTime) f["date"]).LastOrDefault() is JObject f ? Encoding.UTF8.GetString(ReadFile(f)) : "");
         S("ReadStealthLogFile", s => FileOf(DeviceFolder(s["DeviceGuid"], "logs"), "", s["Filename"]) is JObject f ? Encoding.UTF8.GetString(ReadFile(f)) : "");
-        S("DeleteLogFile", s => FileOf(DeviceFolder(s["DeviceGuid"], "logs"), "", s["LogFilename"]) is JObject f && Drop(f) ? "True" : "False");
+        S("DeleteLogFile", s => FileOf(DeviceFolder(s["DeviceGuid"], "logs"), "", s["LogFilename"]) is JObject f && Drop(f) ? "OK" : "Log file not found");
         S("SaveScoutSettings", s =>
         {
             var rec = Rows("scoutSettings").FirstOrDefault(r => (string) r["device"] == s["DeviceGuid"]) ?? Add("scoutSettings", new JObject { ["device"] = s["DeviceGuid"] });
