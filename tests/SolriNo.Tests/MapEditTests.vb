@@ -27,6 +27,21 @@ Public Class MapEditTests
         Public Main As frmMain
         Public View As MainView
 
+        ''' <summary>
+        ''' Closes the main window and drops the default instances of the Mapping tab's forms,
+        ''' which are bound to it, so the next test's window gets its own.
+        ''' </summary>
+        Public Sub Close()
+            Main.Dispose()
+            With SolriNo.My.MyProject.Forms
+                .frmCreateSamplePlan = Nothing
+                .frmRotateGrid = Nothing
+                .frmEditZoneMap = Nothing
+                .frmEditBoundary = Nothing
+                .frmAddOffsetBoundary = Nothing
+            End With
+        End Sub
+
         Public Function Maps() As List(Of MapDTO)
             Return BlackBoxAPI.mapControllerApi.GetMapsByFieldId(Team.Id, Field.Id)
         End Function
@@ -126,7 +141,7 @@ Public Class MapEditTests
             Assert.Equal(-1.0 - 20 * DLon, points.PWXMLPoints(0).Longitude, 9)
             Assert.Equal(-1.0 + 100 * DLon, points.PWXMLPoints(1).Longitude, 9)
         Finally
-            c.Main.Dispose()
+            c.Close()
         End Try
     End Sub
 
@@ -152,7 +167,7 @@ Public Class MapEditTests
             Assert.Equal(-1.0 - 10 * DLon, lons.Min(), 6)
             Assert.Equal(-1.0 + 110 * DLon, lons.Max(), 6)
         Finally
-            c.Main.Dispose()
+            c.Close()
         End Try
     End Sub
 
@@ -201,7 +216,7 @@ Public Class MapEditTests
             Assert.Empty(BlackBoxAPI.jobControllerApi.GetJobsByFieldId(c.Team.Id, c.Field.Id))
             Assert.Equal(0, c.View.JobGrid.Rows.Count)
         Finally
-            c.Main.Dispose()
+            c.Close()
         End Try
     End Sub
 
@@ -228,7 +243,7 @@ Public Class MapEditTests
             APIFileIO.DownloadJobFiles(c.Customer, stored)
             Assert.Equal({100.0, 250.0}, EditVRTPlanForm.ReadRates(APIFileIO.GetXMLFilenameForJob(stored)).ToArray())
         Finally
-            c.Main.Dispose()
+            c.Close()
         End Try
     End Sub
 
@@ -265,7 +280,7 @@ Public Class MapEditTests
             Assert.All(lons, Sub(lon) Assert.InRange(lon, -1.0, -1.0 + 100 * DLon))
             Assert.True(lons.Select(Function(lon) Math.Round(lon, 7)).Distinct().Count() > 4)
         Finally
-            c.Main.Dispose()
+            c.Close()
         End Try
     End Sub
 
@@ -302,7 +317,86 @@ Public Class MapEditTests
             zones.ReadWholeJob()
             Assert.Equal(2L, zones.PWXMLPolyLineCount)
         Finally
-            c.Main.Dispose()
+            c.Close()
+        End Try
+    End Sub
+
+    ''' <summary>The points of a job's stored file, fetched afresh from the server.</summary>
+    Private Shared Function StoredJobPoints(c As FieldWithBoundary, job As JobDTO) As Alriria.Libraries.PWXML.Win32.PWXML
+        APIFileIO.DeleteJobDirectory(job)
+        APIFileIO.DownloadJobFiles(c.Customer, job)
+        Dim stored As New Alriria.Libraries.PWXML.Win32.PWXML
+        Assert.True(stored.LoadXMLFile(APIFileIO.GetXMLFilenameForJob(job)))
+        stored.ReadPointJob()
+        Return stored
+    End Function
+
+    <Fact>
+    Public Sub SamplePlanFromAZoneMapHasOnePointPerZoneAndIsLinkedToIt()
+        Dim c = OpenField(MapDTO.MapTypeEnum.WorkingBoundary)
+        Try
+            ' A zone grid of the field's west and east halves, as the server keeps them.
+            Dim zones As New List(Of ZonePolygon)
+            For Each west In {0.0, 50.0}
+                Dim zone As New ZonePolygon
+                For Each corner In {New Double() {0, 0}, New Double() {50, 0}, New Double() {50, 100}, New Double() {0, 100}}
+                    Dim x, y As Double
+                    GPSHelper.ConvertGPSToMap(-1.0 + (west + corner(0)) * DLon, 52.0 + corner(1) * DLat, x, y)
+                    zone.AddPoint(x, y)
+                Next
+                zones.Add(zone)
+            Next
+            Dim files = MapBuilder.BuildZonePWXML(c.Customer, c.Farm, c.Field, zones)
+            Dim zoneGrid = APIFileIO.AddMapJobAndFiles(c.Customer, c.Field, files, MapDTO.MapTypeEnum.combinezonegrid, 0, IO.Path.GetFileNameWithoutExtension(files.First))
+
+            Dialogs.OnShown(Of frmCreateSamplePlan)(Sub(form)
+                                                       form.rbZoneMap.Checked = True
+                                                       form.drpZoneMap.SelectedIndex = 0
+                                                       form.btnOK.PerformClick()
+                                                   End Sub)
+            c.View.SamplePlanToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            ' The new plan opens in the point editor; leaving it keeps the stored plan.
+            Application.OpenForms.OfType(Of frmEditPointJob)().Single(Function(f) f.Visible).btnCancel.PerformClick()
+            Application.DoEvents()
+
+            Dim plan = BlackBoxAPI.jobControllerApi.GetJobsByFieldId(c.Team.Id, c.Field.Id).Single()
+            Assert.Equal("From Zone Map", plan.Description)
+            Assert.Equal(zoneGrid.Id, plan.AssociatedMaps.Single().RelatedMap.Id)
+            Dim points = StoredJobPoints(c, plan)
+            Assert.Equal(2L, points.PWXMLPointCount)
+            Dim lons = Enumerable.Range(0, 2).Select(Function(i) points.PWXMLPoints(i).Longitude).OrderBy(Function(l) l).ToList()
+            Assert.InRange(lons(0), -1.0, -1.0 + 50 * DLon)
+            Assert.InRange(lons(1), -1.0 + 50 * DLon, -1.0 + 100 * DLon)
+        Finally
+            c.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SamplePointAddedInThePointEditorIsStored()
+        Dim c = OpenField(MapDTO.MapTypeEnum.WorkingBoundary)
+        Try
+            Dim corners = {New SamplePointLatLng(-1.0 + 25 * DLon, 52.0 + 25 * DLat, "1"), New SamplePointLatLng(-1.0 + 75 * DLon, 52.0 + 75 * DLat, "2")}
+            JobBuilder.UploadSampleJob(c.Customer, c.Farm, c.Field, corners.ToList(), "Grid Based")
+            c.View.UpdateJobGrid()
+            Dim plan = CType(c.View.JobGrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) TypeOf r.Cells(6).Value Is JobDTO).Cells(6).Value, JobDTO)
+            c.View.StartPointJobEditMode(plan)
+            Application.DoEvents()
+
+            ' A click on the map adds a sample point there.
+            ClickMap(c, 25, 75)
+            Dim editor = Application.OpenForms.OfType(Of frmEditPointJob)().Single(Function(f) f.Visible)
+            editor.btnSave.PerformClick()
+            Application.DoEvents()
+
+            Assert.True(editor.IsDisposed)
+            Dim stored = BlackBoxAPI.jobControllerApi.GetJobsByFieldId(c.Team.Id, c.Field.Id).Single()
+            Dim points = StoredJobPoints(c, stored)
+            Assert.Equal(3L, points.PWXMLPointCount)
+            Assert.Contains(Enumerable.Range(0, 3), Function(i) Math.Abs(points.PWXMLPoints(i).Longitude - (-1.0 + 25 * DLon)) < 3 * DLon AndAlso Math.Abs(points.PWXMLPoints(i).Latitude - (52.0 + 75 * DLat)) < 3 * DLat)
+        Finally
+            c.Close()
         End Try
     End Sub
 
