@@ -78,7 +78,7 @@ Public Class AddVRTemplateForm
     End Sub
 
 
-    Private Sub reRenderRanges()
+    Protected Sub reRenderRanges()
         Dim newRanges = bandValues.Select(Function(bandValue, index) reCalculateRange(bandValue, index)).ToList()
 
         For x As Integer = 0 To bandValues.Count - 1

@@ -34,11 +34,13 @@ Public Class EditVRTemplateForm
         Next
         Dim bands As List(Of VRTBandDTO) = If(editingTemplate.VrtBands, New List(Of VRTBandDTO))
         If bands.Count > 0 Then
-            phDataGrid.Rows.Clear()
+            ' The grid is bound to the add form's band list, so the template's bands replace its items.
+            Dim bandItems = CType(phDataGrid.DataSource, System.ComponentModel.BindingList(Of VRTemplateDataItem))
+            bandItems.Clear()
             For Each band In bands.OrderByDescending(Function(b) b.PhValue)
-                Dim rowIndex = phDataGrid.Rows.Add(band.PhValue, CInt(If(band.Rate, 0)), "", "")
-                If Not String.IsNullOrEmpty(band.Colour) Then phDataGrid.Rows(rowIndex).Cells(3).Style.BackColor = ColorTranslator.FromHtml(band.Colour)
+                bandItems.Add(New VRTemplateDataItem With {.PhValue = band.PhValue.ToString("F2"), .Rate = CInt(If(band.Rate, 0)), .Colour = band.Colour})
             Next
+            reRenderRanges()
             If NumberOfBands.Maximum >= bands.Count Then NumberOfBands.Value = bands.Count
         End If
         isDirty = False

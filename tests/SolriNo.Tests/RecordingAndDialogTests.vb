@@ -102,24 +102,18 @@ Public Class RecordingAndDialogTests
         Dim main = OpenMain(who)
         Try
             Dim lime = BlackBoxAPI.inputProductControllerApi.AddLimeInput(who.Group.Id, New NewLimeInputDTO(0, 0, "Calcium lime", New NewNutrientElementsDTO(), Nothing) With {.LimeNV = 52})
+            Dim bands = New List(Of NewVRTBandDTO) From {New NewVRTBandDTO("#FF0000", 6.5, 0), New NewVRTBandDTO("#00FF00", 6.0, 2), New NewVRTBandDTO("#0000FF", 0, 4)}
+            BlackBoxAPI.vrtControllerApi.AddVRTemplate(who.Company.Id, who.Group.Id, New NewVRTemplateDTO(lime.Id, 10, "Chalk", 6.5, bands))
             main.AccountSettings.AccountSettingsButton.PerformClick()
             Dim config = main.MainLayout1.configView
             config.TemplateButton.PerformClick()
             Dim templates = config.ConfigPanel.Controls.OfType(Of TemplateView)().Single()
             Dim link = templates.FilterLinksView.GetFilterLinks().Single(Function(l) l.Text = "VR Lime")
             GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(Nothing)})
-            templates.MainTemplateView.Controls.OfType(Of VRTemplateView)().Single().AddTemplateButton.PerformClick()
-            Dim add = config.formView.formContent.Controls.OfType(Of AddVRTemplateForm)().Single()
-            add.TemplateNameInput.Text = "Chalk"
-            add.LimeInputDropDown.SelectedIndex = 1
-            add.NumberOfBands.Value = 3
-            add.UpdateButton.PerformClick()
-            config.formView.SaveButton.PerformClick()
-
             Dim card = templates.MainTemplateView.Controls.OfType(Of VRTemplateView)().Single().CardLayoutPanel.Controls.OfType(Of ConfigCard)().Single()
             GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(card, {EventArgs.Empty})
             Dim edit = config.formView.formContent.Controls.OfType(Of EditVRTemplateForm)().Single()
-            Assert.Equal(3, edit.phDataGrid.Rows.Count)
+            Assert.Equal({"6.50", "6.00", "0.00"}, edit.phDataGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
             edit.TemplateNameInput.Text = "Chalk 2"
             edit.phDataGrid.Rows(1).Cells(1).Value = 3
             config.formView.SaveButton.PerformClick()
