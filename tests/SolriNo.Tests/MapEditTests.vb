@@ -96,11 +96,18 @@ Public Class MapEditTests
     ''' metres east and north of its south-west corner, as the user does.
     ''' </summary>
     Private Shared Sub ClickMap(c As FieldWithBoundary, east As Double, north As Double)
-        Dim map = c.View.MainMapDisplay.Map
+        ClickMap(c.View.MainMapDisplay.Map, east, north)
+    End Sub
+
+    ''' <summary>As above on the given map; hover first moves the mouse there (over a marker).</summary>
+    Private Shared Sub ClickMap(map As GMap.NET.WindowsForms.GMapControl, east As Double, north As Double, Optional hover As Boolean = False)
         map.Position = New GMap.NET.PointLatLng(52.0 + 50 * DLat, -1.0 + 50 * DLon)
         map.Zoom = 17
         Dim local = map.FromLatLngToLocal(New GMap.NET.PointLatLng(52.0 + north * DLat, -1.0 + east * DLon))
         Dim args As New MouseEventArgs(MouseButtons.Left, 1, CInt(local.X), CInt(local.Y), 0)
+        If hover Then
+            GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(map, {New MouseEventArgs(MouseButtons.None, 0, args.X, args.Y, 0)})
+        End If
         For Each handler In {"OnMouseDown", "OnMouseUp"}
             GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(map, {args})
         Next
@@ -399,5 +406,36 @@ Public Class MapEditTests
             c.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub BoundaryDrawnFromTheFieldMenuIsStoredAsTheWorkingBoundary()
+        Dim c = OpenField()
+        Try
+            c.View.CustomerView.FieldContextMenuDrawBoundary.PerformClick()
+            Application.DoEvents()
+            Dim form = FindControls(Of AddFieldBoundaryForm)(c.Main).Single()
+            Dim map = form.MapPanel.Controls.OfType(Of GMap.NET.WindowsForms.GMapControl)().Single()
+            form.DrawButton.PerformClick()
+            For Each corner In {New Double() {0, 0}, New Double() {100, 0}, New Double() {100, 100}, New Double() {0, 100}}
+                ClickMap(map, corner(0), corner(1))
+            Next
+            ' A click on the first point closes the boundary.
+            ClickMap(map, 0, 0, hover:=True)
+            form.SaveBoundaryButton.PerformClick()
+            Application.DoEvents()
+
+            Dim boundary = c.Maps().Single()
+            Assert.Equal(MapDTO.MapTypeEnum.WorkingBoundary, boundary.MapType.Value)
+            Assert.InRange(boundary.Area.Value, 0.95, 1.05)
+            Assert.Equal(5L, StoredPoints(c, boundary).PWXMLPointCount)
+            Assert.Empty(FindControls(Of AddFieldBoundaryForm)(c.Main))
+        Finally
+            c.Close()
+        End Try
+    End Sub
+
+    Private Shared Function FindControls(Of T As Control)(parent As Control) As IEnumerable(Of T)
+        Return parent.Controls.OfType(Of T)().Concat(parent.Controls.Cast(Of Control)().SelectMany(Function(child) FindControls(Of T)(child)))
+    End Function
 
 End Class
