@@ -47,16 +47,12 @@ Public Class MapEditTests
         End Function
 
         ''' <summary>Ticks the grid row holding the map or job with this id, and only that row.</summary>
-        Public Function Tick(id As Long) As DataGridViewRow
-            Dim ticked As DataGridViewRow = Nothing
+        Public Sub Tick(id As Long)
             For Each row As DataGridViewRow In View.JobGrid.Rows
-                Dim isIt = CLng(CallByName(row.Cells(6).Value, "Id", CallType.Get)) = id
-                row.Cells(0).Value = isIt
-                If isIt Then ticked = row
+                row.Cells(0).Value = CLng(CallByName(row.Cells(6).Value, "Id", CallType.Get)) = id
             Next
             View.UpdateJobToolBar()
-            Return ticked
-        End Function
+        End Sub
     End Class
 
     ''' <summary>
