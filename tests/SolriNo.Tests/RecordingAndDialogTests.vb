@@ -31,7 +31,9 @@ Public Class RecordingAndDialogTests
         Dim view = main.MainLayout1.mainView.CustomerView
         view.RefreshButton.PerformClick()
         Application.DoEvents()
-        view.TreeCustomerList.Nodes.Find(customer.Id, False).First().Expand()
+        Dim node = view.TreeCustomerList.Nodes.Find(customer.Id, False).First()
+        view.TreeCustomerList.SelectedNode = node
+        node.Expand()
         Application.DoEvents()
         main.MainLayout1.mainView.tabMain.SelectedTab = main.MainLayout1.mainView.tabFieldRecords
         view.selectFarmNode(customer, farm)
