@@ -149,8 +149,9 @@ public partial class BlackBoxServer
 
     // ---- shared records, reached by guid ----
 
+    /// <summary>A record by its guid or by its id: REST records carry no guid, so the older model (CustomerStore) names them by id.</summary>
     private JObject ByGuid(string table, string guid) =>
-        Rows(table).FirstOrDefault(r => Eq((string) r["guid"], guid));
+        Rows(table).FirstOrDefault(r => Eq((string) r["guid"], guid) || (string) r["id"] == guid);
 
     private JObject Need(string table, string guid) => ByGuid(table, guid) ?? throw new SoapFault("No " + table + " with guid " + guid);
 
@@ -345,9 +346,9 @@ public partial class BlackBoxServer
         n == "FieldId" ? f["id"] : n == "FieldName" ? f["name"] : n == "FieldGuid" ? f["guid"] : f["externalLink"]?["referenceId"]);
 
     private IEnumerable<XElement> CropOut(JToken c) => Fields("pkCropId CropName Variety Colour fkCompanyId CropGuid", n =>
-        n == "pkCropId" ? c["id"] : n == "CropName" ? c["cropName"] : n == "Colour" ? c["colour"] : n == "CropGuid" ? "crop-" + c["id"] : n == "Variety" ? "" : null);
+        n == "pkCropId" ? c["id"] : n == "CropName" ? c["cropName"] : n == "Colour" ? c["colour"] : n == "CropGuid" ? RefGuid((long) c["id"], 3) : n == "Variety" ? "" : null);
 
-    private JToken CropByGuid(string guid) => refData["crops"].FirstOrDefault(c => "crop-" + c["id"] == guid);
+    private JToken CropByGuid(string guid) => refData["crops"].FirstOrDefault(c => Eq(RefGuid((long) c["id"], 3), guid));
 
     private IEnumerable<XElement> CroppingOut(JObject cf) => new[]
     {
@@ -378,7 +379,7 @@ public partial class BlackBoxServer
         return into;
     }
 
-    /// <summary>The guid of a soil type (kind 1) or soil texture (kind 2) of the reference data, and back.</summary>
+    /// <summary>The guid of a soil type (kind 1), soil texture (kind 2) or crop (kind 3) of the reference data, and back.</summary>
     private static string RefGuid(long id, int kind) => "00000000-0000-0000-000" + kind + "-" + id.ToString("D12", Inv);
     private static long RefId(string guid, int kind) =>
         (guid ?? "").StartsWith("00000000-0000-0000-000" + kind + "-", StringComparison.OrdinalIgnoreCase) && long.TryParse(guid.Substring(24), out var id) ? id : 0;
@@ -951,7 +952,7 @@ public partial class BlackBoxServer
             return Resp(CroppingOut(rec));
         });
         S("Recording:GetCroppingFieldListByUserGUID", s => Resp(Many("CroppingFieldWithCrop", Rows("croppingFields")
-            .Where(r => (string) r["fieldGuid"] == s["FieldGuid"] && (s["CropSeasonGuid"] == null || (long) r["fkCropSeason"] == (long?) ByGuid("cropSeasons", s["CropSeasonGuid"])?["id"]))
+            .Where(r => (long) r["fkFieldId"] == (long?) ByGuid("fields", s["FieldGuid"])?["id"] && (s["CropSeasonGuid"] == null || (long) r["fkCropSeason"] == (long?) ByGuid("cropSeasons", s["CropSeasonGuid"])?["id"]))
             .Select(CroppingOut))));
         S("Recording:GetCroppingFieldsForFarmMap", s => Resp(Many("FieldsForFarmMapDTO", FieldsOf(Need("farms", s["FarmGuid"])).Select(f => Fields("FieldGuid FieldName CroppingFields", n =>
             n == "FieldGuid" ? f["guid"] : n == "FieldName" ? f["name"] : (object) Many("CroppingFieldForFarmMapDTO", Rows("croppingFields")

@@ -41,6 +41,15 @@ Public Class RecordingAndDialogTests
         Return farm
     End Function
 
+    ''' <summary>Selects the farm's field in the tree with a crop season chosen for recording (as Tools, Crop Season does).</summary>
+    Private Shared Function SelectFieldInSeason(main As frmMain, customer As CustomerDTO, farm As FarmDTO, field As FieldDTO) As CropSeason
+        Dim season = CropSeasonWS.AddCropSeason("Season " & Guid.NewGuid().ToString("N").Substring(0, 6), New Date(2026, 1, 1), New Date(2026, 12, 31))
+        CropSeasonStore.SetCropSeasonStateForForm(FieldRecordingView.CropSeasonFormName, season)
+        main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(customer, farm, field.Id)
+        Application.DoEvents()
+        Return season
+    End Function
+
     Private Shared Function Page(Of T As Control)(main As frmMain) As T
         Return main.MainLayout1.mainView.RecordingLayout.Controls.OfType(Of T)().Single()
     End Function
@@ -148,6 +157,72 @@ Public Class RecordingAndDialogTests
             Dim farms = BlackBoxAPI.farmControllerApi.GetFarmsByCustomerId(customer.Team.Id, customer.Id)
             Dim copy = farms.Single(Function(f) f.Name = "Hill Farm 2")
             Assert.Equal({"Long Meadow"}, BlackBoxAPI.farmControllerApi.GetFarmById(customer.Team.Id, copy.Id).Fields.Select(Function(f) f.Name))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CroppingIsAddedToTheFieldInTheChosenSeason()
+        Dim who As AppUserWithMoreDetailDTO = Nothing
+        Dim main = OpenMain(who)
+        Try
+            Dim customer As CustomerDTO = Nothing, field As FieldDTO = Nothing
+            Dim farm = SelectNewFarm(main, who, customer, field)
+            Dim season = SelectFieldInSeason(main, customer, farm, field)
+            Dim errors As New List(Of String)
+            Dialogs.OnShown(Of CropFieldDialog)(Sub(dialog)
+                                                    dialog.WholeFieldOption.Checked = True
+                                                    dialog.CropCombo.SelectedIndex = 1
+                                                    dialog.CroppingAreaInput.Text = "4.5"
+                                                    dialog.SaveButton.PerformClick()
+                                                    If Not dialog.IsDisposed Then
+                                                        errors.Add("not saved")
+                                                        dialog.CloseButton.PerformClick()
+                                                    End If
+                                                End Sub)
+            Dim view = Page(Of FieldRecordingView)(main)
+            view.AddCroppingButton.PerformClick()
+            Assert.Empty(errors)
+            Dim stored = FieldInfoWS.GetCroppingFieldsByCropSeason(field.Id.ToString(), season.Guid).Single()
+            Assert.Equal(4.5, stored.cropArea)
+            Assert.True(stored.isWholeField)
+            Assert.Equal(1, view.CroppingGrid.Rows.Count)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub JobRecordIsAddedToACropping()
+        Dim who As AppUserWithMoreDetailDTO = Nothing
+        Dim main = OpenMain(who)
+        Try
+            Dim customer As CustomerDTO = Nothing, field As FieldDTO = Nothing
+            Dim farm = SelectNewFarm(main, who, customer, field)
+            ' An operator, as the Add Operator form files and lists it.
+            BBCoreWSHelper.AddOperator("Sam Driver")
+            BBCoreWSHelper.UpdateListOfOperators()
+            Dim season = SelectFieldInSeason(main, customer, farm, field)
+            Dim cropping = FieldInfoWS.AddCroppingField(field.Id.ToString(), FieldInfoWS.GetCrops().First().guid.ToString(), 5, season.Guid.ToString(), True, Date.Today, Nothing, "")
+            Dim view = Page(Of FieldRecordingView)(main)
+            view.render()
+            Dim grid = view.CroppingGrid
+            GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns("JobColumn").Index, 0)})
+            Dim layout = main.MainLayout1.mainView.RecordingLayout
+            Dim form = layout.formView.formContent.Controls.OfType(Of JobInfoForm)().Single()
+            form.JobTypeCombo.SelectedValue = CLng(JobTypeValue.HARVESTING)
+            form.DatePicker.Value = Date.Today.AddDays(1)
+            form.OperatorComboBox.SelectedItem = "Sam Driver"
+            form.AreaCoveredTextBox.Text = "4"
+            Dim harvest = form.MainLayoutPanel.Controls.OfType(Of HarvestJobFormPartial)().Single()
+            harvest.YieldInput.Text = "8.5"
+            harvest.TotalAmountInput.Text = "34"
+            layout.formView.SaveButton.PerformClick()
+            Dim stored = JobRecordingWS.GetJobRecordingsByCroppingField(cropping.guid).Single()
+            Assert.Equal("Sam Driver", stored.operatorName)
+            Assert.Equal(4.0, stored.areaCovered)
+            Assert.Equal(8.5, stored.harvestYield)
         Finally
             main.Dispose()
         End Try
