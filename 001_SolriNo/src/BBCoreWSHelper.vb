@@ -407,7 +407,7 @@ Partial Public Class BBCoreWSHelper
                           j = j + 1
                           VehicleRegistration = Words(j)
                           j = j + 1
-                          CustomerData.AddVehicle(VehicleGuid, Vehiclename, VehicleRegistration)
+                          CustomerData.AddVehicle(Vehiclename, VehicleRegistration, VehicleGuid)
                       Next
                   End If
               End If
@@ -469,7 +469,7 @@ Partial Public Class BBCoreWSHelper
                         j = j + 1
                         ImplementName = Words(j)
                         j = j + 1
-                        CustomerData.AddImplement(ImplementGuid, ImplementWidth, ImplementSwitch, ImplementName)
+                        CustomerData.AddImplement(ImplementName, ImplementWidth, ImplementSwitch, ImplementGuid)
                     Next
                   End If
               End If
@@ -516,7 +516,7 @@ Partial Public Class BBCoreWSHelper
                             j = j + 1
                             OperatorName = Words(j)
                             j = j + 1
-                            CustomerData.AddOperator(OperatorGuid, OperatorName)
+                            CustomerData.AddOperator(OperatorName, OperatorGuid)
                         Next
                   End If
               End If

@@ -335,6 +335,7 @@ public partial class BlackBoxServer
     private const string JobInfo = "JobListId JobInfoId AreaCovered JobStatus UserId PercentCovered Source CroppingFieldId OperatorName JobType JobSubType StartOfJob EndOfJob Vehicle Implement OperationCost WindSpeed WindDirection Temperature Humidity Notes WaterVolume SprayQuality HarvestComplete SubJobType GrowthStage SeedReference SeedVariety SeedRate SeedTotal HarvestYield HarvestTotal";
     private const string ProductView = "ProductId ProductName ProductStatus ProductCode ProductUnit Manufacturer ProductType NPercent PPercent KPercent MgPercent LimePercent SulphurPercent";
     private static readonly string[] JobTypes = { "PLANTING", "FERTILISER", "ORGANIC_FERTILISER", "SPRAYING", "HARVESTING", "OTHER" };
+    private static readonly string[] SprayQualities = { "COURSE", "COURSE_MEDIUM", "MEDIUM", "MEDIUM_FINE", "FINE" };
 
     private IEnumerable<XElement> CustomerOut(JObject c) => Fields(CustomerView, n =>
         n == "CustomerId" ? c["id"] : n == "CompanyName" ? c["name"] : n == "CustomerGuid" ? c["guid"] : n == "ExternalId" ? c["externalLink"]?["referenceId"] : c[n]);
@@ -362,8 +363,10 @@ public partial class BlackBoxServer
 
     private JObject JobInfoIn(SoapCall s, JObject info, JObject into)
     {
-        foreach (var p in info.Properties().Where(p => p.Name != "Products" && p.Name != "JobTypeId" && p.Name != "JobStatus" && p.Name != "Width"))
+        foreach (var p in info.Properties().Where(p => p.Name != "Products" && p.Name != "JobTypeId" && p.Name != "JobStatus" && p.Name != "Width" && p.Name != "SprayQuality"))
             into[p.Name] = p.Value;
+        // Sent as the JobSprayQuality name, read back as its number.
+        if (info["SprayQuality"] != null) into["SprayQuality"] = Math.Max(0, Array.IndexOf(SprayQualities, (string) info["SprayQuality"]));
         if (info["JobTypeId"] != null) into["JobType"] = JobTypes[Math.Max(0, Math.Min(5, (int) info["JobTypeId"] - 1))];
         if (info["JobStatus"] != null) into["JobStatus"] = (string) info["JobStatus"] == "1" || (string) info["JobStatus"] == "COMPLETED" ? "COMPLETED" : "PLANNED";
         if (info["Products"] != null)

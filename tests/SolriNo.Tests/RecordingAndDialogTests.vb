@@ -201,6 +201,7 @@ Public Class RecordingAndDialogTests
             Dim customer As CustomerDTO = Nothing, field As FieldDTO = Nothing
             Dim farm = SelectNewFarm(main, who, customer, field)
             ' An operator, as the Add Operator form files and lists it.
+            BBCoreWSHelper.UpdateListOfOperators()
             BBCoreWSHelper.AddOperator("Sam Driver")
             BBCoreWSHelper.UpdateListOfOperators()
             Dim season = SelectFieldInSeason(main, customer, farm, field)
