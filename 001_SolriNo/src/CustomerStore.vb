@@ -4,7 +4,7 @@ Imports Alriria.BlackBoxAPI.Client.Model
 ''' The selection (customer, farm, field) in the older Customer/Farm/Field model that the
 ''' web-service forms, reports and imports work with. The live selection is kept by
 ''' CustomerStoreAPI; this store follows it, so both always name the same selection: each change
-''' there is turned into a CustomerState here (Guid = the record's Id) and raised as stateChange.
+''' there is turned into a CustomerState here (Guid = IdGuid of the record's Id) and raised as stateChange.
 ''' Changes made to the state's objects (e.g. a field's sizes) are kept until the selection
 ''' changes.
 ''' </summary>
@@ -50,7 +50,7 @@ Public Class CustomerStore
             customer.Farms.Add(farm)
             customer.farmCount = customer.Farms.Count
             If apiState.selectedField IsNot Nothing Then
-                field = farm.Fields.Find(Function(f) f.Guid = apiState.selectedField.Id.ToString())
+                field = farm.Fields.Find(Function(f) f.Guid = IdGuid(apiState.selectedField.Id))
                 If field Is Nothing Then
                     field = ToField(apiState.selectedField)
                     farm.Fields.Add(field)
@@ -61,10 +61,18 @@ Public Class CustomerStore
         Return New CustomerState(customer, farm, field)
     End Function
 
+    ''' <summary>
+    ''' The REST records carry no guid, so the older model names each by its id written as a guid
+    ''' (id 123 gives 00000000-0000-0000-0000-000000000123), which the forms can parse as one.
+    ''' </summary>
+    Public Shared Function IdGuid(id As Long) As String
+        Return "00000000-0000-0000-0000-" & id.ToString("D12")
+    End Function
+
     Private Shared Function ToCustomer(dto As CustomerDTO) As Customer
         Return New Customer With {
             .CompanyName = dto.Name,
-            .Guid = dto.Id.ToString(),
+            .Guid = IdGuid(dto.Id),
             .InCurrentView = True,
             .GotFarmsFromServer = True
         }
@@ -73,7 +81,7 @@ Public Class CustomerStore
     Private Shared Function ToFarm(dto As FarmDTO) As Farm
         Dim farm As New Farm With {
             .Name = dto.Name,
-            .Guid = dto.Id.ToString(),
+            .Guid = IdGuid(dto.Id),
             .InCurrentView = True,
             .GotFieldsFromServer = True
         }
@@ -92,7 +100,7 @@ Public Class CustomerStore
     Private Shared Function ToField(dto As FieldDTO) As Field
         Dim field As New Field With {
             .Name = dto.Name,
-            .Guid = dto.Id.ToString(),
+            .Guid = IdGuid(dto.Id),
             .InCurrentView = True
         }
         If dto.FieldSizes IsNot Nothing Then

@@ -61,7 +61,7 @@ Public Class FieldRecordingView
             Return
         End If
         CroppingLabel.Text = "Croppings for " & season.Name
-        Dim found = FieldInfoWS.GetCroppingFieldsByCropSeason(field.Id.ToString(), season.Guid)
+        Dim found = FieldInfoWS.GetCroppingFieldsByCropSeason(CustomerStore.IdGuid(field.Id), season.Guid)
         If found Is Nothing Then Return
         croppingFields = found
         For Each cropping As CroppingField In croppingFields
@@ -92,6 +92,8 @@ Public Class FieldRecordingView
     End Sub
 
     Private Sub FieldInfoButton_Click(sender As Object, e As EventArgs) Handles FieldInfoButton.Click
+        ' The dialog's soil lists come from the soil store.
+        frmMain.MainLayout1.mainView.InitSoilData()
         Dim infoDialog As New FieldInfoDialog()
         infoDialog.dialog.Open()
     End Sub

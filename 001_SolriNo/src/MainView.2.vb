@@ -46,7 +46,7 @@ Partial Public Class MainView
     ''' <summary>
     ''' Inits the states
     ''' </summary>
-    Private Sub InitSoilData()
+    Friend Sub InitSoilData()
         Dim stypes As List(Of SoilType) = SoilWS.GetSoilTypes
         Dim stextures As List(Of SoilTexture) = SoilWS.GetSoilTextures
         SoilStore.SetSoilStates(stypes, stextures)

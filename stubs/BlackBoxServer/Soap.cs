@@ -149,9 +149,9 @@ public partial class BlackBoxServer
 
     // ---- shared records, reached by guid ----
 
-    /// <summary>A record by its guid or by its id: REST records carry no guid, so the older model (CustomerStore) names them by id.</summary>
+    /// <summary>A record by its guid, or by its id written as a guid: REST records carry no guid, so the older model (CustomerStore.IdGuid) names them so.</summary>
     private JObject ByGuid(string table, string guid) =>
-        Rows(table).FirstOrDefault(r => Eq((string) r["guid"], guid) || (string) r["id"] == guid);
+        Rows(table).FirstOrDefault(r => Eq((string) r["guid"], guid) || Eq(RefGuid((long) r["id"], 0), guid));
 
     private JObject Need(string table, string guid) => ByGuid(table, guid) ?? throw new SoapFault("No " + table + " with guid " + guid);
 

@@ -184,7 +184,7 @@ Public Class RecordingAndDialogTests
             Dim view = Page(Of FieldRecordingView)(main)
             view.AddCroppingButton.PerformClick()
             Assert.Empty(errors)
-            Dim stored = FieldInfoWS.GetCroppingFieldsByCropSeason(field.Id.ToString(), season.Guid).Single()
+            Dim stored = FieldInfoWS.GetCroppingFieldsByCropSeason(CustomerStore.IdGuid(field.Id), season.Guid).Single()
             Assert.Equal(4.5, stored.cropArea)
             Assert.True(stored.isWholeField)
             Assert.Equal(1, view.CroppingGrid.Rows.Count)
@@ -205,7 +205,7 @@ Public Class RecordingAndDialogTests
             BBCoreWSHelper.AddOperator("Sam Driver")
             BBCoreWSHelper.UpdateListOfOperators()
             Dim season = SelectFieldInSeason(main, customer, farm, field)
-            Dim cropping = FieldInfoWS.AddCroppingField(field.Id.ToString(), FieldInfoWS.GetCrops().First().guid.ToString(), 5, season.Guid.ToString(), True, Date.Today, Nothing, "")
+            Dim cropping = FieldInfoWS.AddCroppingField(CustomerStore.IdGuid(field.Id), FieldInfoWS.GetCrops().First().guid.ToString(), 5, season.Guid.ToString(), True, Date.Today, Nothing, "")
             Dim view = Page(Of FieldRecordingView)(main)
             view.render()
             Dim grid = view.CroppingGrid
@@ -224,6 +224,49 @@ Public Class RecordingAndDialogTests
             Assert.Equal("Sam Driver", stored.operatorName)
             Assert.Equal(4.0, stored.areaCovered)
             Assert.Equal(8.5, stored.harvestYield)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FieldInfoIsAddedThroughTheDialogWithAReferenceFromTheMapSearch()
+        Dim who As AppUserWithMoreDetailDTO = Nothing
+        Dim main = OpenMain(who)
+        Try
+            Dim customer As CustomerDTO = Nothing, field As FieldDTO = Nothing
+            Dim farm = SelectNewFarm(main, who, customer, field)
+            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(customer, farm, field.Id)
+            Application.DoEvents()
+            Dim errors As New List(Of String), reference As String = Nothing
+            Dialogs.OnShown(Of FieldInfoDialog)(Sub(dialog)
+                                                    Dialogs.OnShown(Of MapSearchForm)(Sub(search)
+                                                                                          search.OSLookupOption.Checked = True
+                                                                                          search.SearchText.Text = "SK 12345 67890"
+                                                                                          search.SearchButton.PerformClick()
+                                                                                          reference = search.OSMapReferenceOutput.Text
+                                                                                          search.SaveButton.PerformClick()
+                                                                                          If Not search.IsDisposed Then
+                                                                                              errors.Add("no reference")
+                                                                                              search.CancelButton.PerformClick()
+                                                                                          End If
+                                                                                      End Sub)
+                                                    dialog.SearchButton.PerformClick()
+                                                    dialog.AreaInput.Text = "4.5"
+                                                    dialog.SoilTypeCombo.SelectedIndex = 1
+                                                    dialog.SoilTextureCombo.SelectedIndex = 1
+                                                    dialog.SaveButton.PerformClick()
+                                                    If Not dialog.IsDisposed Then
+                                                        errors.Add("not saved")
+                                                        dialog.CloseButton.PerformClick()
+                                                    End If
+                                                End Sub)
+            Page(Of FieldRecordingView)(main).FieldInfoButton.PerformClick()
+            Assert.Empty(errors)
+            Dim stored = FieldInfoWS.GetFieldInfoByFieldGuid(CustomerStore.IdGuid(field.Id)).data
+            Assert.StartsWith("SK 12344 6788", reference)
+            Assert.Equal(reference, stored.FieldRef)
+            Assert.Equal(4.5, CustomerStore.GetState().selectedField.sizeCustomer)
         Finally
             main.Dispose()
         End Try
