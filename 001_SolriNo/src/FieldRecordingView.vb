@@ -18,8 +18,9 @@ Public Class FieldRecordingView
     Public Sub New()
         ' This call is required by the designer.
         InitializeComponent()
-        AddHandler CropFieldDialog.croppingFieldSaved, Sub(croppingField) render()
-        AddHandler FieldInfoDialog.fieldInfoUpdated, Sub(fieldInfo) render()
+        ' The events are Shared: a view that has been disposed (a closed main window) no longer renders.
+        AddHandler CropFieldDialog.croppingFieldSaved, Sub(croppingField) If Not IsDisposed Then render()
+        AddHandler FieldInfoDialog.fieldInfoUpdated, Sub(fieldInfo) If Not IsDisposed Then render()
     End Sub
 
     Public Sub render() Implements CanRender.render

@@ -163,6 +163,21 @@ Public Class RecordingAndDialogTests
     End Sub
 
     <Fact>
+    Public Sub FarmPageListsTheFarmsSharesAndNoneAtFirst()
+        Dim who As AppUserWithMoreDetailDTO = Nothing
+        Dim main = OpenMain(who)
+        Try
+            Dim customer As CustomerDTO = Nothing, field As FieldDTO = Nothing
+            SelectNewFarm(main, who, customer, field)
+            Dim shares = Page(Of FarmRecordingView)(main).SharesPanel.Controls.OfType(Of FarmSharesView)().Single()
+            Assert.True(shares.Visible)
+            Assert.Equal("You haven't shared this farm with anyone yet", shares.LayoutContent.Controls.Cast(Of Control)().Single().Text)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CroppingIsAddedToTheFieldInTheChosenSeason()
         Dim who As AppUserWithMoreDetailDTO = Nothing
         Dim main = OpenMain(who)
