@@ -18,8 +18,9 @@ Public Class FieldRecordingView
     Public Sub New()
         ' This call is required by the designer.
         InitializeComponent()
-        AddHandler CropFieldDialog.croppingFieldSaved, Sub(croppingField) render()
-        AddHandler FieldInfoDialog.fieldInfoUpdated, Sub(fieldInfo) render()
+        ' The events are Shared: a view that has been disposed (a closed main window) no longer renders.
+        AddHandler CropFieldDialog.croppingFieldSaved, Sub(croppingField) If Not IsDisposed Then render()
+        AddHandler FieldInfoDialog.fieldInfoUpdated, Sub(fieldInfo) If Not IsDisposed Then render()
     End Sub
 
     Public Sub render() Implements CanRender.render
@@ -61,7 +62,7 @@ Public Class FieldRecordingView
             Return
         End If
         CroppingLabel.Text = "Croppings for " & season.Name
-        Dim found = FieldInfoWS.GetCroppingFieldsByCropSeason(field.Id.ToString(), season.Guid)
+        Dim found = FieldInfoWS.GetCroppingFieldsByCropSeason(CustomerStore.IdGuid(field.Id), season.Guid)
         If found Is Nothing Then Return
         croppingFields = found
         For Each cropping As CroppingField In croppingFields
@@ -92,6 +93,8 @@ Public Class FieldRecordingView
     End Sub
 
     Private Sub FieldInfoButton_Click(sender As Object, e As EventArgs) Handles FieldInfoButton.Click
+        ' The dialog's soil lists come from the soil store.
+        frmMain.MainLayout1.mainView.InitSoilData()
         Dim infoDialog As New FieldInfoDialog()
         infoDialog.dialog.Open()
     End Sub

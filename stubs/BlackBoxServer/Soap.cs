@@ -149,8 +149,9 @@ public partial class BlackBoxServer
 
     // ---- shared records, reached by guid ----
 
+    /// <summary>A record by its guid, or by its id written as a guid: REST records carry no guid, so the older model (CustomerStore.IdGuid) names them so.</summary>
     private JObject ByGuid(string table, string guid) =>
-        Rows(table).FirstOrDefault(r => Eq((string) r["guid"], guid));
+        Rows(table).FirstOrDefault(r => Eq((string) r["guid"], guid) || Eq(RefGuid((long) r["id"], 0), guid));
 
     private JObject Need(string table, string guid) => ByGuid(table, guid) ?? throw new SoapFault("No " + table + " with guid " + guid);
 
@@ -334,6 +335,7 @@ public partial class BlackBoxServer
     private const string JobInfo = "JobListId JobInfoId AreaCovered JobStatus UserId PercentCovered Source CroppingFieldId OperatorName JobType JobSubType StartOfJob EndOfJob Vehicle Implement OperationCost WindSpeed WindDirection Temperature Humidity Notes WaterVolume SprayQuality HarvestComplete SubJobType GrowthStage SeedReference SeedVariety SeedRate SeedTotal HarvestYield HarvestTotal";
     private const string ProductView = "ProductId ProductName ProductStatus ProductCode ProductUnit Manufacturer ProductType NPercent PPercent KPercent MgPercent LimePercent SulphurPercent";
     private static readonly string[] JobTypes = { "PLANTING", "FERTILISER", "ORGANIC_FERTILISER", "SPRAYING", "HARVESTING", "OTHER" };
+    private static readonly string[] SprayQualities = { "COURSE", "COURSE_MEDIUM", "MEDIUM", "MEDIUM_FINE", "FINE" };
 
     private IEnumerable<XElement> CustomerOut(JObject c) => Fields(CustomerView, n =>
         n == "CustomerId" ? c["id"] : n == "CompanyName" ? c["name"] : n == "CustomerGuid" ? c["guid"] : n == "ExternalId" ? c["externalLink"]?["referenceId"] : c[n]);
@@ -345,12 +347,9 @@ public partial class BlackBoxServer
         n == "FieldId" ? f["id"] : n == "FieldName" ? f["name"] : n == "FieldGuid" ? f["guid"] : f["externalLink"]?["referenceId"]);
 
     private IEnumerable<XElement> CropOut(JToken c) => Fields("pkCropId CropName Variety Colour fkCompanyId CropGuid", n =>
-        n == "pkCropId" ? c["id"] : n == "CropName" ? c["cropName"] : n == "Colour" ? c["colour"] : n == "CropGuid" ? CropGuid(c) : n == "Variety" ? "" : null);
+        n == "pkCropId" ? c["id"] : n == "CropName" ? c["cropName"] : n == "Colour" ? c["colour"] : n == "CropGuid" ? RefGuid((long) c["id"], 3) : n == "Variety" ? "" : null);
 
-    // The program parses crop guids (CropMapper), so each crop's guid is a GUID made from its id.
-    private static string CropGuid(JToken c) => c["id"] == null ? null : new Guid((int) c["id"], 0, 0, new byte[8]).ToString();
-
-    private JToken CropByGuid(string guid) => refData["crops"].FirstOrDefault(c => Eq(CropGuid(c), guid));
+    private JToken CropByGuid(string guid) => refData["crops"].FirstOrDefault(c => Eq(RefGuid((long) c["id"], 3), guid));
 
     private IEnumerable<XElement> CroppingOut(JObject cf) => new[]
     {
@@ -364,8 +363,10 @@ public partial class BlackBoxServer
 
     private JObject JobInfoIn(SoapCall s, JObject info, JObject into)
     {
-        foreach (var p in info.Properties().Where(p => p.Name != "Products" && p.Name != "JobTypeId" && p.Name != "JobStatus" && p.Name != "Width"))
+        foreach (var p in info.Properties().Where(p => p.Name != "Products" && p.Name != "JobTypeId" && p.Name != "JobStatus" && p.Name != "Width" && p.Name != "SprayQuality"))
             into[p.Name] = p.Value;
+        // Sent as the JobSprayQuality name, read back as its number.
+        if (info["SprayQuality"] != null) into["SprayQuality"] = Math.Max(0, Array.IndexOf(SprayQualities, (string) info["SprayQuality"]));
         if (info["JobTypeId"] != null) into["JobType"] = JobTypes[Math.Max(0, Math.Min(5, (int) info["JobTypeId"] - 1))];
         if (info["JobStatus"] != null) into["JobStatus"] = (string) info["JobStatus"] == "1" || (string) info["JobStatus"] == "COMPLETED" ? "COMPLETED" : "PLANNED";
         if (info["Products"] != null)
@@ -381,7 +382,7 @@ public partial class BlackBoxServer
         return into;
     }
 
-    /// <summary>The guid of a soil type (kind 1) or soil texture (kind 2) of the reference data, and back.</summary>
+    /// <summary>The guid of a soil type (kind 1), soil texture (kind 2) or crop (kind 3) of the reference data, and back.</summary>
     private static string RefGuid(long id, int kind) => "00000000-0000-0000-000" + kind + "-" + id.ToString("D12", Inv);
     private static long RefId(string guid, int kind) =>
         (guid ?? "").StartsWith("00000000-0000-0000-000" + kind + "-", StringComparison.OrdinalIgnoreCase) && long.TryParse(guid.Substring(24), out var id) ? id : 0;
@@ -967,7 +968,7 @@ public partial class BlackBoxServer
             return Resp(CroppingOut(rec));
         });
         S("Recording:GetCroppingFieldListByUserGUID", s => Resp(Many("CroppingFieldWithCrop", Rows("croppingFields")
-            .Where(r => (string) r["fieldGuid"] == s["FieldGuid"] && (s["CropSeasonGuid"] == null || (long) r["fkCropSeason"] == (long?) ByGuid("cropSeasons", s["CropSeasonGuid"])?["id"]))
+            .Where(r => (long) r["fkFieldId"] == (long?) ByGuid("fields", s["FieldGuid"])?["id"] && (s["CropSeasonGuid"] == null || (long) r["fkCropSeason"] == (long?) ByGuid("cropSeasons", s["CropSeasonGuid"])?["id"]))
             .Select(CroppingOut))));
         S("Recording:GetCroppingFieldsForFarmMap", s => Resp(Many("FieldsForFarmMapDTO", FieldsOf(Need("farms", s["FarmGuid"])).Select(f => Fields("FieldGuid FieldName CroppingFields", n =>
             n == "FieldGuid" ? f["guid"] : n == "FieldName" ? f["name"] : (object) Many("CroppingFieldForFarmMapDTO", Rows("croppingFields")
