@@ -381,26 +381,27 @@ Partial Public Class MainView
     End Sub
 
     Private Sub toolJobPrintReport_Click(sender As System.Object, e As System.EventArgs) Handles toolJobPrintReport.Click
-        Dim oldW As Integer = MapHelper.MainMap.Width
-        Dim oldH As Integer = MapHelper.MainMap.Height
+        ' The report pictures the map the main view shows.
+        Dim oldW As Integer = MapTablePanel.MainMapDisplay.Map.Width
+        Dim oldH As Integer = MapTablePanel.MainMapDisplay.Map.Height
 
         ' Squares the map to its larger side before capture, e.g. 800x600 becomes 800x800. The
         ' original size is restored at the end.
         If oldW > oldH Then
-            MapHelper.MainMap.Width = oldW
-            MapHelper.MainMap.Height = oldW
+            MapTablePanel.MainMapDisplay.Map.Width = oldW
+            MapTablePanel.MainMapDisplay.Map.Height = oldW
         Else
-            MapHelper.MainMap.Width = oldH
-            MapHelper.MainMap.Height = oldH
+            MapTablePanel.MainMapDisplay.Map.Width = oldH
+            MapTablePanel.MainMapDisplay.Map.Height = oldH
         End If
 
-        Dim mapimage As New Bitmap(MapHelper.MainMap.Width, MapHelper.MainMap.Height)
-        Dim rect As New Rectangle(0, 0, MapHelper.MainMap.Width, MapHelper.MainMap.Height)
-        MapHelper.MainMap.DrawToBitmap(mapimage, rect)
+        Dim mapimage As New Bitmap(MapTablePanel.MainMapDisplay.Map.Width, MapTablePanel.MainMapDisplay.Map.Height)
+        Dim rect As New Rectangle(0, 0, MapTablePanel.MainMapDisplay.Map.Width, MapTablePanel.MainMapDisplay.Map.Height)
+        MapTablePanel.MainMapDisplay.Map.DrawToBitmap(mapimage, rect)
 
         ' Deletes the previous report image before saving the new one under the same name.
         FileHelper.DeleteFile(FileHelper.DataFolder & "mapreport.png")
-        mapimage.Save(FileHelper.DataFolder & "mapreport.png")
+        mapimage.Save((FileHelper.DataFolder & "mapreport.png").Replace("\"c, IO.Path.DirectorySeparatorChar))
 
         ' Stays True only if every ticked job has OperationTypeId 7, or if no job is ticked. The
         ' first ticked job of any other type turns it False.
@@ -412,10 +413,11 @@ Partial Public Class MainView
 
         For i As Integer = 0 To JobGrid.Rows.Count - 1
             If JobGrid.Rows(i).Cells(0).Value = True Then
-                Dim jobguid As String = CStr(JobGrid.Rows(i).Cells(6).Value)
+                ' The grid holds the map or job itself; the reports read its local file.
+                Dim item As Object = JobGrid.Rows(i).Cells(6).Value
+                Dim jobguid As String = If(TypeOf item Is JobDTO, APIFileIO.GetXMLFilenameForJob(item), APIFileIO.GetXMLFilenameForMap(item))
                 If jobguid <> "" Then
-                    Dim idx As Long = CustomerData.FindJobIndexByGuid(jobguid)
-                    If CustomerData.Jobs(CInt(idx)).OperationTypeId <> 7 Then JobisNOTVRTproduct = False
+                    If frmJobReportWithMap.ReadHeader(jobguid).OptypeId <> 7 Then JobisNOTVRTproduct = False
                     'OperationTypeId 7 = lime
                     frmJobReportWithMap.SelectedJobGuids.Add(jobguid)
                     frmJobReportWithVRTMap.SelectedJobGuids.Add(jobguid)
@@ -435,8 +437,8 @@ Partial Public Class MainView
             frmJobReportWithVRTMap.Dispose()
         End If
 
-        MapHelper.MainMap.Width = oldW
-        MapHelper.MainMap.Height = oldH
+        MapTablePanel.MainMapDisplay.Map.Width = oldW
+        MapTablePanel.MainMapDisplay.Map.Height = oldH
     End Sub
 
     Private Sub frmMain_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -1,8 +1,10 @@
 Imports System.Drawing.Printing
+Imports Alriria.Libraries.PWXML.Win32
 
 ''' <summary>
 ''' Print preview of a one-page job report: the map as the main view drew it (saved by the caller
-''' to mapreport.png in the data folder) and a table of the jobs in SelectedJobGuids.
+''' to mapreport.png in the data folder) and a table of the layers in SelectedJobGuids (the local
+''' files of the ticked maps and jobs).
 ''' </summary>
 Public Class frmJobReportWithMap
     Public SelectedJobGuids As New List(Of String)
@@ -21,7 +23,7 @@ Public Class frmJobReportWithMap
     End Sub
 
     ''' <summary>
-    ''' Draws the title, the map image and one table row per job found in CustomerData.Jobs. With
+    ''' Draws the title, the map image and one table row per layer file, from its header. With
     ''' withRates the lowest, highest and average zone rate of each job's VRT file is added.
     ''' </summary>
     Public Shared Sub DrawJobReport(g As Graphics, area As Rectangle, title As String, jobGuids As List(Of String), withRates As Boolean)
@@ -31,7 +33,7 @@ Public Class frmJobReportWithMap
             g.DrawString(Now.ToShortDateString, textFont, Brushes.Black, area.Right - 100, y + 6)
             y += 35
 
-            Dim mapFilename As String = FileHelper.DataFolder & "mapreport.png"
+            Dim mapFilename As String = (FileHelper.DataFolder & "mapreport.png").Replace("\"c, IO.Path.DirectorySeparatorChar)
             If IO.File.Exists(mapFilename) Then
                 Using mapImage As Image = Image.FromFile(mapFilename)
                     Dim mapSize As Integer = CInt(Math.Min(area.Width, area.Height * 0.6))
@@ -54,12 +56,11 @@ Public Class frmJobReportWithMap
             g.DrawLine(Pens.Black, area.Left, y - 2, area.Right, y - 2)
 
             For Each jobGuid In jobGuids
-                Dim idx As Long = CustomerData.FindJobIndexByGuid(jobGuid)
-                If idx = -1 Then Continue For
-                Dim job As Job = CustomerData.Jobs(CInt(idx))
-                Dim cells As New List(Of String) From {job.EndOfJob.ToShortDateString, job.FieldName, job.OperationType, job.OperatorName, job.LayerName, job.JobSize.ToString("0.00")}
+                Dim job As PWXML_HEADER_TYPE = ReadHeader(jobGuid)
+                Dim endOfJob As Date
+                Dim cells As New List(Of String) From {If(Date.TryParse(job.EndOfJob, endOfJob), endOfJob.ToShortDateString, job.EndOfJob), job.FieldName, job.OpTypeName, job.OperatorName, IO.Path.GetFileNameWithoutExtension(jobGuid), job.JobSizeHa.ToString("0.00")}
                 If withRates Then
-                    Dim rates As List(Of Double) = EditVRTPlanForm.ReadRates(If(IO.File.Exists(job.XMLFilename), job.XMLFilename, Nothing))
+                    Dim rates As List(Of Double) = EditVRTPlanForm.ReadRates(jobGuid)
                     If rates.Count > 0 Then
                         cells.AddRange({rates.Min.ToString("0.##"), rates.Max.ToString("0.##"), rates.Average.ToString("0.##")})
                     Else
@@ -74,6 +75,15 @@ Public Class frmJobReportWithMap
             Next
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The header of a layer's local file (job or map); an empty header when it cannot be read.
+    ''' </summary>
+    Public Shared Function ReadHeader(filename As String) As PWXML_HEADER_TYPE
+        Dim pwx As New PWXML()
+        If filename IsNot Nothing AndAlso pwx.LoadXMLFile(filename) Then pwx.ReadXMLHeaderRecord()
+        Return pwx.PWXMLHeader
+    End Function
 
     Private Sub btnPrint_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
         PrintDialog1.Document = PrintDocument1

@@ -158,6 +158,20 @@ Public Class ResultsAndReportTests
         Return ClickReportTile(c.Main, tileName)
     End Function
 
+    ''' <summary>
+    ''' Stores a pH result for the plan's points (5.5 up by 0.1) and builds its contour map and
+    ''' lime plan as results entry does.
+    ''' </summary>
+    Private Shared Sub StorePhResultWithMaps(c As FieldContext)
+        Dim user = CoreSecurity.LoggedInUserContext
+        Dim points = NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (5.5 + i / 10).ToString())).ToList()
+        Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(c.Customer.Team.Id, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 1)}, c.Plan.Id, "pH"))
+        Dim lime = BlackBoxAPI.vrtControllerApi.QueryVRTemplatesByGroupId(user.Company.Id, user.Group.Id, TemplateHandler.GetPageableByName(0, 10), Nothing).Content.Single()
+        BuildMaps.Init()
+        BuildMaps.ProcesspH(c.Customer, c.Farm, c.Field, c.Plan, result.ResultTestItems(0), True, True, lime)
+        BuildMaps.Final(c.Customer)
+    End Sub
+
     <Fact>
     Public Sub ResultsEnteredByHandAreSavedWithContourMapsAndRecommendations()
         Dim c = OpenFieldWithPlan()
@@ -319,15 +333,13 @@ Public Class ResultsAndReportTests
     Public Sub DetailedPhReportIsBuiltFromTheStoredResultAndItsMaps()
         Dim c = OpenFieldWithPlan()
         Try
+            StorePhResultWithMaps(c)
+            ' The report fetches the maps it draws from the server when this machine lacks them.
             Dim teamId = c.Customer.Team.Id
-            Dim user = CoreSecurity.LoggedInUserContext
-            ' A pH result with its contour map and lime plan, as results entry builds them.
-            Dim points = NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (5.5 + i / 10).ToString())).ToList()
-            Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(teamId, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 1)}, c.Plan.Id, "pH"))
-            Dim lime = BlackBoxAPI.vrtControllerApi.QueryVRTemplatesByGroupId(user.Company.Id, user.Group.Id, TemplateHandler.GetPageableByName(0, 10), Nothing).Content.Single()
-            BuildMaps.Init()
-            BuildMaps.ProcesspH(c.Customer, c.Farm, c.Field, c.Plan, result.ResultTestItems(0), True, True, lime)
-            BuildMaps.Final(c.Customer)
+            Dim pH = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id).Single().ResultTestItems.Single()
+            Dim summary = BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItem(teamId, pH.Id)
+            APIFileIO.DeleteMapDirectory(summary.ContourSummary.ContourMap)
+            APIFileIO.DeleteJobDirectory(summary.VrtSummary.Single().VrtJob)
             Dim templates = FileHelper.TemplateFolder & "pHReport.json"
             If File.Exists(templates) Then File.Delete(templates)
 
@@ -349,6 +361,7 @@ Public Class ResultsAndReportTests
             Dim text = PdfText(pdf)
             Assert.Contains("Top Field", text)
             Assert.Contains("5.5", text)
+            Assert.Contains("Lime Application Map", text)
         Finally
             c.Main.Dispose()
         End Try
@@ -359,6 +372,8 @@ Public Class ResultsAndReportTests
         Dim c = OpenFieldWithPlan()
         Try
             Dim templates = Path.Combine(Alriria.BlackBoxAPI.Client.Client.FileUtils.getAlririaDirectory, "BlackBoxCore", "templates", "PCNReport.json")
+            ' The PCN templates live in the earlier install's folder.
+            Directory.CreateDirectory(Path.GetDirectoryName(templates))
             If File.Exists(templates) Then File.Delete(templates)
             Dim wizard = StorePcnResultAndOpen(c, "PCNReportTable")
             Dim options = wizard.FormPanel.Controls.OfType(Of PCNReportOptions)().Single()
@@ -398,6 +413,45 @@ Public Class ResultsAndReportTests
             Dim text = PdfText(pdf)
             Assert.Contains("Top Field", text)
             Assert.Contains("Globodera", text)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PrintReportShowsTheTickedLimePlan()
+        Dim c = OpenFieldWithPlan()
+        Try
+            StorePhResultWithMaps(c)
+            Dim view = c.Main.MainLayout1.mainView
+            Dim row = view.JobGrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) TypeOf r.Cells(6).Value Is JobDTO AndAlso CType(r.Cells(6).Value, JobDTO).JobType = JobDTO.JobTypeEnum.VRT)
+            row.Cells(0).Value = True
+            view.UpdateJobToolBar()
+            Dim reported As New List(Of String)
+            ' The preview asks the printing system for a printer and says so when there is none:
+            ' that message is answered before the report is read and closed.
+            Dim timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick, Sub()
+                                       Dim shown = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
+                                       Dim box = shown.FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                                       If box IsNot Nothing Then
+                                           box.DialogResult = DialogResult.OK
+                                           Return
+                                       End If
+                                       Dim report = shown.OfType(Of frmJobReportWithVRTMap)().FirstOrDefault()
+                                       If report Is Nothing Then Return
+                                       timer.Stop()
+                                       timer.Dispose()
+                                       reported.AddRange(report.SelectedJobGuids)
+                                       report.btnClose.PerformClick()
+                                   End Sub
+            timer.Start()
+            view.toolJobPrintReport.PerformClick()
+            Application.DoEvents()
+
+            ' The lime plan's own file is reported, over the map as the main view shows it.
+            Assert.Equal({APIFileIO.GetXMLFilenameForJob(CType(row.Cells(6).Value, JobDTO))}, reported)
+            Assert.True(File.Exists(FileHelper.DataFolder & "mapreport.png"))
         Finally
             c.Main.Dispose()
         End Try
