@@ -457,4 +457,95 @@ Public Class ResultsAndReportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ResultsAreRefusedWithABlankSampleOrALabFileOfAnotherPlan()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim messages As New List(Of String)
+            Dim refused As New List(Of String)
+            Dim csv = Path.Combine(FileHelper.TempFolder.Replace("\"c, Path.DirectorySeparatorChar), "short_" & c.Field.Id & ".csv")
+            File.WriteAllLines(csv, {"Sample Ref,pH,P,K,Mg,OM,OM LOI", "1,6.1,20,150,80,3,", "2,6.2,21,151,80,3,"})
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().AddResultsButton.PerformClick()
+                    Dim add = dialog.ResultsPanel.Controls.OfType(Of AddResults)().Single()
+                    add.SamplePlanComboBox.SelectedIndex = Combo(Of JobDTO)(add.SamplePlanComboBox, "Grid Based")
+                    add.SoilAnalysisTemplateComboBox.SelectedIndex = Combo(Of SoilAnalysisTemplateDTO)(add.SoilAnalysisTemplateComboBox, "pH P K")
+                    ' A file with two results for a plan of more points fills nothing.
+                    AnswerFileDialog(add.openFile, csv)
+                    AnswerMessageBox(DialogResult.OK, messages)
+                    Click(add.ImportResultsPanel)
+                    Application.DoEvents()
+                    refused.Add("" & CStr(add.SampleGrid.Rows(0).Cells(1).Value))
+                    ' Every sample but the last typed: the blank sample is marked and nothing saved.
+                    Dim grid = add.SampleGrid
+                    For row = 0 To grid.Rows.Count - 3
+                        Type(grid, row, 1, "6.5")
+                        Type(grid, row, 2, "20")
+                        Type(grid, row, 3, "150")
+                    Next
+                    add.CreateContourMapsCheckBox.Checked = False
+                    add.SaveButton.PerformClick()
+                    Application.DoEvents()
+                    refused.Add(grid.Rows(grid.Rows.Count - 2).Cells(1).Style.BackColor.Name)
+                    dialog.Close()
+                End Sub)
+            c.Main.MainLayout1.mainView.CustomerView.FieldContextMenuViewAddSampleResults.PerformClick()
+            Application.DoEvents()
+
+            Assert.StartsWith("The number of sample results for this field (2) is different", messages.Single())
+            Assert.Equal({"", "Red"}, refused)
+            Assert.Empty(BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(c.Customer.Team.Id, c.Field.Id))
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CancellingTheCroppingDialogKeepsTheResultWithoutMaps()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim asked As New List(Of String)
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().AddResultsButton.PerformClick()
+                    Dim add = dialog.ResultsPanel.Controls.OfType(Of AddResults)().Single()
+                    add.SamplePlanComboBox.SelectedIndex = Combo(Of JobDTO)(add.SamplePlanComboBox, "Grid Based")
+                    add.SoilAnalysisTemplateComboBox.SelectedIndex = Combo(Of SoilAnalysisTemplateDTO)(add.SoilAnalysisTemplateComboBox, "pH P K")
+                    Dim grid = add.SampleGrid
+                    For row = 0 To grid.Rows.Count - 2
+                        Type(grid, row, 1, (5.6 + 0.1 * row).ToString())
+                        Type(grid, row, 2, (10 + 2 * row).ToString())
+                        Type(grid, row, 3, (100 + 10 * row).ToString())
+                    Next
+                    add.CreateVRRecommendationsCheckBox.Checked = True
+                    Dialogs.OnShown(Of PKCroppingDialog)(
+                        Sub(pk)
+                            ' OK with nothing chosen names what is missing and keeps the dialog open.
+                            AnswerMessageBox(DialogResult.OK, asked)
+                            pk.Year1CropView.CropComboBox.SelectedIndex = Combo(Of CropDTO)(pk.Year1CropView.CropComboBox, "Grass")
+                            pk.OKButton.PerformClick()
+                            Application.DoEvents()
+                            asked.Add(pk.Visible.ToString())
+                            pk.CancelDialogButton.PerformClick()
+                        End Sub)
+                    add.SaveButton.PerformClick()
+                    Application.DoEvents()
+                    ' Cancelling closes the results dialog.
+                    asked.Add(dialog.Visible.ToString())
+                    If dialog.Visible Then dialog.Close()
+                End Sub)
+            c.Main.MainLayout1.mainView.CustomerView.FieldContextMenuViewAddSampleResults.PerformClick()
+            Application.DoEvents()
+
+            Assert.Equal({"Please select a phosphorus product, a potassium product, a VR lime template.", "True", "False"}, asked)
+            ' The result was saved before the cropping was asked for; no maps were built from it.
+            Dim stored = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(c.Customer.Team.Id, c.Field.Id).Single()
+            Assert.Null(BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItem(c.Customer.Team.Id, stored.ResultTestItems(0).Id))
+            Assert.Empty(BlackBoxAPI.mapControllerApi.GetMapsByFieldId(c.Customer.Team.Id, c.Field.Id).Where(Function(m) m.Id <> MapHandler.GetAllWorkingBoundariesForField(c.Customer, c.Field).Single().Id))
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
 End Class
