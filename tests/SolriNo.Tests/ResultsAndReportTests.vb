@@ -158,6 +158,20 @@ Public Class ResultsAndReportTests
         Return ClickReportTile(c.Main, tileName)
     End Function
 
+    ''' <summary>
+    ''' Stores a pH result for the plan's points (5.5 up by 0.1) and builds its contour map and
+    ''' lime plan as results entry does.
+    ''' </summary>
+    Private Shared Sub StorePhResultWithMaps(c As FieldContext)
+        Dim user = CoreSecurity.LoggedInUserContext
+        Dim points = NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (5.5 + i / 10).ToString())).ToList()
+        Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(c.Customer.Team.Id, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 1)}, c.Plan.Id, "pH"))
+        Dim lime = BlackBoxAPI.vrtControllerApi.QueryVRTemplatesByGroupId(user.Company.Id, user.Group.Id, TemplateHandler.GetPageableByName(0, 10), Nothing).Content.Single()
+        BuildMaps.Init()
+        BuildMaps.ProcesspH(c.Customer, c.Farm, c.Field, c.Plan, result.ResultTestItems(0), True, True, lime)
+        BuildMaps.Final(c.Customer)
+    End Sub
+
     <Fact>
     Public Sub ResultsEnteredByHandAreSavedWithContourMapsAndRecommendations()
         Dim c = OpenFieldWithPlan()
@@ -319,15 +333,13 @@ Public Class ResultsAndReportTests
     Public Sub DetailedPhReportIsBuiltFromTheStoredResultAndItsMaps()
         Dim c = OpenFieldWithPlan()
         Try
+            StorePhResultWithMaps(c)
+            ' The report fetches the maps it draws from the server when this machine lacks them.
             Dim teamId = c.Customer.Team.Id
-            Dim user = CoreSecurity.LoggedInUserContext
-            ' A pH result with its contour map and lime plan, as results entry builds them.
-            Dim points = NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (5.5 + i / 10).ToString())).ToList()
-            Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(teamId, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 1)}, c.Plan.Id, "pH"))
-            Dim lime = BlackBoxAPI.vrtControllerApi.QueryVRTemplatesByGroupId(user.Company.Id, user.Group.Id, TemplateHandler.GetPageableByName(0, 10), Nothing).Content.Single()
-            BuildMaps.Init()
-            BuildMaps.ProcesspH(c.Customer, c.Farm, c.Field, c.Plan, result.ResultTestItems(0), True, True, lime)
-            BuildMaps.Final(c.Customer)
+            Dim pH = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id).Single().ResultTestItems.Single()
+            Dim summary = BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItem(teamId, pH.Id)
+            APIFileIO.DeleteMapDirectory(summary.ContourSummary.ContourMap)
+            APIFileIO.DeleteJobDirectory(summary.VrtSummary.Single().VrtJob)
             Dim templates = FileHelper.TemplateFolder & "pHReport.json"
             If File.Exists(templates) Then File.Delete(templates)
 
@@ -349,6 +361,7 @@ Public Class ResultsAndReportTests
             Dim text = PdfText(pdf)
             Assert.Contains("Top Field", text)
             Assert.Contains("5.5", text)
+            Assert.Contains("Lime Application Map", text)
         Finally
             c.Main.Dispose()
         End Try
@@ -359,6 +372,8 @@ Public Class ResultsAndReportTests
         Dim c = OpenFieldWithPlan()
         Try
             Dim templates = Path.Combine(Alriria.BlackBoxAPI.Client.Client.FileUtils.getAlririaDirectory, "BlackBoxCore", "templates", "PCNReport.json")
+            ' The PCN templates live in the earlier install's folder.
+            Directory.CreateDirectory(Path.GetDirectoryName(templates))
             If File.Exists(templates) Then File.Delete(templates)
             Dim wizard = StorePcnResultAndOpen(c, "PCNReportTable")
             Dim options = wizard.FormPanel.Controls.OfType(Of PCNReportOptions)().Single()
@@ -398,6 +413,136 @@ Public Class ResultsAndReportTests
             Dim text = PdfText(pdf)
             Assert.Contains("Top Field", text)
             Assert.Contains("Globodera", text)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PrintReportShowsTheTickedLimePlan()
+        Dim c = OpenFieldWithPlan()
+        Try
+            StorePhResultWithMaps(c)
+            Dim view = c.Main.MainLayout1.mainView
+            Dim row = view.JobGrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) TypeOf r.Cells(6).Value Is JobDTO AndAlso CType(r.Cells(6).Value, JobDTO).JobType = JobDTO.JobTypeEnum.VRT)
+            row.Cells(0).Value = True
+            view.UpdateJobToolBar()
+            Dim reported As New List(Of String)
+            ' The preview asks the printing system for a printer and says so when there is none:
+            ' that message is answered before the report is read and closed.
+            Dim timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick, Sub()
+                                       Dim shown = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
+                                       Dim box = shown.FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                                       If box IsNot Nothing Then
+                                           box.DialogResult = DialogResult.OK
+                                           Return
+                                       End If
+                                       Dim report = shown.OfType(Of frmJobReportWithVRTMap)().FirstOrDefault()
+                                       If report Is Nothing Then Return
+                                       timer.Stop()
+                                       timer.Dispose()
+                                       reported.AddRange(report.SelectedJobGuids)
+                                       report.btnClose.PerformClick()
+                                   End Sub
+            timer.Start()
+            view.toolJobPrintReport.PerformClick()
+            Application.DoEvents()
+
+            ' The lime plan's own file is reported, over the map as the main view shows it.
+            Assert.Equal({APIFileIO.GetXMLFilenameForJob(CType(row.Cells(6).Value, JobDTO))}, reported)
+            Assert.True(File.Exists(FileHelper.DataFolder & "mapreport.png"))
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ResultsAreRefusedWithABlankSampleOrALabFileOfAnotherPlan()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim messages As New List(Of String)
+            Dim refused As New List(Of String)
+            Dim csv = Path.Combine(FileHelper.TempFolder.Replace("\"c, Path.DirectorySeparatorChar), "short_" & c.Field.Id & ".csv")
+            File.WriteAllLines(csv, {"Sample Ref,pH,P,K,Mg,OM,OM LOI", "1,6.1,20,150,80,3,", "2,6.2,21,151,80,3,"})
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().AddResultsButton.PerformClick()
+                    Dim add = dialog.ResultsPanel.Controls.OfType(Of AddResults)().Single()
+                    add.SamplePlanComboBox.SelectedIndex = Combo(Of JobDTO)(add.SamplePlanComboBox, "Grid Based")
+                    add.SoilAnalysisTemplateComboBox.SelectedIndex = Combo(Of SoilAnalysisTemplateDTO)(add.SoilAnalysisTemplateComboBox, "pH P K")
+                    ' A file with two results for a plan of more points fills nothing.
+                    AnswerFileDialog(add.openFile, csv)
+                    AnswerMessageBox(DialogResult.OK, messages)
+                    Click(add.ImportResultsPanel)
+                    Application.DoEvents()
+                    refused.Add("" & CStr(add.SampleGrid.Rows(0).Cells(1).Value))
+                    ' Every sample but the last typed: the blank sample is marked and nothing saved.
+                    Dim grid = add.SampleGrid
+                    For row = 0 To grid.Rows.Count - 3
+                        Type(grid, row, 1, "6.5")
+                        Type(grid, row, 2, "20")
+                        Type(grid, row, 3, "150")
+                    Next
+                    add.CreateContourMapsCheckBox.Checked = False
+                    add.SaveButton.PerformClick()
+                    Application.DoEvents()
+                    refused.Add(grid.Rows(grid.Rows.Count - 2).Cells(1).Style.BackColor.Name)
+                    dialog.Close()
+                End Sub)
+            c.Main.MainLayout1.mainView.CustomerView.FieldContextMenuViewAddSampleResults.PerformClick()
+            Application.DoEvents()
+
+            Assert.StartsWith("The number of sample results for this field (2) is different", messages.Single())
+            Assert.Equal({"", "Red"}, refused)
+            Assert.Empty(BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(c.Customer.Team.Id, c.Field.Id))
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CancellingTheCroppingDialogKeepsTheResultWithoutMaps()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim asked As New List(Of String)
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().AddResultsButton.PerformClick()
+                    Dim add = dialog.ResultsPanel.Controls.OfType(Of AddResults)().Single()
+                    add.SamplePlanComboBox.SelectedIndex = Combo(Of JobDTO)(add.SamplePlanComboBox, "Grid Based")
+                    add.SoilAnalysisTemplateComboBox.SelectedIndex = Combo(Of SoilAnalysisTemplateDTO)(add.SoilAnalysisTemplateComboBox, "pH P K")
+                    Dim grid = add.SampleGrid
+                    For row = 0 To grid.Rows.Count - 2
+                        Type(grid, row, 1, (5.6 + 0.1 * row).ToString())
+                        Type(grid, row, 2, (10 + 2 * row).ToString())
+                        Type(grid, row, 3, (100 + 10 * row).ToString())
+                    Next
+                    add.CreateVRRecommendationsCheckBox.Checked = True
+                    Dialogs.OnShown(Of PKCroppingDialog)(
+                        Sub(pk)
+                            ' OK with nothing chosen names what is missing and keeps the dialog open.
+                            AnswerMessageBox(DialogResult.OK, asked)
+                            pk.Year1CropView.CropComboBox.SelectedIndex = Combo(Of CropDTO)(pk.Year1CropView.CropComboBox, "Grass")
+                            pk.OKButton.PerformClick()
+                            Application.DoEvents()
+                            asked.Add(pk.Visible.ToString())
+                            pk.CancelDialogButton.PerformClick()
+                        End Sub)
+                    add.SaveButton.PerformClick()
+                    Application.DoEvents()
+                    ' Cancelling closes the results dialog.
+                    asked.Add(dialog.Visible.ToString())
+                    If dialog.Visible Then dialog.Close()
+                End Sub)
+            c.Main.MainLayout1.mainView.CustomerView.FieldContextMenuViewAddSampleResults.PerformClick()
+            Application.DoEvents()
+
+            Assert.Equal({"Please select a phosphorus product, a potassium product, a VR lime template.", "True", "False"}, asked)
+            ' The result was saved before the cropping was asked for; no maps were built from it.
+            Dim stored = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(c.Customer.Team.Id, c.Field.Id).Single()
+            Assert.Null(BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItem(c.Customer.Team.Id, stored.ResultTestItems(0).Id))
+            Assert.Empty(BlackBoxAPI.mapControllerApi.GetMapsByFieldId(c.Customer.Team.Id, c.Field.Id).Where(Function(m) m.Id <> MapHandler.GetAllWorkingBoundariesForField(c.Customer, c.Field).Single().Id))
         Finally
             c.Main.Dispose()
         End Try
