@@ -11,7 +11,7 @@ if [ ! -f "$out/SolriNo.exe" ] || [ ! -f "$server" ]; then
   dotnet build SolriNo.sln >/dev/null
 fi
 # The folders an earlier install leaves, which the program's start moves files from.
-mkdir -p "${XDG_CONFIG_HOME:-$HOME/.config}/Alriria/BlackBoxCore/templates" "${XDG_CONFIG_HOME:-$HOME/.config}/Alriria/BlackBoxCore/gstat"
+mkdir -p "${XDG_CONFIG_HOME:-$HOME/.config}/alriria/BlackBoxCore/templates" "${XDG_CONFIG_HOME:-$HOME/.config}/alriria/BlackBoxCore/gstat"
 mono "$server" http://localhost:8080/ &
 server_pid=$!
 trap 'kill $server_pid 2>/dev/null' EXIT

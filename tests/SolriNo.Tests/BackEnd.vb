@@ -24,7 +24,7 @@ Public Module BackEnd
                 SolriNo.My.MySettings.Default("RPAWSBaseURL") = url & "/rpa"
                 ' The folders an earlier install leaves, which the program's start moves files from.
                 For Each folder In {"templates", "gstat"}
-                    Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Alriria", "BlackBoxCore", folder))
+                    Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "alriria", "BlackBoxCore", folder))
                 Next
             End If
             Return _server
