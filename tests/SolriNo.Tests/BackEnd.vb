@@ -22,7 +22,9 @@ Public Module BackEnd
                     SolriNo.My.MySettings.Default("BlackBox_Core_" & service) = url & "/" & service.Substring(service.IndexOf("_"c) + 1) & ".asmx"
                 Next
                 SolriNo.My.MySettings.Default("RPAWSBaseURL") = url & "/rpa"
-                ' The folders an earlier install leaves, which the program's start moves files from.
+                ' The folders an earlier install leaves, which the program's start moves files from, and the
+                ' program's own "Alriria" folder (one folder on Windows, two names here: each path finds its own).
+                Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Alriria"))
                 For Each folder In {"templates", "gstat"}
                     Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "alriria", "BlackBoxCore", folder))
                 Next
