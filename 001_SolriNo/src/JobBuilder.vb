@@ -125,8 +125,7 @@ Public Class JobBuilder
         Dim filenames As List(Of String) = BuildSamplePWXML(customer, farm, field, samplePoints, sampleJobName)
         Dim baseFileName As String = IO.Path.GetFileNameWithoutExtension(filenames.First)
 
-        ' Stored as the soil-sample type that results entry, the grid and GetSampleJobsForField read.
-        Return APIFileIO.AddJobAndFiles(customer, field, filenames, JobDTO.JobTypeEnum.SOIL_SAMPLES, 1, baseFileName, sampleJobName, 3, CoreSecurity.LoggedInUserContext.Id, associatedMaps, associatedJobs)
+        Return APIFileIO.AddJobAndFiles(customer, field, filenames, 5, 1, baseFileName, sampleJobName, 3, CoreSecurity.LoggedInUserContext.Id, associatedMaps, associatedJobs)
     End Function
     Public Shared Function UploadECDataJob(ByVal customer As CustomerDTO, ByVal farm As FarmDTO, ByVal field As FieldDTO, ByVal ecvalues As List(Of ECValue)) As JobDTO
         Dim filenames As List(Of String) = BuildECDataPWXML(customer, farm, field, ecvalues)

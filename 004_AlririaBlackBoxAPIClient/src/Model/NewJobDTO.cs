@@ -19,19 +19,19 @@ namespace Alriria.BlackBoxAPI.Client.Model
         public enum JobTypeEnum
         {
             [EnumMember(Value = "SOIL_SAMPLES")]
-            SOIL_SAMPLES = 1,
+            SOIL_SAMPLES = 5,
 
-            SAMPLE = 1,
+            SAMPLE = 5,
 
-            SAMPLEPLAN = 1,
+            SAMPLEPLAN = 5,
 
-            SOILSAMPLESAMPLEPLAN = 1,
+            SOILSAMPLESAMPLEPLAN = 5,
 
-            SAMPLING = 1,
+            SAMPLING = 5,
 
-            Soil_Sampling_Plan = 1,
+            Soil_Sampling_Plan = 5,
 
-            SOILZONECOLLECTION = 1,
+            SOILZONECOLLECTION = 5,
 
             [EnumMember(Value = "VRT_PLAN")]
             VRT_PLAN = 2,
@@ -56,25 +56,25 @@ namespace Alriria.BlackBoxAPI.Client.Model
             Summary_of_Actual = 3,
 
             [EnumMember(Value = "SCAN")]
-            SCAN = 4,
+            SCAN = 6,
 
-            ScannedJob = 4,
+            ScannedJob = 6,
 
-            Scan_Job = 4,
+            Scan_Job = 6,
 
-            SOILECDATA = 4,
+            SOILECDATA = 6,
 
             [EnumMember(Value = "POINT_VALUE_MAP")]
-            POINT_VALUE_MAP = 5,
+            POINT_VALUE_MAP = 1,
 
             PointJob = 5,
 
-            MAP = 5,
+            MAP = 1,
 
             _5 = 5,
 
             [EnumMember(Value = "IMPORTED_PRESCRIPTION")]
-            ImportedPrescription = 6,
+            ImportedPrescription = 4,
 
             [EnumMember(Value = "QUOTE")]
             Quote = 7,
