@@ -96,6 +96,12 @@ Public Class FieldRecordingView
         ' The dialog's soil lists come from the soil store.
         frmMain.MainLayout1.mainView.InitSoilData()
         Dim infoDialog As New FieldInfoDialog()
+        ' A field that has its info record opens it for editing; one without gets a new record.
+        Dim existing = FieldInfoWS.GetFieldInfoByFieldGuid(CustomerStore.IdGuid(CustomerStoreAPI.GetState.selectedField.Id))
+        If existing?.data IsNot Nothing AndAlso CInt(existing.err) = 0 Then
+            infoDialog.fieldInfo = New FieldInfo()
+            Call New FieldInfoMapper().Map(existing.data, infoDialog.fieldInfo)
+        End If
         infoDialog.dialog.Open()
     End Sub
 

@@ -282,6 +282,18 @@ Public Class RecordingAndDialogTests
             Assert.StartsWith("SK 12344 6788", reference)
             Assert.Equal(reference, stored.FieldRef)
             Assert.Equal(4.5, CustomerStore.GetState().selectedField.sizeCustomer)
+            ' A second opening edits the field's record.
+            Dim shownArea As String = Nothing
+            Dialogs.OnShown(Of FieldInfoDialog)(Sub(dialog)
+                                                    shownArea = dialog.AreaInput.Text
+                                                    dialog.AreaInput.Text = "5.5"
+                                                    dialog.SaveButton.PerformClick()
+                                                    If Not dialog.IsDisposed Then dialog.CloseButton.PerformClick()
+                                                End Sub)
+            Page(Of FieldRecordingView)(main).FieldInfoButton.PerformClick()
+            Assert.Equal(4.5, Double.Parse(shownArea))
+            Assert.Equal(5.5, CustomerStore.GetState().selectedField.sizeCustomer)
+            Assert.Equal(reference, FieldInfoWS.GetFieldInfoByFieldGuid(CustomerStore.IdGuid(field.Id)).data.FieldRef)
         Finally
             main.Dispose()
         End Try
