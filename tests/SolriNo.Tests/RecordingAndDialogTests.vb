@@ -9,7 +9,7 @@ Imports SolriNo
 Public Class RecordingAndDialogTests
 
     ''' <summary>Signs a new paid user in (with one customer) and opens the main window and the SOAP session.</summary>
-    Private Shared Function OpenMain(Optional ByRef who As AppUserWithMoreDetailDTO = Nothing) As frmMain
+    Friend Shared Function OpenMain(Optional ByRef who As AppUserWithMoreDetailDTO = Nothing) As frmMain
         who = SignIn()
         ' With no customer the tree's placeholder keeps Mono's message queue busy.
         BlackBoxAPI.customerControllerApi.AddCustomer(who.Teams.First().Id, New NewCustomerDTO() With {.Name = "Vale Farms"})
@@ -22,7 +22,7 @@ Public Class RecordingAndDialogTests
     End Function
 
     ''' <summary>Adds a farm with one 5 ha field to the customer and selects the farm in the tree.</summary>
-    Private Shared Function SelectNewFarm(main As frmMain, who As AppUserWithMoreDetailDTO, ByRef customer As CustomerDTO, ByRef field As FieldDTO) As FarmDTO
+    Friend Shared Function SelectNewFarm(main As frmMain, who As AppUserWithMoreDetailDTO, ByRef customer As CustomerDTO, ByRef field As FieldDTO) As FarmDTO
         Dim team = who.Teams.First()
         customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Hill Farms Ltd"})
         Dim farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, customer.Id, New NewFarmDTO(name:="Hill Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
@@ -42,7 +42,7 @@ Public Class RecordingAndDialogTests
     End Function
 
     ''' <summary>Selects the farm's field in the tree with a crop season chosen for recording (as Tools, Crop Season does).</summary>
-    Private Shared Function SelectFieldInSeason(main As frmMain, customer As CustomerDTO, farm As FarmDTO, field As FieldDTO) As CropSeason
+    Friend Shared Function SelectFieldInSeason(main As frmMain, customer As CustomerDTO, farm As FarmDTO, field As FieldDTO) As CropSeason
         Dim season = CropSeasonWS.AddCropSeason("Season " & Guid.NewGuid().ToString("N").Substring(0, 6), New Date(2026, 1, 1), New Date(2026, 12, 31))
         CropSeasonStore.SetCropSeasonStateForForm(FieldRecordingView.CropSeasonFormName, season)
         main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(customer, farm, field.Id)
@@ -50,7 +50,7 @@ Public Class RecordingAndDialogTests
         Return season
     End Function
 
-    Private Shared Function Page(Of T As Control)(main As frmMain) As T
+    Friend Shared Function Page(Of T As Control)(main As frmMain) As T
         Return main.MainLayout1.mainView.RecordingLayout.Controls.OfType(Of T)().Single()
     End Function
 

@@ -13,7 +13,7 @@ Public Class ResultsAndReportTests
     Private Shared ReadOnly DLat As Double = 1 / 111250.0
     Private Shared ReadOnly DLon As Double = 1 / (111320.0 * Math.Cos(52 * Math.PI / 180))
 
-    Private Class FieldContext
+    Friend Class FieldContext
         Public Customer As CustomerDTO
         Public Farm As FarmDTO
         Public Field As FieldDTO
@@ -27,7 +27,7 @@ Public Class ResultsAndReportTests
     ''' boundary, a 25 m grid sample plan (16 points), a pH/P/K analysis template, a VR lime
     ''' template and P and K fertilisers, and selects the field in the customer tree.
     ''' </summary>
-    Private Shared Function OpenFieldWithPlan() As FieldContext
+    Friend Shared Function OpenFieldWithPlan() As FieldContext
         Dim who = SignIn()
         Dim team = who.Teams.First()
         ' The SOAP proxies may exist before BackEnd set their URLs (see MapTests).

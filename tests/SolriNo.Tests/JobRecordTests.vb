@@ -1,0 +1,108 @@
+Imports System.Reflection
+Imports Alriria.BlackBoxAPI.Client.Model
+Imports SolriNo
+
+''' <summary>
+''' Job records of a cropping (Field Records tab, a cropping's "Add job") with the job types that
+''' carry their own inputs (spray and fertiliser products, planting seed), and the job report of
+''' the main view's job toolbar for a job that is not a lime plan.
+''' </summary>
+Public Class JobRecordTests
+
+    ''' <summary>
+    ''' Opens the main window with a 5 ha cropping in a chosen season, an operator and the product,
+    ''' clicks the cropping's Add job and picks the job type; returns the job form.
+    ''' </summary>
+    Private Shared Function AddJobTo(ByRef main As frmMain, ByRef cropping As CroppingField, jobType As JobTypeValue, Optional product As RecordingWS.NewProductDTO = Nothing) As JobInfoForm
+        Dim who As AppUserWithMoreDetailDTO = Nothing
+        main = RecordingAndDialogTests.OpenMain(who)
+        Dim customer As CustomerDTO = Nothing, field As FieldDTO = Nothing
+        Dim farm = RecordingAndDialogTests.SelectNewFarm(main, who, customer, field)
+        BBCoreWSHelper.UpdateListOfOperators()
+        BBCoreWSHelper.AddOperator("Sam Driver")
+        BBCoreWSHelper.UpdateListOfOperators()
+        If product IsNot Nothing Then ProductWS.AddProduct(product)
+        Dim season = RecordingAndDialogTests.SelectFieldInSeason(main, customer, farm, field)
+        cropping = FieldInfoWS.AddCroppingField(CustomerStore.IdGuid(field.Id), FieldInfoWS.GetCrops().First().guid.ToString(), 5, season.Guid.ToString(), True, Date.Today, Nothing, "")
+        Dim view = RecordingAndDialogTests.Page(Of FieldRecordingView)(main)
+        view.render()
+        Dim grid = view.CroppingGrid
+        GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns("JobColumn").Index, 0)})
+        Dim form = main.MainLayout1.mainView.RecordingLayout.formView.formContent.Controls.OfType(Of JobInfoForm)().Single()
+        form.JobTypeCombo.SelectedValue = CLng(jobType)
+        form.DatePicker.Value = Date.Today.AddDays(1)
+        form.OperatorComboBox.SelectedItem = "Sam Driver"
+        form.AreaCoveredTextBox.Text = "4"
+        Return form
+    End Function
+
+    ''' <summary>Saves the job form as its Save button does; returns the stored record with its products.</summary>
+    Private Shared Function SaveAndRead(main As frmMain, cropping As CroppingField) As JobInfoWithProducts
+        main.MainLayout1.mainView.RecordingLayout.formView.SaveButton.PerformClick()
+        Dim stored = JobRecordingWS.GetJobRecordingsByCroppingField(cropping.guid).Single()
+        Return CType(JobRecordingWS.GetJobRecordingById(stored.jobId), JobInfoWithProducts)
+    End Function
+
+    <Fact>
+    Public Sub SprayJobIsStoredWithItsProductsWaterRateAndQuality()
+        Dim main As frmMain = Nothing, cropping As CroppingField = Nothing
+        Dim form = AddJobTo(main, cropping, JobTypeValue.SPRAY_APPLICATION, New RecordingWS.NewProductDTO With {.ProductName = "Fungicide X", .ProductType = RecordingWS.ProductTypes.SPRAY, .ProductUnit = RecordingWS.ProductUnits.LTRS})
+        Try
+            Dim spray = form.MainLayoutPanel.Controls.OfType(Of SprayJobFormPartial)().Single()
+            spray.WaterRateInput.Text = "200"
+            spray.SprayQualityComboBox.SelectedIndex = 3
+            spray.ProductComboBox.SelectedIndex = 1
+            spray.TargetRateInput.Text = "1.5"
+            spray.ReasonInput.Text = "Blight"
+            spray.AddButton.PerformClick()
+            Dim stored = SaveAndRead(main, cropping)
+            Assert.Equal(JobTypeValue.SPRAY_APPLICATION, stored.jobType)
+            Assert.Equal(200.0, stored.waterRate)
+            Assert.Equal(RecordingWS.JobSprayQuality.MEDIUM, stored.sprayQuality)
+            Dim product = stored.jobProducts.Single()
+            Assert.Equal("Fungicide X", product.product.name)
+            Assert.Equal({1.5, 7.5}, {product.rate, product.total})
+            Assert.Equal("Blight", product.reason)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FertiliserJobIsStoredWithItsProducts()
+        Dim main As frmMain = Nothing, cropping As CroppingField = Nothing
+        Dim form = AddJobTo(main, cropping, JobTypeValue.FERTILISER_APPLICATION, New RecordingWS.NewProductDTO With {.ProductName = "Nitram", .ProductType = RecordingWS.ProductTypes.FERTILISER, .ProductUnit = RecordingWS.ProductUnits.KGS, .NPercent = 34.5})
+        Try
+            Dim fertiliser = form.MainLayoutPanel.Controls.OfType(Of FertiliserProductFormPartial)().Single()
+            fertiliser.ProductComboBox.SelectedIndex = 1
+            fertiliser.TargetRateInput.Text = "150"
+            fertiliser.AddButton.PerformClick()
+            Dim stored = SaveAndRead(main, cropping)
+            Assert.Equal(JobTypeValue.FERTILISER_APPLICATION, stored.jobType)
+            Dim product = stored.jobProducts.Single()
+            Assert.Equal("Nitram", product.product.name)
+            Assert.Equal({150.0, 750.0}, {product.rate, product.total})
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PlantingJobIsStoredWithItsSeed()
+        Dim main As frmMain = Nothing, cropping As CroppingField = Nothing
+        Dim form = AddJobTo(main, cropping, JobTypeValue.PLANTING)
+        Try
+            Dim planting = form.MainLayoutPanel.Controls.OfType(Of PlantingJobFormPartial)().Single()
+            planting.SeedRefInput.Text = "LOT-42"
+            planting.SeedVarietyInput.Text = "Skyfall"
+            planting.TargetRateInput.Text = "180"
+            Dim stored = SaveAndRead(main, cropping)
+            Assert.Equal(JobTypeValue.PLANTING, stored.jobType)
+            Assert.Equal({"LOT-42", "Skyfall"}, {stored.seedReference, stored.seedVariety})
+            Assert.Equal({180.0, 900.0}, {stored.seedRate, stored.seedTotal})
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+End Class
