@@ -105,4 +105,41 @@ Public Class JobRecordTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub PrintReportShowsTheTickedSamplePlan()
+        Dim c = ResultsAndReportTests.OpenFieldWithPlan()
+        Try
+            Dim view = c.Main.MainLayout1.mainView
+            view.UpdateJobToolBar()
+            Dim row = view.JobGrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) TypeOf r.Cells(6).Value Is JobDTO AndAlso CType(r.Cells(6).Value, JobDTO).Id = c.Plan.Id)
+            row.Cells(0).Value = True
+            Dim reported As New List(Of String)
+            ' The preview's message that there is no printer is answered before the report is read and closed.
+            Dim timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick, Sub()
+                                       Dim shown = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
+                                       Dim box = shown.FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                                       If box IsNot Nothing Then
+                                           box.DialogResult = DialogResult.OK
+                                           Return
+                                       End If
+                                       Dim report = shown.OfType(Of frmJobReportWithMap)().FirstOrDefault()
+                                       If report Is Nothing Then Return
+                                       timer.Stop()
+                                       timer.Dispose()
+                                       reported.AddRange(report.SelectedJobGuids)
+                                       report.btnClose.PerformClick()
+                                   End Sub
+            timer.Start()
+            view.toolJobPrintReport.PerformClick()
+            Application.DoEvents()
+
+            ' A plan that is not a lime plan gets the plain job report, its row read from the plan's own file.
+            Assert.Equal({APIFileIO.GetXMLFilenameForJob(c.Plan)}, reported)
+            Assert.Equal("Top Field", frmJobReportWithMap.ReadHeader(reported.Single()).FieldName)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
 End Class
