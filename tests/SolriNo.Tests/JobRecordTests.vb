@@ -105,8 +105,18 @@ Public Class JobRecordTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The report forms are default instances placed over the main view of their time: those an
+    ''' earlier main window left (MainView fills both and shows one) are let go.
+    ''' </summary>
+    Private Shared Sub LetGoOfReportForms()
+        SolriNo.My.MyProject.Forms.frmJobReportWithMap = Nothing
+        SolriNo.My.MyProject.Forms.frmJobReportWithVRTMap = Nothing
+    End Sub
+
     <Fact>
     Public Sub PrintReportShowsTheTickedSamplePlan()
+        LetGoOfReportForms()
         Dim c = ResultsAndReportTests.OpenFieldWithPlan()
         Try
             Dim view = c.Main.MainLayout1.mainView
@@ -139,6 +149,7 @@ Public Class JobRecordTests
             Assert.Equal("Top Field", frmJobReportWithMap.ReadHeader(reported.Single()).FieldName)
         Finally
             c.Main.Dispose()
+            LetGoOfReportForms()
         End Try
     End Sub
 
