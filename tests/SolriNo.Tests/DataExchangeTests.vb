@@ -10,7 +10,7 @@ Imports SolriNo
 ''' </summary>
 Public Class DataExchangeTests
 
-    Private Class Opened
+    Friend Class Opened
         Public Main As frmMain
         Public Customer As CustomerDTO
         Public Farm As FarmDTO
@@ -27,7 +27,7 @@ Public Class DataExchangeTests
     ''' Opens the main window for a new paid user with a customer, farm and field, selects the
     ''' field (or the farm) and brings the Data Exchange tab to the front.
     ''' </summary>
-    Private Shared Function OpenField(Optional selectFarm As Boolean = False, Optional boundary As MapDTO.MapTypeEnum? = Nothing, Optional externalId As String = Nothing) As Opened
+    Friend Shared Function OpenField(Optional selectFarm As Boolean = False, Optional boundary As MapDTO.MapTypeEnum? = Nothing, Optional externalId As String = Nothing) As Opened
         Dim c As New Opened
         c.TeamId = SignIn().Teams.First().Id
         If externalId Is Nothing Then
@@ -70,7 +70,7 @@ Public Class DataExchangeTests
     End Function
 
     ''' <summary>Clicks a tile (a PictureBox) of an import or export page as the user does.</summary>
-    Private Shared Sub ClickTile(tile As Control)
+    Friend Shared Sub ClickTile(tile As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tile, {EventArgs.Empty})
         Application.DoEvents()
     End Sub
@@ -79,7 +79,7 @@ Public Class DataExchangeTests
     ''' Answers the next showing of a file or folder dialog (Mono draws these in its own form) with
     ''' the given path and OK.
     ''' </summary>
-    Private Shared Sub AnswerPathDialog(dialog As CommonDialog, path As String)
+    Friend Shared Sub AnswerPathDialog(dialog As CommonDialog, path As String)
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    Dim form = TryCast(GetType(CommonDialog).GetField("form", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), Form)
@@ -121,14 +121,14 @@ Public Class DataExchangeTests
         Return timer
     End Function
 
-    Private Shared Function TempFolder() As String
+    Friend Shared Function TempFolder() As String
         Dim folder = Path.Combine(Path.GetTempPath(), "exchange_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Return folder
     End Function
 
     ''' <summary>The corners of a 100 m square near 52N as (longitude, latitude).</summary>
-    Private Shared Function Square(lon As Double) As (Double, Double)()
+    Friend Shared Function Square(lon As Double) As (Double, Double)()
         Dim dLat = 100 / 111250.0, dLon = 100 / (111320.0 * Math.Cos(52 * Math.PI / 180))
         Return {(lon, 52.0), (lon + dLon, 52.0), (lon + dLon, 52 + dLat), (lon, 52 + dLat)}
     End Function
@@ -137,11 +137,11 @@ Public Class DataExchangeTests
         Return BlackBoxAPI.mapControllerApi.GetMapsByFieldId(c.TeamId, c.Field.Id)
     End Function
 
-    Private Shared Function Jobs(c As Opened) As List(Of JobDTO)
+    Friend Shared Function Jobs(c As Opened) As List(Of JobDTO)
         Return BlackBoxAPI.jobControllerApi.GetJobsByFieldId(c.TeamId, c.Field.Id)
     End Function
 
-    Private Shared Function Invariant(value As Double) As String
+    Friend Shared Function Invariant(value As Double) As String
         Return value.ToString(Globalization.CultureInfo.InvariantCulture)
     End Function
 

@@ -13,7 +13,7 @@ Public Class ResultsAndReportTests
     Private Shared ReadOnly DLat As Double = 1 / 111250.0
     Private Shared ReadOnly DLon As Double = 1 / (111320.0 * Math.Cos(52 * Math.PI / 180))
 
-    Private Class FieldContext
+    Friend Class FieldContext
         Public Customer As CustomerDTO
         Public Farm As FarmDTO
         Public Field As FieldDTO
@@ -27,7 +27,7 @@ Public Class ResultsAndReportTests
     ''' boundary, a 25 m grid sample plan (16 points), a pH/P/K analysis template, a VR lime
     ''' template and P and K fertilisers, and selects the field in the customer tree.
     ''' </summary>
-    Private Shared Function OpenFieldWithPlan() As FieldContext
+    Friend Shared Function OpenFieldWithPlan() As FieldContext
         Dim who = SignIn()
         Dim team = who.Teams.First()
         ' The SOAP proxies may exist before BackEnd set their URLs (see MapTests).
@@ -162,7 +162,7 @@ Public Class ResultsAndReportTests
     ''' Stores a pH result for the plan's points (5.5 up by 0.1) and builds its contour map and
     ''' lime plan as results entry does.
     ''' </summary>
-    Private Shared Sub StorePhResultWithMaps(c As FieldContext)
+    Friend Shared Sub StorePhResultWithMaps(c As FieldContext)
         Dim user = CoreSecurity.LoggedInUserContext
         Dim points = NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (5.5 + i / 10).ToString())).ToList()
         Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(c.Customer.Team.Id, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 1)}, c.Plan.Id, "pH"))
