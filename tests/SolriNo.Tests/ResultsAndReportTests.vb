@@ -162,7 +162,7 @@ Public Class ResultsAndReportTests
     ''' Stores a pH result for the plan's points (5.5 up by 0.1) and builds its contour map and
     ''' lime plan as results entry does.
     ''' </summary>
-    Private Shared Sub StorePhResultWithMaps(c As FieldContext)
+    Friend Shared Sub StorePhResultWithMaps(c As FieldContext)
         Dim user = CoreSecurity.LoggedInUserContext
         Dim points = NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (5.5 + i / 10).ToString())).ToList()
         Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(c.Customer.Team.Id, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 1)}, c.Plan.Id, "pH"))
