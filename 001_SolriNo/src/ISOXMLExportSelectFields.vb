@@ -529,11 +529,11 @@ Public Class ISOXMLExportSelectFields
                 ' area may actually exceed the outside boundary so just showing an accurate outer boundary is not suffice.  
                 For Each map In allMaps
 
-                    ' If several maps are working boundaries, the last one in allMaps becomes the working
+                    ' If several maps have type 4, the last one in allMaps becomes the working
                     ' boundary. With ExportBoundary off, WorkingBoundary stays Nothing and no
                     ' boundary is downloaded.
                     If exportTemplate.ExportBoundary Then
-                        If map.MapType = Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum.WorkingBoundary Then
+                        If map.MapType = 4 Then
                             ' We always want to force a zoom map upload if they want to export the maps.  If the user then does a VRT Ops file upload or
                             ' sampling points are moved manually from the cloud, then the boundary will have to be overwritten by the user
                             isoXMLExportDto.WorkingBoundary = map

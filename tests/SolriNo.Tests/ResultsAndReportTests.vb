@@ -425,7 +425,9 @@ Public Class ResultsAndReportTests
             StorePhResultWithMaps(c)
             Dim view = c.Main.MainLayout1.mainView
             Dim row = view.JobGrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) TypeOf r.Cells(6).Value Is JobDTO AndAlso CType(r.Cells(6).Value, JobDTO).JobType = JobDTO.JobTypeEnum.VRT)
-            row.Cells(0).Value = True
+            For Each other As DataGridViewRow In view.JobGrid.Rows
+                other.Cells(0).Value = other Is row
+            Next
             view.UpdateJobToolBar()
             Dim reported As New List(Of String)
             ' The preview asks the printing system for a printer and says so when there is none:

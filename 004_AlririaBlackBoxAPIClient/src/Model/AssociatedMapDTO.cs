@@ -27,10 +27,10 @@ namespace Alriria.BlackBoxAPI.Client.Model
             ZONE = 2,
 
             [EnumMember(Value = "WORKING_BOUNDARY")]
-            WORKING_BOUNDARY = 3,
+            WORKING_BOUNDARY = 4,
 
             [EnumMember(Value = "CONTOUR_MAP")]
-            CONTOUR_MAP = 4,
+            CONTOUR_MAP = 3,
 
             _4 = 4,
 

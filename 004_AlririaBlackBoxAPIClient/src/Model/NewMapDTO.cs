@@ -39,26 +39,26 @@ namespace Alriria.BlackBoxAPI.Client.Model
             _2 = 2,
 
             [EnumMember(Value = "WORKING_BOUNDARY")]
-            WORKING_BOUNDARY = 3,
+            WORKING_BOUNDARY = 4,
 
-            WorkingBoundary = 3,
+            WorkingBoundary = 4,
 
-            WORKING = 3,
+            WORKING = 4,
 
-            WorkingArea = 3,
+            WorkingArea = 4,
 
-            OriginalField = 3,
+            OriginalField = 4,
 
-            Headland = 3,
+            Headland = 4,
 
-            IMPORT = 3,
+            IMPORT = 4,
 
             [EnumMember(Value = "CONTOUR_MAP")]
-            CONTOUR_MAP = 4,
+            CONTOUR_MAP = 3,
 
-            CONTOUR = 4,
+            CONTOUR = 3,
 
-            ContourMap = 4,
+            ContourMap = 3,
 
             _4 = 4,
 
