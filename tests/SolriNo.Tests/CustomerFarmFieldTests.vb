@@ -102,6 +102,26 @@ Public Class CustomerFarmFieldTests
     End Sub
 
     <Fact>
+    Public Sub CustomerPageOfTheFieldRecordsTabShowsTheCustomerAndAddsAFarm()
+        Dim main = OpenMain()
+        Try
+            Dim made = AddCustomerFarmField(main)
+            main.MainLayout1.mainView.tabMain.SelectedTab = main.MainLayout1.mainView.tabFieldRecords
+            SelectNode(main, "Brook Farms")
+            Dim page = main.MainLayout1.mainView.RecordingLayout.Controls.OfType(Of CustomerRecordingView)().Single()
+            Assert.Equal("Brook Farms", page.TitleLabel.Text)
+            page.AddFarmButton.PerformClick()
+            Dim add = Form(Of AddFarmForm)(main)
+            add.FarmNameInput.Text = "Low Farm"
+            add.PostCodeInput.Text = "AB1 2CD"
+            Save(main)
+            Assert.Contains(BlackBoxAPI.farmControllerApi.GetFarmsByCustomerId(Team().Id, made.Item1.Id), Function(f) f.Name = "Low Farm")
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EditFarmRenamesAndDeleteFarmRemovesIt()
         Dim main = OpenMain()
         Try
