@@ -52,6 +52,12 @@ Public Module BackEnd
         SolriNo.Settings.username = email
         SolriNo.Settings.password = "secret"
         BBCoreWSHelper.UserGuid = ""
+        ' The SOAP proxies are made once and may be made (Mono) before the server above set their URLs.
+        Dim settings = SolriNo.My.MySettings.Default
+        EndPoints.GetBlackBoxCoreService().Url = settings.BlackBox_Core_BBCoreWS_BlackBoxCore
+        EndPoints.GetBlackBoxService().Url = settings.BlackBox_Core_BlackBoxWS_BlackBox
+        EndPoints.GetRecordingService().Url = settings.BlackBox_Core_RecordingWS_Recording
+        EndPoints.GetReportingService().Url = settings.BlackBox_Core_ReportingWS_Reporting
         Return who
     End Function
 

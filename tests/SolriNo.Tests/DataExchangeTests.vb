@@ -36,9 +36,6 @@ Public Class DataExchangeTests
             c.Field = BlackBoxAPI.fieldControllerApi.AddField(c.TeamId, c.Farm.Id, FieldHandler.BuildNewFieldDTO("Top Field", 0))
         Else
             ' Records linked to an outside system come in through the recording service with its references.
-            Dim settings = SolriNo.My.MySettings.Default
-            EndPoints.GetBlackBoxCoreService().Url = settings.BlackBox_Core_BBCoreWS_BlackBoxCore
-            EndPoints.GetRecordingService().Url = settings.BlackBox_Core_RecordingWS_Recording
             BBCoreWSHelper.LogOut()
             BBCoreWSHelper.GetCompanyId()
             Dim customer = CustomerInfoWS.AddCustomerWithExternalId("Exchange Farms Ltd", "C" & externalId)
@@ -76,55 +73,16 @@ Public Class DataExchangeTests
     End Sub
 
     ''' <summary>
-    ''' Answers the next showing of a file or folder dialog (Mono draws these in its own form) with
-    ''' the given path and OK.
+    ''' Clicks the shapefile import tile and picks the file through the options page's Browse
+    ''' button, as the user does; returns the options page.
     ''' </summary>
-    Friend Shared Sub AnswerPathDialog(dialog As CommonDialog, path As String)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim form = TryCast(GetType(CommonDialog).GetField("form", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), Form)
-                                   If form Is Nothing OrElse Not form.Visible Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   If TypeOf dialog Is FolderBrowserDialog Then
-                                       GetType(FolderBrowserDialog).GetField("selectedPath", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(dialog, path)
-                                       form.DialogResult = DialogResult.OK
-                                   Else
-                                       ' The user types the name into the dialog's name box and presses Open.
-                                       CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox).Text = path
-                                       GetType(FileDialog).GetMethod("OnClickOpenSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dialog, {Nothing, EventArgs.Empty})
-                                   End If
-                               End Sub
-        timer.Start()
-    End Sub
-
-    ''' <summary>Types the name into the next InputBox (Mono's is a form) and presses OK.</summary>
-    Private Shared Function AnswerInputBox(name As String) As Timer
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = "Options")
-                                   If box Is Nothing Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   Dim all As New List(Of Control)
-                                   Dim walk As Action(Of Control) = Sub(parent)
-                                                                        For Each child As Control In parent.Controls
-                                                                            all.Add(child)
-                                                                            walk(child)
-                                                                        Next
-                                                                    End Sub
-                                   walk(box)
-                                   all.OfType(Of TextBox)().First().Text = name
-                                   all.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                               End Sub
-        timer.Start()
-        Return timer
-    End Function
-
-    Friend Shared Function TempFolder() As String
-        Dim folder = Path.Combine(Path.GetTempPath(), "exchange_" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Return folder
+    Private Shared Function BrowseShapefileImport(c As Opened, shapefile As String) As ShapeImportSelectOptions
+        ClickTile(New ImportView().ShapeFileButton)
+        Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeImportSelectOptions)().Single()
+        AnswerPathDialog(options.OpenFileDialog, shapefile)
+        options.BrowseButton.PerformClick()
+        Application.DoEvents()
+        Return options
     End Function
 
     ''' <summary>The corners of a 100 m square near 52N as (longitude, latitude).</summary>
@@ -166,7 +124,7 @@ Public Class DataExchangeTests
             Next
             table.SetRecordValueForColumnForText(0, table.AddDBFRecord(), values(i), 30)
         Next
-        Dim shapefile = Path.Combine(TempFolder(), "polygons.shp")
+        Dim shapefile = Path.Combine(TempFolder("exchange"), "polygons.shp")
         shape.WriteShapeFile(shapefile)
         shape.WriteShxFile(Path.ChangeExtension(shapefile, "shx"))
         table.DBFWriteFile(Path.ChangeExtension(shapefile, "dbf"))
@@ -175,7 +133,7 @@ Public Class DataExchangeTests
 
     <Fact>
     Public Sub CsvBoundaryImportStoresTheFieldBoundaryAndSavesTheTemplate()
-        Dim folder = TempFolder()
+        Dim folder = TempFolder("exchange")
         Dim csv = Path.Combine(folder, "boundary.csv")
         File.WriteAllLines(csv, {"lat,lon"}.Concat(Square(-1.0).Select(Function(p) Invariant(p.Item2) & "," & Invariant(p.Item1))))
         Dim c = OpenField()
@@ -208,7 +166,7 @@ Public Class DataExchangeTests
 
     <Fact>
     Public Sub CsvSampleImportWithASavedTemplateStoresTheSampleJob()
-        Dim folder = TempFolder()
+        Dim folder = TempFolder("exchange")
         Dim csv = Path.Combine(folder, "samples.csv")
         Dim corners = Square(-1.0)
         File.WriteAllLines(csv, {"A1,x," & Invariant(corners(0).Item1 + 0.0003) & "," & Invariant(corners(0).Item2 + 0.0003), "A2,x," & Invariant(corners(0).Item1 + 0.0006) & "," & Invariant(corners(0).Item2 + 0.0006)})
@@ -242,15 +200,11 @@ Public Class DataExchangeTests
         Dim c = OpenField()
         Try
             ' The input is a boundary written by the program's own shapefile export.
-            Dim folder = TempFolder()
+            Dim folder = TempFolder("exchange")
             Dim xml = MapBuilder.BuildBoundaryPWXML(c.Customer, c.Farm, c.Field, SquarePoints(-1.0)).First()
             Assert.True(ImportHelper.ConvertPWXMLToBoundaryShape(FileHelper.TempFolder & xml, folder & Path.DirectorySeparatorChar))
             Dim shapefile = Directory.GetFiles(folder, "*.shp").Single()
-            ClickTile(New ImportView().ShapeFileButton)
-            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeImportSelectOptions)().Single()
-            AnswerPathDialog(options.OpenFileDialog, shapefile)
-            options.BrowseButton.PerformClick()
-            Application.DoEvents()
+            Dim options = BrowseShapefileImport(c, shapefile)
             Assert.Equal(shapefile, options.ShapeFilenameTextBox.Text)
             options.DataTypeListBox.SelectedIndex = 0
             Assert.True(c.Wizard.NextButton.Enabled)
@@ -268,16 +222,12 @@ Public Class DataExchangeTests
         Dim c = OpenField()
         Try
             ' The input is a sample plan written by the program's own shapefile export.
-            Dim folder = TempFolder()
+            Dim folder = TempFolder("exchange")
             Dim points = Enumerable.Range(1, 3).Select(Function(i) New SamplePointLatLng(-1.0 + i * 0.0003, 52.0 + i * 0.0002, i.ToString())).ToList()
             Dim xml = JobBuilder.BuildSamplePWXML(c.Customer, c.Farm, c.Field, points, "Grid Based").First()
             Assert.True(ShapeExportHelper.ExportIndividualSoilSamplesFile(FileHelper.TempFolder & xml, folder & Path.DirectorySeparatorChar, c.Field.Name))
             Dim shapefile = Directory.GetFiles(folder, "*.shp").Single()
-            ClickTile(New ImportView().ShapeFileButton)
-            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeImportSelectOptions)().Single()
-            AnswerPathDialog(options.OpenFileDialog, shapefile)
-            options.BrowseButton.PerformClick()
-            Application.DoEvents()
+            Dim options = BrowseShapefileImport(c, shapefile)
             options.DataTypeListBox.SelectedItem = "Sample Points"
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
@@ -300,11 +250,7 @@ Public Class DataExchangeTests
         Dim shapefile = WritePolygons("FIELD", FieldType.Charactor, {"North", "South"})
         Dim c = OpenField()
         Try
-            ClickTile(New ImportView().ShapeFileButton)
-            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeImportSelectOptions)().Single()
-            AnswerPathDialog(options.OpenFileDialog, shapefile)
-            options.BrowseButton.PerformClick()
-            Application.DoEvents()
+            Dim options = BrowseShapefileImport(c, shapefile)
             ' A multi-field import works on the field's farm.
             options.DataTypeListBox.SelectedItem = "Multi Field Boundary"
             Application.DoEvents()
@@ -328,11 +274,7 @@ Public Class DataExchangeTests
         Dim shapefile = WritePolygons("ZONE", FieldType.Charactor, {"A", "B"})
         Dim c = OpenField()
         Try
-            ClickTile(New ImportView().ShapeFileButton)
-            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeImportSelectOptions)().Single()
-            AnswerPathDialog(options.OpenFileDialog, shapefile)
-            options.BrowseButton.PerformClick()
-            Application.DoEvents()
+            Dim options = BrowseShapefileImport(c, shapefile)
             options.DataTypeListBox.SelectedItem = "Zone Map"
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
@@ -355,11 +297,7 @@ Public Class DataExchangeTests
         Dim shapefile = WritePolygons("RATE", FieldType.Numeric, {"150", "180"})
         Dim c = OpenField()
         Try
-            ClickTile(New ImportView().ShapeFileButton)
-            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeImportSelectOptions)().Single()
-            AnswerPathDialog(options.OpenFileDialog, shapefile)
-            options.BrowseButton.PerformClick()
-            Application.DoEvents()
+            Dim options = BrowseShapefileImport(c, shapefile)
             options.DataTypeListBox.SelectedItem = "VRT Map"
             options.Column1ComboBox.SelectedIndex = 0
             options.Column2ComboBox.SelectedItem = "Seed VRT"
@@ -391,7 +329,7 @@ Public Class DataExchangeTests
             Application.DoEvents()
             view.JobGrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(5).Value) = "Job").Cells(0).Value = True
             view.UpdateJobToolBar()
-            Dim folder = TempFolder()
+            Dim folder = TempFolder("exchange")
             Dialogs.OnShown(Of ExportFormatDialog)(Sub(dialog)
                                                        AnswerPathDialog(c.Main.FolderBrowserDialog1, folder)
                                                        AnswerMessageBox(DialogResult.OK)
@@ -421,11 +359,11 @@ Public Class DataExchangeTests
             ClickTile(New ExportView().ShapeFileButton)
             Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeExportSelectOptions)().Single()
             options.WorkingBoundariesCheckBox.Checked = True
-            naming = AnswerInputBox("Boundaries")
+            naming = AnswerInputBox("Options", "Boundaries")
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
             Dim fields = c.Wizard.Controls.OfType(Of ShapeExportSelectFields)().Single()
-            Dim folder = TempFolder()
+            Dim folder = TempFolder("exchange")
             fields.ExportFolderText.Text = folder
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
@@ -453,7 +391,7 @@ Public Class DataExchangeTests
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
             Dim fields = c.Wizard.Controls.OfType(Of ISOXMLExportSelectFields)().Single()
-            Dim folder = TempFolder()
+            Dim folder = TempFolder("exchange")
             AnswerPathDialog(fields.FolderBrowserDialog, folder)
             fields.ExportFolderButton.PerformClick()
             Application.DoEvents()

@@ -16,10 +16,8 @@ Public Class DataImportTests
     Private Shared Sub ImportCsv(c As DataExchangeTests.Opened, type As CSVFileType, header As String, values As String(), ParamArray columns As String())
         Dim corner = DataExchangeTests.Square(-1.0)(0)
         Dim rows = values.Select(Function(v, i) v.Replace("LON", DataExchangeTests.Invariant(corner.Item1 + 0.0002 * (i + 1))).Replace("LAT", DataExchangeTests.Invariant(corner.Item2 + 0.0001 * (i + 1))))
-        Dim csv = Path.Combine(DataExchangeTests.TempFolder(), "data.csv")
+        Dim csv = Path.Combine(TempFolder("exchange"), "data.csv")
         File.WriteAllLines(csv, {header}.Concat(rows))
-        ' The SOAP proxy may exist before BackEnd set its URL (see MapTests).
-        EndPoints.GetBlackBoxCoreService().Url = SolriNo.My.MySettings.Default.BlackBox_Core_BBCoreWS_BlackBoxCore
         DataExchangeTests.ClickTile(New ImportView().CSVFileButton)
         Dim pick = c.Wizard.FormPanel.Controls.OfType(Of CSVFileSelect)().Single()
         pick.FilenameText.Text = csv
@@ -39,7 +37,7 @@ Public Class DataImportTests
     Private Shared Function CompletedFiles() As List(Of String)
         Dim texts As New List(Of String)
         For Each name In BBCoreWSHelper.GetListOfFilesFromFolder("completed")
-            Dim local = Path.Combine(DataExchangeTests.TempFolder(), name)
+            Dim local = Path.Combine(TempFolder("exchange"), name)
             BBCoreWSHelper.DownloadNonZipFile(local, name, "completed")
             texts.Add(File.ReadAllText(local))
         Next
@@ -134,8 +132,8 @@ Public Class DataImportTests
             wizard.NextButton.PerformClick()
             Application.DoEvents()
             Dim fields = wizard.Controls.OfType(Of ISOXMLExportSelectFields)().Single()
-            Dim folder = DataExchangeTests.TempFolder()
-            DataExchangeTests.AnswerPathDialog(fields.FolderBrowserDialog, folder)
+            Dim folder = TempFolder("exchange")
+            AnswerPathDialog(fields.FolderBrowserDialog, folder)
             fields.ExportFolderButton.PerformClick()
             Application.DoEvents()
             wizard.NextButton.PerformClick()

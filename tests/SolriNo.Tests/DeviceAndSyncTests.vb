@@ -9,12 +9,6 @@ Public Class DeviceAndSyncTests
     ''' <summary>Signs a new paid user in and opens the SOAP session for that user.</summary>
     Private Shared Sub SignInSoap(Optional paid As Boolean = True)
         SignIn(paid)
-        ' Mono may create the shared proxies (BBCoreWSHelper's) before BackEnd sets their URLs.
-        Dim settings = SolriNo.My.MySettings.Default
-        EndPoints.GetBlackBoxCoreService().Url = settings.BlackBox_Core_BBCoreWS_BlackBoxCore
-        EndPoints.GetBlackBoxService().Url = settings.BlackBox_Core_BlackBoxWS_BlackBox
-        EndPoints.GetRecordingService().Url = settings.BlackBox_Core_RecordingWS_Recording
-        EndPoints.GetReportingService().Url = settings.BlackBox_Core_ReportingWS_Reporting
         BBCoreWSHelper.LogOut()
         CustomerData.Devices.Clear()
         BBCoreWSHelper.GetCompanyId()
@@ -28,23 +22,17 @@ Public Class DeviceAndSyncTests
         Return New Field With {.Name = "Top Field", .Guid = field.data.FieldGuid}
     End Function
 
-    Private Shared Function TempFolder() As String
-        Dim folder = Path.Combine(Path.GetTempPath(), "card_" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(folder)
-        Return folder
-    End Function
-
     <Fact>
     Public Sub SyncRoundUploadsCompletedJobsAndDownloadsTheDevicesFiles()
         SignInSoap()
         BBCoreWSHelper.AddDevice("Sprayer", 1, 0, 0)
         BBCoreWSHelper.UpdateListOfDevices()
         Dim deviceGuid = CustomerData.Devices.Single().Guid
-        Dim plan = Path.Combine(TempFolder(), "plan1.xml")
+        Dim plan = Path.Combine(TempFolder("card"), "plan1.xml")
         File.WriteAllText(plan, "<PWXML><Plan/></PWXML>")
         BBCoreWSHelper.UploadFileToDeviceFolder(plan, "plan1.xml", "planned", deviceGuid)
 
-        Dim card = TempFolder()
+        Dim card = TempFolder("card") & Path.DirectorySeparatorChar
         Assert.True(frmPrepareCard.PrepareCard(card, deviceGuid))
         File.WriteAllText(card & "pwxml" & Path.DirectorySeparatorChar & "completed" & Path.DirectorySeparatorChar & "job1.xml", "<PWXML><Device>" & deviceGuid & "</Device></PWXML>")
 

@@ -17,9 +17,6 @@ Public Class DeviceFormTests
         Dim who = SignIn()
         ' An account with a customer: with none the tree's placeholder keeps Mono's message queue busy.
         BlackBoxAPI.customerControllerApi.AddCustomer(who.Teams.First().Id, New NewCustomerDTO() With {.Name = "Hill Farm Ltd"})
-        Dim settings = SolriNo.My.MySettings.Default
-        EndPoints.GetBlackBoxCoreService().Url = settings.BlackBox_Core_BBCoreWS_BlackBoxCore
-        EndPoints.GetBlackBoxService().Url = settings.BlackBox_Core_BlackBoxWS_BlackBox
         Dim main = BackEnd.OpenMain()
         BBCoreWSHelper.UserGuid = ""
         BBCoreWSHelper.LogOut()
@@ -49,12 +46,6 @@ Public Class DeviceFormTests
         GetType(frmMain).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {main, EventArgs.Empty})
     End Sub
 
-    Private Shared Function TempFolder() As String
-        Dim folder = Path.Combine(Path.GetTempPath(), "dev_" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Return folder
-    End Function
-
     Private Shared Function NewDevice(name As String, Optional type As Short = 1) As String
         BBCoreWSHelper.AddDevice(name, type, 0, 0)
         BBCoreWSHelper.UpdateListOfDevices()
@@ -62,7 +53,7 @@ Public Class DeviceFormTests
     End Function
 
     Private Shared Sub Upload(deviceGuid As String, folder As String, name As String, text As String)
-        Dim file = Path.Combine(TempFolder(), name)
+        Dim file = Path.Combine(TempFolder("dev"), name)
         IO.File.WriteAllText(file, text)
         BBCoreWSHelper.UploadFileToDeviceFolder(file, name, folder, deviceGuid)
     End Sub
@@ -363,7 +354,7 @@ Public Class DeviceFormTests
         Dim main = OpenMain()
         Try
             Dim guid = NewDevice("Sprayer")
-            Dim record = Path.Combine(TempFolder(), "master1.txt")
+            Dim record = Path.Combine(TempFolder("dev"), "master1.txt")
             File.WriteAllText(record, "H|1|2|3|4|5|6|7|Tom|9|10|11|12|13|14|15|24|" & guid & "~S|1|2|3|4|2026-01-01 08:00~" &
                               "P|2026-01-01 08:00:01|-1.0|52.0|0|5|1|100|98|1|0~P|2026-01-01 08:00:05|-1.0002|52.0002|0|5|1|100|99|1|0")
             ' As the sync files a card's text records.
@@ -414,7 +405,7 @@ Public Class DeviceFormTests
             NewDevice("Sprayer")
             Dim guid = NewDevice("Spreader")
             ' A folder stands in for the inserted card's drive.
-            Dim card = TempFolder() & Path.DirectorySeparatorChar
+            Dim card = TempFolder("dev") & Path.DirectorySeparatorChar
             Dim messages As New List(Of String)
             Dialogs.OnShown(Of frmPrepareCard)(Sub(form)
                                                    form.drpDrive.SelectedIndex = form.drpDrive.Items.Add(card)
@@ -453,7 +444,7 @@ Public Class DeviceFormTests
         Dim main = OpenMain()
         Try
             Dim guid = NewDevice("Sprayer")
-            Dim bba = Path.Combine(TempFolder(), "field1.bba")
+            Dim bba = Path.Combine(TempFolder("dev"), "field1.bba")
             File.WriteAllText(bba, "BBA " & guid)
             Dim messages As New List(Of String)
             Dialogs.OnShown(Of frmUploadBBA)(Sub(form)
@@ -476,7 +467,7 @@ Public Class DeviceFormTests
         Dim main = OpenMain()
         Try
             Dim guid = NewDevice("Sprayer")
-            Dim folder = TempFolder()
+            Dim folder = TempFolder("dev")
             For Each ext In {"shp", "shx", "dbf"}
                 File.WriteAllText(Path.Combine(folder, "rates." & ext), ext)
             Next
@@ -569,7 +560,7 @@ Public Class DeviceFormTests
         Dim main = OpenMain()
         Dim folder = Directory.GetCurrentDirectory()
         Try
-            Directory.SetCurrentDirectory(TempFolder())
+            Directory.SetCurrentDirectory(TempFolder("dev"))
             ' Without a pH range (no pH map built yet) the editor says so and closes.
             ColorRanges.ColorRangeList.Clear()
             Dim messages As New List(Of String)
@@ -618,7 +609,7 @@ Public Class DeviceFormTests
     Public Sub UsbBoundariesAreConvertedToAirMarineText()
         Dim main = OpenMain()
         Try
-            Dim source = TempFolder(), output = TempFolder()
+            Dim source = TempFolder("dev"), output = TempFolder("dev")
             WriteBoundary(Path.Combine(source, "top.xml"), "F-1", 0)
             Dim messages As New List(Of String)
             Dialogs.OnShown(Of frmConvertUSBToAirMarine)(Sub(form)
@@ -645,7 +636,7 @@ Public Class DeviceFormTests
     Public Sub RestoreWritesTheLocalJobsWithoutTheirIds()
         Dim main = OpenMain()
         Try
-            Dim root = TempFolder()
+            Dim root = TempFolder("dev")
             Dim storage = Path.Combine(root, "BlackBoxCore", "LocalStorage")
             Directory.CreateDirectory(storage)
             ' Local job files are named customer-farm-type-time.

@@ -53,4 +53,50 @@ Public Module Dialogs
         timer.Start()
     End Sub
 
+    ''' <summary>Types the name into the next InputBox (Mono's is a form titled as asked) and presses OK.</summary>
+    Public Function AnswerInputBox(title As String, name As String) As Timer
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = title)
+                                   If box Is Nothing Then Return
+                                   timer.Stop()
+                                   timer.Dispose()
+                                   Dim all As New List(Of Control)
+                                   Dim walk As Action(Of Control) = Sub(parent)
+                                                                        For Each child As Control In parent.Controls
+                                                                            all.Add(child)
+                                                                            walk(child)
+                                                                        Next
+                                                                    End Sub
+                                   walk(box)
+                                   all.OfType(Of TextBox)().First().Text = name
+                                   all.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
+
+    ''' <summary>
+    ''' Answers the next showing of a file or folder dialog (Mono draws these in its own form) with
+    ''' the given path and OK.
+    ''' </summary>
+    Public Sub AnswerPathDialog(dialog As CommonDialog, path As String)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim form = TryCast(GetType(CommonDialog).GetField("form", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog), Form)
+                                   If form Is Nothing OrElse Not form.Visible Then Return
+                                   timer.Stop()
+                                   timer.Dispose()
+                                   If TypeOf dialog Is FolderBrowserDialog Then
+                                       GetType(FolderBrowserDialog).GetField("selectedPath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(dialog, path)
+                                       form.DialogResult = DialogResult.OK
+                                   Else
+                                       ' The user types the name into the dialog's name box and presses Open.
+                                       CType(GetType(FileDialog).GetField("fileNameComboBox", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog), ComboBox).Text = path
+                                       GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dialog, {Nothing, EventArgs.Empty})
+                                   End If
+                               End Sub
+        timer.Start()
+    End Sub
+
 End Module

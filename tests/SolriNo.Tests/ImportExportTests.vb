@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports Alriria.BlackBoxAPI.Client.Model
 Imports SolriNo
 
@@ -29,12 +28,6 @@ Public Class ImportExportTests
         Return main
     End Function
 
-    ''' <summary>Clicks a tile (a PictureBox) of an import or export page as the user does.</summary>
-    Private Shared Sub ClickTile(tile As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tile, {EventArgs.Empty})
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>A GeoJSON land-parcel feature of a 100 m square near 52N.</summary>
     Private Shared Function Parcel(sbi As String, sheet As String, parcelId As String, lon As Double) As String
         Dim dLat = 100 / 111250.0, dLon = 100 / (111320.0 * Math.Cos(52 * Math.PI / 180))
@@ -52,7 +45,7 @@ Public Class ImportExportTests
         Try
             main.MainLayout1.mainView.tabMain.SelectedTab = main.MainLayout1.mainView.tabDataExchange
             Application.DoEvents()
-            ClickTile(New ImportView().RPAButton)
+            DataExchangeTests.ClickTile(New ImportView().RPAButton)
             Dim wizard = main.MainLayout1.mainView.DataExchangeLayout.wizardView
             Dim licence = wizard.FormPanel.Controls.OfType(Of RPALicenseForm)().Single()
             Assert.False(wizard.NextButton.Enabled)

@@ -6,17 +6,6 @@ Imports SolriNo
 ''' </summary>
 Public Class JobAndSamplingTests
 
-    ' Metres to degrees near 52N.
-    Private Shared ReadOnly DLat As Double = 1 / 111250.0
-    Private Shared ReadOnly DLon As Double = 1 / (111320.0 * Math.Cos(52 * Math.PI / 180))
-
-    Private Class FieldContext
-        Public Customer As CustomerDTO
-        Public Farm As FarmDTO
-        Public Field As FieldDTO
-        Public Main As frmMain
-    End Class
-
     ''' <summary>
     ''' Signs in, opens the main window, adds a customer, farm and field with a 100 m square
     ''' working boundary and selects the field as the customer tree does.

@@ -8,23 +8,8 @@ Imports SolriNo
 ''' </summary>
 Public Class MapEditTests
 
-    ' Metres to degrees near 52N.
-    Private Shared ReadOnly DLat As Double = 1 / 111250.0
-    Private Shared ReadOnly DLon As Double = 1 / (111320.0 * Math.Cos(52 * Math.PI / 180))
-
-    ''' <summary>A 100 m square with its south-west corner at 52N, 1W.</summary>
-    Private Shared Function Square() As List(Of GMap.NET.PointLatLng)
-        Return New List(Of GMap.NET.PointLatLng) From {
-            New GMap.NET.PointLatLng(52.0, -1.0), New GMap.NET.PointLatLng(52.0, -1.0 + 100 * DLon),
-            New GMap.NET.PointLatLng(52.0 + 100 * DLat, -1.0 + 100 * DLon), New GMap.NET.PointLatLng(52.0 + 100 * DLat, -1.0)}
-    End Function
-
     Private Class FieldWithBoundary
-        Public Team As TeamDTO
-        Public Customer As CustomerDTO
-        Public Farm As FarmDTO
-        Public Field As FieldDTO
-        Public Main As frmMain
+        Inherits FieldContext
         Public View As MainView
 
         ''' <summary>

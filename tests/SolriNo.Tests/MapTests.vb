@@ -107,9 +107,7 @@ Public Class MapTests
     Public Sub CopyLayerToArchiveFolderSendsTheTickedMapsFileToTheChosenDevice()
         Dim c = OpenFieldWithMaps()
         Try
-            ' The SOAP proxy may exist before BackEnd set its URL (as in DeviceAndSyncTests); an
-            ' earlier test's SOAP session is dropped so this user signs in.
-            EndPoints.GetBlackBoxCoreService().Url = SolriNo.My.MySettings.Default.BlackBox_Core_BBCoreWS_BlackBoxCore
+            ' An earlier test's SOAP session is dropped so this user signs in.
             BBCoreWSHelper.UserGuid = ""
             BBCoreWSHelper.GetCompanyId()
             BBCoreWSHelper.AddDevice("Spreader", 1, 0, 0)

@@ -14,9 +14,6 @@ Public Class RecordingAndDialogTests
         ' With no customer the tree's placeholder keeps Mono's message queue busy.
         BlackBoxAPI.customerControllerApi.AddCustomer(who.Teams.First().Id, New NewCustomerDTO() With {.Name = "Vale Farms"})
         Dim main = BackEnd.OpenMain()
-        ' Mono may create the shared proxies before BackEnd sets their URLs.
-        EndPoints.GetRecordingService().Url = SolriNo.My.MySettings.Default.BlackBox_Core_RecordingWS_Recording
-        EndPoints.GetBlackBoxCoreService().Url = SolriNo.My.MySettings.Default.BlackBox_Core_BBCoreWS_BlackBoxCore
         BBCoreWSHelper.LogOut()
         Return main
     End Function

@@ -9,19 +9,6 @@ Imports SolriNo
 ''' </summary>
 Public Class ResultsAndReportTests
 
-    ' Metres to degrees near 52N.
-    Private Shared ReadOnly DLat As Double = 1 / 111250.0
-    Private Shared ReadOnly DLon As Double = 1 / (111320.0 * Math.Cos(52 * Math.PI / 180))
-
-    Friend Class FieldContext
-        Public Customer As CustomerDTO
-        Public Farm As FarmDTO
-        Public Field As FieldDTO
-        Public Main As frmMain
-        Public Plan As JobDTO
-        Public Template As SoilAnalysisTemplateDTO
-    End Class
-
     ''' <summary>
     ''' Signs in, shows the main window, adds a farm with a 100 m square field and its working
     ''' boundary, a 25 m grid sample plan (16 points), a pH/P/K analysis template, a VR lime
@@ -30,9 +17,6 @@ Public Class ResultsAndReportTests
     Friend Shared Function OpenFieldWithPlan() As FieldContext
         Dim who = SignIn()
         Dim team = who.Teams.First()
-        ' The SOAP proxies may exist before BackEnd set their URLs (see MapTests).
-        EndPoints.GetBlackBoxCoreService().Url = SolriNo.My.MySettings.Default.BlackBox_Core_BBCoreWS_BlackBoxCore
-        EndPoints.GetRecordingService().Url = SolriNo.My.MySettings.Default.BlackBox_Core_RecordingWS_Recording
         Dim c As New FieldContext
         c.Main = BackEnd.OpenMain()
         c.Customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Results Farms Ltd"})
@@ -46,10 +30,7 @@ Public Class ResultsAndReportTests
         Application.DoEvents()
         tree.selectFarmNode(c.Customer, c.Farm)
         Application.DoEvents()
-        Dim square As New List(Of GMap.NET.PointLatLng) From {
-            New GMap.NET.PointLatLng(52.0, -1.0), New GMap.NET.PointLatLng(52.0, -1.0 + 100 * DLon),
-            New GMap.NET.PointLatLng(52.0 + 100 * DLat, -1.0 + 100 * DLon), New GMap.NET.PointLatLng(52.0 + 100 * DLat, -1.0)}
-        MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, square, MapDTO.MapTypeEnum.WorkingBoundary)
+        MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Square(), MapDTO.MapTypeEnum.WorkingBoundary)
         Dim boundary = MapHandler.GetAllWorkingBoundariesForField(c.Customer, c.Field).Single()
         MapHandler.GetMissingMapFiles(c.Customer, boundary)
         frmCreateSamplePlan.BuildGrid(0, 25, boundary)
@@ -79,23 +60,6 @@ Public Class ResultsAndReportTests
         Return box.Items.Cast(Of KeyValuePair(Of T, String))().ToList().FindIndex(Function(item) item.Value.StartsWith(label))
     End Function
 
-    ''' <summary>
-    ''' Answers the next showing of a file dialog (Mono draws it in its own form): the user types
-    ''' the name into the dialog's name box and presses Open.
-    ''' </summary>
-    Private Shared Sub AnswerFileDialog(dialog As FileDialog, path As String)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim form = TryCast(GetType(CommonDialog).GetField("form", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), Form)
-                                   If form Is Nothing OrElse Not form.Visible Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox).Text = path
-                                   GetType(FileDialog).GetMethod("OnClickOpenSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dialog, {Nothing, EventArgs.Empty})
-                               End Sub
-        timer.Start()
-    End Sub
-
     ''' <summary>Clicks a control that has no PerformClick (a panel), as the user does.</summary>
     Private Shared Sub Click(target As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
@@ -111,28 +75,6 @@ Public Class ResultsAndReportTests
         Application.DoEvents()
         Return layout.wizardView
     End Function
-
-    ''' <summary>Types the name into the next InputBox (Mono's is a form titled as asked) and presses OK.</summary>
-    Private Shared Sub AnswerInputBox(title As String, name As String)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = title)
-                                   If box Is Nothing Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   Dim all As New List(Of Control)
-                                   Dim walk As Action(Of Control) = Sub(parent)
-                                                                        For Each child As Control In parent.Controls
-                                                                            all.Add(child)
-                                                                            walk(child)
-                                                                        Next
-                                                                    End Sub
-                                   walk(box)
-                                   all.OfType(Of TextBox)().First().Text = name
-                                   all.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                               End Sub
-        timer.Start()
-    End Sub
 
     ''' <summary>The text of a PDF, read by pdftotext.</summary>
     Private Shared Function PdfText(pdf As String) As String
@@ -256,7 +198,7 @@ Public Class ResultsAndReportTests
                         lines.Add(String.Format("{0},{1},{2},{3},80,3.1,", row + 1, 6 + row / 10, 20 + row, 150 + row))
                     Next
                     File.WriteAllLines(csv, lines)
-                    AnswerFileDialog(add.openFile, csv)
+                    AnswerPathDialog(add.openFile, csv)
                     AnswerMessageBox(DialogResult.Yes, warnings)
                     Click(add.ImportResultsPanel)
                     grid.AddRange(add.SampleGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell)().Skip(1).Select(Function(cell) CStr(cell.Value)))))
@@ -474,7 +416,7 @@ Public Class ResultsAndReportTests
                     add.SamplePlanComboBox.SelectedIndex = Combo(Of JobDTO)(add.SamplePlanComboBox, "Grid Based")
                     add.SoilAnalysisTemplateComboBox.SelectedIndex = Combo(Of SoilAnalysisTemplateDTO)(add.SoilAnalysisTemplateComboBox, "pH P K")
                     ' A file with two results for a plan of more points fills nothing.
-                    AnswerFileDialog(add.openFile, csv)
+                    AnswerPathDialog(add.openFile, csv)
                     AnswerMessageBox(DialogResult.OK, messages)
                     Click(add.ImportResultsPanel)
                     Application.DoEvents()

@@ -6,16 +6,6 @@ Imports Alriria.Libraries.PWContour.Win32
 
 Public Class ZoneAndSnapshotTests
 
-    Private Shared Function TempFolder() As String
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "zone_" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(dir)
-        Return dir & Path.DirectorySeparatorChar
-    End Function
-
-    ' Metres to degrees near 52N.
-    Private Shared ReadOnly DLat As Double = 1 / 111250.0
-    Private Shared ReadOnly DLon As Double = 1 / (111320.0 * Math.Cos(52 * Math.PI / 180))
-
     Private Shared Function Square(ByVal size As Double) As ZonePolygon
         Dim zone As New ZonePolygon
         zone.AddPoint(0, 0)
@@ -91,7 +81,7 @@ Public Class ZoneAndSnapshotTests
 
     <Fact>
     Public Sub LegendFileKeepsColoursAndValues()
-        Dim file As String = TempFolder() & "job.xml"
+        Dim file As String = TempFolder("zone") & Path.DirectorySeparatorChar & "job.xml"
         Dim legend As New SnapshotLegend(False)
         legend.AddNewTextValueAndColour("200", 200, Color.Blue)
         legend.AddNewTextValueAndColour("100", 100, Color.Red)
@@ -128,7 +118,7 @@ Public Class ZoneAndSnapshotTests
 
     <Fact>
     Public Sub SnapshotImageShowsTheZoneColours()
-        Dim file As String = TempFolder() & "vrt.xml"
+        Dim file As String = TempFolder("zone") & Path.DirectorySeparatorChar & "vrt.xml"
         WriteVrtJob(file)
 
         Snapshot.CreateSnapshotFromPWXMLUsingMercator(file, "", 200, 200, True, "", Color.White, "", Nothing)
@@ -148,7 +138,7 @@ Public Class ZoneAndSnapshotTests
 
     <Fact>
     Public Sub IsoXmlTaskDataForAVrtGridReadsBackWithItsCells()
-        Dim storage As String = TempFolder()
+        Dim storage As String = TempFolder("zone") & Path.DirectorySeparatorChar
         FileHelper.LocalStorage = storage
         Directory.CreateDirectory(storage & "vrtjob")
         WriteVrtJob(Path.Combine(storage, "vrtjob", "vrtjob.xml"))
@@ -165,7 +155,7 @@ Public Class ZoneAndSnapshotTests
         Dim export As New ISOXMLExportDTO With {
             .WorkingBoundary = New Alriria.BlackBoxAPI.Client.Model.MapDTO(name:="boundary"),
             .KProduct = New ISOXMLExportProductDTO With {.Year1VRTJob = New Alriria.BlackBoxAPI.Client.Model.JobDTO With {.Name = "vrtjob"}}}
-        Dim root As String = TempFolder()
+        Dim root As String = TempFolder("zone") & Path.DirectorySeparatorChar
         ISOXMLHelper.ConvertPWXMLVRTToISOXMLTaskDataFile(root, New List(Of ISOXMLExportDTO) From {export}, 1, 100, False, False, "Home Farm")
 
         ' The export names its folder with a backslash, as written.
