@@ -58,21 +58,6 @@ Public Class DeviceFormTests
         BBCoreWSHelper.UploadFileToDeviceFolder(file, name, folder, deviceGuid)
     End Sub
 
-    ''' <summary>Answers the next folder dialog (Mono shows it as a form) with the folder.</summary>
-    Private Shared Sub AnswerFolderDialog(dialog As FolderBrowserDialog, folder As String)
-        dialog.SelectedPath = folder
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim shown = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().DeclaringType Is GetType(CommonDialog))
-                                   If shown Is Nothing Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   dialog.SelectedPath = folder
-                                   shown.DialogResult = DialogResult.OK
-                               End Sub
-        timer.Start()
-    End Sub
-
     ''' <summary>Selects the list entries with these texts only.</summary>
     Private Shared Sub SelectItems(list As ListBox, ParamArray texts As String())
         list.ClearSelected()
@@ -473,7 +458,7 @@ Public Class DeviceFormTests
             Next
             Dialogs.OnShown(Of frmUploadShape)(Sub(form)
                                                    form.drpDevice.SelectedIndex = 0
-                                                   AnswerFolderDialog(form.FolderBrowserDialog1, folder)
+                                                   Dialogs.AnswerPathDialog(form.FolderBrowserDialog1, folder)
                                                    form.btnFolder.PerformClick()
                                                    Dialogs.AnswerMessageBox(DialogResult.OK)
                                                    form.btnUpload.PerformClick()
@@ -613,9 +598,9 @@ Public Class DeviceFormTests
             WriteBoundary(Path.Combine(source, "top.xml"), "F-1", 0)
             Dim messages As New List(Of String)
             Dialogs.OnShown(Of frmConvertUSBToAirMarine)(Sub(form)
-                                                             AnswerFolderDialog(form.FolderBrowserDialog1, source)
+                                                             Dialogs.AnswerPathDialog(form.FolderBrowserDialog1, source)
                                                              form.btnSelectSourceFolder.PerformClick()
-                                                             AnswerFolderDialog(form.FolderBrowserDialog1, output)
+                                                             Dialogs.AnswerPathDialog(form.FolderBrowserDialog1, output)
                                                              form.btnSelectOutputFolder.PerformClick()
                                                              Dialogs.AnswerMessageBox(DialogResult.OK, messages)
                                                              form.btnStart.PerformClick()
@@ -643,7 +628,7 @@ Public Class DeviceFormTests
             WriteBoundary(Path.Combine(storage, "Vale-Top-Boundary-1.xml"), "F-1", 0)
             Dim messages As New List(Of String)
             Dialogs.OnShown(Of frmRestoreData)(Sub(form)
-                                                   AnswerFolderDialog(form.FolderBrowserDialog1, root)
+                                                   Dialogs.AnswerPathDialog(form.FolderBrowserDialog1, root)
                                                    form.Button1.PerformClick()
                                                    Dialogs.AnswerMessageBox(DialogResult.OK, messages)
                                                    form.btnStart.PerformClick()

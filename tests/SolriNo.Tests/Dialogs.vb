@@ -4,9 +4,15 @@
 ''' </summary>
 Public Module Dialogs
 
-    Public Sub OnShown(Of T As Form)(action As Action(Of T))
+    ''' <param name="okMessageBoxes">Answers OK to the message boxes shown before the form.</param>
+    Public Sub OnShown(Of T As Form)(action As Action(Of T), Optional okMessageBoxes As Boolean = False)
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
+                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
+                                   If okMessageBoxes AndAlso box IsNot Nothing Then
+                                       box.DialogResult = DialogResult.OK
+                                       Return
+                                   End If
                                    Dim shown = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
                                    If shown Is Nothing Then Return
                                    timer.Stop()

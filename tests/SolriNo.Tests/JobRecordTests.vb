@@ -125,22 +125,10 @@ Public Class JobRecordTests
             row.Cells(0).Value = True
             Dim reported As New List(Of String)
             ' The preview's message that there is no printer is answered before the report is read and closed.
-            Dim timer As New Timer With {.Interval = 50}
-            AddHandler timer.Tick, Sub()
-                                       Dim shown = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
-                                       Dim box = shown.FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
-                                       If box IsNot Nothing Then
-                                           box.DialogResult = DialogResult.OK
-                                           Return
-                                       End If
-                                       Dim report = shown.OfType(Of frmJobReportWithMap)().FirstOrDefault()
-                                       If report Is Nothing Then Return
-                                       timer.Stop()
-                                       timer.Dispose()
-                                       reported.AddRange(report.SelectedJobGuids)
-                                       report.btnClose.PerformClick()
-                                   End Sub
-            timer.Start()
+            Dialogs.OnShown(Of frmJobReportWithMap)(Sub(report)
+                                         reported.AddRange(report.SelectedJobGuids)
+                                         report.btnClose.PerformClick()
+                                     End Sub, okMessageBoxes:=True)
             view.toolJobPrintReport.PerformClick()
             Application.DoEvents()
 

@@ -33,14 +33,13 @@ Public Class ReportTests
 
     ''' <summary>A 100 m by 200 m field near 52N, as lat/lng corners.</summary>
     Private Shared Function Rectangle() As List(Of GMap.NET.PointLatLng)
-        Dim dLat = 1 / 111250.0, dLon = 1 / (111320.0 * Math.Cos(52 * Math.PI / 180))
         Return New List(Of GMap.NET.PointLatLng) From {
-            New GMap.NET.PointLatLng(52.0, -1.0), New GMap.NET.PointLatLng(52.0, -1.0 + 200 * dLon),
-            New GMap.NET.PointLatLng(52.0 + 100 * dLat, -1.0 + 200 * dLon), New GMap.NET.PointLatLng(52.0 + 100 * dLat, -1.0)}
+            New GMap.NET.PointLatLng(52.0, -1.0), New GMap.NET.PointLatLng(52.0, -1.0 + 200 * DLon),
+            New GMap.NET.PointLatLng(52.0 + 100 * DLat, -1.0 + 200 * DLon), New GMap.NET.PointLatLng(52.0 + 100 * DLat, -1.0)}
     End Function
 
-    ''' <summary>Clicks a tile of the Reports tab as the user does.</summary>
-    Private Shared Sub ClickTile(main As frmMain, tileName As String)
+    ''' <summary>Clicks a tile of the Reports tab as the user does; returns the wizard.</summary>
+    Friend Shared Function ClickTile(main As frmMain, tileName As String) As WizardView
         main.MainLayout1.mainView.tabMain.SelectedTab = main.MainLayout1.mainView.tabReports
         Application.DoEvents()
         Dim layout = main.MainLayout1.mainView.ReportLayout
@@ -48,6 +47,31 @@ Public Class ReportTests
         Dim tile = CType(GetType(AllReportView).GetProperty(tileName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(reportView), Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tile, {EventArgs.Empty})
         Application.DoEvents()
+        Return layout.wizardView
+    End Function
+
+    ''' <summary>
+    ''' Presses the wizard's last Next: the report is built and shown in the viewer, which is
+    ''' closed again (letting go of the file). Returns the PDF's file name.
+    ''' </summary>
+    Friend Shared Function BuildAndCloseReport(wizard As WizardView) As String
+        wizard.NextButton.PerformClick()
+        Application.DoEvents()
+        Dim pdf = CStr(wizard.wizardData(0))
+        Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
+        wizard.WizardCancelButton.PerformClick()
+        Return pdf
+    End Function
+
+    ''' <summary>Stores a one-point result of the element in the field's working boundary, with a report summary and no contour map.</summary>
+    Private Shared Sub AddResultWithSummary(customer As CustomerDTO, field As FieldDTO, element As String, value As String)
+        Dim teamId = customer.Team.Id
+        Dim testItem = BlackBoxAPI.testItemControllerApi.GetAllTestItems().First(Function(t) t.Element = element)
+        Dim at = Rectangle()(0)
+        Dim point = New NewResultPointDTO(New NewLocationDTO(at.Lat + 0.0004, at.Lng + 0.001), "1", value)
+        Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResult(teamId, New NewSampleResultDTO(Now.AddDays(-1), field.Id,
+            New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, New List(Of NewResultPointDTO) From {point}, testItem.Id)}))
+        BlackBoxAPI.reportSummaryControllerApi.AddReportSummary(teamId, result.ResultTestItems(0).Id, New NewReportSummaryDTO())
     End Sub
 
     Private Shared Function PdfPages(filename As String) As Integer
@@ -65,8 +89,7 @@ Public Class ReportTests
             ' The field stays selected after the upload; the report's page moves the tree to its farm.
             main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(customer, farm, field.Id)
             Application.DoEvents()
-            ClickTile(main, "FarmBoundaryReportTable")
-            Dim wizard = main.MainLayout1.mainView.ReportLayout.wizardView
+            Dim wizard = ClickTile(main, "FarmBoundaryReportTable")
             Assert.Equal("Boundary Report for Hill Farm", wizard.titleLabel.Text)
             ' With no boundary kind ticked there is nothing to build; the user ticks field boundaries.
             Dim page = wizard.FormPanel.Controls.OfType(Of BoundaryReportSelectFields)().Single()
@@ -77,12 +100,8 @@ Public Class ReportTests
             page.ReportOptions.SetItemChecked(1, True)
             page.ReportOptions.SelectedIndex = 1
             Assert.True(wizard.NextButton.Visible)
-            wizard.NextButton.PerformClick()
-            Application.DoEvents()
-            Dim pdf = CStr(wizard.wizardData(0))
-            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
             ' Closing the viewer lets go of the file.
-            wizard.WizardCancelButton.PerformClick()
+            Dim pdf = BuildAndCloseReport(wizard)
             Assert.Equal(1, PdfPages(pdf))
         Finally
             main.Dispose()
@@ -95,24 +114,13 @@ Public Class ReportTests
         Dim main = OpenMainWithFarm(customer, farm, field)
         Try
             MapBuilder.UploadBoundary(customer, farm, field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
-            Dim teamId = customer.Team.Id
-            Dim pH = BlackBoxAPI.testItemControllerApi.GetAllTestItems().First(Function(t) t.Element = "pH")
-            Dim at = Rectangle()(0)
-            Dim point = New NewResultPointDTO(New NewLocationDTO(at.Lat + 0.0004, at.Lng + 0.001), "1", "6.4")
-            Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResult(teamId, New NewSampleResultDTO(Now.AddDays(-1), field.Id,
-                New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, New List(Of NewResultPointDTO) From {point}, pH.Id)}))
             ' A summary with no contour map: the report draws the working boundary in its place.
-            BlackBoxAPI.reportSummaryControllerApi.AddReportSummary(teamId, result.ResultTestItems(0).Id, New NewReportSummaryDTO())
+            AddResultWithSummary(customer, field, "pH", "6.4")
             main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(customer, farm, field.Id)
             Application.DoEvents()
-            ClickTile(main, "pHFarmSummaryReportTable")
-            Dim wizard = main.MainLayout1.mainView.ReportLayout.wizardView
+            Dim wizard = ClickTile(main, "pHFarmSummaryReportTable")
             Assert.Equal("Summary pH Report for Hill Farm", wizard.titleLabel.Text)
-            wizard.NextButton.PerformClick()
-            Application.DoEvents()
-            Dim pdf = CStr(wizard.wizardData(0))
-            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
-            wizard.WizardCancelButton.PerformClick()
+            Dim pdf = BuildAndCloseReport(wizard)
             Assert.Equal(1, PdfPages(pdf))
         Finally
             main.Dispose()
@@ -125,62 +133,31 @@ Public Class ReportTests
         Dim main = OpenMainWithFarm(customer, farm, field)
         Try
             MapBuilder.UploadBoundary(customer, farm, field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
-            Dim teamId = customer.Team.Id
-            Dim p = BlackBoxAPI.testItemControllerApi.GetAllTestItems().First(Function(t) t.Element = "P")
-            Dim at = Rectangle()(0)
-            Dim point = New NewResultPointDTO(New NewLocationDTO(at.Lat + 0.0004, at.Lng + 0.001), "1", "18")
-            Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResult(teamId, New NewSampleResultDTO(Now.AddDays(-1), field.Id,
-                New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, New List(Of NewResultPointDTO) From {point}, p.Id)}))
-            BlackBoxAPI.reportSummaryControllerApi.AddReportSummary(teamId, result.ResultTestItems(0).Id, New NewReportSummaryDTO())
+            AddResultWithSummary(customer, field, "P", "18")
             ' No saved templates: the options are saved under the name the user types.
             Dim templates = FileHelper.TemplateFolder & "PKReport.json"
             If File.Exists(templates) Then File.Delete(templates)
             main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(customer, farm, field.Id)
             Application.DoEvents()
-            ClickTile(main, "PKFarmReportTable")
-            Dim wizard = main.MainLayout1.mainView.ReportLayout.wizardView
+            Dim wizard = ClickTile(main, "PKFarmReportTable")
             Assert.Equal("Detailed Soil Sample Report for Hill Farm", wizard.titleLabel.Text)
             Dim options = wizard.FormPanel.Controls.OfType(Of FarmSoilReportOptions)().Single()
             options.pCheckBox.Checked = True
             options.FarmMapCheckBox.Checked = True
             Assert.Equal("Save As & Next", wizard.NextButton.Text)
-            ' Mono's InputBox is a form: the user types the name and presses OK.
-            Dim timer As New Timer With {.Interval = 50}
-            AddHandler timer.Tick, Sub()
-                                       Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = "Options")
-                                       If box Is Nothing Then Return
-                                       timer.Stop()
-                                       timer.Dispose()
-                                       Dim all = AllControls(box)
-                                       all.OfType(Of TextBox)().First().Text = "Spring P"
-                                       all.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                                   End Sub
-            timer.Start()
+            AnswerInputBox("Options", "Spring P")
             wizard.NextButton.PerformClick()
             Application.DoEvents()
             Assert.Contains("Spring P", File.ReadAllText(templates))
             ' Pages after the first sit in the wizard itself.
             Dim page = wizard.Controls.OfType(Of FarmReportSelectFields)().Single()
             Assert.Equal(1, page.CheckedListBoxOfFields.CheckedItems.Count)
-            wizard.NextButton.PerformClick()
-            Application.DoEvents()
-            Dim pdf = CStr(wizard.wizardData(0))
-            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
-            wizard.WizardCancelButton.PerformClick()
+            Dim pdf = BuildAndCloseReport(wizard)
             ' The farm map is the one section ticked.
             Assert.Equal(1, PdfPages(pdf))
         Finally
             main.Dispose()
         End Try
     End Sub
-
-    Private Shared Function AllControls(parent As Control) As List(Of Control)
-        Dim found As New List(Of Control)
-        For Each child As Control In parent.Controls
-            found.Add(child)
-            found.AddRange(AllControls(child))
-        Next
-        Return found
-    End Function
 
 End Class

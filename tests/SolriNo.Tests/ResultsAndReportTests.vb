@@ -60,21 +60,19 @@ Public Class ResultsAndReportTests
         Return box.Items.Cast(Of KeyValuePair(Of T, String))().ToList().FindIndex(Function(item) item.Value.StartsWith(label))
     End Function
 
+    ''' <summary>Presses Add Results in the results dialog and picks the field's grid plan and the "pH P K" template.</summary>
+    Private Shared Function OpenAddResults(dialog As EnterResultsDialog) As AddResults
+        dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().AddResultsButton.PerformClick()
+        Dim add = dialog.ResultsPanel.Controls.OfType(Of AddResults)().Single()
+        add.SamplePlanComboBox.SelectedIndex = Combo(Of JobDTO)(add.SamplePlanComboBox, "Grid Based")
+        add.SoilAnalysisTemplateComboBox.SelectedIndex = Combo(Of SoilAnalysisTemplateDTO)(add.SoilAnalysisTemplateComboBox, "pH P K")
+        Return add
+    End Function
+
     ''' <summary>Clicks a control that has no PerformClick (a panel), as the user does.</summary>
     Private Shared Sub Click(target As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
     End Sub
-
-    ''' <summary>Clicks a tile of the Reports tab as the user does; returns the wizard.</summary>
-    Private Shared Function ClickReportTile(main As frmMain, tileName As String) As WizardView
-        main.MainLayout1.mainView.tabMain.SelectedTab = main.MainLayout1.mainView.tabReports
-        Application.DoEvents()
-        Dim layout = main.MainLayout1.mainView.ReportLayout
-        Dim reportView = GetType(ReportLayout).GetField("reportView", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(layout)
-        Click(CType(GetType(AllReportView).GetProperty(tileName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(reportView), Control))
-        Application.DoEvents()
-        Return layout.wizardView
-    End Function
 
     ''' <summary>The text of a PDF, read by pdftotext.</summary>
     Private Shared Function PdfText(pdf As String) As String
@@ -97,7 +95,7 @@ Public Class ResultsAndReportTests
             items.Add(New NewResultTestItemDTO(False, NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (itemId + i Mod 4).ToString())).ToList(), itemId))
         Next
         BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(c.Customer.Team.Id, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, items, c.Plan.Id, "PCN"))
-        Return ClickReportTile(c.Main, tileName)
+        Return ReportTests.ClickTile(c.Main, tileName)
     End Function
 
     ''' <summary>
@@ -122,10 +120,7 @@ Public Class ResultsAndReportTests
             Dim typed As Integer
             Dialogs.OnShown(Of EnterResultsDialog)(
                 Sub(dialog)
-                    dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().AddResultsButton.PerformClick()
-                    Dim add = dialog.ResultsPanel.Controls.OfType(Of AddResults)().Single()
-                    add.SamplePlanComboBox.SelectedIndex = Combo(Of JobDTO)(add.SamplePlanComboBox, "Grid Based")
-                    add.SoilAnalysisTemplateComboBox.SelectedIndex = Combo(Of SoilAnalysisTemplateDTO)(add.SoilAnalysisTemplateComboBox, "pH P K")
+                    Dim add = OpenAddResults(dialog)
                     Dim grid = add.SampleGrid
                     typed = grid.Rows.Count - 1
                     For row = 0 To typed - 1
@@ -188,10 +183,7 @@ Public Class ResultsAndReportTests
             Dim grid As New List(Of String)
             Dialogs.OnShown(Of EnterResultsDialog)(
                 Sub(dialog)
-                    dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().AddResultsButton.PerformClick()
-                    Dim add = dialog.ResultsPanel.Controls.OfType(Of AddResults)().Single()
-                    add.SamplePlanComboBox.SelectedIndex = Combo(Of JobDTO)(add.SamplePlanComboBox, "Grid Based")
-                    add.SoilAnalysisTemplateComboBox.SelectedIndex = Combo(Of SoilAnalysisTemplateDTO)(add.SoilAnalysisTemplateComboBox, "pH P K")
+                    Dim add = OpenAddResults(dialog)
                     ' A lab file in the plan's point order, with Mg and OM the template lacks.
                     Dim lines As New List(Of String) From {"Sample Ref,pH,P,K,Mg,OM,OM LOI"}
                     For row = 0 To add.SampleGrid.Rows.Count - 2
@@ -285,7 +277,7 @@ Public Class ResultsAndReportTests
             Dim templates = FileHelper.TemplateFolder & "pHReport.json"
             If File.Exists(templates) Then File.Delete(templates)
 
-            Dim wizard = ClickReportTile(c.Main, "pHFarmReportTable")
+            Dim wizard = ReportTests.ClickTile(c.Main, "pHFarmReportTable")
             Assert.Equal("Detailed pH Report for Vale Farm", wizard.titleLabel.Text)
             Dim options = wizard.FormPanel.Controls.OfType(Of FarmSoilReportOptions)().Single()
             For Each section In {options.FarmMapCheckBox, options.FarmNutrientStatusCheckBox, options.FieldNutrientStatusCheckBox, options.ApplicationMapsCheckBox, options.Year1CheckBox, options.SummartCheckBox}
@@ -295,11 +287,7 @@ Public Class ResultsAndReportTests
             wizard.NextButton.PerformClick()
             Application.DoEvents()
             Dim page = wizard.Controls.OfType(Of FarmReportpHOnlySelectFields)().Single()
-            wizard.NextButton.PerformClick()
-            Application.DoEvents()
-            Dim pdf = CStr(wizard.wizardData(0))
-            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
-            wizard.WizardCancelButton.PerformClick()
+            Dim pdf = ReportTests.BuildAndCloseReport(wizard)
             Dim text = PdfText(pdf)
             Assert.Contains("Top Field", text)
             Assert.Contains("5.5", text)
@@ -327,11 +315,7 @@ Public Class ResultsAndReportTests
             Application.DoEvents()
             Dim page = wizard.Controls.OfType(Of PCNReportSelectFields)().Single()
             Assert.Equal(1, page.CheckedListBoxOfFields.CheckedItems.Count)
-            wizard.NextButton.PerformClick()
-            Application.DoEvents()
-            Dim pdf = CStr(wizard.wizardData(0))
-            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
-            wizard.WizardCancelButton.PerformClick()
+            Dim pdf = ReportTests.BuildAndCloseReport(wizard)
             Dim text = PdfText(pdf)
             Assert.Contains("Top Field", text)
             Assert.Contains("PCN spring", File.ReadAllText(templates))
@@ -347,11 +331,7 @@ Public Class ResultsAndReportTests
             Dim wizard = StorePcnResultAndOpen(c, "PCNSpeciesReportTable")
             Dim page = wizard.FormPanel.Controls.OfType(Of PCNSpeciesReportSelectFields)().Single()
             Assert.Equal(1, page.CheckedListBoxOfFields.CheckedItems.Count)
-            wizard.NextButton.PerformClick()
-            Application.DoEvents()
-            Dim pdf = CStr(wizard.wizardData(0))
-            Assert.IsType(Of ReportViewer)(wizard.Controls.OfType(Of ReportViewer)().Single())
-            wizard.WizardCancelButton.PerformClick()
+            Dim pdf = ReportTests.BuildAndCloseReport(wizard)
             Dim text = PdfText(pdf)
             Assert.Contains("Top Field", text)
             Assert.Contains("Globodera", text)
@@ -374,22 +354,10 @@ Public Class ResultsAndReportTests
             Dim reported As New List(Of String)
             ' The preview asks the printing system for a printer and says so when there is none:
             ' that message is answered before the report is read and closed.
-            Dim timer As New Timer With {.Interval = 50}
-            AddHandler timer.Tick, Sub()
-                                       Dim shown = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
-                                       Dim box = shown.FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
-                                       If box IsNot Nothing Then
-                                           box.DialogResult = DialogResult.OK
-                                           Return
-                                       End If
-                                       Dim report = shown.OfType(Of frmJobReportWithVRTMap)().FirstOrDefault()
-                                       If report Is Nothing Then Return
-                                       timer.Stop()
-                                       timer.Dispose()
-                                       reported.AddRange(report.SelectedJobGuids)
-                                       report.btnClose.PerformClick()
-                                   End Sub
-            timer.Start()
+            Dialogs.OnShown(Of frmJobReportWithVRTMap)(Sub(report)
+                                         reported.AddRange(report.SelectedJobGuids)
+                                         report.btnClose.PerformClick()
+                                     End Sub, okMessageBoxes:=True)
             view.toolJobPrintReport.PerformClick()
             Application.DoEvents()
 
@@ -411,10 +379,7 @@ Public Class ResultsAndReportTests
             File.WriteAllLines(csv, {"Sample Ref,pH,P,K,Mg,OM,OM LOI", "1,6.1,20,150,80,3,", "2,6.2,21,151,80,3,"})
             Dialogs.OnShown(Of EnterResultsDialog)(
                 Sub(dialog)
-                    dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().AddResultsButton.PerformClick()
-                    Dim add = dialog.ResultsPanel.Controls.OfType(Of AddResults)().Single()
-                    add.SamplePlanComboBox.SelectedIndex = Combo(Of JobDTO)(add.SamplePlanComboBox, "Grid Based")
-                    add.SoilAnalysisTemplateComboBox.SelectedIndex = Combo(Of SoilAnalysisTemplateDTO)(add.SoilAnalysisTemplateComboBox, "pH P K")
+                    Dim add = OpenAddResults(dialog)
                     ' A file with two results for a plan of more points fills nothing.
                     AnswerPathDialog(add.openFile, csv)
                     AnswerMessageBox(DialogResult.OK, messages)
@@ -452,10 +417,7 @@ Public Class ResultsAndReportTests
             Dim asked As New List(Of String)
             Dialogs.OnShown(Of EnterResultsDialog)(
                 Sub(dialog)
-                    dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single().AddResultsButton.PerformClick()
-                    Dim add = dialog.ResultsPanel.Controls.OfType(Of AddResults)().Single()
-                    add.SamplePlanComboBox.SelectedIndex = Combo(Of JobDTO)(add.SamplePlanComboBox, "Grid Based")
-                    add.SoilAnalysisTemplateComboBox.SelectedIndex = Combo(Of SoilAnalysisTemplateDTO)(add.SoilAnalysisTemplateComboBox, "pH P K")
+                    Dim add = OpenAddResults(dialog)
                     Dim grid = add.SampleGrid
                     For row = 0 To grid.Rows.Count - 2
                         Type(grid, row, 1, (5.6 + 0.1 * row).ToString())
