@@ -3,8 +3,8 @@ Imports Alriria.BlackBoxAPI.Client.Model
 Imports SolriNo
 
 ''' <summary>
-''' Job records of a cropping (Field Records tab, a cropping's "Add job") with the job types that
-''' carry their own inputs (spray and fertiliser products, planting seed), and the job report of
+''' Job records of a cropping (Field Records tab, a cropping's "Add job"): a harvest and the job
+''' types that carry their own inputs (spray and fertiliser products, planting seed), and the job report of
 ''' the main view's job toolbar for a job that is not a lime plan.
 ''' </summary>
 Public Class JobRecordTests
@@ -14,16 +14,14 @@ Public Class JobRecordTests
     ''' clicks the cropping's Add job and picks the job type; returns the job form.
     ''' </summary>
     Private Shared Function AddJobTo(ByRef main As frmMain, ByRef cropping As CroppingField, jobType As JobTypeValue, Optional product As RecordingWS.NewProductDTO = Nothing) As JobInfoForm
-        Dim who As AppUserWithMoreDetailDTO = Nothing
-        main = RecordingAndDialogTests.OpenMain(who)
-        Dim customer As CustomerDTO = Nothing, field As FieldDTO = Nothing
-        Dim farm = RecordingAndDialogTests.SelectNewFarm(main, who, customer, field)
+        Dim c = RecordingAndDialogTests.OpenFarm()
+        main = c.Main
         BBCoreWSHelper.UpdateListOfOperators()
         BBCoreWSHelper.AddOperator("Sam Driver")
         BBCoreWSHelper.UpdateListOfOperators()
         If product IsNot Nothing Then ProductWS.AddProduct(product)
-        Dim season = RecordingAndDialogTests.SelectFieldInSeason(main, customer, farm, field)
-        cropping = FieldInfoWS.AddCroppingField(CustomerStore.IdGuid(field.Id), FieldInfoWS.GetCrops().First().guid.ToString(), 5, season.Guid.ToString(), True, Date.Today, Nothing, "")
+        Dim season = RecordingAndDialogTests.SelectFieldInSeason(c)
+        cropping = FieldInfoWS.AddCroppingField(CustomerStore.IdGuid(c.Field.Id), FieldInfoWS.GetCrops().First().guid.ToString(), 5, season.Guid.ToString(), True, Date.Today, Nothing, "")
         Dim view = RecordingAndDialogTests.Page(Of FieldRecordingView)(main)
         view.render()
         Dim grid = view.CroppingGrid
@@ -42,6 +40,24 @@ Public Class JobRecordTests
         Dim stored = JobRecordingWS.GetJobRecordingsByCroppingField(cropping.guid).Single()
         Return CType(JobRecordingWS.GetJobRecordingById(stored.jobId), JobInfoWithProducts)
     End Function
+
+    <Fact>
+    Public Sub JobRecordIsAddedToACropping()
+        Dim main As frmMain = Nothing, cropping As CroppingField = Nothing
+        Dim form = AddJobTo(main, cropping, JobTypeValue.HARVESTING)
+        Try
+            Dim harvest = form.MainLayoutPanel.Controls.OfType(Of HarvestJobFormPartial)().Single()
+            harvest.YieldInput.Text = "8.5"
+            harvest.TotalAmountInput.Text = "34"
+            main.MainLayout1.mainView.RecordingLayout.formView.SaveButton.PerformClick()
+            Dim stored = JobRecordingWS.GetJobRecordingsByCroppingField(cropping.guid).Single()
+            Assert.Equal("Sam Driver", stored.operatorName)
+            Assert.Equal(4.0, stored.areaCovered)
+            Assert.Equal(8.5, stored.harvestYield)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
 
     <Fact>
     Public Sub SprayJobIsStoredWithItsProductsWaterRateAndQuality()

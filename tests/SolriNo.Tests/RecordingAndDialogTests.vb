@@ -18,31 +18,36 @@ Public Class RecordingAndDialogTests
         Return main
     End Function
 
-    ''' <summary>Adds a farm with one 5 ha field to the customer and selects the farm in the tree.</summary>
-    Friend Shared Function SelectNewFarm(main As frmMain, who As AppUserWithMoreDetailDTO, ByRef customer As CustomerDTO, ByRef field As FieldDTO) As FarmDTO
-        Dim team = who.Teams.First()
-        customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Hill Farms Ltd"})
-        Dim farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, customer.Id, New NewFarmDTO(name:="Hill Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
-        field = BlackBoxAPI.fieldControllerApi.AddField(team.Id, farm.Id, FieldHandler.BuildNewFieldDTO("Long Meadow", 5, 5))
-        farm = BlackBoxAPI.farmControllerApi.GetFarmById(team.Id, farm.Id)
-        Dim view = main.MainLayout1.mainView.CustomerView
+    ''' <summary>
+    ''' Opens the main window (as OpenMain), adds a farm with one 5 ha field to a new customer and
+    ''' selects the farm in the tree on the Field Records tab.
+    ''' </summary>
+    Friend Shared Function OpenFarm() As FieldContext
+        Dim who As AppUserWithMoreDetailDTO = Nothing
+        Dim c As New FieldContext With {.Main = OpenMain(who)}
+        c.Team = who.Teams.First()
+        c.Customer = BlackBoxAPI.customerControllerApi.AddCustomer(c.Team.Id, New NewCustomerDTO() With {.Name = "Hill Farms Ltd"})
+        c.Farm = BlackBoxAPI.farmControllerApi.AddFarm(c.Team.Id, c.Customer.Id, New NewFarmDTO(name:="Hill Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
+        c.Field = BlackBoxAPI.fieldControllerApi.AddField(c.Team.Id, c.Farm.Id, FieldHandler.BuildNewFieldDTO("Long Meadow", 5, 5))
+        c.Farm = BlackBoxAPI.farmControllerApi.GetFarmById(c.Team.Id, c.Farm.Id)
+        Dim view = c.Main.MainLayout1.mainView.CustomerView
         view.RefreshButton.PerformClick()
         Application.DoEvents()
-        Dim node = view.TreeCustomerList.Nodes.Find(customer.Id, False).First()
+        Dim node = view.TreeCustomerList.Nodes.Find(c.Customer.Id, False).First()
         view.TreeCustomerList.SelectedNode = node
         node.Expand()
         Application.DoEvents()
-        main.MainLayout1.mainView.tabMain.SelectedTab = main.MainLayout1.mainView.tabFieldRecords
-        view.selectFarmNode(customer, farm)
+        c.Main.MainLayout1.mainView.tabMain.SelectedTab = c.Main.MainLayout1.mainView.tabFieldRecords
+        view.selectFarmNode(c.Customer, c.Farm)
         Application.DoEvents()
-        Return farm
+        Return c
     End Function
 
     ''' <summary>Selects the farm's field in the tree with a crop season chosen for recording (as Tools, Crop Season does).</summary>
-    Friend Shared Function SelectFieldInSeason(main As frmMain, customer As CustomerDTO, farm As FarmDTO, field As FieldDTO) As CropSeason
+    Friend Shared Function SelectFieldInSeason(c As FieldContext) As CropSeason
         Dim season = CropSeasonWS.AddCropSeason("Season " & Guid.NewGuid().ToString("N").Substring(0, 6), New Date(2026, 1, 1), New Date(2026, 12, 31))
         CropSeasonStore.SetCropSeasonStateForForm(FieldRecordingView.CropSeasonFormName, season)
-        main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(customer, farm, field.Id)
+        c.Main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
         Application.DoEvents()
         Return season
     End Function
@@ -135,11 +140,9 @@ Public Class RecordingAndDialogTests
 
     <Fact>
     Public Sub DuplicateFarmStoresTheNewFarmWithItsFields()
-        Dim who As AppUserWithMoreDetailDTO = Nothing
-        Dim main = OpenMain(who)
+        Dim c = OpenFarm()
+        Dim main = c.Main
         Try
-            Dim customer As CustomerDTO = Nothing, field As FieldDTO = Nothing
-            Dim farm = SelectNewFarm(main, who, customer, field)
             Dim errors As New List(Of String)
             Dialogs.OnShown(Of DuplicateFarm)(Sub(dialog)
                                                   dialog.NewFarmNameTextBox.Text = "Hill Farm 2"
@@ -151,9 +154,9 @@ Public Class RecordingAndDialogTests
                                               End Sub)
             Page(Of FarmRecordingView)(main).DuplicateFarmButton.PerformClick()
             Assert.Empty(errors)
-            Dim farms = BlackBoxAPI.farmControllerApi.GetFarmsByCustomerId(customer.Team.Id, customer.Id)
+            Dim farms = BlackBoxAPI.farmControllerApi.GetFarmsByCustomerId(c.Customer.Team.Id, c.Customer.Id)
             Dim copy = farms.Single(Function(f) f.Name = "Hill Farm 2")
-            Assert.Equal({"Long Meadow"}, BlackBoxAPI.farmControllerApi.GetFarmById(customer.Team.Id, copy.Id).Fields.Select(Function(f) f.Name))
+            Assert.Equal({"Long Meadow"}, BlackBoxAPI.farmControllerApi.GetFarmById(c.Customer.Team.Id, copy.Id).Fields.Select(Function(f) f.Name))
         Finally
             main.Dispose()
         End Try
@@ -161,11 +164,9 @@ Public Class RecordingAndDialogTests
 
     <Fact>
     Public Sub FarmPageListsTheFarmsSharesAndNoneAtFirst()
-        Dim who As AppUserWithMoreDetailDTO = Nothing
-        Dim main = OpenMain(who)
+        Dim c = OpenFarm()
+        Dim main = c.Main
         Try
-            Dim customer As CustomerDTO = Nothing, field As FieldDTO = Nothing
-            SelectNewFarm(main, who, customer, field)
             Dim shares = Page(Of FarmRecordingView)(main).SharesPanel.Controls.OfType(Of FarmSharesView)().Single()
             Assert.True(shares.Visible)
             Assert.Equal("You haven't shared this farm with anyone yet", shares.LayoutContent.Controls.Cast(Of Control)().Single().Text)
@@ -176,12 +177,10 @@ Public Class RecordingAndDialogTests
 
     <Fact>
     Public Sub CroppingIsAddedToTheFieldInTheChosenSeason()
-        Dim who As AppUserWithMoreDetailDTO = Nothing
-        Dim main = OpenMain(who)
+        Dim c = OpenFarm()
+        Dim main = c.Main
         Try
-            Dim customer As CustomerDTO = Nothing, field As FieldDTO = Nothing
-            Dim farm = SelectNewFarm(main, who, customer, field)
-            Dim season = SelectFieldInSeason(main, customer, farm, field)
+            Dim season = SelectFieldInSeason(c)
             Dim errors As New List(Of String)
             Dialogs.OnShown(Of CropFieldDialog)(Sub(dialog)
                                                     dialog.WholeFieldOption.Checked = True
@@ -196,7 +195,7 @@ Public Class RecordingAndDialogTests
             Dim view = Page(Of FieldRecordingView)(main)
             view.AddCroppingButton.PerformClick()
             Assert.Empty(errors)
-            Dim stored = FieldInfoWS.GetCroppingFieldsByCropSeason(CustomerStore.IdGuid(field.Id), season.Guid).Single()
+            Dim stored = FieldInfoWS.GetCroppingFieldsByCropSeason(CustomerStore.IdGuid(c.Field.Id), season.Guid).Single()
             Assert.Equal(4.5, stored.cropArea)
             Assert.True(stored.isWholeField)
             Assert.Equal(1, view.CroppingGrid.Rows.Count)
@@ -206,49 +205,11 @@ Public Class RecordingAndDialogTests
     End Sub
 
     <Fact>
-    Public Sub JobRecordIsAddedToACropping()
-        Dim who As AppUserWithMoreDetailDTO = Nothing
-        Dim main = OpenMain(who)
-        Try
-            Dim customer As CustomerDTO = Nothing, field As FieldDTO = Nothing
-            Dim farm = SelectNewFarm(main, who, customer, field)
-            ' An operator, as the Add Operator form files and lists it.
-            BBCoreWSHelper.UpdateListOfOperators()
-            BBCoreWSHelper.AddOperator("Sam Driver")
-            BBCoreWSHelper.UpdateListOfOperators()
-            Dim season = SelectFieldInSeason(main, customer, farm, field)
-            Dim cropping = FieldInfoWS.AddCroppingField(CustomerStore.IdGuid(field.Id), FieldInfoWS.GetCrops().First().guid.ToString(), 5, season.Guid.ToString(), True, Date.Today, Nothing, "")
-            Dim view = Page(Of FieldRecordingView)(main)
-            view.render()
-            Dim grid = view.CroppingGrid
-            GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns("JobColumn").Index, 0)})
-            Dim layout = main.MainLayout1.mainView.RecordingLayout
-            Dim form = layout.formView.formContent.Controls.OfType(Of JobInfoForm)().Single()
-            form.JobTypeCombo.SelectedValue = CLng(JobTypeValue.HARVESTING)
-            form.DatePicker.Value = Date.Today.AddDays(1)
-            form.OperatorComboBox.SelectedItem = "Sam Driver"
-            form.AreaCoveredTextBox.Text = "4"
-            Dim harvest = form.MainLayoutPanel.Controls.OfType(Of HarvestJobFormPartial)().Single()
-            harvest.YieldInput.Text = "8.5"
-            harvest.TotalAmountInput.Text = "34"
-            layout.formView.SaveButton.PerformClick()
-            Dim stored = JobRecordingWS.GetJobRecordingsByCroppingField(cropping.guid).Single()
-            Assert.Equal("Sam Driver", stored.operatorName)
-            Assert.Equal(4.0, stored.areaCovered)
-            Assert.Equal(8.5, stored.harvestYield)
-        Finally
-            main.Dispose()
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub FieldInfoIsAddedThroughTheDialogWithAReferenceFromTheMapSearch()
-        Dim who As AppUserWithMoreDetailDTO = Nothing
-        Dim main = OpenMain(who)
+        Dim c = OpenFarm()
+        Dim main = c.Main
         Try
-            Dim customer As CustomerDTO = Nothing, field As FieldDTO = Nothing
-            Dim farm = SelectNewFarm(main, who, customer, field)
-            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(customer, farm, field.Id)
+            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
             Application.DoEvents()
             Dim errors As New List(Of String), reference As String = Nothing
             Dialogs.OnShown(Of FieldInfoDialog)(Sub(dialog)
@@ -275,7 +236,7 @@ Public Class RecordingAndDialogTests
                                                 End Sub)
             Page(Of FieldRecordingView)(main).FieldInfoButton.PerformClick()
             Assert.Empty(errors)
-            Dim stored = FieldInfoWS.GetFieldInfoByFieldGuid(CustomerStore.IdGuid(field.Id)).data
+            Dim stored = FieldInfoWS.GetFieldInfoByFieldGuid(CustomerStore.IdGuid(c.Field.Id)).data
             Assert.StartsWith("SK 12344 6788", reference)
             Assert.Equal(reference, stored.FieldRef)
             Assert.Equal(4.5, CustomerStore.GetState().selectedField.sizeCustomer)
@@ -290,7 +251,7 @@ Public Class RecordingAndDialogTests
             Page(Of FieldRecordingView)(main).FieldInfoButton.PerformClick()
             Assert.Equal(4.5, Double.Parse(shownArea))
             Assert.Equal(5.5, CustomerStore.GetState().selectedField.sizeCustomer)
-            Assert.Equal(reference, FieldInfoWS.GetFieldInfoByFieldGuid(CustomerStore.IdGuid(field.Id)).data.FieldRef)
+            Assert.Equal(reference, FieldInfoWS.GetFieldInfoByFieldGuid(CustomerStore.IdGuid(c.Field.Id)).data.FieldRef)
         Finally
             main.Dispose()
         End Try
