@@ -99,6 +99,14 @@ Public Class DataExchangeTests
         Return BlackBoxAPI.jobControllerApi.GetJobsByFieldId(c.TeamId, c.Field.Id)
     End Function
 
+    ''' <summary>The field's one job, of the description, with its file fetched as the program does; returns the file's name.</summary>
+    Friend Shared Function SingleJobFile(c As Opened, description As String) As String
+        Dim job = Jobs(c).Single()
+        Assert.Equal(description, job.Description)
+        JobHandler.GetMissingJobFiles(c.Customer, job)
+        Return APIFileIO.GetXMLFilenameForJob(job)
+    End Function
+
     Friend Shared Function Invariant(value As Double) As String
         Return value.ToString(Globalization.CultureInfo.InvariantCulture)
     End Function
@@ -184,10 +192,7 @@ Public Class DataExchangeTests
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
 
-            Dim job = Jobs(c).Single()
-            Assert.Equal("Grid Based", job.Description)
-            JobHandler.GetMissingJobFiles(c.Customer, job)
-            Dim xml = File.ReadAllText(APIFileIO.GetXMLFilenameForJob(job))
+            Dim xml = File.ReadAllText(SingleJobFile(c, "Grid Based"))
             Assert.Contains("A1", xml)
             Assert.Contains("A2", xml)
         Finally
@@ -232,11 +237,8 @@ Public Class DataExchangeTests
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
 
-            Dim job = Jobs(c).Single()
-            Assert.Equal("Grid Based", job.Description)
-            JobHandler.GetMissingJobFiles(c.Customer, job)
             Dim pwxml As New Alriria.Libraries.PWXML.Win32.PWXML
-            Assert.True(pwxml.LoadXMLFile(APIFileIO.GetXMLFilenameForJob(job)))
+            Assert.True(pwxml.LoadXMLFile(SingleJobFile(c, "Grid Based")))
             pwxml.ReadXMLHeaderRecord()
             pwxml.ReadWholeJob()
             Assert.Equal(3, pwxml.PWXMLPointCount)
@@ -304,10 +306,7 @@ Public Class DataExchangeTests
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
 
-            Dim plan = Jobs(c).Single()
-            Assert.Equal("Seed", plan.Description)
-            JobHandler.GetMissingJobFiles(c.Customer, plan)
-            Dim xml = File.ReadAllText(APIFileIO.GetXMLFilenameForJob(plan))
+            Dim xml = File.ReadAllText(SingleJobFile(c, "Seed"))
             Assert.Contains("150", xml)
             Assert.Contains("180", xml)
         Finally

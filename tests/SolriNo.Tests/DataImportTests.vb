@@ -50,10 +50,7 @@ Public Class DataImportTests
         Try
             ImportCsv(c, CSVFileType.ECPointValues, "lon,lat,shallow,deep,alt", {"LON,LAT,12.5,20.25,101", "LON,LAT,13.5,21.25,102"}, "Longitude", "Latitude", "Shallow", "Deep", "Altitude")
 
-            Dim job = DataExchangeTests.Jobs(c).Single()
-            Assert.Equal("EC Data", job.Description)
-            JobHandler.GetMissingJobFiles(c.Customer, job)
-            Dim xml = File.ReadAllText(APIFileIO.GetXMLFilenameForJob(job))
+            Dim xml = File.ReadAllText(DataExchangeTests.SingleJobFile(c, "EC Data"))
             Assert.Contains("20.25", xml)
             Assert.Contains("13.5", xml)
         Finally
@@ -82,10 +79,7 @@ Public Class DataImportTests
         Try
             ImportCsv(c, CSVFileType.pHPoints, "lon,lat,sample,ph", {"LON,LAT,S1,6.25", "LON,LAT,S2,7.75"}, "Longitude", "Latitude", "SampleNumber", "pH")
 
-            Dim job = DataExchangeTests.Jobs(c).Single()
-            Assert.Equal("Grid Based", job.Description)
-            JobHandler.GetMissingJobFiles(c.Customer, job)
-            Assert.Contains("S2", File.ReadAllText(APIFileIO.GetXMLFilenameForJob(job)))
+            Assert.Contains("S2", File.ReadAllText(DataExchangeTests.SingleJobFile(c, "Grid Based")))
             Dim xml = CompletedFiles().Single()
             Assert.Contains("pH Values", xml)
             Assert.Contains("7.75", xml)
