@@ -32,6 +32,28 @@ Public Module Fields
             New GMap.NET.PointLatLng(52.0 + 100 * DLat, -1.0 + 100 * DLon), New GMap.NET.PointLatLng(52.0 + 100 * DLat, -1.0)}
     End Function
 
+    ''' <summary>
+    ''' Signs a new paid user in, shows the main window, adds a customer, a farm (in hectares) and a
+    ''' field as the user does once the window is up, shows them with the tree's Refresh and selects
+    ''' the farm.
+    ''' </summary>
+    Public Function OpenFarm(Of T As {FieldContext, New})(customerName As String, farmName As String, fieldName As String, area As Double) As T
+        Dim c As New T With {.Team = SignIn().Teams.First()}
+        c.Main = BackEnd.OpenMain()
+        c.Customer = BlackBoxAPI.customerControllerApi.AddCustomer(c.Team.Id, New NewCustomerDTO() With {.Name = customerName})
+        c.Farm = BlackBoxAPI.farmControllerApi.AddFarm(c.Team.Id, c.Customer.Id, New NewFarmDTO(name:=farmName, defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
+        c.Field = BlackBoxAPI.fieldControllerApi.AddField(c.Team.Id, c.Farm.Id, FieldHandler.BuildNewFieldDTO(fieldName, area))
+        c.Farm = BlackBoxAPI.farmControllerApi.GetFarmById(c.Team.Id, c.Farm.Id)
+        Dim tree = c.Main.MainLayout1.mainView.CustomerView
+        tree.RefreshButton.PerformClick()
+        Application.DoEvents()
+        tree.TreeCustomerList.Nodes.Find(c.Customer.Id, False).First().Expand()
+        Application.DoEvents()
+        tree.selectFarmNode(c.Customer, c.Farm)
+        Application.DoEvents()
+        Return c
+    End Function
+
     ''' <summary>A new empty folder under the temp folder, its name starting with the prefix.</summary>
     Public Function TempFolder(Optional prefix As String = "test") As String
         Dim folder = Path.Combine(Path.GetTempPath(), prefix & "_" & Guid.NewGuid().ToString("N"))

@@ -45,29 +45,16 @@ Public Class MapEditTests
     ''' boundary map of each given type and selects the field in the customer tree.
     ''' </summary>
     Private Shared Function OpenField(ParamArray boundaryTypes As MapDTO.MapTypeEnum()) As FieldWithBoundary
-        Dim c As New FieldWithBoundary
         ' An edit mode left by an earlier failed test would turn the clicks and buttons away.
         NewPointJob.CurrentPointMode = NewPointMode.None
         ZoneMapHelper.CurrentEditZoneMapMode = EditZoneMapMode.None
-        c.Team = SignIn().Teams.First()
-        c.Main = BackEnd.OpenMain()
+        Dim c = OpenFarm(Of FieldWithBoundary)("Edit Farms Ltd", "Vale Farm", "Top Field", 1)
         c.View = c.Main.MainLayout1.mainView
-        c.Customer = BlackBoxAPI.customerControllerApi.AddCustomer(c.Team.Id, New NewCustomerDTO() With {.Name = "Edit Farms Ltd"})
-        c.Farm = BlackBoxAPI.farmControllerApi.AddFarm(c.Team.Id, c.Customer.Id, New NewFarmDTO(name:="Vale Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
-        c.Field = BlackBoxAPI.fieldControllerApi.AddField(c.Team.Id, c.Farm.Id, FieldHandler.BuildNewFieldDTO("Top Field", 1))
-        c.Farm = BlackBoxAPI.farmControllerApi.GetFarmById(c.Team.Id, c.Farm.Id)
-        Dim tree = c.View.CustomerView
-        tree.RefreshButton.PerformClick()
-        Application.DoEvents()
-        tree.TreeCustomerList.Nodes.Find(c.Customer.Id, False).First().Expand()
-        Application.DoEvents()
-        tree.selectFarmNode(c.Customer, c.Farm)
-        Application.DoEvents()
         For Each boundaryType In boundaryTypes
             MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Square(), boundaryType)
         Next
         c.Field = BlackBoxAPI.fieldControllerApi.GetFieldById(c.Team.Id, c.Field.Id)
-        tree.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+        c.View.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
         Application.DoEvents()
         Return c
     End Function

@@ -8,29 +8,6 @@ Imports SolriNo
 ''' </summary>
 Public Class ReportTests
 
-    ''' <summary>
-    ''' Opens the main window for the signed-in user and selects a
-    ''' new farm with one field in the customer tree.
-    ''' </summary>
-    Private Shared Function OpenMainWithFarm(ByRef customer As CustomerDTO, ByRef farm As FarmDTO, ByRef field As FieldDTO) As frmMain
-        Dim who = SignIn()
-        Dim team = who.Teams.First()
-        Dim main = BackEnd.OpenMain()
-        ' Made once the window is up, as the user does, and shown by the tree's Refresh.
-        customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Report Farms Ltd"})
-        farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, customer.Id, New NewFarmDTO(name:="Hill Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
-        field = BlackBoxAPI.fieldControllerApi.AddField(team.Id, farm.Id, FieldHandler.BuildNewFieldDTO("Long Meadow", 0))
-        farm = BlackBoxAPI.farmControllerApi.GetFarmById(team.Id, farm.Id)
-        main.MainLayout1.mainView.CustomerView.RefreshButton.PerformClick()
-        Application.DoEvents()
-        Dim view = main.MainLayout1.mainView.CustomerView
-        view.TreeCustomerList.Nodes.Find(customer.Id, False).First().Expand()
-        Application.DoEvents()
-        view.selectFarmNode(customer, farm)
-        Application.DoEvents()
-        Return main
-    End Function
-
     ''' <summary>A 100 m by 200 m field near 52N, as lat/lng corners.</summary>
     Private Shared Function Rectangle() As List(Of GMap.NET.PointLatLng)
         Return New List(Of GMap.NET.PointLatLng) From {
@@ -82,12 +59,12 @@ Public Class ReportTests
 
     <Fact>
     Public Sub BoundaryReportIsBuiltForTheSelectedFarm()
-        Dim customer As CustomerDTO = Nothing, farm As FarmDTO = Nothing, field As FieldDTO = Nothing
-        Dim main = OpenMainWithFarm(customer, farm, field)
+        Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
+        Dim main = c.Main
         Try
-            MapBuilder.UploadBoundary(customer, farm, field, Rectangle(), MapDTO.MapTypeEnum.FieldBoundary)
+            MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Rectangle(), MapDTO.MapTypeEnum.FieldBoundary)
             ' The field stays selected after the upload; the report's page moves the tree to its farm.
-            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(customer, farm, field.Id)
+            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
             Application.DoEvents()
             Dim wizard = ClickTile(main, "FarmBoundaryReportTable")
             Assert.Equal("Boundary Report for Hill Farm", wizard.titleLabel.Text)
@@ -110,13 +87,13 @@ Public Class ReportTests
 
     <Fact>
     Public Sub PhSummaryReportFallsBackToTheWorkingBoundaryWithoutAContour()
-        Dim customer As CustomerDTO = Nothing, farm As FarmDTO = Nothing, field As FieldDTO = Nothing
-        Dim main = OpenMainWithFarm(customer, farm, field)
+        Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
+        Dim main = c.Main
         Try
-            MapBuilder.UploadBoundary(customer, farm, field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
+            MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
             ' A summary with no contour map: the report draws the working boundary in its place.
-            AddResultWithSummary(customer, field, "pH", "6.4")
-            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(customer, farm, field.Id)
+            AddResultWithSummary(c.Customer, c.Field, "pH", "6.4")
+            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
             Application.DoEvents()
             Dim wizard = ClickTile(main, "pHFarmSummaryReportTable")
             Assert.Equal("Summary pH Report for Hill Farm", wizard.titleLabel.Text)
@@ -129,15 +106,15 @@ Public Class ReportTests
 
     <Fact>
     Public Sub FarmSoilReportSavesTheNamedTemplateAndBuildsThePdf()
-        Dim customer As CustomerDTO = Nothing, farm As FarmDTO = Nothing, field As FieldDTO = Nothing
-        Dim main = OpenMainWithFarm(customer, farm, field)
+        Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
+        Dim main = c.Main
         Try
-            MapBuilder.UploadBoundary(customer, farm, field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
-            AddResultWithSummary(customer, field, "P", "18")
+            MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
+            AddResultWithSummary(c.Customer, c.Field, "P", "18")
             ' No saved templates: the options are saved under the name the user types.
             Dim templates = FileHelper.TemplateFolder & "PKReport.json"
             If File.Exists(templates) Then File.Delete(templates)
-            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(customer, farm, field.Id)
+            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
             Application.DoEvents()
             Dim wizard = ClickTile(main, "PKFarmReportTable")
             Assert.Equal("Detailed Soil Sample Report for Hill Farm", wizard.titleLabel.Text)

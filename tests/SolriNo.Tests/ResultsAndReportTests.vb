@@ -15,27 +15,13 @@ Public Class ResultsAndReportTests
     ''' template and P and K fertilisers, and selects the field in the customer tree.
     ''' </summary>
     Friend Shared Function OpenFieldWithPlan() As FieldContext
-        Dim who = SignIn()
-        Dim team = who.Teams.First()
-        Dim c As New FieldContext
-        c.Main = BackEnd.OpenMain()
-        c.Customer = BlackBoxAPI.customerControllerApi.AddCustomer(team.Id, New NewCustomerDTO() With {.Name = "Results Farms Ltd"})
-        c.Farm = BlackBoxAPI.farmControllerApi.AddFarm(team.Id, c.Customer.Id, New NewFarmDTO(name:="Vale Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
-        c.Field = BlackBoxAPI.fieldControllerApi.AddField(team.Id, c.Farm.Id, FieldHandler.BuildNewFieldDTO("Top Field", 1))
-        c.Farm = BlackBoxAPI.farmControllerApi.GetFarmById(team.Id, c.Farm.Id)
-        Dim tree = c.Main.MainLayout1.mainView.CustomerView
-        tree.RefreshButton.PerformClick()
-        Application.DoEvents()
-        tree.TreeCustomerList.Nodes.Find(c.Customer.Id, False).First().Expand()
-        Application.DoEvents()
-        tree.selectFarmNode(c.Customer, c.Farm)
-        Application.DoEvents()
+        Dim c = OpenFarm(Of FieldContext)("Results Farms Ltd", "Vale Farm", "Top Field", 1)
         MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Square(), MapDTO.MapTypeEnum.WorkingBoundary)
         Dim boundary = MapHandler.GetAllWorkingBoundariesForField(c.Customer, c.Field).Single()
         MapHandler.GetMissingMapFiles(c.Customer, boundary)
         frmCreateSamplePlan.BuildGrid(0, 25, boundary)
         c.Plan = JobBuilder.UploadSampleJob(c.Customer, c.Farm, c.Field, NewPointJob.NewPointJobPoints, "Grid Based")
-        tree.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+        c.Main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
         Application.DoEvents()
 
         Dim user = CoreSecurity.LoggedInUserContext
