@@ -11,11 +11,12 @@ Imports SolriNo
 Public Class DataExchangeTests
 
     Friend Class Opened
-        Public Main As frmMain
-        Public Customer As CustomerDTO
-        Public Farm As FarmDTO
-        Public Field As FieldDTO
-        Public TeamId As Long
+        Inherits FieldContext
+        Public ReadOnly Property TeamId As Long
+            Get
+                Return Team.Id
+            End Get
+        End Property
         Public ReadOnly Property Wizard As WizardView
             Get
                 Return Main.MainLayout1.mainView.DataExchangeLayout.wizardView
@@ -29,7 +30,7 @@ Public Class DataExchangeTests
     ''' </summary>
     Friend Shared Function OpenField(Optional selectFarm As Boolean = False, Optional boundary As MapDTO.MapTypeEnum? = Nothing, Optional externalId As String = Nothing) As Opened
         Dim c As New Opened
-        c.TeamId = SignIn().Teams.First().Id
+        c.Team = SignIn().Teams.First()
         If externalId Is Nothing Then
             c.Customer = BlackBoxAPI.customerControllerApi.AddCustomer(c.TeamId, New NewCustomerDTO() With {.Name = "Exchange Farms Ltd"})
             c.Farm = BlackBoxAPI.farmControllerApi.AddFarm(c.TeamId, c.Customer.Id, New NewFarmDTO(name:="Vale Farm", defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
