@@ -28,6 +28,14 @@ Public Class LoginForm
 
     Private Sub LoginButton_Click(sender As Object, e As EventArgs) Handles LoginButton.Click
         If SignIn(EmailInput.Text, PasswordInput.Text) Then
+            ' The SOAP services log in with the same account, kept in the settings file as
+            ' File > Settings keeps it (read before the main window's folders are set up at the start).
+            If FileHelper.DataFolder = "" Then FileHelper.SetupProgramDirectories()
+            Settings.ReadSettings()
+            Settings.username = EmailInput.Text.Trim()
+            Settings.password = PasswordInput.Text
+            Settings.WriteSettings()
+            BBCoreWSHelper.UserGuid = ""
             closingApp = False
             Me.DialogResult = DialogResult.OK
         End If

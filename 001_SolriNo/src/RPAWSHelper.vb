@@ -5,7 +5,7 @@ Imports GMap.NET
 
 ''' <summary>
 ''' Fetches land-cover parcels for one SBI as GeoJSON from the WFS service at My.Settings.RPAWSBaseURL
-''' (by default the public environment.data.gov.uk one). It turns them into RPABoundary objects.
+''' (by default the stand-in server on this machine). It turns them into RPABoundary objects.
 ''' </summary>
 Public Class RPAWSHelper
 

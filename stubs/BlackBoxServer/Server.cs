@@ -116,6 +116,12 @@ public partial class BlackBoxServer
             };
     }
 
+    /// <summary>Ends a company's paid subscription (it answers expired again). Test use only.</summary>
+    public void SetUnpaid(long companyId)
+    {
+        lock (gate) paid.Remove(companyId);
+    }
+
     /// <summary>
     /// Gives a user the ALRIRIAADMIN role (kept in memory only). Test use only: nothing in the
     /// running server calls this.

@@ -36,22 +36,30 @@ Public Module BackEnd
     End Property
 
     ''' <summary>
-    ''' Signs a new user in through CoreSecurity as the sign-in form does, sets the company's
-    ''' subscription paid (all modules) by the test's own call unless unpaid is asked for, and loads
-    ''' the user and the licensed modules. The SOAP side signs in with the same account.
+    ''' Makes a new account (its first sign-in creates its company) and, unless unpaid is asked for,
+    ''' sets the company's subscription paid (all modules) by the test's own call and signs in through
+    ''' the program's sign-in form, which hands the account on to the SOAP services; then loads the
+    ''' licensed modules as the start does. An unpaid account stays signed in without the form.
     ''' </summary>
     Public Function SignIn(Optional paid As Boolean = True) As AppUserWithMoreDetailDTO
         Dim s = Server
         Dim email = "user" & Guid.NewGuid().ToString("N").Substring(0, 8) & "@farm.example"
         Assert.NotNull(CoreSecurity.AttemptLogin(email, "secret").Item1)
         Dim who = CoreSecurity.AttemptWhoAmi()
-        If paid Then s.SetPaidSubscription(who.Company.Id, 1, 2, 11, 12)
         CoreSecurity.LoggedInUserContext = who
+        If paid Then
+            s.SetPaidSubscription(who.Company.Id, 1, 2, 11, 12)
+            CoreSecurity.AttemptLogout()
+            Dialogs.OnShown(Of LoginForm)(Sub(form)
+                                              form.EmailInput.Text = email
+                                              form.PasswordInput.Text = "secret"
+                                              form.LoginButton.PerformClick()
+                                          End Sub)
+            SolriNo.My.MyProject.Forms.LoginForm.ShowDialog()
+            Assert.Equal(who.Id, CoreSecurity.LoggedInUserContext.Id)
+        End If
         CoreSecurity.GetLicensedModules()
         CoreSecurity.FetchGroupSettings()
-        SolriNo.Settings.username = email
-        SolriNo.Settings.password = "secret"
-        BBCoreWSHelper.UserGuid = ""
         ' The SOAP proxies are made once and may be made (Mono) before the server above set their URLs.
         Dim settings = SolriNo.My.MySettings.Default
         EndPoints.GetBlackBoxCoreService().Url = settings.BlackBox_Core_BBCoreWS_BlackBoxCore
@@ -61,18 +69,12 @@ Public Module BackEnd
         Return who
     End Function
 
-    ''' <summary>
-    ''' Shows the main window as the start does, answering its sign-in dialog. The start reads the
-    ''' settings file, which empties the SOAP login SignIn set, so that login is set again.
-    ''' </summary>
+    ''' <summary>Shows the main window as the start does, answering its sign-in dialog.</summary>
     Public Function OpenMain() As frmMain
-        Dim username = SolriNo.Settings.username, password = SolriNo.Settings.password
         AnswerStart()
         Dim main = SolriNo.My.MyProject.Forms.frmMain
         main.Show()
         Application.DoEvents()
-        SolriNo.Settings.username = username
-        SolriNo.Settings.password = password
         Return main
     End Function
 

@@ -6,9 +6,10 @@ Imports SolriNo
 ''' </summary>
 Public Class DeviceAndSyncTests
 
-    ''' <summary>Signs a new paid user in and opens the SOAP session for that user.</summary>
+    ''' <summary>Signs a new paid user in (its subscription ended afterwards when unpaid is asked for) and opens the SOAP session for that user.</summary>
     Private Shared Sub SignInSoap(Optional paid As Boolean = True)
-        SignIn(paid)
+        Dim who = SignIn()
+        If Not paid Then Server.SetUnpaid(who.Company.Id)
         BBCoreWSHelper.LogOut()
         CustomerData.Devices.Clear()
         BBCoreWSHelper.GetCompanyId()

@@ -17,7 +17,7 @@ Public Class StartTests
         Dialogs.OnShown(Of LoginForm)(Sub(form)
                                           form.LoginButton.PerformClick()
                                           messages.Add(form.ErrorLabel.Text)
-                                          form.EmailInput.Text = SolriNo.Settings.username
+                                          form.EmailInput.Text = who.Email
                                           form.PasswordInput.Text = "secret"
                                           form.LoginButton.PerformClick()
                                           messages.Add(form.ErrorLabel.Text)

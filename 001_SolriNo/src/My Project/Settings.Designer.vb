@@ -105,7 +105,7 @@ Namespace My
         
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("https://environment.data.gov.uk/data-services")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8080/rpa")>  _
         Public ReadOnly Property RPAWSBaseURL() As String
             Get
                 Return CType(Me("RPAWSBaseURL"),String)
