@@ -197,21 +197,21 @@ Partial Public Class MainView
         UpdateTabs(False)
     End Sub
 
-    Private Sub toolJobEditBoundaryPoints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolJobEditBoundaryPoints.Click
+    Private Sub toolJobEditBoundaryPoints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         ' Boundary editing starts only when no point job mode is active (mode 0).
         If NewPointJob.CurrentPointMode <> 0 Then
             Exit Sub
         End If
 
-        ' Every checked row opens the boundary edit dialog in turn with its own map.
+        ' Every checked row opens the boundary edit dialog in turn with its own job index.
         For iCount As Integer = 0 To JobGrid.Rows.Count - 1
             If JobGrid.Rows(iCount).Cells(0).Value = True Then
-                ' Boundaries are the grid's maps; the map's local file is named from local storage.
-                Dim map As MapDTO = JobGrid.Rows(iCount).Cells(6).Value
+                Dim jobGuid As String = JobGrid.Rows(iCount).Cells(6).Value
+                Dim jobIndex As Integer = CustomerData.FindJobIndexByGuid(jobGuid)
 
                 MapHelper.ClearEditBoundaryOverlay()
-                MapHelper.AddFieldBoundaryOverlayFromLocalJobFileForEdit(APIFileIO.GetXMLFilenameForMap(map).Substring(FileHelper.LocalStorage.Length))
+                MapHelper.AddFieldBoundaryOverlayFromLocalJobFileForEdit(CustomerData.Jobs(jobIndex).XMLFilename)
                 NewBoundary.CurrentBoundaryMode = NewBoundaryMode.Editing
                 SelectedBoundaryPoint = -1
                 UpdateJobToolBar()
@@ -220,7 +220,7 @@ Partial Public Class MainView
                 Dim MapPosStart As Point = MapHelper.MainMap.PointToScreen(New Point(0, 0))
                 MapPosStart = Me.PointToClient(MapPosStart)
 
-                frmEditBoundary.SelectedBoundaryMap = map
+                frmEditBoundary.SelectedBoundaryJobIndex = jobIndex
                 frmEditBoundary.dialog.Open(Me)
 
             End If
@@ -304,7 +304,7 @@ Partial Public Class MainView
         MapTablePanel.MainMapDisplay.Refresh(False)
     End Sub
 
-    Private Sub toolJobCopyLayerToArchiveFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolJobCopyLayerToArchiveFolder.Click
+    Private Sub toolJobCopyLayerToArchiveFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         frmSelectDevices.ShowDialog()
 
@@ -316,22 +316,21 @@ Partial Public Class MainView
 
         For iCount As Integer = 0 To JobGrid.Rows.Count - 1
             If JobGrid.Rows(iCount).Cells(0).Value = True Then
-                Dim item As Object = JobGrid.Rows(iCount).Cells(6).Value
-                Dim fileName As String = If(TypeOf item Is JobDTO, APIFileIO.GetXMLFilenameForJob(item), APIFileIO.GetXMLFilenameForMap(item))
+                Dim jobguid As String = JobGrid.Rows(iCount).Cells(6).Value
 
                 ' Each checked job is copied to every chosen device: 2 jobs and 3 devices give 6
                 ' copies.
                 For i As Integer = 0 To frmSelectDevices.SelectedDeviceGuids.Count - 1
-                    Dim customerName As String = CustomerStoreAPI.GetState().selectedCustomer.Name
+                    Dim jobIndex As Integer = CustomerData.FindJobIndexByGuid(jobguid)
+                    Dim customerName As String = CustomerStore.GetState().selectedCustomer.CompanyName
 
                     ' The job's local file is checked against the selected customer's name and
                     ' Guid before each copy.
-                    FileHelper.CheckLocalFileForCustomerDetails(fileName, customerName,
-                    CustomerStoreAPI.GetState().selectedCustomer.Id)
+                    FileHelper.CheckLocalFileForCustomerDetails(FileHelper.LocalStorage &
+                    CustomerData.Jobs(jobIndex).XMLFilename, customerName,
+                    CustomerStore.GetState().selectedCustomer.Guid)
 
-                    ' The grid's jobs and maps carry no guid the old copy service knows, so the
-                    ' layer's local file is sent to the device's archive folder.
-                    BBCoreWSHelper.UploadFileToDeviceFolder(fileName, IO.Path.GetFileName(fileName), "archive", frmSelectDevices.SelectedDeviceGuids(i))
+                    BBCoreWSHelper.CopyJobWithDeviceArchiveFolder(jobguid, frmSelectDevices.SelectedDeviceGuids(i))
                 Next
             End If
         Next

@@ -31,9 +31,7 @@ Partial Class MainView
         Me.ConductivityMapToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.toolJobZoomLayer = New System.Windows.Forms.ToolStripButton()
         Me.toolJobPrintReport = New System.Windows.Forms.ToolStripButton()
-        Me.toolJobEditBoundaryPoints = New System.Windows.Forms.ToolStripButton()
         Me.toolJobCreateOffsetBoundary = New System.Windows.Forms.ToolStripButton()
-        Me.toolJobCopyLayerToArchiveFolder = New System.Windows.Forms.ToolStripButton()
         Me.tabFieldRecords = New System.Windows.Forms.TabPage()
         Me.RecordingLayout = New SolriNo.RecordingLayout()
         Me.tabDataExchange = New System.Windows.Forms.TabPage()
@@ -183,7 +181,7 @@ Partial Class MainView
         'toolJob
         '
         Me.toolJob.ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.toolJob.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MultiSelectButton, Me.ToolStripSeparator5, Me.JobsByFieldOpButton, Me.CreateNewButton, Me.toolJobZoomLayer, Me.toolJobPrintReport, Me.toolJobEditBoundaryPoints, Me.toolJobCreateOffsetBoundary, Me.toolJobCopyLayerToArchiveFolder})
+        Me.toolJob.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MultiSelectButton, Me.ToolStripSeparator5, Me.JobsByFieldOpButton, Me.CreateNewButton, Me.toolJobZoomLayer, Me.toolJobPrintReport, Me.toolJobCreateOffsetBoundary})
         Me.toolJob.Location = New System.Drawing.Point(0, 0)
         Me.toolJob.Name = "toolJob"
         Me.toolJob.Size = New System.Drawing.Size(784, 27)
@@ -252,26 +250,12 @@ Partial Class MainView
         Me.toolJobPrintReport.Size = New System.Drawing.Size(94, 24)
         Me.toolJobPrintReport.Text = "Print Report"
         '
-        'toolJobEditBoundaryPoints
-        '
-        Me.toolJobEditBoundaryPoints.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.toolJobEditBoundaryPoints.Name = "toolJobEditBoundaryPoints"
-        Me.toolJobEditBoundaryPoints.Size = New System.Drawing.Size(150, 24)
-        Me.toolJobEditBoundaryPoints.Text = "Edit Boundary Points"
-        '
         'toolJobCreateOffsetBoundary
         '
         Me.toolJobCreateOffsetBoundary.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.toolJobCreateOffsetBoundary.Name = "toolJobCreateOffsetBoundary"
         Me.toolJobCreateOffsetBoundary.Size = New System.Drawing.Size(164, 24)
         Me.toolJobCreateOffsetBoundary.Text = "Create Offset Boundary"
-        '
-        'toolJobCopyLayerToArchiveFolder
-        '
-        Me.toolJobCopyLayerToArchiveFolder.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.toolJobCopyLayerToArchiveFolder.Name = "toolJobCopyLayerToArchiveFolder"
-        Me.toolJobCopyLayerToArchiveFolder.Size = New System.Drawing.Size(206, 24)
-        Me.toolJobCopyLayerToArchiveFolder.Text = "Copy Layer To Archive Folder"
         '
         'CreateNewButton
         '
@@ -473,8 +457,6 @@ Partial Class MainView
     Friend WithEvents DataExchangeLayout As SolriNo.DataExchangeLayout
     Friend WithEvents toolJobZoomLayer As System.Windows.Forms.ToolStripButton
     Friend WithEvents toolJobPrintReport As System.Windows.Forms.ToolStripButton
-    Friend WithEvents toolJobEditBoundaryPoints As System.Windows.Forms.ToolStripButton
     Friend WithEvents toolJobCreateOffsetBoundary As System.Windows.Forms.ToolStripButton
-    Friend WithEvents toolJobCopyLayerToArchiveFolder As System.Windows.Forms.ToolStripButton
     Friend WithEvents tabReports As System.Windows.Forms.TabPage
 End Class

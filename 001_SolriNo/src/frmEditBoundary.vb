@@ -1,5 +1,3 @@
-Imports Alriria.BlackBoxAPI.Client.Model
-
 Public Class frmEditBoundary
     Inherits System.Windows.Forms.Form
     Public dialog As New DialogHelper(Me) With {
@@ -8,9 +6,10 @@ Public Class frmEditBoundary
         .padding = New Padding(0, 6, 0, 0)
     }
     ''' <summary>
-    ''' This must hold the boundary map being edited before Finished is clicked in Editing mode.
+    ''' This must hold a valid index into CustomerData.Jobs before Finished is clicked in Editing
+    ''' mode.
     ''' </summary>
-    Public SelectedBoundaryMap As MapDTO
+    Public SelectedBoundaryJobIndex As Long = -1
 
     Private Sub frmEditBoundary_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         dialog.UpdateSizeAndPosition()
@@ -22,20 +21,18 @@ Public Class frmEditBoundary
 
         If NewBoundary.CurrentBoundaryMode = NewBoundaryMode.Editing Then
 
-            ' The map's local file, named from local storage; the edit writes a new one.
-            Dim OriginalBoundaryFilenameNoPath As String = APIFileIO.GetXMLFilenameForMap(SelectedBoundaryMap).Substring(FileHelper.LocalStorage.Length)
+            ' Kept before the job is updated, because the service needs both the old and the new
+            ' filename.
+            Dim OriginalBoundaryFilenameNoPath As String = CustomerData.Jobs(SelectedBoundaryJobIndex).XMLFilename
             Dim newFileInfo As (
                 BoundaryFilenameNoPath As String,
                 gmlBoundary As String
             ) = MapHelper.UpdateLocalFieldBoundaryFileFromMarkers(OriginalBoundaryFilenameNoPath)
-            ' An empty boundary means nothing is saved, so the map and its files on the server are
-            ' left unchanged. Otherwise the new file replaces the map's files (uploads are read from
-            ' the temp folder).
+            ' An empty boundary means nothing is saved, so the job filename and the service are
+            ' left unchanged.
             If newFileInfo.gmlBoundary <> "" Then
-                Dim customer As CustomerDTO = CustomerStoreAPI.GetState().selectedCustomer
-                IO.File.Copy(FileHelper.LocalStorage & newFileInfo.BoundaryFilenameNoPath, FileHelper.TempFolder & newFileInfo.BoundaryFilenameNoPath, True)
-                MapHandler.ClearMapFiles(customer, SelectedBoundaryMap)
-                MapHandler.UpdateMapAndFiles(customer, SelectedBoundaryMap, New List(Of String) From {newFileInfo.BoundaryFilenameNoPath}, SelectedBoundaryMap.Description)
+                CustomerData.Jobs(SelectedBoundaryJobIndex).XMLFilename = newFileInfo.BoundaryFilenameNoPath
+                Call BBCoreWSHelper.UpdateBoundaryFile(OriginalBoundaryFilenameNoPath, newFileInfo.BoundaryFilenameNoPath, newFileInfo.gmlBoundary)
             End If
 
             FileHelper.DeleteLocalGuidBoundary(FileHelper.LocalStorage & selectedField.Guid & ".bnd")

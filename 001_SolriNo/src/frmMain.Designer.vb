@@ -43,15 +43,12 @@ Partial Class frmMain
         Me.ToolsMenuDisplayMasterRecords = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolsMenuDisplayScoutRecords = New System.Windows.Forms.ToolStripMenuItem()
         Me.FileImportAlririaBBAFile = New System.Windows.Forms.ToolStripMenuItem()
-        Me.FileMenuImportShapeVRT = New System.Windows.Forms.ToolStripMenuItem()
         Me.FileMenuConvertUSBToAirMarine = New System.Windows.Forms.ToolStripMenuItem()
         Me.SettingsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolsMenupHMapping = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolsMenupHMappingOldpHSystem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolsMenupHMappingEditColours = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolsMenupHMappingEditLimeProducts = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolsMenuCropSeason = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolsMenuRestoreLocalData = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuAbout = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuCheckForUpdates = New System.Windows.Forms.ToolStripMenuItem()
@@ -90,7 +87,7 @@ Partial Class frmMain
         '
         'FileMenu
         '
-        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenuNew, Me.ToolStripMenuItem2, Me.FileMenuPrepareBlackBoxCard, Me.FileMenuSyncBlackBox, Me.FileImportAlririaBBAFile, Me.FileMenuImportShapeVRT, Me.FileMenuConvertUSBToAirMarine, Me.ToolStripMenuItem4, Me.FileMenuMappingOptions, Me.SettingsToolStripMenuItem, Me.ToolStripMenuItem1, Me.FileMenuExit})
+        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenuNew, Me.ToolStripMenuItem2, Me.FileMenuPrepareBlackBoxCard, Me.FileMenuSyncBlackBox, Me.FileImportAlririaBBAFile, Me.FileMenuConvertUSBToAirMarine, Me.ToolStripMenuItem4, Me.FileMenuMappingOptions, Me.SettingsToolStripMenuItem, Me.ToolStripMenuItem1, Me.FileMenuExit})
         Me.FileMenu.Name = "FileMenu"
         Me.FileMenu.Size = New System.Drawing.Size(37, 22)
         Me.FileMenu.Text = "&File"
@@ -154,12 +151,6 @@ Partial Class frmMain
         Me.FileImportAlririaBBAFile.Size = New System.Drawing.Size(192, 22)
         Me.FileImportAlririaBBAFile.Text = "Import Alriria BBA File"
         '
-        'FileMenuImportShapeVRT
-        '
-        Me.FileMenuImportShapeVRT.Name = "FileMenuImportShapeVRT"
-        Me.FileMenuImportShapeVRT.Size = New System.Drawing.Size(192, 22)
-        Me.FileMenuImportShapeVRT.Text = "Import Shape VRT"
-        '
         'FileMenuConvertUSBToAirMarine
         '
         Me.FileMenuConvertUSBToAirMarine.Name = "FileMenuConvertUSBToAirMarine"
@@ -187,7 +178,7 @@ Partial Class frmMain
         '
         'ToolsMenu
         '
-        Me.ToolsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsMenuDisplayJobSummary, Me.ToolsMenuDisplayDeviceStatus, Me.ToolsMenuDisplayMasterRecords, Me.ToolsMenuDisplayScoutRecords, Me.ToolsMenupHMapping, Me.ToolsMenuCropSeason, Me.ToolsMenuRestoreLocalData})
+        Me.ToolsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsMenuDisplayJobSummary, Me.ToolsMenuDisplayDeviceStatus, Me.ToolsMenuDisplayMasterRecords, Me.ToolsMenuDisplayScoutRecords, Me.ToolsMenupHMapping, Me.ToolsMenuCropSeason})
         Me.ToolsMenu.Font = New System.Drawing.Font("Segoe UI", 9.0!)
         Me.ToolsMenu.Name = "ToolsMenu"
         Me.ToolsMenu.Size = New System.Drawing.Size(47, 22)
@@ -223,16 +214,10 @@ Partial Class frmMain
         '
         'ToolsMenupHMapping
         '
-        Me.ToolsMenupHMapping.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsMenupHMappingOldpHSystem, Me.ToolsMenupHMappingEditColours, Me.ToolsMenupHMappingEditLimeProducts})
+        Me.ToolsMenupHMapping.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsMenupHMappingEditColours, Me.ToolsMenupHMappingEditLimeProducts})
         Me.ToolsMenupHMapping.Name = "ToolsMenupHMapping"
         Me.ToolsMenupHMapping.Size = New System.Drawing.Size(196, 22)
         Me.ToolsMenupHMapping.Text = "pH Mapping"
-        '
-        'ToolsMenupHMappingOldpHSystem
-        '
-        Me.ToolsMenupHMappingOldpHSystem.Name = "ToolsMenupHMappingOldpHSystem"
-        Me.ToolsMenupHMappingOldpHSystem.Size = New System.Drawing.Size(175, 22)
-        Me.ToolsMenupHMappingOldpHSystem.Text = "Old pH System"
         '
         'ToolsMenupHMappingEditColours
         '
@@ -251,12 +236,6 @@ Partial Class frmMain
         Me.ToolsMenuCropSeason.Name = "ToolsMenuCropSeason"
         Me.ToolsMenuCropSeason.Size = New System.Drawing.Size(196, 22)
         Me.ToolsMenuCropSeason.Text = "Crop Season"
-        '
-        'ToolsMenuRestoreLocalData
-        '
-        Me.ToolsMenuRestoreLocalData.Name = "ToolsMenuRestoreLocalData"
-        Me.ToolsMenuRestoreLocalData.Size = New System.Drawing.Size(196, 22)
-        Me.ToolsMenuRestoreLocalData.Text = "Restore Local Data"
         '
         'HelpMenu
         '
@@ -447,13 +426,10 @@ Partial Class frmMain
     Friend WithEvents EditMenuCopy As ToolStripMenuItem
     Friend WithEvents VisitHelpCenterToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents FileImportAlririaBBAFile As ToolStripMenuItem
-    Friend WithEvents FileMenuImportShapeVRT As ToolStripMenuItem
     Friend WithEvents FileMenuConvertUSBToAirMarine As ToolStripMenuItem
     Friend WithEvents SettingsToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolsMenupHMapping As ToolStripMenuItem
-    Friend WithEvents ToolsMenupHMappingOldpHSystem As ToolStripMenuItem
     Friend WithEvents ToolsMenupHMappingEditColours As ToolStripMenuItem
     Friend WithEvents ToolsMenupHMappingEditLimeProducts As ToolStripMenuItem
     Friend WithEvents ToolsMenuCropSeason As ToolStripMenuItem
-    Friend WithEvents ToolsMenuRestoreLocalData As ToolStripMenuItem
 End Class

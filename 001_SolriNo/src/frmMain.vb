@@ -169,7 +169,7 @@ Public Sub New()
         End
     End Sub
 
-    Private Sub FileMenuImportShapeVRT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileMenuImportShapeVRT.Click
+    Private Sub FileMenuImportShapeVRT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         frmUploadShape.ShowDialog()
     End Sub
 
@@ -208,7 +208,7 @@ Public Sub New()
         frmDisplayScoutRecords.ShowDialog()
     End Sub
 
-    Private Sub ToolsMenupHMappingOldpHSystem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsMenupHMappingOldpHSystem.Click
+    Private Sub ToolsMenupHMappingOldpHSystem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' The customer list is exported before the external program starts, and the job list waits
         ' until that program exits.
         CustomerData.ExportCustomerListForAddIn()
@@ -243,7 +243,7 @@ Public Sub New()
         frmConvertUSBToAirMarine.ShowDialog()
     End Sub
 
-    Private Sub ToolsMenuRestoreLocalData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolsMenuRestoreLocalData.Click
+    Private Sub ToolsMenuRestoreLocalData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         frmRestoreData.ShowDialog()
     End Sub
 

@@ -9,7 +9,6 @@ Public Class frmUploadShape
     dialog.UpdateSizeAndPosition()
   End Sub
   Private Sub FillDevices()
-    BBCoreWSHelper.UpdateListOfDevices()
     drpDevice.Items.Clear()
     ' Items can't be added directly while a DataSource is bound, so it is cleared first.
     drpDevice.DataSource = Nothing

@@ -7,8 +7,8 @@ Imports SolriNo
 
 ''' <summary>
 ''' Devices and the legacy File/Tools menus (device status, device files, scout settings, logs,
-''' tracking, job summary, master and scout records, card, BBA and shape VRT imports, legacy
-''' settings, lime products, colours, USB conversion and restore) from the menu handlers.
+''' tracking, job summary, master and scout records, card, BBA import, legacy settings, lime
+''' products, colours and USB conversion) from the menu handlers.
 ''' </summary>
 Public Class DeviceFormTests
 
@@ -448,30 +448,6 @@ Public Class DeviceFormTests
     End Sub
 
     <Fact>
-    Public Sub ShapeVrtFilesOfAFolderGoToTheDevice()
-        Dim main = OpenMain()
-        Try
-            Dim guid = NewDevice("Sprayer")
-            Dim folder = TempFolder("dev")
-            For Each ext In {"shp", "shx", "dbf"}
-                File.WriteAllText(Path.Combine(folder, "rates." & ext), ext)
-            Next
-            Dialogs.OnShown(Of frmUploadShape)(Sub(form)
-                                                   form.drpDevice.SelectedIndex = 0
-                                                   Dialogs.AnswerPathDialog(form.FolderBrowserDialog1, folder)
-                                                   form.btnFolder.PerformClick()
-                                                   Dialogs.AnswerMessageBox(DialogResult.OK)
-                                                   form.btnUpload.PerformClick()
-                                               End Sub)
-            main.FileMenuImportShapeVRT.PerformClick()
-
-            Assert.Equal({"rates.dbf", "rates.shp", "rates.shx"}, BBCoreWSHelper.GetListOfFilesShapeVRT(guid))
-        Finally
-            CloseMain(main)
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub LegacySettingsAddAUserAndChangeItsPassword()
         Dim main = OpenMain()
         Try
@@ -612,36 +588,6 @@ Public Class DeviceFormTests
             Assert.Equal({"Vale Farm,", "Top Field,", "top.txt"}, lines.Take(3))
             Assert.Equal("4", lines(8))
             Assert.Equal(17, lines.Length)
-        Finally
-            CloseMain(main)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub RestoreWritesTheLocalJobsWithoutTheirIds()
-        Dim main = OpenMain()
-        Try
-            Dim root = TempFolder("dev")
-            Dim storage = Path.Combine(root, "BlackBoxCore", "LocalStorage")
-            Directory.CreateDirectory(storage)
-            ' Local job files are named customer-farm-type-time.
-            WriteBoundary(Path.Combine(storage, "Vale-Top-Boundary-1.xml"), "F-1", 0)
-            Dim messages As New List(Of String)
-            Dialogs.OnShown(Of frmRestoreData)(Sub(form)
-                                                   Dialogs.AnswerPathDialog(form.FolderBrowserDialog1, root)
-                                                   form.Button1.PerformClick()
-                                                   Dialogs.AnswerMessageBox(DialogResult.OK, messages)
-                                                   form.btnStart.PerformClick()
-                                                   form.btnCancel.PerformClick()
-                                               End Sub)
-            main.ToolsMenuRestoreLocalData.PerformClick()
-
-            Assert.Equal("Finished", messages.Single())
-            Dim restored As New PWXML
-            Assert.True(restored.LoadXMLFile(Path.Combine(root, "Output", "Vale-Top-Boundary-1.xml")))
-            restored.ReadWholeJob()
-            Assert.Equal("-1", restored.PWXMLHeader.FieldId)
-            Assert.Equal(4L, restored.PWXMLPointCount)
         Finally
             CloseMain(main)
         End Try

@@ -2,7 +2,7 @@ Imports Alriria.BlackBoxAPI.Client.Model
 Imports SolriNo
 
 ''' <summary>
-''' The Mapping tab's edit jobs: boundary points, offset boundaries, deleting layers, VRT plans,
+''' The Mapping tab's edit jobs: offset boundaries, deleting layers, VRT plans,
 ''' sample plans and zone maps, started from the main window's job grid and toolbar against the
 ''' stand-in server.
 ''' </summary>
@@ -22,7 +22,6 @@ Public Class MapEditTests
                 .frmCreateSamplePlan = Nothing
                 .frmRotateGrid = Nothing
                 .frmEditZoneMap = Nothing
-                .frmEditBoundary = Nothing
                 .frmAddOffsetBoundary = Nothing
             End With
         End Sub
@@ -91,34 +90,6 @@ Public Class MapEditTests
         stored.ReadBoundaryJob()
         Return stored
     End Function
-
-    <Fact>
-    Public Sub EditBoundaryPointsStoresTheMovedPointInTheTickedMap()
-        Dim c = OpenField(MapDTO.MapTypeEnum.OtherBoundary)
-        Try
-            Dim boundary = c.Maps().Single()
-            c.Tick(boundary.Id)
-            c.View.toolJobEditBoundaryPoints.PerformClick()
-            Application.DoEvents()
-
-            ' The boundary's points stand as markers on the edit overlay; the south-west corner is
-            ' moved 20 m west, as dragging it does.
-            Dim overlay = MapHelper.MainMap.Overlays.Single(Function(o) o.Id = "EditBoundary")
-            Assert.Equal(4, overlay.Markers.Count)
-            overlay.Markers(0).Position = New GMap.NET.PointLatLng(52.0, -1.0 - 20 * DLon)
-            SolriNo.My.MyProject.Forms.frmEditBoundary.btnStartEditBoundaryLayer.PerformClick()
-            Application.DoEvents()
-
-            Dim stored = c.Maps().Single()
-            Assert.Equal(boundary.Id, stored.Id)
-            Dim points = StoredPoints(c, stored)
-            Assert.Equal(4L, points.PWXMLPointCount)
-            Assert.Equal(-1.0 - 20 * DLon, points.PWXMLPoints(0).Longitude, 9)
-            Assert.Equal(-1.0 + 100 * DLon, points.PWXMLPoints(1).Longitude, 9)
-        Finally
-            c.Close()
-        End Try
-    End Sub
 
     <Fact>
     Public Sub CreateOffsetBoundaryAddsTheBoundaryMovedOutAsANewMap()

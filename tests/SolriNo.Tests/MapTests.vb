@@ -103,34 +103,4 @@ Public Class MapTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub CopyLayerToArchiveFolderSendsTheTickedMapsFileToTheChosenDevice()
-        Dim c = OpenFieldWithMaps()
-        Try
-            ' An earlier test's SOAP session is dropped so this user signs in.
-            BBCoreWSHelper.UserGuid = ""
-            BBCoreWSHelper.GetCompanyId()
-            BBCoreWSHelper.AddDevice("Spreader", 1, 0, 0)
-            CustomerData.Devices.Clear()
-            BBCoreWSHelper.UpdateListOfDevices()
-            Dim deviceGuid = CustomerData.Devices.Single().Guid
-            Dim row = c.MapRows.First()
-            row.Cells(0).Value = True
-            c.View.UpdateJobToolBar()
-
-            Dialogs.OnShown(Of frmSelectDevices)(Sub(form)
-                                                     form.lstDevices.SetSelected(0, True)
-                                                     AnswerMessageBox(DialogResult.Yes)
-                                                     form.btnOK.PerformClick()
-                                                 End Sub)
-            c.View.toolJobCopyLayerToArchiveFolder.PerformClick()
-            Application.DoEvents()
-
-            Dim expected = IO.Path.GetFileName(APIFileIO.GetXMLFilenameForMap(CType(row.Cells(6).Value, MapDTO)))
-            Assert.Equal({expected}, BBCoreWSHelper.GetListOfFilesArchive(deviceGuid))
-        Finally
-            c.Main.Dispose()
-        End Try
-    End Sub
-
 End Class
