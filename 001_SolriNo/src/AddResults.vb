@@ -1698,7 +1698,7 @@ Public Class AddResults
     ''' </summary>
     Private Sub SampleGrid_CellMouseClick(sender As Object, e As DataGridViewCellEventArgs) Handles SampleGrid.CellEnter
 
-        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex > 0 Then
             SampleGrid.BeginEdit(True)
         End If
 

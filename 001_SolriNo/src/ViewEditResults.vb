@@ -408,6 +408,7 @@ Public Class ViewEditResults
     ''' </summary>
     Private Sub buildSampleGrid()
 
+        SampleGrid.CurrentCell = Nothing
         SampleGrid.Columns.Clear()
 
         SampleGrid.Columns.Add("SampleNumber", "Sample No.")
@@ -1353,7 +1354,7 @@ Public Class ViewEditResults
     End Sub
 
     Private Sub SampleGrid_CellMouseClick(sender As Object, e As DataGridViewCellEventArgs) Handles SampleGrid.CellEnter
-        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex > 0 Then
             ' Entering a cell starts editing at once with its text selected, so typing replaces
             ' the value without a double click.
             SampleGrid.BeginEdit(True)

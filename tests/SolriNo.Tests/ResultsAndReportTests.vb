@@ -250,6 +250,36 @@ Public Class ResultsAndReportTests
     End Sub
 
     <Fact>
+    Public Sub ResultsViewWithTwoSavedResultsOpensAndEditsTheChosenOne()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim teamId = c.Customer.Team.Id
+            Dim points = NewPointJob.NewPointJobPoints.Select(Function(p) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, "6")).ToList()
+            For Each age In {3, 2}
+                BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(teamId, c.Field.Id, New NewSampleResultDTO(Nothing, Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 1)}, c.Plan.Id, "pH") With {.CreationDate = Date.Today.AddDays(-age)})
+            Next
+            ' The view opens on the newer result; the older one is chosen and edited.
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    Dim view = dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single()
+                    view.SampleResultsComboBox.SelectedIndex = 0
+                    Type(view.SampleGrid, 0, 1, "5.2")
+                    view.SaveButton.PerformClick()
+                    Application.DoEvents()
+                    dialog.Close()
+                End Sub)
+            c.Main.MainLayout1.mainView.CustomerView.FieldContextMenuViewAddSampleResults.PerformClick()
+            Application.DoEvents()
+
+            Dim stored = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id).OrderBy(Function(r) r.CreationDate)
+            Assert.Equal({"5.2", "6"}, stored.Select(Function(r) r.ResultTestItems(0).ResultPoints(0).PointValue))
+            Assert.Equal("1", stored.First().ResultTestItems(0).ResultPoints(0).PointReference)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DetailedPhReportIsBuiltFromTheStoredResultAndItsMaps()
         Dim c = OpenFieldWithPlan()
         Try
