@@ -544,11 +544,6 @@ Public Class AddResults
                     myPWXML.ReadWholeJob()
                     Dim myPoints As List(Of PWXMLPointType) = myPWXML.PWXMLPoints.ToList()
 
-                    '''''' It seems the Xml part of the Sample Plan contains one more point than the actually displayed
-                    '''''' points - there is an extra point drawn at the sampleplan center from which the others
-                    '''''' radiate. This extra point is the last in the array therefore we can remove it.
-                    '''''' (it is not actually displayed to the user as a visible point).
-                    myPoints.Remove(myPoints.Last())
 
                     If (myPoints.Count > 0) Then
                         SaveButton.Enabled = True

@@ -499,9 +499,8 @@ Public Class ViewEditResults
 
                     Dim samplePoints = samplePlanXML.PWXMLPoints.ToList
 
-                    ' The plan's last point gets no sample row. Every other point gives one row,
+                    ' Every point of the plan gives one row,
                     ' and its PWXMLPointType is kept in the Tag for the location used on save.
-                    samplePoints.Remove(samplePoints.Last)
 
 
                     samplePoints.ForEach(Sub(point)

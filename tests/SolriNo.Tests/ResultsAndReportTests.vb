@@ -141,8 +141,8 @@ Public Class ResultsAndReportTests
             Dim stored = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id).Single()
             Assert.Equal(c.Plan.Id, stored.SamplePlanJobId)
             Assert.Equal({"pH", "P", "K"}, stored.ResultTestItems.Select(Function(i) i.TestItem.Element))
-            ' One point per sample row (the average row is not saved as a point).
-            Assert.Equal(typed, stored.ResultTestItems(0).ResultPoints.Count)
+            ' One point per sample of the plan, with its reference (the average row is not saved as a point).
+            Assert.Equal(NewPointJob.NewPointJobPoints.Select(Function(p) p.SampleId), stored.ResultTestItems(0).ResultPoints.Select(Function(p) p.PointReference))
             ' Each item's summary holds its contour map and its VR jobs.
             Dim maps = BlackBoxAPI.mapControllerApi.GetMapsByFieldId(teamId, c.Field.Id)
             Dim jobs = BlackBoxAPI.jobControllerApi.GetJobsByFieldId(teamId, c.Field.Id)
@@ -195,7 +195,7 @@ Public Class ResultsAndReportTests
             Assert.Equal("6.1 21 151", grid(1))
             Dim stored = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(c.Customer.Team.Id, c.Field.Id).Single()
             Assert.Equal({"6", "6.1"}, stored.ResultTestItems(0).ResultPoints.Take(2).Select(Function(p) p.PointValue))
-            Assert.Equal(grid.Count - 1, stored.ResultTestItems(2).ResultPoints.Count)
+            Assert.Equal(NewPointJob.NewPointJobPoints.Count, stored.ResultTestItems(2).ResultPoints.Count)
             ' No maps were asked for: the summary holds none.
             Assert.Null(BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItem(c.Customer.Team.Id, stored.ResultTestItems(0).Id).ContourSummary)
         Finally
