@@ -201,15 +201,19 @@ Public Class DataExchangeTests
         End Try
     End Sub
 
+    ''' <summary>A 100 m square boundary written by the program's own shapefile export.</summary>
+    Private Shared Function BoundaryShapefile(c As Opened) As String
+        Dim folder = TempFolder("exchange")
+        Dim xml = MapBuilder.BuildBoundaryPWXML(c.Customer, c.Farm, c.Field, SquarePoints(-1.0)).First()
+        Assert.True(ImportHelper.ConvertPWXMLToBoundaryShape(FileHelper.TempFolder & xml, folder & Path.DirectorySeparatorChar))
+        Return Directory.GetFiles(folder, "*.shp").Single()
+    End Function
+
     <Fact>
     Public Sub ShapefileBoundaryImportStoresTheWorkingBoundary()
         Dim c = OpenField()
         Try
-            ' The input is a boundary written by the program's own shapefile export.
-            Dim folder = TempFolder("exchange")
-            Dim xml = MapBuilder.BuildBoundaryPWXML(c.Customer, c.Farm, c.Field, SquarePoints(-1.0)).First()
-            Assert.True(ImportHelper.ConvertPWXMLToBoundaryShape(FileHelper.TempFolder & xml, folder & Path.DirectorySeparatorChar))
-            Dim shapefile = Directory.GetFiles(folder, "*.shp").Single()
+            Dim shapefile = BoundaryShapefile(c)
             Dim options = BrowseShapefileImport(c, shapefile)
             Assert.Equal(shapefile, options.ShapeFilenameTextBox.Text)
             options.DataTypeListBox.SelectedIndex = 0
@@ -218,6 +222,26 @@ Public Class DataExchangeTests
             Application.DoEvents()
 
             Assert.Equal(MapDTO.MapTypeEnum.WorkingBoundary, Maps(c).Single().MapType.Value)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ShapefileFieldBoundaryImportSetsTheFieldAndWorkingAreas()
+        Dim c = OpenField()
+        Try
+            Dim options = BrowseShapefileImport(c, BoundaryShapefile(c))
+            options.DataTypeListBox.SelectedIndex = 0
+            options.FieldBoundaryRadioButton.Checked = True
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+
+            ' Both the field area and the working area are the boundary's.
+            Dim area = Maps(c).Single().Area.Value
+            Dim field = BlackBoxAPI.fieldControllerApi.GetFieldById(c.TeamId, c.Field.Id)
+            Assert.Equal(area, FieldHandler.GetFieldSize(field, FieldSizeDTO.SizeTypeEnum.FIELD).Size, 4)
+            Assert.Equal(area, FieldHandler.GetFieldSize(field, FieldSizeDTO.SizeTypeEnum.WORKING).Size, 4)
         Finally
             c.Main.Dispose()
         End Try
