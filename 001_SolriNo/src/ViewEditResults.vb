@@ -408,6 +408,7 @@ Public Class ViewEditResults
     ''' </summary>
     Private Sub buildSampleGrid()
 
+        SampleGrid.CurrentCell = Nothing
         SampleGrid.Columns.Clear()
 
         SampleGrid.Columns.Add("SampleNumber", "Sample No.")
@@ -498,9 +499,8 @@ Public Class ViewEditResults
 
                     Dim samplePoints = samplePlanXML.PWXMLPoints.ToList
 
-                    ' The plan's last point gets no sample row. Every other point gives one row,
+                    ' Every point of the plan gives one row,
                     ' and its PWXMLPointType is kept in the Tag for the location used on save.
-                    samplePoints.Remove(samplePoints.Last)
 
 
                     samplePoints.ForEach(Sub(point)
@@ -1353,7 +1353,7 @@ Public Class ViewEditResults
     End Sub
 
     Private Sub SampleGrid_CellMouseClick(sender As Object, e As DataGridViewCellEventArgs) Handles SampleGrid.CellEnter
-        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex > 0 Then
             ' Entering a cell starts editing at once with its text selected, so typing replaces
             ' the value without a double click.
             SampleGrid.BeginEdit(True)

@@ -141,8 +141,8 @@ Public Class ResultsAndReportTests
             Dim stored = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id).Single()
             Assert.Equal(c.Plan.Id, stored.SamplePlanJobId)
             Assert.Equal({"pH", "P", "K"}, stored.ResultTestItems.Select(Function(i) i.TestItem.Element))
-            ' One point per sample row (the average row is not saved as a point).
-            Assert.Equal(typed, stored.ResultTestItems(0).ResultPoints.Count)
+            ' One point per sample of the plan, with its reference (the average row is not saved as a point).
+            Assert.Equal(NewPointJob.NewPointJobPoints.Select(Function(p) p.SampleId), stored.ResultTestItems(0).ResultPoints.Select(Function(p) p.PointReference))
             ' Each item's summary holds its contour map and its VR jobs.
             Dim maps = BlackBoxAPI.mapControllerApi.GetMapsByFieldId(teamId, c.Field.Id)
             Dim jobs = BlackBoxAPI.jobControllerApi.GetJobsByFieldId(teamId, c.Field.Id)
@@ -195,7 +195,7 @@ Public Class ResultsAndReportTests
             Assert.Equal("6.1 21 151", grid(1))
             Dim stored = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(c.Customer.Team.Id, c.Field.Id).Single()
             Assert.Equal({"6", "6.1"}, stored.ResultTestItems(0).ResultPoints.Take(2).Select(Function(p) p.PointValue))
-            Assert.Equal(grid.Count - 1, stored.ResultTestItems(2).ResultPoints.Count)
+            Assert.Equal(NewPointJob.NewPointJobPoints.Count, stored.ResultTestItems(2).ResultPoints.Count)
             ' No maps were asked for: the summary holds none.
             Assert.Null(BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItem(c.Customer.Team.Id, stored.ResultTestItems(0).Id).ContourSummary)
         Finally
@@ -244,6 +244,36 @@ Public Class ResultsAndReportTests
             Assert.StartsWith("Any contour maps", messages.Single())
             Assert.Empty(BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id))
             Assert.DoesNotContain(BlackBoxAPI.mapControllerApi.GetMapsByFieldId(teamId, c.Field.Id), Function(m) m.Id = contour.ContourMap.Id)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ResultsViewWithTwoSavedResultsOpensAndEditsTheChosenOne()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim teamId = c.Customer.Team.Id
+            Dim points = NewPointJob.NewPointJobPoints.Select(Function(p) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, "6")).ToList()
+            For Each age In {3, 2}
+                BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(teamId, c.Field.Id, New NewSampleResultDTO(Nothing, Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 1)}, c.Plan.Id, "pH") With {.CreationDate = Date.Today.AddDays(-age)})
+            Next
+            ' The view opens on the newer result; the older one is chosen and edited.
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    Dim view = dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single()
+                    view.SampleResultsComboBox.SelectedIndex = 0
+                    Type(view.SampleGrid, 0, 1, "5.2")
+                    view.SaveButton.PerformClick()
+                    Application.DoEvents()
+                    dialog.Close()
+                End Sub)
+            c.Main.MainLayout1.mainView.CustomerView.FieldContextMenuViewAddSampleResults.PerformClick()
+            Application.DoEvents()
+
+            Dim stored = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id).OrderBy(Function(r) r.CreationDate)
+            Assert.Equal({"5.2", "6"}, stored.Select(Function(r) r.ResultTestItems(0).ResultPoints(0).PointValue))
+            Assert.Equal("1", stored.First().ResultTestItems(0).ResultPoints(0).PointReference)
         Finally
             c.Main.Dispose()
         End Try
