@@ -74,10 +74,10 @@ Public Class MapBuilder
             ' Field size is updated only for a field boundary. The working field size is updated
             ' for every map type.
             If mapType = MapDTO.MapTypeEnum.FieldBoundary Then
-                fieldResponse = FieldHandler.UpdateFieldSize(area, customer, field, Nothing, area)
-            Else
-                fieldResponse = FieldHandler.UpdateWorkingFieldSize(area, customer, field)
+                fieldResponse = FieldHandler.UpdateFieldSize(area, customer, field, Nothing, Nothing)
+                If fieldResponse.isSuccessful Then field = fieldResponse.getData
             End If
+            fieldResponse = FieldHandler.UpdateWorkingFieldSize(area, customer, field)
 
             ' An old field boundary is deleted, while an old working boundary goes to
             ' UpdateWorkingBoundary instead.
@@ -88,6 +88,8 @@ Public Class MapBuilder
                 MapHandler.UpdateWorkingBoundary(customer, existingWorkingBoundary)
             End If
 
+            ' Only the working-size response is checked, because the assignment above always
+            ' replaces any field-size response.
             If fieldResponse.isSuccessful Then
                 frmMain.MainLayout1.mainView.CustomerView.updateFieldNode(customer, farm, fieldResponse.getData)
                 CustomerStoreAPI.SetState(New CustomerAPIAction(CustomerActionAPIType.UPDATE_SELECTED_FIELD, New CustomerAPIPayload(customer, farm, fieldResponse.getData)))
