@@ -464,11 +464,11 @@ public partial class BlackBoxServer
         return SummaryOut(rec);
     }
 
-    /// <summary>The index of the first band (by upper value) holding the value: "2-" and "2+" count as 2.</summary>
+    /// <summary>The index of the highest band whose value (its lower bound) the value reaches: "2-" and "2+" count as 2.</summary>
     private static double SoilIndex(JToken bands, double value)
     {
-        var sorted = bands.OrderBy(b => (double) b["value"]).ToList();
-        var band = sorted.FirstOrDefault(b => value <= (double) b["value"]) ?? sorted.Last();
+        var sorted = bands.OrderByDescending(b => (double) b["value"]).ToList();
+        var band = sorted.FirstOrDefault(b => value >= (double) b["value"]) ?? sorted.Last();
         return double.TryParse(new string(((string) band["index"] ?? "").TakeWhile(char.IsDigit).ToArray()), out var index) ? index : 0.0;
     }
 

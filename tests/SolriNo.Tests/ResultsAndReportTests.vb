@@ -284,6 +284,22 @@ Public Class ResultsAndReportTests
     End Sub
 
     <Fact>
+    Public Sub PhContourMapIsDrawnInTheGroupsBands()
+        Dim c = OpenFieldWithPlan()
+        Try
+            StorePhResultWithMaps(c)
+            Dim teamId = c.Customer.Team.Id
+            Dim pH = BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(teamId, c.Field.Id).Single().ResultTestItems.Single()
+            Dim map = BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItem(teamId, pH.Id).ContourSummary.ContourMap
+            Dim polygons = XDocument.Load(APIFileIO.GetXMLFilenameForMap(map).Replace("\"c, Path.DirectorySeparatorChar)).Descendants("colour")
+            ' Results from 5.5 to 7.0 fall in the four bands from 5.5 to 7.0.
+            Assert.Equal({"0080FF", "00C000", "80FF00", "FFFF00"}, polygons.Select(Function(p) p.Value).Distinct().OrderBy(Function(v) v))
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PcnReportIsBuiltFromTheStoredPcnResult()
         Dim c = OpenFieldWithPlan()
         Try
