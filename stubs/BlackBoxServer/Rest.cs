@@ -140,6 +140,8 @@ public partial class BlackBoxServer
     {
         if (r == null) return null;
         var o = (JObject) r.DeepClone();
+        // A contact's telephone comes as NewPhoneNumberDTO; ContactDTO reads its number as text.
+        if (o["contact"] is JObject contact && contact["telephone"] is JObject phone) contact["telephone"] = phone["number"];
         switch (table)
         {
             case "customers":

@@ -68,15 +68,18 @@ Public Class CustomerFarmFieldTests
     End Sub
 
     <Fact>
-    Public Sub EditCustomerSavesTheName()
+    Public Sub EditCustomerSavesTheNameAndTelephone()
         Dim main = OpenMain()
         Try
             Dim made = AddCustomerFarmField(main)
             SelectNode(main, "Brook Farms")
             main.MainLayout1.mainView.CustomerView.CustomerContextMenuEditCustomer.PerformClick()
             Form(Of EditCustomerForm)(main).CompanyNameInput.Text = "Brook Estates"
+            Form(Of EditCustomerForm)(main).ContactTelephoneInput.Text = "01234 567890"
             Save(main)
             Assert.Equal("Brook Estates", BlackBoxAPI.customerControllerApi.GetCustomerById(Team().Id, made.Item1.Id).Name)
+            ' The account's customer list still reads, with the number as text.
+            Assert.Equal("01234 567890", BlackBoxAPI.customerControllerApi.QueryCustomersByTeamId(New List(Of Long) From {Team().Id}, New Pageable(0, 10), Nothing).Content.Single().Contact.Telephone)
         Finally
             main.Dispose()
         End Try
