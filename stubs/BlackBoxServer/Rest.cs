@@ -586,7 +586,7 @@ public partial class BlackBoxServer
         R("PUT", "/api/groups/{groupId}/settings", x => Update("groupSettings", (long) GroupSettings(x.L("groupId"))["id"], x.Body));
 
         // customers, farms, fields
-        R("POST", "/api/teams/{teamId}/customers", x => Out("customers", Add("customers", x.Body, new JObject { ["teamId"] = x.L("teamId") })));
+        R("POST", "/api/teams/{teamId}/customers", x => Out("customers", Add("customers", x.Body, new JObject { ["teamId"] = x.L("teamId"), ["syncStatus"] = "NOT_SYNCED" })));
         R("GET", "/api/customers", x => Page(x, "customers", Rows("customers").Where(c => x.Ql("teamId").Contains((long) c["teamId"]))));
         R("GET", "/api/customers/with-farms", x => Page(x, "customers", Rows("customers").Where(c => x.Ql("teamId").Contains((long) c["teamId"])), c =>
         {
@@ -610,7 +610,7 @@ public partial class BlackBoxServer
         R("POST", "/api/teams/{teamId}/customers/{customerId}/farms", x =>
         {
             Get("customers", x.L("customerId"));
-            var farm = Add("farms", x.Body, new JObject { ["teamId"] = x.L("teamId"), ["customerId"] = x.L("customerId") });
+            var farm = Add("farms", x.Body, new JObject { ["teamId"] = x.L("teamId"), ["customerId"] = x.L("customerId"), ["syncStatus"] = "NOT_SYNCED" });
             // A farm added without an area unit counts in hectares.
             if (farm["defaultAreaUnit"]?.Type != JTokenType.String) farm["defaultAreaUnit"] = "HECTARES";
             return Out("farms", farm);
@@ -643,7 +643,7 @@ public partial class BlackBoxServer
         R("POST", "/api/teams/{teamId}/farms/{farmId}/fields", x =>
         {
             Get("farms", x.L("farmId"));
-            return Out("fields", Add("fields", x.Body, new JObject { ["teamId"] = x.L("teamId"), ["farmId"] = x.L("farmId") }));
+            return Out("fields", Add("fields", x.Body, new JObject { ["teamId"] = x.L("teamId"), ["farmId"] = x.L("farmId"), ["syncStatus"] = "NOT_SYNCED" }));
         });
         R("GET", "/api/teams/{teamId}/farms/{farmId}/fields", x => Outs("fields", Rows("fields").Where(f => (long) f["farmId"] == x.L("farmId"))));
         R("GET", "/api/teams/{teamId}/fields/{fieldId}", x => Out("fields", Get("fields", x.L("fieldId"))));

@@ -86,6 +86,21 @@ Public Class CustomerFarmFieldTests
     End Sub
 
     <Fact>
+    Public Sub SyncIconOfANewCustomerOpensTheSyncFormWhichSaves()
+        Dim main = OpenMain()
+        Try
+            Dim made = AddCustomerFarmField(main)
+            Dim node = Tree(main).Nodes(0)
+            Dialogs.OnShown(Of SyncSelectionForm)(Sub(form) form.SetSyncStatusButton.PerformClick())
+            ' A click on the sync icon, drawn just left of the node's text.
+            GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Tree(main), {New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, node.Bounds.X - 5, node.Bounds.Y + 2)})
+            Assert.Equal(made.Item1._Version + 1, BlackBoxAPI.customerControllerApi.GetCustomerById(Team().Id, made.Item1.Id)._Version)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AddFarmFromTheCustomerMenuIsStoredUnderTheCustomer()
         Dim main = OpenMain()
         Try
