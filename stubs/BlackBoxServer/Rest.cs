@@ -82,7 +82,10 @@ public partial class BlackBoxServer
         return session == null ? null : Find("users", (long) session["userId"]);
     }
 
-    /// <summary>Any non-empty e-mail and password: the user (with company, group and team) is made on first use.</summary>
+    /// <summary>
+    /// Any non-empty e-mail and password: the user (with company, group and team) is made on first use,
+    /// the company's first user and so its group admin.
+    /// </summary>
     private JObject SignIn(string email, string password)
     {
         if (string.IsNullOrWhiteSpace(email) || string.IsNullOrEmpty(password)) return null;
@@ -95,7 +98,7 @@ public partial class BlackBoxServer
         user = Add("users", new JObject
         {
             ["email"] = email.Trim(), ["password"] = password, ["firstName"] = name, ["lastName"] = email.Trim().Split('@').Last().Split('.')[0],
-            ["companyId"] = company["id"], ["groupId"] = group["id"], ["teamIds"] = new JArray(team["id"]), ["role"] = "ANYUSER"
+            ["companyId"] = company["id"], ["groupId"] = group["id"], ["teamIds"] = new JArray(team["id"]), ["role"] = "ANYUSER", ["groupAdmin"] = true
         });
         Save();
         return user;
@@ -108,8 +111,8 @@ public partial class BlackBoxServer
         return new JObject
         {
             ["id"] = u["id"], ["firstName"] = u["firstName"], ["lastName"] = u["lastName"], ["email"] = u["email"],
-            ["status"] = "ACTIVE", ["enabled"] = true, ["roles"] = new JArray(new[] { u["role"] }.Concat(alririaAdmins.Contains((long) u["id"]) ? new JToken[] { "ALRIRIAADMIN" } : new JToken[0])
-                .Select(role => new JObject { ["name"] = role })),
+            ["status"] = "ACTIVE", ["enabled"] = true, ["roles"] = new JArray(new[] { (string) u["role"], (bool?) u["groupAdmin"] == true ? "GROUPADMIN" : null,
+                alririaAdmins.Contains((long) u["id"]) ? "ALRIRIAADMIN" : null }.Where(role => role != null).Select(role => new JObject { ["name"] = role })),
             ["teams"] = new JArray(u["teamIds"].Select(t => Find("teams", (long) t)).Where(t => t != null)
                 .Select(t => new JObject { ["id"] = t["id"], ["name"] = t["name"] })),
             ["group"] = new JObject { ["id"] = group["id"], ["name"] = group["name"] },

@@ -126,6 +126,15 @@ public partial class BlackBoxServer
     }
 
     /// <summary>
+    /// Takes the GROUPADMIN role from a user, leaving a standard user. Test use only: nothing in the
+    /// running server calls this.
+    /// </summary>
+    public void SetStandardUser(long userId)
+    {
+        lock (gate) Get("users", userId)["groupAdmin"] = false;
+    }
+
+    /// <summary>
     /// Turns a company's paid subscription into a standard (not Enterprise) plan with these limits
     /// of farms and working area (ha). Test use only, after SetPaidSubscription.
     /// </summary>

@@ -6,9 +6,13 @@ Imports SolriNo
 ''' </summary>
 Public Class AccountAndSettingsTests
 
-    ''' <summary>Signs a new paid user in and opens the main window through continue-as-user.</summary>
-    Private Shared Function OpenMain() As frmMain
+    ''' <summary>
+    ''' Signs a new paid user in (the company's first user, its group admin, unless a standard user is
+    ''' asked for) and opens the main window through continue-as-user.
+    ''' </summary>
+    Private Shared Function OpenMain(Optional standardUser As Boolean = False) As frmMain
         Dim who = SignIn()
+        If standardUser Then Server.SetStandardUser(who.Id)
         ' An account with a customer: with none the tree's placeholder keeps Mono's message queue busy.
         BlackBoxAPI.customerControllerApi.AddCustomer(who.Teams.First().Id, New NewCustomerDTO() With {.Name = "Hill Farm Ltd"})
         Return BackEnd.OpenMain()
@@ -98,7 +102,7 @@ Public Class AccountAndSettingsTests
 
     <Fact>
     Public Sub OnlyGroupAdminsChangeFieldOperatorAndGroupSettings()
-        Dim main = OpenMain()
+        Dim main = OpenMain(standardUser:=True)
         Try
             Dim config = OpenSettings(main)
             ClickCard(Page(Of FieldOpConfigView)(config).CardLayoutPanel.Controls.OfType(Of ConfigCard)().First())
@@ -109,6 +113,20 @@ Public Class AccountAndSettingsTests
             Dim settings = Form(Of GroupSettingsForm)(config)
             Assert.False(settings.HighlightFieldsCheckBox.Enabled)
             Assert.False(config.formView.ButtonPanel.Visible)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheCompanysFirstUserSavesGroupSettings()
+        Dim main = OpenMain()
+        Try
+            Dim config = OpenSettings(main, main.MainLayout1.configView.GroupSettingsButton)
+            Form(Of GroupSettingsForm)(config).HighlightFieldsCheckBox.Checked = True
+            AnswerMessageBox(DialogResult.OK)
+            config.formView.SaveButton.PerformClick()
+            Assert.True(BlackBoxAPI.groupControllerApi.GetGroupSettings(CoreSecurity.LoggedInUserContext.Group.Id).HighlightFieldsWithNoBoundaries)
         Finally
             main.Dispose()
         End Try
