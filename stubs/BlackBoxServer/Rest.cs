@@ -155,6 +155,7 @@ public partial class BlackBoxServer
             case "farms":
                 o["fields"] = new JArray(Rows("fields").Where(f => (long) f["farmId"] == (long) r["id"]).Select(f => Out("fields", f)));
                 o["boundaryCount"] = o["fields"].Sum(f => (int) f["boundaryCount"]);
+                o["isUnlicensed"] = Unlicensed(r);
                 break;
             case "fields":
                 var sizes = new JArray();
@@ -166,6 +167,7 @@ public partial class BlackBoxServer
                 o["boundaryCount"] = Rows("maps").Count(m => (long) m["fieldId"] == (long) r["id"] && (string) m["mapType"] == "FIELD_BOUNDARY");
                 o["soilType"] = r["soilTypeId"]?.Type == JTokenType.Integer ? refData["soilTypes"].FirstOrDefault(s => (long) s["id"] == (long) r["soilTypeId"]) : null;
                 o["soilTexture"] = r["soilTextureId"]?.Type == JTokenType.Integer ? refData["soilTextures"].FirstOrDefault(s => (long) s["id"] == (long) r["soilTextureId"]) : null;
+                o["isUnlicensed"] = Unlicensed(Get("farms", (long) r["farmId"]));
                 break;
             case "maps":
             case "jobs":
@@ -185,6 +187,16 @@ public partial class BlackBoxServer
                 break;
         }
         return o;
+    }
+
+    private long CompanyOf(JObject farm) => (long) Get("groups", (long) Get("teams", (long) farm["teamId"])["groupId"])["companyId"];
+
+    /// <summary>On a standard plan, the company's farms beyond the plan's farm count (the newest) are unlicensed.</summary>
+    private bool Unlicensed(JObject farm)
+    {
+        var company = CompanyOf(farm);
+        return paid.TryGetValue(company, out var plan) && !(bool) plan["enterprise"]
+            && Rows("farms").Where(f => CompanyOf(f) == company).OrderBy(f => (long) f["id"]).Skip((int) plan["farms"]).Contains(farm);
     }
 
     private JArray Outs(string table, IEnumerable<JObject> rows) => new JArray(rows.Select(r => Out(table, r)));

@@ -270,6 +270,26 @@ Public Class CustomerFarmFieldTests
     End Sub
 
     <Fact>
+    Public Sub FarmsBeyondThePlansFarmCountAreGreyed()
+        Dim main = OpenMain()
+        Try
+            Dim made = AddCustomerFarmField(main)
+            BlackBoxAPI.farmControllerApi.AddFarm(Team().Id, made.Item1.Id, New NewFarmDTO(name:="Newer"))
+            Server.SetPlanLimits(CoreSecurity.LoggedInUserContext.Company.Id, 1, 100000)
+            Dim texts As New List(Of String)
+            AnswerMessageBox(DialogResult.No, texts)
+            main.MainLayout1.mainView.CustomerView.RefreshButton.PerformClick()
+            Application.DoEvents()
+            Assert.Contains("upgrade your Blackbox Core Plan", texts.Single())
+            Dim farms = SelectNode(main, "Brook Farms").Nodes.Cast(Of TreeNode)()
+            ' The newer farm is drawn grey.
+            Assert.Equal({False, True}, {"Brook", "Newer"}.Select(Function(name) farms.Single(Function(n) n.Text.StartsWith(name)).ForeColor = Color.FromArgb(255, 128, 128, 128)))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AreaLimitRefusesAFieldThatTakesTheAccountOverItsWorkingArea()
         Dim main = OpenMain()
         Try
