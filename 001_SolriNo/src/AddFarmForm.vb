@@ -45,8 +45,8 @@ Public Class AddFarmForm
     End Function
 
     Public Function Serialize() As Object Implements IsForm.Serialize
-        ' An empty postcode sends no address.
-        Dim address As NewAddressDTO = If(Me.PostCodeInput.Text.Trim() = "", Nothing, New NewAddressDTO(postCode:=Me.PostCodeInput.Text.Trim()))
+        ' An empty postcode sends no address; with one, the other parts are empty text, as the report builders read them.
+        Dim address As NewAddressDTO = If(Me.PostCodeInput.Text.Trim() = "", Nothing, New NewAddressDTO("", "", "", "", "", Nothing, Me.PostCodeInput.Text.Trim()))
         Dim areaUnit As NewFarmDTO.DefaultAreaUnitEnum = If(AreaUnitCombo.SelectedIndex = 1, NewFarmDTO.DefaultAreaUnitEnum.ACRES, NewFarmDTO.DefaultAreaUnitEnum.HECTARES)
         Return New NewFarmDTO(address:=address, defaultAreaUnit:=areaUnit, name:=Me.FarmNameInput.Text.Trim())
     End Function

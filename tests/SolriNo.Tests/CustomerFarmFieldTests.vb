@@ -113,6 +113,8 @@ Public Class CustomerFarmFieldTests
             Save(main)
             Dim stored = BlackBoxAPI.farmControllerApi.GetFarmsByCustomerId(Team().Id, made.Item1.Id).Single(Function(f) f.Name = "Top Farm")
             Assert.Equal("AB1 2CD", stored.Address.PostCode)
+            ' The other parts are empty text, as the report builders read them.
+            Assert.Equal({"", "", ""}, {stored.Address.AddressLine1, stored.Address.City, stored.Address.County})
             Assert.Contains("Top Farm", Tree(main).Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
         Finally
             main.Dispose()
