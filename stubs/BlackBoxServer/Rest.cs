@@ -82,7 +82,10 @@ public partial class BlackBoxServer
         return session == null ? null : Find("users", (long) session["userId"]);
     }
 
-    /// <summary>Any non-empty e-mail and password: the user (with company, group and team) is made on first use.</summary>
+    /// <summary>
+    /// Any non-empty e-mail and password: the user (with company, group and team) is made on first use,
+    /// the company's first user and so its group admin.
+    /// </summary>
     private JObject SignIn(string email, string password)
     {
         if (string.IsNullOrWhiteSpace(email) || string.IsNullOrEmpty(password)) return null;
@@ -95,7 +98,7 @@ public partial class BlackBoxServer
         user = Add("users", new JObject
         {
             ["email"] = email.Trim(), ["password"] = password, ["firstName"] = name, ["lastName"] = email.Trim().Split('@').Last().Split('.')[0],
-            ["companyId"] = company["id"], ["groupId"] = group["id"], ["teamIds"] = new JArray(team["id"]), ["role"] = "ANYUSER"
+            ["companyId"] = company["id"], ["groupId"] = group["id"], ["teamIds"] = new JArray(team["id"]), ["role"] = "ANYUSER", ["groupAdmin"] = true
         });
         Save();
         return user;
@@ -108,8 +111,8 @@ public partial class BlackBoxServer
         return new JObject
         {
             ["id"] = u["id"], ["firstName"] = u["firstName"], ["lastName"] = u["lastName"], ["email"] = u["email"],
-            ["status"] = "ACTIVE", ["enabled"] = true, ["roles"] = new JArray(new[] { u["role"] }.Concat(alririaAdmins.Contains((long) u["id"]) ? new JToken[] { "ALRIRIAADMIN" } : new JToken[0])
-                .Select(role => new JObject { ["name"] = role })),
+            ["status"] = "ACTIVE", ["enabled"] = true, ["roles"] = new JArray(new[] { (string) u["role"], (bool?) u["groupAdmin"] == true ? "GROUPADMIN" : null,
+                alririaAdmins.Contains((long) u["id"]) ? "ALRIRIAADMIN" : null }.Where(role => role != null).Select(role => new JObject { ["name"] = role })),
             ["teams"] = new JArray(u["teamIds"].Select(t => Find("teams", (long) t)).Where(t => t != null)
                 .Select(t => new JObject { ["id"] = t["id"], ["name"] = t["name"] })),
             ["group"] = new JObject { ["id"] = group["id"], ["name"] = group["name"] },
@@ -140,6 +143,8 @@ public partial class BlackBoxServer
     {
         if (r == null) return null;
         var o = (JObject) r.DeepClone();
+        // A contact's telephone comes as NewPhoneNumberDTO; ContactDTO reads its number as text.
+        if (o["contact"] is JObject contact && contact["telephone"] is JObject phone) contact["telephone"] = phone["number"];
         switch (table)
         {
             case "customers":
@@ -150,6 +155,7 @@ public partial class BlackBoxServer
             case "farms":
                 o["fields"] = new JArray(Rows("fields").Where(f => (long) f["farmId"] == (long) r["id"]).Select(f => Out("fields", f)));
                 o["boundaryCount"] = o["fields"].Sum(f => (int) f["boundaryCount"]);
+                o["isUnlicensed"] = Unlicensed(r);
                 break;
             case "fields":
                 var sizes = new JArray();
@@ -161,6 +167,7 @@ public partial class BlackBoxServer
                 o["boundaryCount"] = Rows("maps").Count(m => (long) m["fieldId"] == (long) r["id"] && (string) m["mapType"] == "FIELD_BOUNDARY");
                 o["soilType"] = r["soilTypeId"]?.Type == JTokenType.Integer ? refData["soilTypes"].FirstOrDefault(s => (long) s["id"] == (long) r["soilTypeId"]) : null;
                 o["soilTexture"] = r["soilTextureId"]?.Type == JTokenType.Integer ? refData["soilTextures"].FirstOrDefault(s => (long) s["id"] == (long) r["soilTextureId"]) : null;
+                o["isUnlicensed"] = Unlicensed(Get("farms", (long) r["farmId"]));
                 break;
             case "maps":
             case "jobs":
@@ -180,6 +187,16 @@ public partial class BlackBoxServer
                 break;
         }
         return o;
+    }
+
+    private long CompanyOf(JObject farm) => (long) Get("groups", (long) Get("teams", (long) farm["teamId"])["groupId"])["companyId"];
+
+    /// <summary>On a standard plan, the company's farms beyond the plan's farm count (the newest) are unlicensed.</summary>
+    private bool Unlicensed(JObject farm)
+    {
+        var company = CompanyOf(farm);
+        return paid.TryGetValue(company, out var plan) && !(bool) plan["enterprise"]
+            && Rows("farms").Where(f => CompanyOf(f) == company).OrderBy(f => (long) f["id"]).Skip((int) plan["farms"]).Contains(farm);
     }
 
     private JArray Outs(string table, IEnumerable<JObject> rows) => new JArray(rows.Select(r => Out(table, r)));
@@ -464,11 +481,11 @@ public partial class BlackBoxServer
         return SummaryOut(rec);
     }
 
-    /// <summary>The index of the first band (by upper value) holding the value: "2-" and "2+" count as 2.</summary>
+    /// <summary>The index of the highest band whose value (its lower bound) the value reaches: "2-" and "2+" count as 2.</summary>
     private static double SoilIndex(JToken bands, double value)
     {
-        var sorted = bands.OrderBy(b => (double) b["value"]).ToList();
-        var band = sorted.FirstOrDefault(b => value <= (double) b["value"]) ?? sorted.Last();
+        var sorted = bands.OrderByDescending(b => (double) b["value"]).ToList();
+        var band = sorted.FirstOrDefault(b => value >= (double) b["value"]) ?? sorted.Last();
         return double.TryParse(new string(((string) band["index"] ?? "").TakeWhile(char.IsDigit).ToArray()), out var index) ? index : 0.0;
     }
 
@@ -584,7 +601,7 @@ public partial class BlackBoxServer
         R("PUT", "/api/groups/{groupId}/settings", x => Update("groupSettings", (long) GroupSettings(x.L("groupId"))["id"], x.Body));
 
         // customers, farms, fields
-        R("POST", "/api/teams/{teamId}/customers", x => Out("customers", Add("customers", x.Body, new JObject { ["teamId"] = x.L("teamId") })));
+        R("POST", "/api/teams/{teamId}/customers", x => Out("customers", Add("customers", x.Body, new JObject { ["teamId"] = x.L("teamId"), ["syncStatus"] = "NOT_SYNCED" })));
         R("GET", "/api/customers", x => Page(x, "customers", Rows("customers").Where(c => x.Ql("teamId").Contains((long) c["teamId"]))));
         R("GET", "/api/customers/with-farms", x => Page(x, "customers", Rows("customers").Where(c => x.Ql("teamId").Contains((long) c["teamId"])), c =>
         {
@@ -608,7 +625,7 @@ public partial class BlackBoxServer
         R("POST", "/api/teams/{teamId}/customers/{customerId}/farms", x =>
         {
             Get("customers", x.L("customerId"));
-            var farm = Add("farms", x.Body, new JObject { ["teamId"] = x.L("teamId"), ["customerId"] = x.L("customerId") });
+            var farm = Add("farms", x.Body, new JObject { ["teamId"] = x.L("teamId"), ["customerId"] = x.L("customerId"), ["syncStatus"] = "NOT_SYNCED" });
             // A farm added without an area unit counts in hectares.
             if (farm["defaultAreaUnit"]?.Type != JTokenType.String) farm["defaultAreaUnit"] = "HECTARES";
             return Out("farms", farm);
@@ -641,7 +658,7 @@ public partial class BlackBoxServer
         R("POST", "/api/teams/{teamId}/farms/{farmId}/fields", x =>
         {
             Get("farms", x.L("farmId"));
-            return Out("fields", Add("fields", x.Body, new JObject { ["teamId"] = x.L("teamId"), ["farmId"] = x.L("farmId") }));
+            return Out("fields", Add("fields", x.Body, new JObject { ["teamId"] = x.L("teamId"), ["farmId"] = x.L("farmId"), ["syncStatus"] = "NOT_SYNCED" }));
         });
         R("GET", "/api/teams/{teamId}/farms/{farmId}/fields", x => Outs("fields", Rows("fields").Where(f => (long) f["farmId"] == x.L("farmId"))));
         R("GET", "/api/teams/{teamId}/fields/{fieldId}", x => Out("fields", Get("fields", x.L("fieldId"))));

@@ -68,15 +68,33 @@ Public Class CustomerFarmFieldTests
     End Sub
 
     <Fact>
-    Public Sub EditCustomerSavesTheName()
+    Public Sub EditCustomerSavesTheNameAndTelephone()
         Dim main = OpenMain()
         Try
             Dim made = AddCustomerFarmField(main)
             SelectNode(main, "Brook Farms")
             main.MainLayout1.mainView.CustomerView.CustomerContextMenuEditCustomer.PerformClick()
             Form(Of EditCustomerForm)(main).CompanyNameInput.Text = "Brook Estates"
+            Form(Of EditCustomerForm)(main).ContactTelephoneInput.Text = "01234 567890"
             Save(main)
             Assert.Equal("Brook Estates", BlackBoxAPI.customerControllerApi.GetCustomerById(Team().Id, made.Item1.Id).Name)
+            ' The account's customer list still reads, with the number as text.
+            Assert.Equal("01234 567890", BlackBoxAPI.customerControllerApi.QueryCustomersByTeamId(New List(Of Long) From {Team().Id}, New Pageable(0, 10), Nothing).Content.Single().Contact.Telephone)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SyncIconOfANewCustomerOpensTheSyncFormWhichSaves()
+        Dim main = OpenMain()
+        Try
+            Dim made = AddCustomerFarmField(main)
+            Dim node = Tree(main).Nodes(0)
+            Dialogs.OnShown(Of SyncSelectionForm)(Sub(form) form.SetSyncStatusButton.PerformClick())
+            ' A click on the sync icon, drawn just left of the node's text.
+            GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Tree(main), {New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, node.Bounds.X - 5, node.Bounds.Y + 2)})
+            Assert.Equal(made.Item1._Version + 1, BlackBoxAPI.customerControllerApi.GetCustomerById(Team().Id, made.Item1.Id)._Version)
         Finally
             main.Dispose()
         End Try
@@ -95,6 +113,8 @@ Public Class CustomerFarmFieldTests
             Save(main)
             Dim stored = BlackBoxAPI.farmControllerApi.GetFarmsByCustomerId(Team().Id, made.Item1.Id).Single(Function(f) f.Name = "Top Farm")
             Assert.Equal("AB1 2CD", stored.Address.PostCode)
+            ' The other parts are empty text, as the report builders read them.
+            Assert.Equal({"", "", ""}, {stored.Address.AddressLine1, stored.Address.City, stored.Address.County})
             Assert.Contains("Top Farm", Tree(main).Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
         Finally
             main.Dispose()
@@ -246,6 +266,26 @@ Public Class CustomerFarmFieldTests
             Server.SetPlanLimits(CoreSecurity.LoggedInUserContext.Company.Id, 2, 100000)
             main.MainLayout1.mainView.CustomerView.CustomerContextMenuAddFarm.PerformClick()
             Assert.NotNull(Form(Of AddFarmForm)(main))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FarmsBeyondThePlansFarmCountAreGreyed()
+        Dim main = OpenMain()
+        Try
+            Dim made = AddCustomerFarmField(main)
+            BlackBoxAPI.farmControllerApi.AddFarm(Team().Id, made.Item1.Id, New NewFarmDTO(name:="Newer"))
+            Server.SetPlanLimits(CoreSecurity.LoggedInUserContext.Company.Id, 1, 100000)
+            Dim texts As New List(Of String)
+            AnswerMessageBox(DialogResult.No, texts)
+            main.MainLayout1.mainView.CustomerView.RefreshButton.PerformClick()
+            Application.DoEvents()
+            Assert.Contains("upgrade your Blackbox Core Plan", texts.Single())
+            Dim farms = SelectNode(main, "Brook Farms").Nodes.Cast(Of TreeNode)()
+            ' The newer farm is drawn grey.
+            Assert.Equal({False, True}, {"Brook", "Newer"}.Select(Function(name) farms.Single(Function(n) n.Text.StartsWith(name)).ForeColor = Color.FromArgb(255, 128, 128, 128)))
         Finally
             main.Dispose()
         End Try
