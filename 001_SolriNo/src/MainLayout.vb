@@ -55,8 +55,8 @@ Partial Public Class MainLayout
     End Sub
 
     Public Sub showMainView()
-        mainView.render()
         showCurrent(mainView)
+        mainView.render()
         mainView.UpdateFormFarmField()
     End Sub
 

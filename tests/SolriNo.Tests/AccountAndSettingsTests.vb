@@ -97,6 +97,19 @@ Public Class AccountAndSettingsTests
     End Sub
 
     <Fact>
+    Public Sub LeavingAccountSettingsShowsTheFarmsJobGridAgain()
+        Dim c = OpenFarm(Of FieldContext)("Hill Farm Ltd", "Vale Farm", "Top Field", 1)
+        Try
+            OpenSettings(c.Main).CancelButton.PerformClick()
+            Dim view = c.Main.MainLayout1.mainView
+            Assert.True(view.Visible)
+            Assert.Equal(view.SplitContainer3.Panel2.Width, view.JobGrid.Width)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OnlyGroupAdminsChangeFieldOperatorAndGroupSettings()
         Dim main = OpenMain()
         Try
