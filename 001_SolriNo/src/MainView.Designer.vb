@@ -177,6 +177,7 @@ Partial Class MainView
         DataGridViewCellStyle5.SelectionForeColor = System.Drawing.SystemColors.WindowText
         DataGridViewCellStyle5.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.JobGrid.RowHeadersDefaultCellStyle = DataGridViewCellStyle5
+        Me.JobGrid.RowHeadersVisible = False
         Me.JobGrid.Size = New System.Drawing.Size(784, 100)
         Me.JobGrid.TabIndex = 1
         '

@@ -41,4 +41,27 @@ Public Class StartTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub JobGridIsDrawnAfterARestartWithData()
+        Dim c = OpenFarm(Of FieldContext)("Hill Farm Ltd", "Vale Farm", "Top Field", 1)
+        MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Square(), MapDTO.MapTypeEnum.WorkingBoundary)
+        c.Main.Dispose()
+        ' Mono hands an exception thrown while painting to this event (and then leaves the control undrawn).
+        Dim errors As New List(Of Exception)
+        Dim handler As Threading.ThreadExceptionEventHandler = Sub(sender, e) errors.Add(e.Exception)
+        AddHandler Application.ThreadException, handler
+        Dim main = BackEnd.OpenMain()
+        Try
+            Dim view = main.MainLayout1.mainView
+            view.CustomerView.TreeCustomerList.Nodes.Find(c.Customer.Id, False).First().Expand()
+            view.CustomerView.selectFarmNode(c.Customer, c.Farm)
+            Application.DoEvents()
+            Assert.Empty(errors)
+            Assert.Single(view.JobGrid.Rows)
+        Finally
+            RemoveHandler Application.ThreadException, handler
+            main.Dispose()
+        End Try
+    End Sub
+
 End Class
