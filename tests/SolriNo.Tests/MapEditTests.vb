@@ -67,18 +67,24 @@ Public Class MapEditTests
         ClickMap(c.View.MainMapDisplay.Map, east, north)
     End Sub
 
-    ''' <summary>As above on the given map; hover first moves the mouse there (over a marker).</summary>
-    Private Shared Sub ClickMap(map As GMap.NET.WindowsForms.GMapControl, east As Double, north As Double, Optional hover As Boolean = False)
+    ''' <summary>
+    ''' As above on the given map; hover first moves the mouse there (over a marker); a drop point
+    ''' (metres east, north) drags there with the button held before the release.
+    ''' </summary>
+    Private Shared Sub ClickMap(map As GMap.NET.WindowsForms.GMapControl, east As Double, north As Double, Optional hover As Boolean = False, Optional drop As Double() = Nothing)
         map.Position = New GMap.NET.PointLatLng(52.0 + 50 * DLat, -1.0 + 50 * DLon)
         map.Zoom = 17
         Dim local = map.FromLatLngToLocal(New GMap.NET.PointLatLng(52.0 + north * DLat, -1.0 + east * DLon))
         Dim args As New MouseEventArgs(MouseButtons.Left, 1, CInt(local.X), CInt(local.Y), 0)
-        If hover Then
-            GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(map, {New MouseEventArgs(MouseButtons.None, 0, args.X, args.Y, 0)})
+        Dim mouse = Sub(handler As String, e As MouseEventArgs) GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(map, {e})
+        If hover Then mouse("OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, args.X, args.Y, 0))
+        mouse("OnMouseDown", args)
+        If drop IsNot Nothing Then
+            local = map.FromLatLngToLocal(New GMap.NET.PointLatLng(52.0 + drop(1) * DLat, -1.0 + drop(0) * DLon))
+            args = New MouseEventArgs(MouseButtons.Left, 1, CInt(local.X), CInt(local.Y), 0)
+            mouse("OnMouseMove", args)
         End If
-        For Each handler In {"OnMouseDown", "OnMouseUp"}
-            GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(map, {args})
-        Next
+        mouse("OnMouseUp", args)
         Application.DoEvents()
     End Sub
 
@@ -348,8 +354,11 @@ Public Class MapEditTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub SamplePointAddedInThePointEditorIsStored()
+    ''' <summary>
+    ''' Opens a field with a grid plan of two points (25 m and 75 m north-east of the corner) in the
+    ''' point editor, lets the action work the map, saves and gives the stored points.
+    ''' </summary>
+    Private Shared Function EditPointPlan(action As Action(Of FieldWithBoundary)) As Alriria.Libraries.PWXML.Win32.PWXML
         Dim c = OpenField(MapDTO.MapTypeEnum.WorkingBoundary)
         Try
             Dim corners = {New SamplePointLatLng(-1.0 + 25 * DLon, 52.0 + 25 * DLat, "1"), New SamplePointLatLng(-1.0 + 75 * DLon, 52.0 + 75 * DLat, "2")}
@@ -359,20 +368,37 @@ Public Class MapEditTests
             c.View.StartPointJobEditMode(plan)
             Application.DoEvents()
 
-            ' A click on the map adds a sample point there.
-            ClickMap(c, 25, 75)
+            action(c)
             Dim editor = Application.OpenForms.OfType(Of frmEditPointJob)().Single(Function(f) f.Visible)
             editor.btnSave.PerformClick()
             Application.DoEvents()
 
             Assert.True(editor.IsDisposed)
-            Dim stored = BlackBoxAPI.jobControllerApi.GetJobsByFieldId(c.Team.Id, c.Field.Id).Single()
-            Dim points = StoredJobPoints(c, stored)
-            Assert.Equal(3L, points.PWXMLPointCount)
-            Assert.Contains(Enumerable.Range(0, 3), Function(i) Math.Abs(points.PWXMLPoints(i).Longitude - (-1.0 + 25 * DLon)) < 3 * DLon AndAlso Math.Abs(points.PWXMLPoints(i).Latitude - (52.0 + 75 * DLat)) < 3 * DLat)
+            Return StoredJobPoints(c, BlackBoxAPI.jobControllerApi.GetJobsByFieldId(c.Team.Id, c.Field.Id).Single())
         Finally
             c.Close()
         End Try
+    End Function
+
+    ''' <summary>Whether one of the points lies within 3 m of the spot (metres east, north of the corner).</summary>
+    Private Shared Function HasPointAt(points As Alriria.Libraries.PWXML.Win32.PWXML, east As Double, north As Double) As Boolean
+        Return Enumerable.Range(0, CInt(points.PWXMLPointCount)).Any(Function(i) Math.Abs(points.PWXMLPoints(i).Longitude - (-1.0 + east * DLon)) < 3 * DLon AndAlso Math.Abs(points.PWXMLPoints(i).Latitude - (52.0 + north * DLat)) < 3 * DLat)
+    End Function
+
+    <Fact>
+    Public Sub SamplePointAddedInThePointEditorIsStored()
+        ' A click on the map adds a sample point there.
+        Dim points = EditPointPlan(Sub(c) ClickMap(c, 25, 75))
+        Assert.Equal(3L, points.PWXMLPointCount)
+        Assert.True(HasPointAt(points, 25, 75))
+    End Sub
+
+    <Fact>
+    Public Sub SamplePointDraggedInThePointEditorIsStoredWhereDropped()
+        Dim points = EditPointPlan(Sub(c) ClickMap(c.View.MainMapDisplay.Map, 25, 25, hover:=True, drop:={60, 40}))
+        Assert.Equal(2L, points.PWXMLPointCount)
+        Assert.True(HasPointAt(points, 60, 40))
+        Assert.False(HasPointAt(points, 25, 25))
     End Sub
 
     <Fact>
