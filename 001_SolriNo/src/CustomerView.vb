@@ -543,8 +543,10 @@ Public Class CustomerView
     Private Sub treeCustomerList_DrawNode(sender As Object, e As DrawTreeNodeEventArgs) Handles TreeCustomerList.DrawNode
         ' DrawDefault lets the system draw the node, so only ForeColor is adjusted first. Field
         ' nodes keep the colour from GetFieldNodeColour; other nodes that are neither selected nor
-        ' unlicensed are set to black.
+        ' unlicensed are set to black. Mono's default drawing leaves out the node's BackColor (the
+        ' selection's highlight, a shared customer's aqua), so that is painted under the text here.
         e.DrawDefault = True
+        If Not e.Node.BackColor.IsEmpty Then e.Graphics.FillRectangle(New SolidBrush(e.Node.BackColor), e.Node.Bounds)
         Dim foreColour As Color = e.Node.ForeColor
         If e.Node.IsSelected Then
             foreColour = Color.White
@@ -1010,6 +1012,9 @@ Public Class CustomerView
 
                 frmPleaseWait.Close()
                 HideWaitCursor()
+                ' Mono scrolls the rows below the node after this handler, copying the farm rows just
+                ' painted down over the rows beneath, so the tree is redrawn once that is done.
+                TreeCustomerList.BeginInvoke(New MethodInvoker(AddressOf TreeCustomerList.Invalidate))
             End If
         End If
 

@@ -205,6 +205,21 @@ Public Class CustomerFarmFieldTests
     End Sub
 
     <Fact>
+    Public Sub SelectedTreeNodeIsDrawnOnTheHighlight()
+        Dim c = OpenFarm(Of FieldContext)("Hill Farm Ltd", "Vale Farm", "Top Field", 1)
+        Try
+            Dim view = Tree(c.Main)
+            Using picture As New Bitmap(view.Width, view.Height)
+                view.DrawToBitmap(picture, New Rectangle(Point.Empty, picture.Size))
+                Dim bounds = view.SelectedNode.Bounds
+                Assert.Equal(SystemColors.MenuHighlight.ToArgb(), picture.GetPixel(bounds.X + 3, bounds.Y + 3).ToArgb())
+            End Using
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MoveFieldTakesTheFieldToTheChosenFarm()
         Dim main = OpenMain()
         Try
