@@ -40,7 +40,8 @@ Public Class FileHelper
             LocalStorage = DataFolder + "localstorage\"
             ' The REST client saves downloaded map and job files into this same local storage.
             Alriria.BlackBoxAPI.Client.Client.FileUtils.setFileDownloadLocation(BlackBoxAPI.getApiClient(), LocalStorage)
-            TempFolder = DataFolder + "temp\"
+            ' The separator is the platform's: report pages are saved here and loaded again by native code (libgdiplus).
+            TempFolder = (DataFolder + "temp\").Replace("\"c, IO.Path.DirectorySeparatorChar)
             GStatFolder = DataFolder + "gstat\"
             ExportFolder = DataFolder + "export\"
             TemplateFolder = DataFolder + "templates\"

@@ -88,9 +88,13 @@ Public Module Dialogs
     ''' </summary>
     Public Sub AnswerPathDialog(dialog As CommonDialog, path As String)
         Dim timer As New Timer With {.Interval = 50}
+        Dim shownTicks = 0
         AddHandler timer.Tick, Sub()
                                    Dim form = TryCast(GetType(CommonDialog).GetField("form", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog), Form)
                                    If form Is Nothing OrElse Not form.Visible Then Return
+                                   ' Mono's file dialog can hang when Open is pressed as it still fills its folder list: the answer waits half a second.
+                                   shownTicks += 1
+                                   If shownTicks < 10 Then Return
                                    timer.Stop()
                                    timer.Dispose()
                                    If TypeOf dialog Is FolderBrowserDialog Then

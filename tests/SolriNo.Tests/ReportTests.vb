@@ -105,7 +105,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub FarmSoilReportSavesTheNamedTemplateAndBuildsThePdf()
+    Public Sub FarmSoilReportSavesTheNamedTemplateAndBuildsThePdfAfterTheChosenFrontPage()
         Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
         Dim main = c.Main
         Try
@@ -121,6 +121,15 @@ Public Class ReportTests
             Dim options = wizard.FormPanel.Controls.OfType(Of FarmSoilReportOptions)().Single()
             options.pCheckBox.Checked = True
             options.FarmMapCheckBox.Checked = True
+            ' A two-sheet PDF is chosen as the front page.
+            Dim front = Path.Combine(TempFolder(), "front.pdf")
+            Using frontPdf As New PdfSharp.Pdf.PdfDocument()
+                frontPdf.AddPage()
+                frontPdf.AddPage()
+                frontPdf.Save(front)
+            End Using
+            AnswerPathDialog(options.OpenFileDialog, front)
+            options.ChooseFrontPage.PerformClick()
             Assert.Equal("Save As & Next", wizard.NextButton.Text)
             AnswerInputBox("Options", "Spring P")
             wizard.NextButton.PerformClick()
@@ -130,8 +139,8 @@ Public Class ReportTests
             Dim page = wizard.Controls.OfType(Of FarmReportSelectFields)().Single()
             Assert.Equal(1, page.CheckedListBoxOfFields.CheckedItems.Count)
             Dim pdf = BuildAndCloseReport(wizard)
-            ' The farm map is the one section ticked.
-            Assert.Equal(1, PdfPages(pdf))
+            ' The front page's two sheets, then the farm map, the one section ticked.
+            Assert.Equal(3, PdfPages(pdf))
         Finally
             main.Dispose()
         End Try
