@@ -33,9 +33,9 @@ Public Class AddInputForm
         InputTypeCombo.ValueMember = "Key"
         Dim InputTypeList = New List(Of KeyValuePair(Of InputProductDTOType.InputTypeEnum, String))
 
-        ' The list holds every InputTypeEnum value, each with its human-readable label.
+        ' The list holds every InputTypeEnum value once (the enum spells one value two ways), each with its human-readable label.
         CType([Enum].GetValues(GetType(InputProductDTOType.InputTypeEnum)), InputProductDTOType.InputTypeEnum()) _
-            .ToList.ForEach(Sub(inputType) InputTypeList.Add(New KeyValuePair(Of InputProductDTOType.InputTypeEnum, String)(inputType, ConfigHumanReadable.InputTypeHumanReadable(inputType))))
+            .Distinct.ToList.ForEach(Sub(inputType) InputTypeList.Add(New KeyValuePair(Of InputProductDTOType.InputTypeEnum, String)(inputType, ConfigHumanReadable.InputTypeHumanReadable(inputType))))
 
         InputTypeCombo.DataSource = InputTypeList
 

@@ -164,6 +164,7 @@ Public Class AccountAndSettingsTests
             config.InputsButton.PerformClick()
             Page(Of InputConfigView)(config).AddInputButton.PerformClick()
             Dim add = Form(Of AddInputForm)(config)
+            Assert.Equal({"Lime", "Fertiliser", "Organic"}, add.InputTypeCombo.Items.Cast(Of KeyValuePair(Of InputProductDTOType.InputTypeEnum, String))().Select(Function(item) item.Value))
             add.InputNameInput.Text = "Calcium lime"
             add.LimeNVInput.Value = 52
             config.formView.SaveButton.PerformClick()
