@@ -77,9 +77,10 @@ Public Class OTLDialog
             Return
         End If
 
-        ' The new session's modules, settings and customers replace the administrator's.
+        ' The new session's modules, settings, P/K/Mg bands and customers replace the administrator's.
         CoreSecurity.GetLicensedModules()
         CoreSecurity.FetchGroupSettings()
+        ProductHandler.ReadAllNutrientValueRanges()
         CustomerStoreAPI.SetState(New CustomerAPIAction(CustomerActionAPIType.CLEAR_ALL, Nothing))
         frmMain.MainLayout1.mainView.CustomerView.Render()
         Me.DialogResult = DialogResult.OK

@@ -56,6 +56,7 @@ Public Sub New()
             ' These run after every sign-in branch, whichever dialog was shown.
             CoreSecurity.GetLicensedModules()
             CoreSecurity.FetchGroupSettings()
+            ProductHandler.ReadAllNutrientValueRanges()
         End If
     End Sub
 

@@ -284,6 +284,32 @@ Public Class ResultsAndReportTests
     End Sub
 
     <Fact>
+    Public Sub DetailedPReportDrawsTheFieldsPMapWithItsIndexBands()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim points = NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (8 + i * 3).ToString())).ToList()
+            Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(c.Customer.Team.Id, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 2)}, c.Plan.Id, "P"))
+            BuildMaps.Init()
+            BuildMaps.ProcessNutrient(c.Customer, c.Farm, c.Field, c.Plan, result.ResultTestItems(0), True, False, "P", 0, Nothing)
+            BuildMaps.Final(c.Customer)
+            Dim templates = FileHelper.TemplateFolder & "PKReport.json"
+            If File.Exists(templates) Then File.Delete(templates)
+            Dim wizard = ReportTests.ClickTile(c.Main, "PKFarmReportTable")
+            Dim options = wizard.FormPanel.Controls.OfType(Of FarmSoilReportOptions)().Single()
+            options.pCheckBox.Checked = True
+            options.FieldNutrientStatusCheckBox.Checked = True
+            AnswerInputBox("Options", "Field P")
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            ' The map's legend lists the group's P index bands, read at the start.
+            Dim text = PdfText(ReportTests.BuildAndCloseReport(wizard))
+            Assert.Contains("PPM-mg/l", text)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PcnReportIsBuiltFromTheStoredPcnResult()
         Dim c = OpenFieldWithPlan()
         Try
