@@ -299,7 +299,7 @@ Public Sub New()
     End Sub
 
     Private Sub OneTimeLoginToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OneTimeLoginToolStripMenuItem.Click
-        OTLDialog.ShowDialog(Me)
+        If OTLDialog.ShowDialog(Me) = DialogResult.OK Then UpdateMenus()
     End Sub
 
     Private Sub VisitHelpCenterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VisitHelpCenterToolStripMenuItem.Click

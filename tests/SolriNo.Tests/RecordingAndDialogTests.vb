@@ -81,6 +81,9 @@ Public Class RecordingAndDialogTests
             Assert.Empty(errors)
             Assert.Equal(other.Id, CoreSecurity.LoggedInUserContext.Id)
             Assert.True(CoreSecurity.AttemptWhoAmi().Otl)
+            ' The main window now shows the support session and offers no further support login.
+            Assert.True(main.SupportLabel.Visible)
+            Assert.False(main.OneTimeLoginToolStripMenuItem.Available)
             Assert.Contains("Other Farms", main.MainLayout1.mainView.CustomerView.TreeCustomerList.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
         Finally
             main.Dispose()
