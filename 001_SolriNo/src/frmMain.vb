@@ -56,6 +56,7 @@ Public Sub New()
             ' These run after every sign-in branch, whichever dialog was shown.
             CoreSecurity.GetLicensedModules()
             CoreSecurity.FetchGroupSettings()
+            ProductHandler.ReadAllNutrientValueRanges()
         End If
     End Sub
 
@@ -298,7 +299,7 @@ Public Sub New()
     End Sub
 
     Private Sub OneTimeLoginToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OneTimeLoginToolStripMenuItem.Click
-        OTLDialog.ShowDialog(Me)
+        If OTLDialog.ShowDialog(Me) = DialogResult.OK Then UpdateMenus()
     End Sub
 
     Private Sub VisitHelpCenterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VisitHelpCenterToolStripMenuItem.Click
