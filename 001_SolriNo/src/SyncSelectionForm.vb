@@ -12,9 +12,9 @@ Public Class SyncSelectionForm
         InitializeComponent()
 
         ' These are kept for Load, which picks the labels, and for the confirm handler, which
-        ' sends Not isSynced.
+        ' sends Not isSynced. The callers pass the status to set, so the current one is its opposite.
         currentNodeType = nodeType
-        isSynced = syncStatus
+        isSynced = Not syncStatus
         ' Add any initialization after the InitializeComponent() call.
 
     End Sub

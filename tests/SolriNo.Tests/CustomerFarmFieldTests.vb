@@ -94,7 +94,7 @@ Public Class CustomerFarmFieldTests
             Dialogs.OnShown(Of SyncSelectionForm)(Sub(form) form.SetSyncStatusButton.PerformClick())
             ' A click on the sync icon, drawn just left of the node's text.
             GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Tree(main), {New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, node.Bounds.X - 5, node.Bounds.Y + 2)})
-            Assert.Equal(made.Item1._Version + 1, BlackBoxAPI.customerControllerApi.GetCustomerById(Team().Id, made.Item1.Id)._Version)
+            Assert.Equal(CustomerDTO.SyncStatusEnum.SYNC_TO_OPERATOR, BlackBoxAPI.customerControllerApi.GetCustomerById(Team().Id, made.Item1.Id).SyncStatus)
         Finally
             main.Dispose()
         End Try
