@@ -81,11 +81,9 @@ namespace Alriria.BlackBoxAPI.Client.Model
 
             _5 = 5,
 
-            [EnumMember(Value = "IMPORTED_PRESCRIPTION")]
-            ImportedPrescription = 4,
+            ImportedPrescription = 5,
 
-            [EnumMember(Value = "QUOTE")]
-            Quote = 7,
+            Quote = 2,
 
             [EnumMember(Value = "TRAMLINE_FROM_VRX")]
             TramlineFromVRX = 8,

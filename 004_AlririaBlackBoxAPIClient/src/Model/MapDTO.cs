@@ -93,14 +93,11 @@ namespace Alriria.BlackBoxAPI.Client.Model
             [EnumMember(Value = "DRAFTS")]
             Drafts = 11,
 
-            [EnumMember(Value = "EXPORT")]
-            Export = 12,
+            Export = 1,
 
-            [EnumMember(Value = "NUTRIENT")]
-            Nutrient = 13,
+            Nutrient = 7,
 
-            [EnumMember(Value = "FIELD_EVALUATION")]
-            FieldEvaluation = 14,
+            FieldEvaluation = 7,
 
             [EnumMember(Value = "FARM_BOUNDARY")]
             FarmBoundary = 15,
