@@ -109,8 +109,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
             [EnumMember(Value = "PLANTING")]
             PLANTING = 15,
 
-            [EnumMember(Value = "SEEDING")]
-            SEEDING = 16,
+            SEEDING = 2,
 
             [EnumMember(Value = "SPRAYING")]
             SPRAYING = 17,
