@@ -8,15 +8,15 @@ Public Class FieldOpConfigView
     Implements CanRender
 
     Public Sub render() Implements CanRender.render
-        Dim response = ExceptionHandling.HandleRequest(Of PageAppUserDTO)(Function() BlackBoxAPI.appUserControllerApi.GetFieldOperatorsInTeams(TemplateHandler.GetPageableById(0, 1000), Nothing), Nothing, True, True)
-        Dim operators As List(Of AppUserDTO) = If(response.isSuccessful AndAlso response.getData.Content IsNot Nothing, response.getData.Content, New List(Of AppUserDTO))
+        Dim response = ExceptionHandling.HandleRequest(Of PageAppUserWithMoreDetailDTO)(Function() BlackBoxAPI.appUserControllerApi.GetFieldOperatorsInTeams(TemplateHandler.GetPageableById(0, 1000), Nothing), Nothing, True, True)
+        Dim operators As List(Of AppUserWithMoreDetailDTO) = If(response.isSuccessful AndAlso response.getData.Content IsNot Nothing, response.getData.Content, New List(Of AppUserWithMoreDetailDTO))
         ConfigViewHelper.ShowCards(CardLayoutPanel, "No field operators available",
                                    operators.Select(Function(fieldOp) New ConfigCard(fieldOp.FirstName & " " & fieldOp.LastName, fieldOp.Email, False) With {.Tag = fieldOp}).ToList(),
                                    AddressOf FieldOpCardClicked)
     End Sub
 
     Private Sub FieldOpCardClicked(sender As ConfigCard, e As EventArgs)
-        Dim fieldOp As AppUserDTO = sender.Tag
+        Dim fieldOp As AppUserWithMoreDetailDTO = sender.Tag
         ' The settings form needs the operator's teams, which only the detailed user carries.
         Dim detailResponse = ExceptionHandling.HandleRequest(Of Object)(Function() BlackBoxAPI.appUserControllerApi.GetUserById(fieldOp.Id, "com.alririagps.blackboxapi.model.appuser.AppUserWithMoreDetailDTO"), Nothing, True, True)
         If Not detailResponse.isSuccessful Then Return

@@ -542,7 +542,7 @@ public partial class BlackBoxServer
         R("GET", "/api/users/field-operators", x => new JArray(Rows("users").Where(u => u["teamIds"].Any(t => x.Ql("teamIds").Contains((long) t)))
             .Select(u => UserOut(u, "AppUser"))));
         R("GET", "/api/users/field-operators/page", x => Page(x, "users", Rows("users").Where(u => u["teamIds"].Any(t => MyTeams().Contains((long) t))),
-            u => UserOut(u, "AppUser")));
+            u => UserOut(u)));
         R("GET", "/api/teams/{teamId}/users/{userId}/field-operator-settings", x => Rows("fieldOpSettings").FirstOrDefault(s => (long) s["userId"] == x.L("userId"))
             ?? Add("fieldOpSettings", new JObject { ["userId"] = x.L("userId"), ["canAddCustomerFarms"] = true, ["canAddFields"] = true, ["syncTasksOnly"] = false }));
         R("PUT", "/api/teams/{teamId}/users/{userId}/field-operator-settings", x =>

@@ -79,11 +79,11 @@ namespace Alriria.BlackBoxAPI.Client.Api
             return Execute<List<AppUserDTO>>("GetFieldOperatorsForTeamIds", request).Data;
         }
 
-        public PageAppUserDTO GetFieldOperatorsInTeams(Pageable pageable, string nameSearch = null)
+        public PageAppUserWithMoreDetailDTO GetFieldOperatorsInTeams(Pageable pageable, string nameSearch = null)
         {
             var request = NewRequest(Method.GET, "/api/users/field-operators/page")
                 .Query("pageable", pageable).Query("nameSearch", nameSearch);
-            return Execute<PageAppUserDTO>("GetFieldOperatorsInTeams", request).Data;
+            return Execute<PageAppUserWithMoreDetailDTO>("GetFieldOperatorsInTeams", request).Data;
         }
 
         public string GetLogo(string md5 = null)
