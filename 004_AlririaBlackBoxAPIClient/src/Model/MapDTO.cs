@@ -77,7 +77,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
 
             ZONES = 7,
 
-            ZONE_BOUNDARY = 7,
+            ZONE_BOUNDARY = 4,
 
             _7 = 7,
 
@@ -95,7 +95,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
 
             Export = 1,
 
-            Nutrient = 7,
+            Nutrient = 4,
 
             FieldEvaluation = 7,
 
