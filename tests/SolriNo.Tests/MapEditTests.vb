@@ -38,6 +38,13 @@ Public Class MapEditTests
             Next
             View.UpdateJobToolBar()
         End Sub
+
+        ''' <summary>Clicks the row's icon in the column (EditIconColumn, ExportIconColumn) for the map or job with this id.</summary>
+        Public Sub ClickIcon(column As String, id As Long)
+            Dim row = View.JobGrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CLng(CallByName(r.Cells(6).Value, "Id", CallType.Get)) = id)
+            GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(View.JobGrid, {New DataGridViewCellEventArgs(View.JobGrid.Columns(column).Index, row.Index)})
+            Application.DoEvents()
+        End Sub
     End Class
 
     ''' <summary>
@@ -201,9 +208,7 @@ Public Class MapEditTests
         Try
             Dim plan = AddVrtPlan(c)
             c.View.UpdateJobGrid()
-            Dim row = c.View.JobGrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) TypeOf r.Cells(6).Value Is JobDTO)
-            c.View.StartVRTJobEditMode(CType(row.Cells(6).Value, JobDTO))
-            Application.DoEvents()
+            c.ClickIcon("EditIconColumn", plan.Id)
 
             Dim editor = Application.OpenForms.OfType(Of EditVRTPlanForm)().Single(Function(f) f.Visible)
             Assert.Equal({"100", "200"}, editor.RatesGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
@@ -306,22 +311,71 @@ Public Class MapEditTests
         Return stored
     End Function
 
+    ''' <summary>The field's west and east halves as zones in map coordinates.</summary>
+    Private Shared Function Halves() As List(Of ZonePolygon)
+        Dim zones As New List(Of ZonePolygon)
+        For Each west In {0.0, 50.0}
+            Dim zone As New ZonePolygon
+            For Each corner In {New Double() {0, 0}, New Double() {50, 0}, New Double() {50, 100}, New Double() {0, 100}}
+                Dim x, y As Double
+                GPSHelper.ConvertGPSToMap(-1.0 + (west + corner(0)) * DLon, 52.0 + corner(1) * DLat, x, y)
+                zone.AddPoint(x, y)
+            Next
+            zones.Add(zone)
+        Next
+        Return zones
+    End Function
+
+    <Fact>
+    Public Sub EditIconOnAZoneMapOpensItInTheZoneMapEditor()
+        Dim c = OpenField(MapDTO.MapTypeEnum.WorkingBoundary)
+        Try
+            Dim zoneMap = MapBuilder.UploadZoneMap(c.Customer, c.Farm, c.Field, Halves())
+            c.View.UpdateJobGrid()
+            c.ClickIcon("EditIconColumn", zoneMap.Id)
+
+            Dim editor = SolriNo.My.MyProject.Forms.frmEditZoneMap
+            Assert.True(editor.Visible)
+            Assert.Equal(zoneMap.Id, editor.SelectedZoneMap.Id)
+            Assert.Equal(2L, ZoneMapHelper.PolygonsCount)
+            Assert.Same(c.View.tabMap, c.View.tabMain.SelectedTab)
+            editor.DiscardButton.PerformClick()
+            Assert.Equal(EditZoneMapMode.None, ZoneMapHelper.CurrentEditZoneMapMode)
+        Finally
+            c.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExportIconOnAZoneMapWritesItsShapefile()
+        Dim c = OpenField(MapDTO.MapTypeEnum.WorkingBoundary)
+        Try
+            Dim zoneMap = MapBuilder.UploadZoneMap(c.Customer, c.Farm, c.Field, Halves())
+            c.View.UpdateJobGrid()
+            Dim folder = TempFolder("export")
+            Dim messages As New List(Of String)
+            Dialogs.OnShown(Of ExportFormatDialog)(Sub(dialog)
+                                                       AnswerPathDialog(c.Main.FolderBrowserDialog1, folder)
+                                                       AnswerMessageBox(DialogResult.OK, messages)
+                                                       dialog.ShapefileButton.PerformClick()
+                                                   End Sub)
+            c.ClickIcon("ExportIconColumn", zoneMap.Id)
+
+            Assert.Equal({"Export complete"}, messages)
+            Dim shape As New PWShape
+            Assert.True(shape.ReadShapeFile(IO.Directory.GetFiles(folder, "*.shp").Single()))
+            Assert.Equal(2, shape.PWShapePolygons.Count)
+        Finally
+            c.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SamplePlanFromAZoneMapHasOnePointPerZoneAndIsLinkedToIt()
         Dim c = OpenField(MapDTO.MapTypeEnum.WorkingBoundary)
         Try
             ' A zone grid of the field's west and east halves, as the server keeps them.
-            Dim zones As New List(Of ZonePolygon)
-            For Each west In {0.0, 50.0}
-                Dim zone As New ZonePolygon
-                For Each corner In {New Double() {0, 0}, New Double() {50, 0}, New Double() {50, 100}, New Double() {0, 100}}
-                    Dim x, y As Double
-                    GPSHelper.ConvertGPSToMap(-1.0 + (west + corner(0)) * DLon, 52.0 + corner(1) * DLat, x, y)
-                    zone.AddPoint(x, y)
-                Next
-                zones.Add(zone)
-            Next
-            Dim files = MapBuilder.BuildZonePWXML(c.Customer, c.Farm, c.Field, zones)
+            Dim files = MapBuilder.BuildZonePWXML(c.Customer, c.Farm, c.Field, Halves())
             Dim zoneGrid = APIFileIO.AddMapJobAndFiles(c.Customer, c.Field, files, MapDTO.MapTypeEnum.combinezonegrid, 0, IO.Path.GetFileNameWithoutExtension(files.First))
 
             Dialogs.OnShown(Of frmCreateSamplePlan)(Sub(form)
@@ -353,11 +407,9 @@ Public Class MapEditTests
         Dim c = OpenField(MapDTO.MapTypeEnum.WorkingBoundary)
         Try
             Dim corners = {New SamplePointLatLng(-1.0 + 25 * DLon, 52.0 + 25 * DLat, "1"), New SamplePointLatLng(-1.0 + 75 * DLon, 52.0 + 75 * DLat, "2")}
-            JobBuilder.UploadSampleJob(c.Customer, c.Farm, c.Field, corners.ToList(), "Grid Based")
+            Dim plan = JobBuilder.UploadSampleJob(c.Customer, c.Farm, c.Field, corners.ToList(), "Grid Based")
             c.View.UpdateJobGrid()
-            Dim plan = CType(c.View.JobGrid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) TypeOf r.Cells(6).Value Is JobDTO).Cells(6).Value, JobDTO)
-            c.View.StartPointJobEditMode(plan)
-            Application.DoEvents()
+            c.ClickIcon("EditIconColumn", plan.Id)
 
             ' A click on the map adds a sample point there.
             ClickMap(c, 25, 75)
