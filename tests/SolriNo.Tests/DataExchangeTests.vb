@@ -348,34 +348,68 @@ Public Class DataExchangeTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub ShapefileExportWritesTheFarmsWorkingBoundaries()
-        ' No saved templates: the options are saved under the name the user types.
-        Dim c = OpenField(selectFarm:=True, boundary:=MapDTO.MapTypeEnum.WorkingBoundary)
+    ''' <summary>
+    ''' Runs the shapefile export from its tile with no saved templates: the options are ticked,
+    ''' saved under the name the user types, and the farm's fields are exported to a new folder,
+    ''' whose one shapefile is returned, read.
+    ''' </summary>
+    Private Shared Function ExportShapefile(c As Opened, tick As Action(Of ShapeExportSelectOptions), templateName As String, fileName As String) As PWShape
         File.Delete(FileHelper.TemplateFolder & "ShapeExport.tem")
         ShapeExportTemplateHelper.ShapeExportTemplates.Clear()
-        Dim naming As Timer = Nothing
-        Try
-            ClickTile(New ExportView().ShapeFileButton)
-            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeExportSelectOptions)().Single()
-            options.WorkingBoundariesCheckBox.Checked = True
-            naming = AnswerInputBox("Options", "Boundaries")
+        ClickTile(New ExportView().ShapeFileButton)
+        tick(c.Wizard.FormPanel.Controls.OfType(Of ShapeExportSelectOptions)().Single())
+        Using AnswerInputBox("Options", templateName)
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
-            Dim fields = c.Wizard.Controls.OfType(Of ShapeExportSelectFields)().Single()
-            Dim folder = TempFolder("exchange")
-            fields.ExportFolderText.Text = folder
-            c.Wizard.NextButton.PerformClick()
-            Application.DoEvents()
+        End Using
+        Dim folder = TempFolder("exchange")
+        c.Wizard.Controls.OfType(Of ShapeExportSelectFields)().Single().ExportFolderText.Text = folder
+        c.Wizard.NextButton.PerformClick()
+        Application.DoEvents()
 
-            Dim written = Directory.GetFiles(folder, "*.shp").Single()
-            Assert.Equal("Vale Farm-Boundaries.shp", Path.GetFileName(written))
-            Dim shape As New PWShape
-            Assert.True(shape.ReadShapeFile(written))
+        Dim written = Directory.GetFiles(folder, "*.shp").Single()
+        Assert.Equal(fileName, Path.GetFileName(written))
+        Dim shape As New PWShape
+        Assert.True(shape.ReadShapeFile(written))
+        Return shape
+    End Function
+
+    <Fact>
+    Public Sub ShapefileExportWritesTheFarmsWorkingBoundaries()
+        Dim c = OpenField(selectFarm:=True, boundary:=MapDTO.MapTypeEnum.WorkingBoundary)
+        Try
+            Dim shape = ExportShapefile(c, Sub(options) options.WorkingBoundariesCheckBox.Checked = True, "Boundaries", "Vale Farm-Boundaries.shp")
+
             Assert.True(shape.PWShapePolygons.Single().PWShapePoints.Count >= 4)
             Assert.Contains("""Boundaries""", File.ReadAllText(FileHelper.TemplateFolder & "ShapeExport.tem"))
         Finally
-            naming?.Dispose()
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ShapefileExportWritesAnImportedNitrogenPlan()
+        Dim shapefile = WritePolygons("RATE", FieldType.Numeric, {"40", "60"})
+        Dim c = OpenField()
+        Try
+            Dim import = BrowseShapefileImport(c, shapefile)
+            import.DataTypeListBox.SelectedItem = "VRT Map"
+            import.Column1ComboBox.SelectedIndex = 0
+            import.Column2ComboBox.SelectedItem = "Nitrogen VRT"
+            import.Column3ComboBox.SelectedItem = "2nd application"
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("N - 2", Jobs(c).Single().Description)
+            c.Main.MainLayout1.mainView.CustomerView.selectFarmNode(c.Customer, c.Farm)
+            c.Main.MainLayout1.mainView.tabMain.SelectedTab = c.Main.MainLayout1.mainView.tabDataExchange
+            Application.DoEvents()
+
+            Dim shape = ExportShapefile(c, Sub(options)
+                                               options.VRTPlansOtherCheckBox.Checked = True
+                                               options.N2appCheckBox.Checked = True
+                                           End Sub, "Nitrogen", "Vale Farm-VRTN2.shp")
+            Assert.Equal(2, shape.PWShapePolygons.Count)
+        Finally
             c.Main.Dispose()
         End Try
     End Sub
