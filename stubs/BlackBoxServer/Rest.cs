@@ -176,7 +176,8 @@ public partial class BlackBoxServer
                 }).Where(l => l[map ? "relatedJob" : "relatedMap"].Type != JTokenType.Null));
                 if (!map)
                     o["allocatedUsers"] = new JArray(Rows("allocations").Where(a => (long) a["jobId"] == (long) r["id"])
-                        .Select(a => Find("users", (long) a["userId"])).Where(u => u != null).Select(u => UserOut(u, "AppUser")));
+                        .Select(a => (a, u: Find("users", (long) a["userId"]))).Where(au => au.u != null)
+                        .Select(au => { var user = UserOut(au.u, "AppUser"); user["associationDate"] = au.a["associationDate"]; return user; }));
                 break;
         }
         return o;
@@ -744,9 +745,11 @@ public partial class BlackBoxServer
         R("PUT", "/api/teams/{teamId}/jobs/{jobId}/allocated-users", x =>
         {
             var job = Get("jobs", x.L("jobId"));
-            foreach (var a in Rows("allocations").Where(a => (long) a["jobId"] == x.L("jobId")).ToList()) a.Remove();
+            var previous = Rows("allocations").Where(a => (long) a["jobId"] == x.L("jobId")).ToList();
+            previous.ForEach(a => a.Remove());
             foreach (var u in x.Body?["userIds"] ?? new JArray())
-                Add("allocations", new JObject { ["jobId"] = x.L("jobId"), ["userId"] = u, ["teamId"] = x.L("teamId") });
+                Add("allocations", new JObject { ["jobId"] = x.L("jobId"), ["userId"] = u, ["teamId"] = x.L("teamId"),
+                    ["associationDate"] = previous.FirstOrDefault(a => (long) a["userId"] == (long) u)?["associationDate"] ?? DateTime.UtcNow });
             job["status"] = (x.Body?["userIds"] as JArray)?.Count > 0 ? "ALLOCATED" : "SCHEDULED";
             return AllocatedOut(job);
         });
