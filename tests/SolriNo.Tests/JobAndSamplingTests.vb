@@ -91,4 +91,27 @@ Public Class JobAndSamplingTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub JobsByFieldOperatorListsTheChosenOperatorsJobs()
+        Dim c = OpenFarm(Of FieldContext)("Hill Farm Ltd", "Home Farm", "Long Field", 1)
+        Try
+            Dim plan = JobBuilder.UploadSampleJob(c.Customer, c.Farm, c.Field, New List(Of SamplePointLatLng) From {New SamplePointLatLng(-1.0 + 50 * DLon, 52.0 + 50 * DLat, "1")}, "Grid Based")
+            ' Allocated to the signed-in user, as the job grid's Job Allocation dialog saves it.
+            Dim who = CoreSecurity.LoggedInUserContext
+            BlackBoxAPI.jobUserAllocationControllerApi.UpdateJobAllocations(c.Team.Id, plan.Id, New UpdateJobAllocationDTO(plan.Id, New List(Of Long) From {who.Id}))
+            Dim listed As New List(Of String)
+            Dialogs.OnShown(Of JobsByFieldOpDialog)(Sub(dialog)
+                                                       dialog.AllocatedUserList.Controls.OfType(Of Button)().Single(Function(b) b.Text = who.FirstName & " " & who.LastName).PerformClick()
+                                                       listed.AddRange(dialog.GetAll(dialog.JobFieldList, GetType(CheckBox)).Select(Function(box) box.Text))
+                                                       dialog.CancelButton.PerformClick()
+                                                   End Sub)
+            c.Main.MainLayout1.mainView.JobsByFieldOpButton.PerformClick()
+
+            ' The field, the job type's label and the day it was allocated.
+            Assert.Matches("^Long Field \(Sample \w+\) " & Date.Today.ToString("dd/MM/yyyy") & "$", listed.Single())
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
 End Class
