@@ -16,11 +16,8 @@ Public Class FieldOpConfigView
     End Sub
 
     Private Sub FieldOpCardClicked(sender As ConfigCard, e As EventArgs)
+        ' The listed operators carry their teams, which the settings form needs.
         Dim fieldOp As AppUserWithMoreDetailDTO = sender.Tag
-        ' The settings form needs the operator's teams, which only the detailed user carries.
-        Dim detailResponse = ExceptionHandling.HandleRequest(Of Object)(Function() BlackBoxAPI.appUserControllerApi.GetUserById(fieldOp.Id, "com.alririagps.blackboxapi.model.appuser.AppUserWithMoreDetailDTO"), Nothing, True, True)
-        If Not detailResponse.isSuccessful Then Return
-        Dim detailedFieldOp As AppUserWithMoreDetailDTO = detailResponse.getData
-        ConfigViewHelper.FindConfigView(Me).ShowFormView(New FieldOpSettingsForm(detailedFieldOp), "Field Operator Settings", {"Configuration", "Field Operators"}, False, False, Nothing, True, True, True)
+        ConfigViewHelper.FindConfigView(Me).ShowFormView(New FieldOpSettingsForm(fieldOp), "Field Operator Settings", {"Configuration", "Field Operators"}, False, False, Nothing, True, True, True)
     End Sub
 End Class
