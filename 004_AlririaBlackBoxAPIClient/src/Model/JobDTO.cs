@@ -81,11 +81,9 @@ namespace Alriria.BlackBoxAPI.Client.Model
 
             _5 = 5,
 
-            [EnumMember(Value = "IMPORTED_PRESCRIPTION")]
-            ImportedPrescription = 4,
+            ImportedPrescription = 5,
 
-            [EnumMember(Value = "QUOTE")]
-            Quote = 7,
+            Quote = 2,
 
             [EnumMember(Value = "TRAMLINE_FROM_VRX")]
             TramlineFromVRX = 8,
@@ -111,8 +109,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
             [EnumMember(Value = "PLANTING")]
             PLANTING = 15,
 
-            [EnumMember(Value = "SEEDING")]
-            SEEDING = 16,
+            SEEDING = 2,
 
             [EnumMember(Value = "SPRAYING")]
             SPRAYING = 17,
