@@ -56,7 +56,8 @@ Public Module BackEnd
                                               form.LoginButton.PerformClick()
                                           End Sub)
             SolriNo.My.MyProject.Forms.LoginForm.ShowDialog()
-            Assert.Equal(who.Id, CoreSecurity.LoggedInUserContext.Id)
+            ' The context above is set for the logout, so the form's sign-in shows in the account it keeps for the SOAP side.
+            Assert.Equal(email, SolriNo.Settings.username)
         End If
         CoreSecurity.GetLicensedModules()
         CoreSecurity.FetchGroupSettings()
