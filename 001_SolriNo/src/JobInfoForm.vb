@@ -51,6 +51,8 @@ Public Class JobInfoForm
         ' the sub-form before the other inputs are filled.
         buildJobTypeDropDown()
         initPlannedRadio()
+        BBCoreWSHelper.UpdateListOfOperators()
+        BBCoreWSHelper.UpdateListOfVehicles()
         buildOperatorDropDown()
         buildVehicleDropDown()
         buildImplementDropDown()

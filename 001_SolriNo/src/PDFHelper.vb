@@ -78,7 +78,7 @@ Public Class PDFHelper
         stringFormat.Alignment = StringAlignment.Near
         stringFormat.LineAlignment = StringAlignment.Near
 
-        Dim stringSize As SizeF = mypdf.MeasureString(Text, New Drawing.Font(FontName, TextHeight, FontStyle.Regular, GraphicsUnit.Point), 500)
+        Dim stringSize As SizeF = mypdf.MeasureString(Text, New Drawing.Font(FontName, TextHeight, FontStyle.Bold, GraphicsUnit.Point), 500)
         ' margin is the absolute x of the left edge, not an offset from the centre as in
         ' DrawRightText.
         mypdf.DrawString(Text, New Drawing.Font(FontName, TextHeight, FontStyle.Bold, GraphicsUnit.Point), New SolidBrush(TextColor), New RectangleF(margin, YPos, stringSize.Width, stringSize.Height + 10), 0, stringFormat)
@@ -92,7 +92,7 @@ Public Class PDFHelper
         stringFormat.Alignment = StringAlignment.Near
         stringFormat.LineAlignment = StringAlignment.Near
 
-        Dim stringSize As SizeF = mypdf.MeasureString(Text, New Drawing.Font(FontName, TextHeight, FontStyle.Regular, GraphicsUnit.Point), 500)
+        Dim stringSize As SizeF = mypdf.MeasureString(Text, New Drawing.Font(FontName, TextHeight, FontStyle.Bold, GraphicsUnit.Point), 500)
         mypdf.DrawString(Text, New Drawing.Font(FontName, TextHeight, FontStyle.Bold, GraphicsUnit.Point), New SolidBrush(TextColor), New RectangleF(XPos, YPos, stringSize.Width, stringSize.Height + 10), 0, stringFormat)
 
 

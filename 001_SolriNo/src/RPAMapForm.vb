@@ -61,8 +61,8 @@ Public Class RPAMapForm
         Me.Dock = DockStyle.Fill
         AddBoundariesToMap()
         BuildRPATable()
-        ' The customer tree stays disabled while this step is shown and is re-enabled only after a
-        ' completed import.
+        ' The customer tree stays disabled while this step is shown and is re-enabled when the
+        ' wizard closes.
         frmMain.MainLayout1.mainView.CustomerView.TreeCustomerList.Enabled = False
     End Sub
     ''' <summary>

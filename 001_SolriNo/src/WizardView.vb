@@ -82,10 +82,12 @@ Public Class WizardView
     End Sub
 
     ''' <summary>
-    ''' Closes the wizard: every page is removed and disposed and the owner shows its own view again.
+    ''' Closes the wizard: every page is removed and disposed, the customer tree that the field pages
+    ''' disabled is enabled again and the owner shows its own view again.
     ''' </summary>
     Public Sub CloseAllForms()
         RemoveForms()
+        frmMain.MainLayout1.mainView.CustomerView.EnableTree()
         forms.Clear()
         currentIndex = -1
         wizardData.Clear()

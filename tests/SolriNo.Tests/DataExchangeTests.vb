@@ -406,6 +406,8 @@ Public Class DataExchangeTests
 
             Assert.True(shape.PWShapePolygons.Single().PWShapePoints.Count >= 4)
             Assert.Contains("""Boundaries""", File.ReadAllText(FileHelper.TemplateFolder & "ShapeExport.tem"))
+            ' The fields page disabled the customer tree; the closed wizard gives it back.
+            Assert.True(c.Main.MainLayout1.mainView.CustomerView.TreeCustomerList.Enabled)
         Finally
             c.Main.Dispose()
         End Try

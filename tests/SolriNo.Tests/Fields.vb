@@ -33,15 +33,16 @@ Public Module Fields
     End Function
 
     ''' <summary>
-    ''' Signs a new paid user in, shows the main window, adds a customer, a farm (in hectares) and a
-    ''' field as the user does once the window is up, shows them with the tree's Refresh and selects
-    ''' the farm.
+    ''' Signs a new paid user in, shows the main window, adds a customer, a farm (in hectares, with
+    ''' the postcode given as Add Farm sends it) and a field as the user does once the window is up,
+    ''' shows them with the tree's Refresh and selects the farm.
     ''' </summary>
-    Public Function OpenFarm(Of T As {FieldContext, New})(customerName As String, farmName As String, fieldName As String, area As Double) As T
+    Public Function OpenFarm(Of T As {FieldContext, New})(customerName As String, farmName As String, fieldName As String, area As Double, Optional postCode As String = Nothing) As T
         Dim c As New T With {.Team = SignIn().Teams.First()}
         c.Main = BackEnd.OpenMain()
         c.Customer = BlackBoxAPI.customerControllerApi.AddCustomer(c.Team.Id, New NewCustomerDTO() With {.Name = customerName})
-        c.Farm = BlackBoxAPI.farmControllerApi.AddFarm(c.Team.Id, c.Customer.Id, New NewFarmDTO(name:=farmName, defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES))
+        c.Farm = BlackBoxAPI.farmControllerApi.AddFarm(c.Team.Id, c.Customer.Id, New NewFarmDTO(name:=farmName, defaultAreaUnit:=FarmDTO.DefaultAreaUnitEnum.HECTARES,
+            address:=If(postCode Is Nothing, Nothing, New NewAddressDTO("", "", "", "", "", Nothing, postCode))))
         c.Field = BlackBoxAPI.fieldControllerApi.AddField(c.Team.Id, c.Farm.Id, FieldHandler.BuildNewFieldDTO(fieldName, area))
         c.Farm = BlackBoxAPI.farmControllerApi.GetFarmById(c.Team.Id, c.Farm.Id)
         Dim tree = c.Main.MainLayout1.mainView.CustomerView

@@ -16,9 +16,10 @@ Public Class JobRecordTests
     Private Shared Function AddJobTo(ByRef main As frmMain, ByRef cropping As CroppingField, jobType As JobTypeValue, Optional product As RecordingWS.NewProductDTO = Nothing) As JobInfoForm
         Dim c = RecordingAndDialogTests.OpenFarm()
         main = c.Main
-        BBCoreWSHelper.UpdateListOfOperators()
-        BBCoreWSHelper.AddOperator("Sam Driver")
-        BBCoreWSHelper.UpdateListOfOperators()
+        ' The company's operator, added on the SOAP side by another client; the program's SOAP session is the user's own.
+        Dim core = EndPoints.GetBlackBoxCoreService()
+        core.AddOperator(BBCoreWSHelper.APIKey, core.LoginNew(BBCoreWSHelper.APIKey, SolriNo.Settings.username, SolriNo.Settings.password, False, False), "Sam Driver")
+        BBCoreWSHelper.UserGuid = ""
         If product IsNot Nothing Then ProductWS.AddProduct(product)
         Dim season = RecordingAndDialogTests.SelectFieldInSeason(c)
         cropping = FieldInfoWS.AddCroppingField(CustomerStore.IdGuid(c.Field.Id), FieldInfoWS.GetCrops().First().guid.ToString(), 5, season.Guid.ToString(), True, Date.Today, Nothing, "")

@@ -351,9 +351,8 @@ Public Class MapEditTests
     Public Sub SamplePlanFromAZoneMapHasOnePointPerZoneAndIsLinkedToIt()
         Dim c = OpenField(MapDTO.MapTypeEnum.WorkingBoundary)
         Try
-            ' A zone grid of the field's west and east halves, as the server keeps them.
-            Dim files = MapBuilder.BuildZonePWXML(c.Customer, c.Farm, c.Field, Halves())
-            Dim zoneGrid = APIFileIO.AddMapJobAndFiles(c.Customer, c.Field, files, MapDTO.MapTypeEnum.combinezonegrid, 0, IO.Path.GetFileNameWithoutExtension(files.First))
+            ' A zone map of the field's west and east halves, stored as the zone map editor stores it.
+            Dim zoneMap = MapBuilder.UploadZoneMap(c.Customer, c.Farm, c.Field, Halves())
 
             Dialogs.OnShown(Of frmCreateSamplePlan)(Sub(form)
                                                        form.rbZoneMap.Checked = True
@@ -362,13 +361,15 @@ Public Class MapEditTests
                                                    End Sub)
             c.View.SamplePlanToolStripMenuItem.PerformClick()
             Application.DoEvents()
-            ' The new plan opens in the point editor; leaving it keeps the stored plan.
-            Application.OpenForms.OfType(Of frmEditPointJob)().Single(Function(f) f.Visible).btnCancel.PerformClick()
+            ' The new plan opens in the point editor, linked to the zone map; leaving it keeps the stored plan.
+            Dim editor = Application.OpenForms.OfType(Of frmEditPointJob)().Single(Function(f) f.Visible)
+            Assert.Equal(zoneMap.Id, CType(editor.LinkedZoneMapComboBox.SelectedItem, KeyValuePair(Of MapDTO, String)).Key.Id)
+            editor.btnCancel.PerformClick()
             Application.DoEvents()
 
             Dim plan = BlackBoxAPI.jobControllerApi.GetJobsByFieldId(c.Team.Id, c.Field.Id).Single()
             Assert.Equal("From Zone Map", plan.Description)
-            Assert.Equal(zoneGrid.Id, plan.AssociatedMaps.Single().RelatedMap.Id)
+            Assert.Equal(zoneMap.Id, plan.AssociatedMaps.Single().RelatedMap.Id)
             Dim points = StoredJobPoints(c, plan)
             Assert.Equal(2L, points.PWXMLPointCount)
             Dim lons = Enumerable.Range(0, 2).Select(Function(i) points.PWXMLPoints(i).Longitude).OrderBy(Function(l) l).ToList()

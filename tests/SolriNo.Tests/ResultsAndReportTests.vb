@@ -61,7 +61,7 @@ Public Class ResultsAndReportTests
     End Sub
 
     ''' <summary>The text of a PDF, read by pdftotext.</summary>
-    Private Shared Function PdfText(pdf As String) As String
+    Friend Shared Function PdfText(pdf As String) As String
         Dim info As New Diagnostics.ProcessStartInfo("pdftotext", """" & pdf.Replace("\"c, Path.DirectorySeparatorChar) & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Using run = Diagnostics.Process.Start(info)
             Dim text = run.StandardOutput.ReadToEnd()

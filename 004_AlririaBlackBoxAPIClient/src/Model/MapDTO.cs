@@ -84,8 +84,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
             [EnumMember(Value = "POINT_FILE")]
             PointFile = 8,
 
-            [EnumMember(Value = "COMBINE_ZONE_GRID")]
-            combinezonegrid = 9,
+            combinezonegrid = 7,
 
             [EnumMember(Value = "APPLIED")]
             APPLIED = 10,
