@@ -19,7 +19,6 @@ Public Class JobRecordTests
         ' The company's operator, added on the SOAP side by another client; the program's SOAP session is the user's own.
         Dim core = EndPoints.GetBlackBoxCoreService()
         core.AddOperator(BBCoreWSHelper.APIKey, core.LoginNew(BBCoreWSHelper.APIKey, SolriNo.Settings.username, SolriNo.Settings.password, False, False), "Sam Driver")
-        BBCoreWSHelper.UserGuid = ""
         If product IsNot Nothing Then ProductWS.AddProduct(product)
         Dim season = RecordingAndDialogTests.SelectFieldInSeason(c)
         cropping = FieldInfoWS.AddCroppingField(CustomerStore.IdGuid(c.Field.Id), FieldInfoWS.GetCrops().First().guid.ToString(), 5, season.Guid.ToString(), True, Date.Today, Nothing, "")
