@@ -362,7 +362,9 @@ public partial class BlackBoxServer
         var rec = Rows("bands").FirstOrDefault(b => (long) b["groupId"] == groupId && (string) b["kind"] == kind)
                   ?? Add("bands", new JObject { ["groupId"] = groupId, ["kind"] = kind });
         rec["values"] = values;
-        return values;
+        // An empty list resets the group's bands: the defaults are answered now and on later reads.
+        if (values?.HasValues != true) rec.Remove();
+        return Bands(groupId, kind);
     }
 
     private JToken TestItem(long id) => refData["testItems"].FirstOrDefault(t => (long) t["id"] == id);
@@ -482,12 +484,13 @@ public partial class BlackBoxServer
         return SummaryOut(rec);
     }
 
-    /// <summary>The index of the highest band whose value (its lower bound) the value reaches: "2-" and "2+" count as 2.</summary>
+    /// <summary>The index of the highest band whose value (its lower bound) the value reaches: "2+" counts as 2, "2-" as -2.</summary>
     private static double SoilIndex(JToken bands, double value)
     {
         var sorted = bands.OrderByDescending(b => (double) b["value"]).ToList();
         var band = sorted.FirstOrDefault(b => value >= (double) b["value"]) ?? sorted.Last();
-        return double.TryParse(new string(((string) band["index"] ?? "").TakeWhile(char.IsDigit).ToArray()), out var index) ? index : 0.0;
+        var index = double.TryParse(new string(((string) band["index"] ?? "").TakeWhile(char.IsDigit).ToArray()), out var i) ? i : 0.0;
+        return ((string) band["index"] ?? "").EndsWith("-") ? -index : index;
     }
 
     private JObject AllocatedOut(JObject job)
@@ -775,6 +778,9 @@ public partial class BlackBoxServer
             var ids = (x.Body?["jobAllocationIds"] ?? new JArray()).Select(i => (long) i).ToList();
             var gone = Rows("allocations").Where(a => (long) a["userId"] == x.L("userId") && (ids.Contains((long) a["id"]) || ids.Contains((long) a["jobId"]))).ToList();
             gone.ForEach(a => a.Remove());
+            // A job whose last allocation is removed is scheduled again, as the PUT of allocated users does.
+            foreach (var job in gone.Select(a => Find("jobs", (long) a["jobId"])).Where(j => j != null && !Rows("allocations").Any(a => (long) a["jobId"] == (long) j["id"])))
+                job["status"] = "SCHEDULED";
             return gone.Count > 0;
         });
 

@@ -302,4 +302,25 @@ Public Class AccountAndSettingsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ResetToDefaultShowsTheDefaultBandsAndColourBandingsOpensAgain()
+        Dim main = OpenMain()
+        Try
+            Dim config = OpenSettings(main, main.MainLayout1.configView.ColourBandingsButton)
+            AnswerMessageBox(DialogResult.Yes)
+            Form(Of PhMappingSettingsView)(config).ResetButton.PerformClick()
+            Assert.Equal(7, Form(Of PhMappingSettingsView)(config).phDataGrid.Rows.Count)
+            ClickLink(Page(Of ColourBandingsView)(config).FilterLinksView.GetFilterLinks().Single(Function(l) l.Text = "Phosphorus"))
+            AnswerMessageBox(DialogResult.Yes)
+            Form(Of PSoilBandsView)(config).ResetButton.PerformClick()
+            Assert.Equal(6, Form(Of PSoilBandsView)(config).pDataGrid.Rows.Count)
+            ' Colour Bandings opens again (from another page) on the reset pH bands.
+            config.MachineryButton.PerformClick()
+            config.ColourBandingsButton.PerformClick()
+            Assert.Equal(7, Form(Of PhMappingSettingsView)(config).phDataGrid.Rows.Count)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
 End Class

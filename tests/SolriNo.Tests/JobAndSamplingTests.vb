@@ -114,4 +114,28 @@ Public Class JobAndSamplingTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub UnallocatedSamplePlanIsListedAsSampleLocationsAgain()
+        Dim c = OpenFarm(Of FieldContext)("Hill Farm Ltd", "Home Farm", "Long Field", 1)
+        Try
+            Dim plan = JobBuilder.UploadSampleJob(c.Customer, c.Farm, c.Field, New List(Of SamplePointLatLng) From {New SamplePointLatLng(-1.0 + 50 * DLon, 52.0 + 50 * DLat, "1")}, "Grid Based")
+            Dim who = CoreSecurity.LoggedInUserContext
+            BlackBoxAPI.jobUserAllocationControllerApi.UpdateJobAllocations(c.Team.Id, plan.Id, New UpdateJobAllocationDTO(plan.Id, New List(Of Long) From {who.Id}))
+            c.Main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+            Application.DoEvents()
+            Dialogs.OnShown(Of JobsByFieldOpDialog)(Sub(dialog)
+                                                       dialog.AllocatedUserList.Controls.OfType(Of Button)().Single(Function(b) b.Text = who.FirstName & " " & who.LastName).PerformClick()
+                                                       CType(dialog.GetAll(dialog.JobFieldList, GetType(CheckBox)).Single(), CheckBox).Checked = True
+                                                       AnswerMessageBox(DialogResult.Yes)
+                                                       dialog.UnallocateButton.PerformClick()
+                                                   End Sub)
+            c.Main.MainLayout1.mainView.JobsByFieldOpButton.PerformClick()
+
+            ' The job grid, refreshed as the dialog closes, lists the plan as planned sample locations.
+            Assert.Equal("Sample Locations", c.Main.MainLayout1.mainView.JobGrid.Rows(0).Cells(1).Value)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
 End Class

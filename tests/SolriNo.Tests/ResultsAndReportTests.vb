@@ -330,26 +330,29 @@ Public Class ResultsAndReportTests
     End Sub
 
     <Fact>
-    Public Sub DetailedPReportDrawsTheFieldsPMapWithItsIndexBands()
+    Public Sub DetailedKReportDrawsTheFieldsKMapWithItsIndexBands()
         Dim c = OpenFieldWithPlan()
         Try
-            Dim points = NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (8 + i * 3).ToString())).ToList()
-            Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(c.Customer.Team.Id, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 2)}, c.Plan.Id, "P"))
+            ' K from 140 to 170 mg/l, all in the group's "2-" band (121 to 180).
+            Dim points = NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (140 + i * 2).ToString())).ToList()
+            Dim result = BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(c.Customer.Team.Id, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 3)}, c.Plan.Id, "K"))
             BuildMaps.Init()
-            BuildMaps.ProcessNutrient(c.Customer, c.Farm, c.Field, c.Plan, result.ResultTestItems(0), True, False, "P", 0, Nothing)
+            BuildMaps.ProcessNutrient(c.Customer, c.Farm, c.Field, c.Plan, result.ResultTestItems(0), True, False, "K", 0, Nothing)
             BuildMaps.Final(c.Customer)
             Dim templates = FileHelper.TemplateFolder & "PKReport.json"
             If File.Exists(templates) Then File.Delete(templates)
             Dim wizard = ReportTests.ClickTile(c.Main, "PKFarmReportTable")
             Dim options = wizard.FormPanel.Controls.OfType(Of FarmSoilReportOptions)().Single()
-            options.pCheckBox.Checked = True
+            options.kCheckBox.Checked = True
             options.FieldNutrientStatusCheckBox.Checked = True
-            AnswerInputBox("Options", "Field P")
+            AnswerInputBox("Options", "Field K")
             wizard.NextButton.PerformClick()
             Application.DoEvents()
-            ' The map's legend lists the group's P index bands, read at the start.
+            ' The map's legend lists the group's K index bands, read at the start, and the map's
+            ' average index is named as its band is.
             Dim text = PdfText(ReportTests.BuildAndCloseReport(wizard))
             Assert.Contains("PPM-mg/l", text)
+            Assert.Contains("Avg: 2-", text)
         Finally
             c.Main.Dispose()
         End Try
