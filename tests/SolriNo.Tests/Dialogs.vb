@@ -13,7 +13,8 @@ Public Module Dialogs
                                        box.DialogResult = DialogResult.OK
                                        Return
                                    End If
-                                   Dim shown = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                   ' Mono shows a form Visible while its Load runs, and a Load that pumps messages runs this timer: act once it has loaded.
+                                   Dim shown = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso CBool(GetType(Form).GetField("is_loaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                                    If shown Is Nothing Then Return
                                    timer.Stop()
                                    timer.Dispose()
