@@ -273,9 +273,10 @@ Partial Public Class MainView
     Public Sub ResizeJobGrid()
         JobGrid.Top = toolJob.Height
         ' The grid sits under the toolbar inside Panel2. For example, a panel 300 high with a
-        ' 25-high toolbar leaves 275 for the grid.
-        JobGrid.Height = SplitContainer3.Panel2.Height - toolJob.Height
-        JobGrid.Width = SplitContainer3.Panel2.Width
+        ' 25-high toolbar leaves 275 for the grid. Panel2's Size is read, since Mono's SplitterPanel
+        ' gives Width and Height 0 while hidden (the Mapping tab behind Field Records).
+        JobGrid.Height = SplitContainer3.Panel2.Size.Height - toolJob.Height
+        JobGrid.Width = SplitContainer3.Panel2.Size.Width
         ' ResizeJobGrid can run before SetupJobGrid has built any columns, because render resizes
         ' before UpdateMainForm and Resize events can fire early.
         If JobGrid.Columns.Count > 0 Then

@@ -114,6 +114,37 @@ Public Class AccountAndSettingsTests
     End Sub
 
     <Fact>
+    Public Sub LeavingAccountSettingsAfterDrawingABoundaryOnFieldRecords()
+        Dim c = OpenFarm(Of FieldContext)("Hill Farm Ltd", "Vale Farm", "Top Field", 1)
+        Try
+            Dim view = c.Main.MainLayout1.mainView
+            view.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+            view.tabMain.SelectedTab = view.tabFieldRecords
+            Application.DoEvents()
+            view.RecordingLayout.Controls.OfType(Of FieldRecordingView)().First().DrawBoundaryButton.PerformClick()
+            Dim draw = view.RecordingLayout.formView.formContent.Controls.OfType(Of AddFieldBoundaryForm)().Single()
+            Dim map = draw.MapPanel.Controls.OfType(Of GMap.NET.WindowsForms.GMapControl)().Single()
+            draw.DrawButton.PerformClick()
+            For Each corner In {New Double() {0, 0}, New Double() {100, 0}, New Double() {100, 100}, New Double() {0, 100}}
+                MapEditTests.ClickMap(map, corner(0), corner(1))
+            Next
+            MapEditTests.ClickMap(map, 0, 0, hover:=True)
+            draw.SaveBoundaryButton.PerformClick()
+            Dim config = OpenSettings(c.Main, c.Main.MainLayout1.configView.TemplateButton)
+            config.ConfigPanel.Controls.OfType(Of TemplateView)().Single().MainTemplateView.Controls.OfType(Of SoilAnalysisTemplateView)().Single().AddTemplateButton.PerformClick()
+            Dim add = Form(Of AddSoilAnalysisTemplate)(config)
+            add.TemplateNameInput.Text = "Standard"
+            add.AvailableTestItemsBox.SelectedIndex = 0
+            add.AddTestItemButton.PerformClick()
+            config.formView.SaveButton.PerformClick()
+            config.CancelButton.PerformClick()
+            Assert.Equal(view.SplitContainer3.Panel2.Size.Width, view.JobGrid.Width)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OnlyGroupAdminsChangeFieldOperatorAndGroupSettings()
         Dim main = OpenMain(standardUser:=True)
         Try
@@ -164,6 +195,26 @@ Public Class AccountAndSettingsTests
             Form(Of EditMachineryForm)(config).MachineNameInput.Text = "Spreader 2"
             config.formView.SaveButton.PerformClick()
             Assert.Equal("Spreader 2", BlackBoxAPI.machineControllerApi.QueryMachinesByGroupId(groupId, TemplateHandler.GetPageableByName(0, 100), Nothing).Content.Single().Name)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaveStaysInItsBarAfterGroupSettingsAndAnAddedInput()
+        Dim main = OpenMain()
+        Try
+            Dim config = OpenSettings(main, main.MainLayout1.configView.GroupSettingsButton)
+            config.InputsButton.PerformClick()
+            Page(Of InputConfigView)(config).AddInputButton.PerformClick()
+            Dim bar = config.formView.ButtonPanel
+            Assert.InRange(config.formView.SaveButton.Right, 0, bar.ClientSize.Width)
+            Dim add = Form(Of AddInputForm)(config)
+            add.InputNameInput.Text = "Calcium lime"
+            add.LimeNVInput.Value = 52
+            config.formView.SaveButton.PerformClick()
+            config.ColourBandingsButton.PerformClick()
+            Assert.InRange(config.formView.SaveButton.Right, 0, bar.ClientSize.Width)
         Finally
             main.Dispose()
         End Try

@@ -77,7 +77,7 @@ Public Class MapEditTests
     ''' As above on the given map; hover first moves the mouse there (over a marker); a drop point
     ''' (metres east, north) drags there with the button held before the release.
     ''' </summary>
-    Private Shared Sub ClickMap(map As GMap.NET.WindowsForms.GMapControl, east As Double, north As Double, Optional hover As Boolean = False, Optional drop As Double() = Nothing)
+    Friend Shared Sub ClickMap(map As GMap.NET.WindowsForms.GMapControl, east As Double, north As Double, Optional hover As Boolean = False, Optional drop As Double() = Nothing)
         map.Position = New GMap.NET.PointLatLng(52.0 + 50 * DLat, -1.0 + 50 * DLon)
         map.Zoom = 17
         Dim local = map.FromLatLngToLocal(New GMap.NET.PointLatLng(52.0 + north * DLat, -1.0 + east * DLon))
