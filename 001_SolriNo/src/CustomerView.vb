@@ -1256,9 +1256,9 @@ Public Class CustomerView
 
     Private Sub FarmContextMenu_Opened(sender As ContextMenuStrip, e As EventArgs) Handles FarmContextMenu.Opened, FieldContextMenu.Opened
         If InteractingWithUnlicensedNode Then
-            ' Escape closes the menu straight away, which raises the Closed event. The upgrade
+            ' Closing the menu straight away raises the Closed event. The upgrade
             ' prompt for an unlicensed farm or field is shown there instead of the menu.
-            My.Computer.Keyboard.SendKeys("{ESC}")
+            sender.Close()
         End If
     End Sub
 

@@ -181,7 +181,7 @@ Public Class KSoilBandsView
             kBandValues(e.RowIndex).Index = kDataGrid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
         End If
         ' The grid is rebuilt so the max column of the row below follows the new min.
-        renderGrid(kBandValues)
+        BeginInvoke(New MethodInvoker(Sub() renderGrid(kBandValues))) ' once the grid has ended the edit: it still uses the rows a rebuild replaces
         IsForm_Validate()
     End Sub
 

@@ -172,7 +172,7 @@ Public Class MgSoilBandsView
 
         ' The grid is rebuilt from the list because each max and the read-only last row depend on
         ' the neighbouring rows.
-        renderGrid(mgBandValues)
+        BeginInvoke(New MethodInvoker(Sub() renderGrid(mgBandValues))) ' once the grid has ended the edit: it still uses the rows a rebuild replaces
         validate()
     End Sub
     ''' <summary>

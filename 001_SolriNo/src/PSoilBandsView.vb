@@ -169,7 +169,7 @@ Public Class PSoilBandsView
         End If
 
         ' The grid is re-rendered so every max column is recomputed from the edited minimums.
-        renderGrid(pBandValues)
+        BeginInvoke(New MethodInvoker(Sub() renderGrid(pBandValues))) ' once the grid has ended the edit: it still uses the rows a rebuild replaces
         IsForm_Validate()
     End Sub
 

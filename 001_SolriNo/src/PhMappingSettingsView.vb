@@ -162,7 +162,7 @@ Public Class PhMappingSettingsView
             phBandValues(e.RowIndex).Value = phDataGrid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
             ' The whole grid is rebuilt because one changed value also moves the range shown on
             ' the row below.
-            renderGrid(phBandValues)
+            BeginInvoke(New MethodInvoker(Sub() renderGrid(phBandValues))) ' once the grid has ended the edit: it still uses the rows a rebuild replaces
             IsForm_Validate()
         End If
     End Sub

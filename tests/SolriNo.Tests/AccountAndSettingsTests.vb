@@ -302,4 +302,23 @@ Public Class AccountAndSettingsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AnEditedBandMinimumRecomputesTheRangeBelow()
+        Dim main = OpenMain()
+        Try
+            Dim bandings = Page(Of ColourBandingsView)(OpenSettings(main, main.MainLayout1.configView.ColourBandingsButton))
+            ClickLink(bandings.FilterLinksView.GetFilterLinks().Single(Function(link) link.Text = "Potassium"))
+            Dim grid = bandings.MainBandingsView.Controls.OfType(Of FormView)().Single().formContent.Controls.OfType(Of KSoilBandsView)().Single().kDataGrid
+            ' The user types 250 over the second band's minimum (241) and presses Return (WM_KEYDOWN).
+            grid.CurrentCell = grid(0, 1)
+            grid.BeginEdit(True)
+            grid.EditingControl.Text = "250"
+            grid.EditingControl.PreProcessMessage(Message.Create(grid.EditingControl.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero))
+            Application.DoEvents()
+            Assert.Equal("249", grid(1, 2).Value)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
 End Class

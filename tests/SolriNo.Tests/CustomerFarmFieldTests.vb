@@ -307,6 +307,28 @@ Public Class CustomerFarmFieldTests
     End Sub
 
     <Fact>
+    Public Sub RightClickOnAFarmBeyondThePlanClosesItsMenuAndOffersTheUpgrade()
+        Dim main = OpenMain()
+        Try
+            Dim made = AddCustomerFarmField(main)
+            BlackBoxAPI.farmControllerApi.AddFarm(Team().Id, made.Item1.Id, New NewFarmDTO(name:="Newer"))
+            Server.SetPlanLimits(CoreSecurity.LoggedInUserContext.Company.Id, 1, 100000)
+            ' Expanding the customer again loads its farms, the newer one beyond the plan.
+            Tree(main).Nodes(0).Collapse()
+            Dim farm = SelectNode(main, "Brook Farms").Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text.StartsWith("Newer"))
+            Dim texts As New List(Of String)
+            AnswerMessageBox(DialogResult.No, texts)
+            ' A right-click on the farm, as the tree reports it.
+            GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Tree(main), {New TreeNodeMouseClickEventArgs(farm, MouseButtons.Right, 1, farm.Bounds.X + 5, farm.Bounds.Y + 2)})
+            Application.DoEvents()
+            Assert.False(main.MainLayout1.mainView.CustomerView.FarmContextMenu.Visible)
+            Assert.Contains("edit this farm", texts.Single())
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AreaLimitRefusesAFieldThatTakesTheAccountOverItsWorkingArea()
         Dim main = OpenMain()
         Try

@@ -21,7 +21,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Initializes a new instance of the <see cref="MgSoilBandDTO" /> class.
         /// </summary>
-        public MgSoilBandDTO(string colour = default(string), string index = default(string), double? value = default(double?))
+        public MgSoilBandDTO(string colour = default(string), string index = default(string), double value = default(double))
         {
             this.Colour = colour;
             this.Index = index;
@@ -44,6 +44,6 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// Gets or Sets Value
         /// </summary>
         [DataMember(Name = "value", EmitDefaultValue = false)]
-        public double? Value { get; set; }
+        public double Value { get; set; }
     }
 }
