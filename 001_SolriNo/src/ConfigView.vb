@@ -177,12 +177,10 @@ Public Class ConfigView
         formView.titleLabel.TextAlign = Global.System.Drawing.ContentAlignment.MiddleLeft
         formView.titleLabel.Padding = New System.Windows.Forms.Padding(12, 0, 0, 0)
 
-        ' Placed (and so sized) before Cancel is hidden, as ShowFormView does: Mono's anchors move no
-        ' hidden button, so a Cancel hidden first kept its place in the unplaced view's width.
-        ConfigPanel.Controls.Add(formView)
         ' Unlike ShowFormView, this page hides cancel and cannot be closed.
         formView.hideCancelButton()
         formView.SetCanClose(False)
+        ConfigPanel.Controls.Add(formView)
     End Sub
 
     Private Sub InputsButton_Click(sender As Object, e As EventArgs) Handles InputsButton.Click

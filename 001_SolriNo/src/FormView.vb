@@ -8,6 +8,8 @@ Public Class FormView
     Private control As HasForms
     Private canSave As Boolean
     Private canClose As Boolean
+    ' Mono lays out no hidden control: while Cancel is hidden, Save stands in its place and keeps it.
+    Private cancelHidden As Boolean
 
 
     Public Sub New()
@@ -96,10 +98,13 @@ Public Class FormView
 
     Public Sub hideCancelButton()
         Me.CancelButton.Hide()
-        SaveButton.Location = New System.Drawing.Point(Me.CancelButton.Location.X, Me.CancelButton.Location.Y)
+        If Not cancelHidden Then SaveButton.Location = New System.Drawing.Point(Me.CancelButton.Location.X, Me.CancelButton.Location.Y)
+        cancelHidden = True
     End Sub
 
     Public Sub showCancelButton()
+        If cancelHidden Then Me.CancelButton.Location = SaveButton.Location
+        cancelHidden = False
         Me.CancelButton.Show()
         ' Places Save 10 pixels left of Cancel. For example, Cancel at X 1439 and Save width 108
         ' put Save at 1321.
