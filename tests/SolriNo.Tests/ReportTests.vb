@@ -86,31 +86,6 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub DetailedSoilReportHeaderHoldsTheFarmsWholePostcode()
-        Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0, "SY1 1AA")
-        Try
-            MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
-            AddResultWithSummary(c.Customer, c.Field, "P", "18")
-            If File.Exists(FileHelper.TemplateFolder & "PKReport.json") Then File.Delete(FileHelper.TemplateFolder & "PKReport.json")
-            c.Main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
-            Application.DoEvents()
-            Dim wizard = ClickTile(c.Main, "PKFarmReportTable")
-            Dim options = wizard.FormPanel.Controls.OfType(Of FarmSoilReportOptions)().Single()
-            options.pCheckBox.Checked = True
-            options.FarmMapCheckBox.Checked = True
-            AnswerInputBox("Options", "Postcode")
-            wizard.NextButton.PerformClick()
-            Application.DoEvents()
-            ' The header line, drawn bold, ends with the whole postcode.
-            Assert.Contains("Hill Farm, SY1 1AA", ResultsAndReportTests.PdfText(BuildAndCloseReport(wizard)))
-            ' The wizard's Cancel closed it; the fields page had disabled the customer tree.
-            Assert.True(c.Main.MainLayout1.mainView.CustomerView.TreeCustomerList.Enabled)
-        Finally
-            c.Main.Dispose()
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub PhSummaryReportFallsBackToTheWorkingBoundaryWithoutAContour()
         Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
         Dim main = c.Main

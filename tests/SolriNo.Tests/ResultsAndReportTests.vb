@@ -15,7 +15,7 @@ Public Class ResultsAndReportTests
     ''' template and P and K fertilisers, and selects the field in the customer tree.
     ''' </summary>
     Friend Shared Function OpenFieldWithPlan() As FieldContext
-        Dim c = OpenFarm(Of FieldContext)("Results Farms Ltd", "Vale Farm", "Top Field", 1)
+        Dim c = OpenFarm(Of FieldContext)("Results Farms Ltd", "Vale Farm", "Top Field", 1, "SY1 1AA")
         MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Square(), MapDTO.MapTypeEnum.WorkingBoundary)
         Dim boundary = MapHandler.GetAllWorkingBoundariesForField(c.Customer, c.Field).Single()
         MapHandler.GetMissingMapFiles(c.Customer, boundary)
@@ -61,7 +61,7 @@ Public Class ResultsAndReportTests
     End Sub
 
     ''' <summary>The text of a PDF, read by pdftotext.</summary>
-    Friend Shared Function PdfText(pdf As String) As String
+    Private Shared Function PdfText(pdf As String) As String
         Dim info As New Diagnostics.ProcessStartInfo("pdftotext", """" & pdf.Replace("\"c, Path.DirectorySeparatorChar) & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Using run = Diagnostics.Process.Start(info)
             Dim text = run.StandardOutput.ReadToEnd()
@@ -353,6 +353,10 @@ Public Class ResultsAndReportTests
             Dim text = PdfText(ReportTests.BuildAndCloseReport(wizard))
             Assert.Contains("PPM-mg/l", text)
             Assert.Contains("Avg: 2-", text)
+            ' The header line, drawn bold, ends with the farm's whole postcode.
+            Assert.Contains("Vale Farm, SY1 1AA", text)
+            ' The wizard's Cancel closed it; the fields page had disabled the customer tree.
+            Assert.True(c.Main.MainLayout1.mainView.CustomerView.TreeCustomerList.Enabled)
         Finally
             c.Main.Dispose()
         End Try
