@@ -29,6 +29,8 @@ Partial Class FarmRecordingView
         Me.DuplicateFarmButton = New System.Windows.Forms.Button()
         Me.FieldsListView = New System.Windows.Forms.ListView()
         Me.SharesPanel = New System.Windows.Forms.Panel()
+        Me.JobsLabel = New System.Windows.Forms.Label()
+        Me.JobsListView = New System.Windows.Forms.ListView()
         Me.SharesPanel.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -72,7 +74,7 @@ Partial Class FarmRecordingView
         'FieldsListView
         '
         Me.FieldsListView.Location = New System.Drawing.Point(12, 210)
-        Me.FieldsListView.Size = New System.Drawing.Size(560, 180)
+        Me.FieldsListView.Size = New System.Drawing.Size(560, 120)
         Me.FieldsListView.View = System.Windows.Forms.View.Details
         Me.FieldsListView.FullRowSelect = True
         Me.FieldsListView.Columns.Add("Field", 220)
@@ -82,10 +84,34 @@ Partial Class FarmRecordingView
         '
         'SharesPanel
         '
-        Me.SharesPanel.Location = New System.Drawing.Point(12, 400)
-        Me.SharesPanel.Size = New System.Drawing.Size(760, 190)
+        Me.SharesPanel.Location = New System.Drawing.Point(12, 488)
+        Me.SharesPanel.Size = New System.Drawing.Size(760, 110)
         Me.SharesPanel.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.SharesPanel.Name = "SharesPanel"
+        '
+        'JobsLabel
+        '
+        Me.JobsLabel.Location = New System.Drawing.Point(12, 338)
+        Me.JobsLabel.Size = New System.Drawing.Size(560, 18)
+        Me.JobsLabel.Name = "JobsLabel"
+        '
+        'JobsListView
+        '
+        Me.JobsListView.Location = New System.Drawing.Point(12, 358)
+        Me.JobsListView.Size = New System.Drawing.Size(760, 120)
+        Me.JobsListView.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.JobsListView.View = System.Windows.Forms.View.Details
+        Me.JobsListView.FullRowSelect = True
+        Me.JobsListView.Columns.Add("Field", 110)
+        Me.JobsListView.Columns.Add("Job type", 100)
+        Me.JobsListView.Columns.Add("Status", 70)
+        Me.JobsListView.Columns.Add("Date", 80)
+        Me.JobsListView.Columns.Add("Operator", 90)
+        Me.JobsListView.Columns.Add("Product", 90)
+        Me.JobsListView.Columns.Add("Rate", 70)
+        Me.JobsListView.Columns.Add("Total", 70)
+        Me.JobsListView.Columns.Add("Reason", 70)
+        Me.JobsListView.Name = "JobsListView"
         '
         'FarmRecordingView
         '
@@ -96,6 +122,8 @@ Partial Class FarmRecordingView
         Me.Controls.Add(Me.DuplicateFarmButton)
         Me.Controls.Add(Me.FieldsListView)
         Me.Controls.Add(Me.SharesPanel)
+        Me.Controls.Add(Me.JobsLabel)
+        Me.Controls.Add(Me.JobsListView)
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Size = New System.Drawing.Size(800, 600)
@@ -114,4 +142,6 @@ Partial Class FarmRecordingView
     Friend WithEvents DuplicateFarmButton As System.Windows.Forms.Button
     Friend WithEvents FieldsListView As System.Windows.Forms.ListView
     Friend WithEvents SharesPanel As System.Windows.Forms.Panel
+    Friend WithEvents JobsLabel As System.Windows.Forms.Label
+    Friend WithEvents JobsListView As System.Windows.Forms.ListView
 End Class

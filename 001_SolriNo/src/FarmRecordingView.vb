@@ -2,9 +2,9 @@ Imports Alriria.BlackBoxAPI.Client.Model
 
 ''' <summary>
 ''' Field Records page for a selected farm: its details and fields, the farm's data shares
-''' (FarmSharesView), and Edit Farm, Add Field and Duplicate Farm. Edit and Add go through the
-''' customer tree's menu actions; duplicating adds a farm, so it meets the same farm limit as Add
-''' Farm.
+''' (FarmSharesView), its job records in the recording crop season, and Edit Farm, Add Field and
+''' Duplicate Farm. Edit and Add go through the customer tree's menu actions; duplicating adds a
+''' farm, so it meets the same farm limit as Add Farm.
 ''' </summary>
 Public Class FarmRecordingView
     Implements CanRender
@@ -38,6 +38,18 @@ Public Class FarmRecordingView
             item.SubItems.Add(If(field.MapReference, ""))
             FieldsListView.Items.Add(item)
         Next
+
+        ' The farm's job records are listed for the crop season chosen for recording (Tools, Crop Season).
+        Dim season As CropSeason = CropSeasonStore.GetCropSeasonStateForForm(FieldRecordingView.CropSeasonFormName)
+        JobsLabel.Text = If(season Is Nothing, "Job records (choose a crop season under Tools)", "Job records for " & season.Name)
+        JobsListView.Items.Clear()
+        If season IsNot Nothing Then
+            For Each job As JobInfoForFarm In If(JobRecordingWS.GetJobsForFarm(CustomerStore.IdGuid(farm.Id), season.Id), New List(Of JobInfoForFarm))
+                Dim jobItem As New ListViewItem(job.croppingFieldName)
+                jobItem.SubItems.AddRange({job.jobTypeValue, job.status, job.endDate.ToShortDateString(), job.operatorName, job.productName, job.rate, job.total, job.reason})
+                JobsListView.Items.Add(jobItem)
+            Next
+        End If
 
         ' Shares are listed for farms owned here, not for farms received through a share.
         If customer.FromShare Then

@@ -31,6 +31,8 @@ Partial Class FieldRecordingView
         Me.AddCroppingButton = New System.Windows.Forms.Button()
         Me.CroppingLabel = New System.Windows.Forms.Label()
         Me.CroppingGrid = New System.Windows.Forms.DataGridView()
+        Me.JobRecordsLabel = New System.Windows.Forms.Label()
+        Me.JobRecordsGrid = New System.Windows.Forms.DataGridView()
         Me.SuspendLayout()
         '
         'TitleLabel
@@ -95,7 +97,7 @@ Partial Class FieldRecordingView
         'CroppingGrid
         '
         Me.CroppingGrid.Location = New System.Drawing.Point(12, 232)
-        Me.CroppingGrid.Size = New System.Drawing.Size(700, 250)
+        Me.CroppingGrid.Size = New System.Drawing.Size(700, 150)
         Me.CroppingGrid.AllowUserToAddRows = False
         Me.CroppingGrid.AllowUserToDeleteRows = False
         Me.CroppingGrid.ReadOnly = True
@@ -108,6 +110,30 @@ Partial Class FieldRecordingView
         Me.CroppingGrid.Columns.Add(New System.Windows.Forms.DataGridViewLinkColumn() With {.Name = "JobColumn", .HeaderText = "Jobs"})
         Me.CroppingGrid.Name = "CroppingGrid"
         '
+        'JobRecordsLabel
+        '
+        Me.JobRecordsLabel.Text = "Job records"
+        Me.JobRecordsLabel.Location = New System.Drawing.Point(12, 392)
+        Me.JobRecordsLabel.Size = New System.Drawing.Size(560, 18)
+        Me.JobRecordsLabel.Name = "JobRecordsLabel"
+        '
+        'JobRecordsGrid
+        '
+        Me.JobRecordsGrid.Location = New System.Drawing.Point(12, 414)
+        Me.JobRecordsGrid.Size = New System.Drawing.Size(700, 170)
+        Me.JobRecordsGrid.AllowUserToAddRows = False
+        Me.JobRecordsGrid.AllowUserToDeleteRows = False
+        Me.JobRecordsGrid.ReadOnly = True
+        Me.JobRecordsGrid.RowHeadersVisible = False
+        Me.JobRecordsGrid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.JobRecordsGrid.Columns.Add("JobCropColumn", "Crop")
+        Me.JobRecordsGrid.Columns.Add("JobTypeColumn", "Job type")
+        Me.JobRecordsGrid.Columns.Add("StatusColumn", "Status")
+        Me.JobRecordsGrid.Columns.Add("DateColumn", "Date")
+        Me.JobRecordsGrid.Columns.Add("OperatorColumn", "Operator")
+        Me.JobRecordsGrid.Columns.Add(New System.Windows.Forms.DataGridViewLinkColumn() With {.Name = "EditJobColumn", .HeaderText = ""})
+        Me.JobRecordsGrid.Name = "JobRecordsGrid"
+        '
         'FieldRecordingView
         '
         Me.Controls.Add(Me.TitleLabel)
@@ -119,6 +145,8 @@ Partial Class FieldRecordingView
         Me.Controls.Add(Me.AddCroppingButton)
         Me.Controls.Add(Me.CroppingLabel)
         Me.Controls.Add(Me.CroppingGrid)
+        Me.Controls.Add(Me.JobRecordsLabel)
+        Me.Controls.Add(Me.JobRecordsGrid)
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Size = New System.Drawing.Size(800, 600)
@@ -137,4 +165,6 @@ Partial Class FieldRecordingView
     Friend WithEvents AddCroppingButton As System.Windows.Forms.Button
     Friend WithEvents CroppingLabel As System.Windows.Forms.Label
     Friend WithEvents CroppingGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents JobRecordsLabel As System.Windows.Forms.Label
+    Friend WithEvents JobRecordsGrid As System.Windows.Forms.DataGridView
 End Class

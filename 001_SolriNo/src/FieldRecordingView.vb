@@ -14,6 +14,8 @@ Public Class FieldRecordingView
     Public Const CropSeasonFormName As String = "Recording"
 
     Private croppingFields As New List(Of CroppingField)
+    ' The job records listed, each with its cropping.
+    Private jobRecords As New List(Of KeyValuePair(Of CroppingField, JobInfo))
 
     Public Sub New()
         ' This call is required by the designer.
@@ -49,13 +51,15 @@ Public Class FieldRecordingView
     End Sub
 
     ''' <summary>
-    ''' Croppings are listed for the crop season chosen for recording (Tools, Crop Season). With no
-    ''' season chosen the list stays empty.
+    ''' Croppings and their job records are listed for the crop season chosen for recording (Tools,
+    ''' Crop Season). With no season chosen the lists stay empty.
     ''' </summary>
     Private Sub RenderCroppings(field As FieldDTO)
         Dim season As CropSeason = CropSeasonStore.GetCropSeasonStateForForm(CropSeasonFormName)
         CroppingGrid.Rows.Clear()
         croppingFields = New List(Of CroppingField)
+        JobRecordsGrid.Rows.Clear()
+        jobRecords = New List(Of KeyValuePair(Of CroppingField, JobInfo))
         AddCroppingButton.Enabled = season IsNot Nothing AndAlso Not field.IsUnlicensed.GetValueOrDefault()
         If season Is Nothing Then
             CroppingLabel.Text = "Croppings (choose a crop season under Tools)"
@@ -68,6 +72,10 @@ Public Class FieldRecordingView
         For Each cropping As CroppingField In croppingFields
             Dim cropName As String = If(cropping.crop Is Nothing, "", cropping.crop.cropName)
             CroppingGrid.Rows.Add(cropName, cropping.cropArea.ToString("0.00"), cropping.getPlannedDate(), cropping.getActualDate(), "Add job")
+            For Each record As JobInfo In If(JobRecordingWS.GetJobRecordingsByCroppingField(cropping.guid), New List(Of JobInfo))
+                jobRecords.Add(New KeyValuePair(Of CroppingField, JobInfo)(cropping, record))
+                JobRecordsGrid.Rows.Add(cropName, record.jobTypeValue, record.status, record.endDate, record.operatorName, record.canEdit)
+            Next
         Next
     End Sub
 
@@ -124,5 +132,17 @@ Public Class FieldRecordingView
         If e.ColumnIndex <> CroppingGrid.Columns("JobColumn").Index Then Return
         Dim cropping As CroppingField = croppingFields(e.RowIndex)
         frmMain.MainLayout1.mainView.RecordingLayout.showFormView(New JobInfoForm(cropping), "Add Job", {TitleLabel.Text, "Add Job"}, True, True)
+        ' A job record is deleted once saved, from Edit Job.
+        frmMain.MainLayout1.mainView.RecordingLayout.formView.hideDeleteButton()
+    End Sub
+
+    ''' <summary>
+    ''' The last column opens the job record in that row for editing.
+    ''' </summary>
+    Private Sub JobRecordsGrid_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles JobRecordsGrid.CellContentClick
+        If e.RowIndex < 0 OrElse e.RowIndex >= jobRecords.Count Then Return
+        If e.ColumnIndex <> JobRecordsGrid.Columns("EditJobColumn").Index Then Return
+        Dim record = jobRecords(e.RowIndex)
+        frmMain.MainLayout1.mainView.RecordingLayout.showFormView(New JobInfoForm(record.Key, record.Value.jobId), "Edit Job", {TitleLabel.Text, "Edit Job"}, True, True)
     End Sub
 End Class

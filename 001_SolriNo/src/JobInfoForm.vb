@@ -1,6 +1,7 @@
 Public Class JobInfoForm
     Inherits UserControl
     Implements IsForm
+    Implements IsDeleteableForm
 
     Private formValidatorMain As FormValidation
     Private croppingField As CroppingField
@@ -315,6 +316,15 @@ Public Class JobInfoForm
 
         'Save
         JobRecordingWS.UpdateJobRecord(Me.croppingField.guid, jobInfoRecord)
+        Return True
+    End Function
+
+    'Delete Job Info - EDIT
+    Public Function Delete() As Boolean Implements IsDeleteableForm.Delete
+        If MessageBox.Show("You are about to delete a job record. This action cannot be undone. Are you sure you want to delete the job?", "Warning", MessageBoxButtons.YesNo) = DialogResult.No Then
+            Return False
+        End If
+        JobRecordingWS.DeleteJobRecord(Me.jobInfoRecord.jobId, Me.jobInfoRecord.id)
         Return True
     End Function
 

@@ -61,6 +61,8 @@ Public Class RecordingLayout
         End If
         formView.SetTitle(title)
         formView.SetControlStyle(False, showButtons, showHeader)
+        ' A saved form returns to the page of the selection.
+        formView.SetCanClose(True)
         formView.Show()
     End Sub
 

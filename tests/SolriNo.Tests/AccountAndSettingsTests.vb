@@ -375,6 +375,27 @@ Public Class AccountAndSettingsTests
     End Sub
 
     <Fact>
+    Public Sub SavedPhosphorusBandsOpenAgainWithTheBottomBandAtZero()
+        Dim main = OpenMain()
+        Try
+            Dim config = OpenSettings(main, main.MainLayout1.configView.ColourBandingsButton)
+            ClickLink(Page(Of ColourBandingsView)(config).FilterLinksView.GetFilterLinks().Single(Function(l) l.Text = "Phosphorus"))
+            Form(Of PSoilBandsView)(config).pDataGrid(0, 1).Value = "50"
+            Application.DoEvents()
+            ' "Are you sure?" and "P bands saved".
+            AnswerMessageBox(DialogResult.OK, count:=2)
+            config.formView.SaveButton.PerformClick()
+            config.MachineryButton.PerformClick()
+            config.ColourBandingsButton.PerformClick()
+            ClickLink(Page(Of ColourBandingsView)(config).FilterLinksView.GetFilterLinks().Single(Function(l) l.Text = "Phosphorus"))
+            Dim grid = Form(Of PSoilBandsView)(config).pDataGrid
+            Assert.Equal({"71", "50", "0"}, {grid(0, 0).Value, grid(0, 1).Value, grid(0, 5).Value})
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AnEditedBandMinimumRecomputesTheRangeBelow()
         Dim main = OpenMain()
         Try

@@ -46,14 +46,19 @@ Public Module Dialogs
         timer.Start()
     End Sub
 
-    ''' <summary>Answers the next message box (Mono's MessageBox is a Form) and keeps its text.</summary>
-    Public Sub AnswerMessageBox(answer As DialogResult, Optional texts As List(Of String) = Nothing)
+    ''' <summary>Answers the next message boxes (Mono's MessageBox is a Form), one at a time, and keeps their texts.</summary>
+    Public Sub AnswerMessageBox(answer As DialogResult, Optional texts As List(Of String) = Nothing, Optional count As Integer = 1)
         Dim timer As New Timer With {.Interval = 50}
+        Dim answered As Form = Nothing
         AddHandler timer.Tick, Sub()
-                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
+                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm" AndAlso f IsNot answered)
                                    If box Is Nothing Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
+                                   answered = box
+                                   count -= 1
+                                   If count = 0 Then
+                                       timer.Stop()
+                                       timer.Dispose()
+                                   End If
                                    texts?.Add(CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(box)))
                                    box.DialogResult = answer
                                End Sub

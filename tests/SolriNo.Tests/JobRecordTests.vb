@@ -4,8 +4,9 @@ Imports SolriNo
 
 ''' <summary>
 ''' Job records of a cropping (Field Records tab, a cropping's "Add job"): a harvest and the job
-''' types that carry their own inputs (spray and fertiliser products, planting seed), and the job report of
-''' the main view's job toolbar for a job that is not a lime plan.
+''' types that carry their own inputs (spray and fertiliser products, planting seed), records edited and
+''' deleted from the field page's list and listed on the farm page, and the job report of the main view's
+''' job toolbar for a job that is not a lime plan.
 ''' </summary>
 Public Class JobRecordTests
 
@@ -22,16 +23,27 @@ Public Class JobRecordTests
         If product IsNot Nothing Then ProductWS.AddProduct(product)
         Dim season = RecordingAndDialogTests.SelectFieldInSeason(c)
         cropping = FieldInfoWS.AddCroppingField(CustomerStore.IdGuid(c.Field.Id), FieldInfoWS.GetCrops().First().guid.ToString(), 5, season.Guid.ToString(), True, Date.Today, Nothing, "")
-        Dim view = RecordingAndDialogTests.Page(Of FieldRecordingView)(main)
-        view.render()
-        Dim grid = view.CroppingGrid
-        GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns("JobColumn").Index, 0)})
-        Dim form = main.MainLayout1.mainView.RecordingLayout.formView.formContent.Controls.OfType(Of JobInfoForm)().Single()
+        RecordingAndDialogTests.Page(Of FieldRecordingView)(main).render()
+        Return OpenAddJob(main, jobType)
+    End Function
+
+    ''' <summary>Clicks the first cropping's Add job and fills in a planned job of the type by the operator; returns the job form.</summary>
+    Private Shared Function OpenAddJob(main As frmMain, jobType As JobTypeValue) As JobInfoForm
+        ClickCell(RecordingAndDialogTests.Page(Of FieldRecordingView)(main).CroppingGrid, "JobColumn", 0)
+        Dim form = JobForm(main)
         form.JobTypeCombo.SelectedValue = CLng(jobType)
         form.DatePicker.Value = Date.Today.AddDays(1)
         form.OperatorComboBox.SelectedItem = "Sam Driver"
         form.AreaCoveredTextBox.Text = "4"
         Return form
+    End Function
+
+    Private Shared Sub ClickCell(grid As DataGridView, column As String, row As Integer)
+        GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns(column).Index, row)})
+    End Sub
+
+    Private Shared Function JobForm(main As frmMain) As JobInfoForm
+        Return main.MainLayout1.mainView.RecordingLayout.formView.formContent.Controls.OfType(Of JobInfoForm)().Single()
     End Function
 
     ''' <summary>Saves the job form as its Save button does; returns the stored record with its products.</summary>
@@ -49,11 +61,63 @@ Public Class JobRecordTests
             Dim harvest = form.MainLayoutPanel.Controls.OfType(Of HarvestJobFormPartial)().Single()
             harvest.YieldInput.Text = "8.5"
             harvest.TotalAmountInput.Text = "34"
+            Assert.False(main.MainLayout1.mainView.RecordingLayout.formView.DeleteButton.Visible)
             main.MainLayout1.mainView.RecordingLayout.formView.SaveButton.PerformClick()
             Dim stored = JobRecordingWS.GetJobRecordingsByCroppingField(cropping.guid).Single()
             Assert.Equal("Sam Driver", stored.operatorName)
             Assert.Equal(4.0, stored.areaCovered)
             Assert.Equal(8.5, stored.harvestYield)
+            ' Save returns to the field page, which lists the record.
+            Dim view = RecordingAndDialogTests.Page(Of FieldRecordingView)(main)
+            Assert.True(view.Visible)
+            Assert.Equal("Sam Driver", view.JobRecordsGrid.Rows.Cast(Of DataGridViewRow)().Single().Cells("OperatorColumn").Value)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AJobRecordOpenedFromTheFieldPagesListIsEdited()
+        Dim main As frmMain = Nothing, cropping As CroppingField = Nothing
+        AddJobTo(main, cropping, JobTypeValue.OTHER).JobSubType.Text = "Rolling"
+        Try
+            main.MainLayout1.mainView.RecordingLayout.formView.SaveButton.PerformClick()
+            Dim view = RecordingAndDialogTests.Page(Of FieldRecordingView)(main)
+            ClickCell(view.JobRecordsGrid, "EditJobColumn", 0)
+            JobForm(main).NoteTextBox.Text = "Rolled twice"
+            main.MainLayout1.mainView.RecordingLayout.formView.SaveButton.PerformClick()
+            Assert.True(view.Visible)
+            ClickCell(view.JobRecordsGrid, "EditJobColumn", 0)
+            Assert.Equal({"Rolled twice", "Rolling"}, {JobForm(main).NoteTextBox.Text, JobForm(main).JobSubType.Text})
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ADeletedJobRecordLeavesTheFieldsListAndTheFarmPageListsTheOther()
+        Dim main As frmMain = Nothing, cropping As CroppingField = Nothing
+        AddJobTo(main, cropping, JobTypeValue.OTHER).JobSubType.Text = "Rolling"
+        Try
+            main.MainLayout1.mainView.RecordingLayout.formView.SaveButton.PerformClick()
+            OpenAddJob(main, JobTypeValue.OTHER).JobSubType.Text = "Topping"
+            main.MainLayout1.mainView.RecordingLayout.formView.SaveButton.PerformClick()
+            Dim view = RecordingAndDialogTests.Page(Of FieldRecordingView)(main)
+            Assert.Equal(2, view.JobRecordsGrid.Rows.Count)
+            ClickCell(view.JobRecordsGrid, "EditJobColumn", 0)
+            Dim deleted = JobForm(main).JobSubType.Text
+            AnswerMessageBox(DialogResult.Yes)
+            main.MainLayout1.mainView.RecordingLayout.formView.DeleteButton.PerformClick()
+            Assert.True(view.Visible)
+            Dim left = JobRecordingWS.GetJobRecordingsByCroppingField(cropping.guid).Single()
+            Assert.NotEqual(deleted, left.subType)
+            Assert.Equal(1, view.JobRecordsGrid.Rows.Count)
+            ' The farm page lists the record left for the season.
+            Dim customerView = main.MainLayout1.mainView.CustomerView
+            customerView.selectFarmNode(CustomerStoreAPI.GetState.selectedCustomer, CustomerStoreAPI.GetState.selectedFarm)
+            Application.DoEvents()
+            Dim jobs = RecordingAndDialogTests.Page(Of FarmRecordingView)(main).JobsListView.Items.Cast(Of ListViewItem)().Single()
+            Assert.Equal({"Long Meadow", "Other", "Sam Driver"}, {jobs.Text, jobs.SubItems(1).Text, jobs.SubItems(4).Text})
         Finally
             main.Dispose()
         End Try

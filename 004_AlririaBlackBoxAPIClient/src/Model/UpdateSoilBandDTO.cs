@@ -43,7 +43,7 @@ namespace Alriria.BlackBoxAPI.Client.Model
         /// <summary>
         /// Gets or Sets Value
         /// </summary>
-        [DataMember(Name = "value", EmitDefaultValue = false)]
+        [DataMember(Name = "value", EmitDefaultValue = true)]
         public double Value { get; set; }
     }
 }
