@@ -34,6 +34,7 @@ Public Class FertiliserProductFormPartial
         TargetRateInput.Text = ""
         TotalVolumeInput.Text = ""
 
+        fertiliserProducts.Clear()
         FertiliserProductObjectList.SetObjects(Nothing)
 
     End Sub

@@ -168,6 +168,29 @@ Public Class JobRecordTests
     End Sub
 
     <Fact>
+    Public Sub AFertiliserProductTakenOffByAChangeOfJobTypeIsNotSaved()
+        Dim main As frmMain = Nothing, cropping As CroppingField = Nothing
+        Dim form = AddJobTo(main, cropping, JobTypeValue.FERTILISER_APPLICATION, New RecordingWS.NewProductDTO With {.ProductName = "Nitram", .ProductType = RecordingWS.ProductTypes.FERTILISER, .ProductUnit = RecordingWS.ProductUnits.KGS, .NPercent = 34.5})
+        Try
+            Dim fertiliser = form.MainLayoutPanel.Controls.OfType(Of FertiliserProductFormPartial)().Single()
+            fertiliser.ProductComboBox.SelectedIndex = 1
+            fertiliser.TargetRateInput.Text = "150"
+            fertiliser.AddButton.PerformClick()
+            form.JobTypeCombo.SelectedValue = CLng(JobTypeValue.OTHER)
+            form.JobTypeCombo.SelectedValue = CLng(JobTypeValue.FERTILISER_APPLICATION)
+            main.MainLayout1.mainView.RecordingLayout.formView.SaveButton.PerformClick()
+            Assert.Contains("Please add a product for a Fertiliser Application job", form.MainLayoutPanel.Controls.OfType(Of Label)().Select(Function(l) l.Text))
+            Assert.Empty(If(JobRecordingWS.GetJobRecordingsByCroppingField(cropping.guid), New List(Of JobInfo)))
+            fertiliser.ProductComboBox.SelectedIndex = 1
+            fertiliser.TargetRateInput.Text = "80"
+            fertiliser.AddButton.PerformClick()
+            Assert.Equal(80.0, SaveAndRead(main, cropping).jobProducts.Single().rate)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PlantingJobIsStoredWithItsSeed()
         Dim main As frmMain = Nothing, cropping As CroppingField = Nothing
         Dim form = AddJobTo(main, cropping, JobTypeValue.PLANTING)
