@@ -309,7 +309,7 @@ namespace Alriria.BlackBoxAPI.Client.Client
                 }
                 try
                 {
-                    fileName = Path.GetFileName(response.Headers.First(header => header.Name.Equals("content-disposition"))
+                    fileName = Path.GetFileName(response.Headers.First(header => header.Name.Equals("content-disposition", StringComparison.OrdinalIgnoreCase))
                         .Value.Split(';').First(part => part.Contains(" filename="))
                         .Replace("filename=", "").Replace("\"", "").Trim());
                     FileUtils.saveIncomingFileToTemp(stream, response, apiClient);

@@ -59,13 +59,13 @@ namespace Alriria.BlackBoxAPI.Client.Client
         /// <exception cref="FileInvalidException">if the downloaded file fails it's MD5 check</exception>
         public static void saveIncomingFileToTemp(Stream stream, IHttpResponse response, ApiClient apiClient)
         {
-            String filename = response.Headers.First((header => header.Name.Equals("content-disposition")))
+            String filename = response.Headers.First((header => header.Name.Equals("content-disposition", StringComparison.OrdinalIgnoreCase)))
                 .Value.Split(';').First(part => part.Contains(" filename="))
                 .Replace("filename=", "")
                 .Replace("\"", "")
                 .Trim();
 
-            String digest = response.Headers.First((header => header.Name.Equals("digest"))).Value;
+            String digest = response.Headers.First((header => header.Name.Equals("digest", StringComparison.OrdinalIgnoreCase))).Value;
 
             String dir = apiClient.Configuration.TempFolderPath + ApiClient.COMPANY_NAME;
             System.IO.Directory.CreateDirectory(dir);
