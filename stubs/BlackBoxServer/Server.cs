@@ -311,13 +311,13 @@ public partial class BlackBoxServer
         c.Response.OutputStream.Write(bytes, 0, bytes.Length);
     }
 
-    /// <summary>A download as FileUtils checks it: content-disposition and an MD5 digest header.</summary>
+    /// <summary>A download as FileUtils checks it: Content-Disposition and an MD5 Digest header, named as servers write them.</summary>
     private static void SendFile(HttpListenerContext c, string name, byte[] data)
     {
         c.Response.StatusCode = 200;
         c.Response.ContentType = "application/octet-stream";
-        c.Response.AddHeader("content-disposition", "attachment; filename=\"" + name + "\"");
-        c.Response.AddHeader("digest", Md5(data));
+        c.Response.AddHeader("Content-Disposition", "attachment; filename=\"" + name + "\"");
+        c.Response.AddHeader("Digest", Md5(data));
         c.Response.ContentLength64 = data.Length;
         c.Response.OutputStream.Write(data, 0, data.Length);
     }
