@@ -407,7 +407,7 @@ Partial Public Class MainView
         ' first ticked job of any other type turns it False.
         Dim JobisNOTVRTproduct As Boolean = True 'Flag when none is VRTproduct
 
-        ' Both report forms get the same GUID list, so both are cleared before refilling.
+        ' Both report forms get the same file list, so both are cleared before refilling.
         frmJobReportWithMap.SelectedJobGuids.Clear()
         frmJobReportWithVRTMap.SelectedJobGuids.Clear()
 
@@ -415,12 +415,12 @@ Partial Public Class MainView
             If JobGrid.Rows(i).Cells(0).Value = True Then
                 ' The grid holds the map or job itself; the reports read its local file.
                 Dim item As Object = JobGrid.Rows(i).Cells(6).Value
-                Dim jobguid As String = If(TypeOf item Is JobDTO, APIFileIO.GetXMLFilenameForJob(item), APIFileIO.GetXMLFilenameForMap(item))
-                If jobguid <> "" Then
-                    If frmJobReportWithMap.ReadHeader(jobguid).OptypeId <> 7 Then JobisNOTVRTproduct = False
+                Dim fileName As String = If(TypeOf item Is JobDTO, APIFileIO.GetXMLFilenameForJob(item), APIFileIO.GetXMLFilenameForMap(item))
+                If fileName <> "" Then
+                    If frmJobReportWithMap.ReadHeader(fileName).OptypeId <> 7 Then JobisNOTVRTproduct = False
                     'OperationTypeId 7 = lime
-                    frmJobReportWithMap.SelectedJobGuids.Add(jobguid)
-                    frmJobReportWithVRTMap.SelectedJobGuids.Add(jobguid)
+                    frmJobReportWithMap.SelectedJobGuids.Add(fileName)
+                    frmJobReportWithVRTMap.SelectedJobGuids.Add(fileName)
 
                 End If
             End If

@@ -26,7 +26,7 @@ Public Class frmJobReportWithMap
     ''' Draws the title, the map image and one table row per layer file, from its header. With
     ''' withRates the lowest, highest and average zone rate of each job's VRT file is added.
     ''' </summary>
-    Public Shared Sub DrawJobReport(g As Graphics, area As Rectangle, title As String, jobGuids As List(Of String), withRates As Boolean)
+    Public Shared Sub DrawJobReport(g As Graphics, area As Rectangle, title As String, fileNames As List(Of String), withRates As Boolean)
         Using titleFont As New Font("Arial", 16, FontStyle.Bold), textFont As New Font("Arial", 9), boldFont As New Font("Arial", 9, FontStyle.Bold)
             Dim y As Single = area.Top
             g.DrawString(title, titleFont, Brushes.Black, area.Left, y)
@@ -55,12 +55,12 @@ Public Class frmJobReportWithMap
             y += 18
             g.DrawLine(Pens.Black, area.Left, y - 2, area.Right, y - 2)
 
-            For Each jobGuid In jobGuids
-                Dim job As PWXML_HEADER_TYPE = ReadHeader(jobGuid)
+            For Each fileName In fileNames
+                Dim job As PWXML_HEADER_TYPE = ReadHeader(fileName)
                 Dim endOfJob As Date
-                Dim cells As New List(Of String) From {If(Date.TryParse(job.EndOfJob, endOfJob), endOfJob.ToShortDateString, job.EndOfJob), job.FieldName, job.OpTypeName, job.OperatorName, IO.Path.GetFileNameWithoutExtension(jobGuid), job.JobSizeHa.ToString("0.00")}
+                Dim cells As New List(Of String) From {If(Date.TryParse(job.EndOfJob, endOfJob), endOfJob.ToShortDateString, job.EndOfJob), job.FieldName, job.OpTypeName, job.OperatorName, IO.Path.GetFileNameWithoutExtension(fileName), job.JobSizeHa.ToString("0.00")}
                 If withRates Then
-                    Dim rates As List(Of Double) = EditVRTPlanForm.ReadRates(jobGuid)
+                    Dim rates As List(Of Double) = EditVRTPlanForm.ReadRates(fileName)
                     If rates.Count > 0 Then
                         cells.AddRange({rates.Min.ToString("0.##"), rates.Max.ToString("0.##"), rates.Average.ToString("0.##")})
                     Else
