@@ -87,7 +87,7 @@ namespace Alriria.BlackBoxAPI.Client.Client
 
         /// <summary>
         /// Sends a request and returns the response with its data; a method returning Stream downloads
-        /// a file (see StoreDownload). returnType overrides T for the JSON (projections).
+        /// a file (see Download). returnType overrides T for the JSON (projections).
         /// </summary>
         public ApiResponse<T> Execute<T>(string methodName, IRestRequest request, ExceptionFactory exceptionFactory,
             Type returnType = null)
