@@ -96,7 +96,6 @@ Partial Public Class MainView
         Return selectJobTypes
     End Function
     Private Sub ShowContourLegend(selectedMapRows As List(Of DataGridViewRow))
-        'BUG 2101
         For Each theRow As DataGridViewRow In selectedMapRows
             ' Rows are checked again for the tag and the tick, so only ticked Map rows of contour
             ' type open a legend.
@@ -110,7 +109,6 @@ Partial Public Class MainView
     End Sub
 
     Private Sub ShowVRTLegend(selectedJobRows As List(Of DataGridViewRow))
-        'BUG 2101
         For Each theRow As DataGridViewRow In selectedJobRows
             If theRow.Cells(5).Value = "Job" AndAlso theRow.Cells(0).Value Then
                 Dim thisJob As JobDTO = theRow.Cells(6).Value
@@ -174,7 +172,7 @@ Partial Public Class MainView
     End Function
 
     Private Function CanEditSampleJobWithCoreSamples(job As JobDTO) As Boolean
-        'FIX BUG 2004. Adding a check for sample job validity after the edition
+        'Adding a check for sample job validity after the edition
         'Check if there is coresamples
         Dim xmlFileName As String = APIFileIO.GetXMLFilenameForJob(job)
         Dim pwxmlFile As New Alriria.Libraries.PWXML.Win32.PWXML
@@ -314,11 +312,11 @@ Partial Public Class MainView
     End Sub
 
     Private Sub navigateToFieldRecordScreen()  'would like to do something better with MVP
-        'BUG 2105 - check fields exist
+        'check fields exist
         Dim tp As TabPage = frmMain.MainLayout1.mainView.tabFieldRecords
         frmMain.MainLayout1.mainView.tabMain.SelectedTab = tp
         'Set boundary recording screen
-        'BUG 2995 Changing list to prevent exception
+        'Changing list to prevent exception
         If CustomerStoreAPI.GetState().selectedField Is Nothing Then Return
 
         ' Tab page control 0 must be a RecordingLayout. Find searches all nested children, and
@@ -425,7 +423,7 @@ Partial Public Class MainView
                 End If
             End If
         Next
-        'IUR #1838 ZONE MAP AS NOT SPREADABLE FORMAT
+        'ZONE MAP AS NOT SPREADABLE FORMAT
         'No VRT product maps (Lime) selected, Genarating/printing only jobs with images
         If JobisNOTVRTproduct = False Then
             ' The form is disposed after the dialog closes.

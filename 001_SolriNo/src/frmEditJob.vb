@@ -202,7 +202,6 @@ Public Class frmEditJob
         Dim NewWidth As Double = Convert.ToDouble(txtWidth.Text)
         Dim NewLayerName As String = txtLayerName.Text
 
-        'Bug 3101
         If (NewVehicleName.Length > 30) Then
             MsgBox("Vehicle Name must be no more that 30 characters")
         End If
