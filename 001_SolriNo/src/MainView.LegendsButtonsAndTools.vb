@@ -406,8 +406,8 @@ Partial Public Class MainView
         Dim JobisNOTVRTproduct As Boolean = True 'Flag when none is VRTproduct
 
         ' Both report forms get the same file list, so both are cleared before refilling.
-        frmJobReportWithMap.SelectedJobGuids.Clear()
-        frmJobReportWithVRTMap.SelectedJobGuids.Clear()
+        frmJobReportWithMap.SelectedJobFiles.Clear()
+        frmJobReportWithVRTMap.SelectedJobFiles.Clear()
 
         For i As Integer = 0 To JobGrid.Rows.Count - 1
             If JobGrid.Rows(i).Cells(0).Value = True Then
@@ -417,8 +417,8 @@ Partial Public Class MainView
                 If fileName <> "" Then
                     If frmJobReportWithMap.ReadHeader(fileName).OptypeId <> 7 Then JobisNOTVRTproduct = False
                     'OperationTypeId 7 = lime
-                    frmJobReportWithMap.SelectedJobGuids.Add(fileName)
-                    frmJobReportWithVRTMap.SelectedJobGuids.Add(fileName)
+                    frmJobReportWithMap.SelectedJobFiles.Add(fileName)
+                    frmJobReportWithVRTMap.SelectedJobFiles.Add(fileName)
 
                 End If
             End If

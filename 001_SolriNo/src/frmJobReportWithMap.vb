@@ -3,11 +3,11 @@ Imports Alriria.Libraries.PWXML.Win32
 
 ''' <summary>
 ''' Print preview of a one-page job report: the map as the main view drew it (saved by the caller
-''' to mapreport.png in the data folder) and a table of the layers in SelectedJobGuids (the local
+''' to mapreport.png in the data folder) and a table of the layers in SelectedJobFiles (the local
 ''' files of the ticked maps and jobs).
 ''' </summary>
 Public Class frmJobReportWithMap
-    Public SelectedJobGuids As New List(Of String)
+    Public SelectedJobFiles As New List(Of String)
     Public dialog As New ModalHelper(Me) With {.anchorScope = frmMain.MainLayout1.mainView}
 
     Private Sub frmJobReportWithMap_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -18,7 +18,7 @@ Public Class frmJobReportWithMap
     End Sub
 
     Private Sub PrintDocument1_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        DrawJobReport(e.Graphics, e.MarginBounds, "Job Report", SelectedJobGuids, False)
+        DrawJobReport(e.Graphics, e.MarginBounds, "Job Report", SelectedJobFiles, False)
         e.HasMorePages = False
     End Sub
 

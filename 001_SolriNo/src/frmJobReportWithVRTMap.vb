@@ -2,10 +2,10 @@ Imports System.Drawing.Printing
 
 ''' <summary>
 ''' Print preview of a one-page report of VRT (variable-rate) jobs: the map saved by the caller to
-''' mapreport.png and a table of the jobs in SelectedJobGuids with their application rates.
+''' mapreport.png and a table of the jobs in SelectedJobFiles with their application rates.
 ''' </summary>
 Public Class frmJobReportWithVRTMap
-    Public SelectedJobGuids As New List(Of String)
+    Public SelectedJobFiles As New List(Of String)
     Public dialog As New ModalHelper(Me) With {.anchorScope = frmMain.MainLayout1.mainView}
 
     Private Sub frmJobReportWithVRTMap_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -16,7 +16,7 @@ Public Class frmJobReportWithVRTMap
     End Sub
 
     Private Sub PrintDocument1_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        frmJobReportWithMap.DrawJobReport(e.Graphics, e.MarginBounds, "VRT Job Report", SelectedJobGuids, True)
+        frmJobReportWithMap.DrawJobReport(e.Graphics, e.MarginBounds, "VRT Job Report", SelectedJobFiles, True)
         e.HasMorePages = False
     End Sub
 

@@ -229,7 +229,7 @@ Public Class JobRecordTests
             Dim reported As New List(Of String)
             ' The preview's message that there is no printer is answered before the report is read and closed.
             Dialogs.OnShown(Of frmJobReportWithMap)(Sub(report)
-                                         reported.AddRange(report.SelectedJobGuids)
+                                         reported.AddRange(report.SelectedJobFiles)
                                          report.btnClose.PerformClick()
                                      End Sub, okMessageBoxes:=True)
             view.toolJobPrintReport.PerformClick()

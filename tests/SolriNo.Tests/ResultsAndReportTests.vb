@@ -420,7 +420,7 @@ Public Class ResultsAndReportTests
             ' The preview asks the printing system for a printer and says so when there is none:
             ' that message is answered before the report is read and closed.
             Dialogs.OnShown(Of frmJobReportWithVRTMap)(Sub(report)
-                                         reported.AddRange(report.SelectedJobGuids)
+                                         reported.AddRange(report.SelectedJobFiles)
                                          report.btnClose.PerformClick()
                                      End Sub, okMessageBoxes:=True)
             view.toolJobPrintReport.PerformClick()
