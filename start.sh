@@ -3,7 +3,7 @@
 # under Mono. Builds first when nothing is built yet.
 set -euo pipefail
 cd "$(dirname "$0")"
-out=001_SolriNo/src/bin/Debug/net48
+out=SolriNo/bin/Debug/net48
 server=stubs/BlackBoxServer/bin/Debug/net48/BlackBoxServer.exe
 if [ ! -f "$out/SolriNo.exe" ] || [ ! -f "$server" ]; then
   cmake -S stubs/native -B stubs/native/build -DCMAKE_BUILD_TYPE=Release >/dev/null

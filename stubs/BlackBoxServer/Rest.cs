@@ -1,4 +1,4 @@
-// Stand-in for the BlackBox REST API: the routes the 004 client's Api classes send (see their paths),
+// Stand-in for the BlackBox REST API: the routes the REST client's Api classes send (see their paths),
 // on the store of Server.cs. Records are kept as the JSON the client sends and reads (camelCase).
 using System;
 using System.Collections.Generic;

@@ -1,7 +1,7 @@
 // Stand-in for the back-end's SOAP 1.1 web services (BlackBoxCore, BlackBox, Recording, Reporting and
 // DataExchangeImportExport .asmx, namespace http://tempuri.org/, document/literal wrapped): a table of
 // web method -> handler on the same store as the REST side (customers, farms, fields, jobs) and its own
-// records otherwise. Replies are written as the proxies in 001_SolriNo/src read them.
+// records otherwise. Replies are written as the proxies in SolriNo read them.
 using System;
 using System.Collections;
 using System.Collections.Generic;

@@ -1,4 +1,4 @@
-// Stand-in for the gstat program that PWContour (002) and SurfaceMapHelper (001) launch as
+// Stand-in for the gstat program that PWContour and SurfaceMapHelper (SolriNo) launch as
 // "gstat.exe gstat.cmd". It reads the command file forms those callers write, interpolates for
 // real (inverse-distance weighting, or ordinary kriging with the given variogram) and writes
 // result.txt as ReadResultsFromGStat reads it: a header line, then " x y prediction variance".

@@ -1,4 +1,4 @@
-/* Stand-in for the Windows "Distance" DLL that 002's InverseDistance.vb declares: inverse-distance
+/* Stand-in for the Windows "Distance" DLL that the contouring library's InverseDistance.vb declares: inverse-distance
    weighting with power, search radius, nearest-point count, plateau radius and missing value, run
    in a background thread over the grid set by InvDstSetGrid(Ex). */
 #include <stdlib.h>

@@ -1,4 +1,4 @@
-/* Stand-in for the Windows gridding DLLs that 002 declares: shared grid and data handling. */
+/* Stand-in for the Windows gridding DLLs that Alriria.Libraries.PWContour.Win32 declares: shared grid and data handling. */
 #include <stdlib.h>
 #include <string.h>
 #include <math.h>

@@ -1,4 +1,4 @@
-/* Stand-in for the Windows gridding DLLs that 002 (Kriging.vb, InverseDistance.vb) declares:
+/* Stand-in for the Windows gridding DLLs that Alriria.Libraries.PWContour.Win32 (Kriging.vb, InverseDistance.vb) declares:
    shared state of one gridding object (data points, grid, background run) for both libraries. */
 #ifndef SOLRINO_GRID_H
 #define SOLRINO_GRID_H

@@ -1,4 +1,4 @@
-/* Stand-in for the Windows "Kriging" DLL that 002's Kriging.vb declares: ordinary kriging with a
+/* Stand-in for the Windows "Kriging" DLL that the contouring library's Kriging.vb declares: ordinary kriging with a
    variogram model (0 spherical, 1 exponential, 2 gaussian, 3 linear, 4 circular), range and sill
    (nugget c0, partial sill c1; when not set, c0 = 0 and c1 = the variance of the data), over the
    nearest points of each grid node, run in a background thread over the grid set by
