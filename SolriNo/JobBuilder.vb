@@ -10,7 +10,7 @@ Public Class JobBuilder
         pwx.PWXMLHeader.FarmName = Farm.Name
         pwx.PWXMLHeader.FieldId = Field.Id
         pwx.PWXMLHeader.FieldName = Field.Name
-        pwx.PWXMLHeader.OptypeId = 3
+        pwx.PWXMLHeader.OptypeId = OperationType.SOIL_SAMPLES
 
         pwx.PWXMLHeader.OpTypeName = "PointJob"
         pwx.PWXMLHeader.OpSubtypename = SamplePlanName

@@ -1221,7 +1221,7 @@ Public Class MapHelper
                 AddPWXMLBoundary(thispwxml, MainMap)
             End If
 
-            If thispwxml.PWXMLHeader.OptypeId = 3 Then
+            If thispwxml.PWXMLHeader.OptypeId = OperationType.SOIL_SAMPLES Then
                 AddPWXMLPointJob(thispwxml, MainMap)
             End If
 
@@ -1266,7 +1266,7 @@ Public Class MapHelper
         AddPWXMLToMapForJob = Nothing
         If thispwxml.LoadXMLFile(Filename) Then
             thispwxml.ReadWholeJob()
-            If thispwxml.PWXMLHeader.OptypeId = 3 Then
+            If thispwxml.PWXMLHeader.OptypeId = OperationType.SOIL_SAMPLES Then
                 AddPWXMLToMapForJob = AddPWXMLPointJob(thispwxml, JobMap)
             End If
 

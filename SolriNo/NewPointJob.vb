@@ -552,7 +552,7 @@ Public Class NewPointJob
    ' -------------------------------------------------------------------------------------------------
    Public Shared Function BuildXMLForViewing() As Alriria.Libraries.PWXML.Win32.PWXML
       Dim newXML As New Alriria.Libraries.PWXML.Win32.PWXML
-      newXML.PWXMLHeader.OptypeId = 3
+      newXML.PWXMLHeader.OptypeId = OperationType.SOIL_SAMPLES
       newXML.PWXMLHeader.OpTypeName = "PointJob"
       newXML.PWXMLHeader.OpSubtypeId = -1
       newXML.PWXMLHeader.JobSizeHa = 0

@@ -23,7 +23,7 @@ Partial Public Class PWXMLToGeoJson
         If myPWXML.LoadXMLFile(xmlFilename) Then
             myPWXML.ReadWholeJob()
             If myPWXML.PWXMLHeader.OptypeId = 0 Then geoJsonString = BuildGeoJsonBoundary(myPWXML)
-            If myPWXML.PWXMLHeader.OptypeId = 3 Then geoJsonString = BuildGeoJsonPointJob(myPWXML)
+            If myPWXML.PWXMLHeader.OptypeId = OperationType.SOIL_SAMPLES Then geoJsonString = BuildGeoJsonPointJob(myPWXML)
             If myPWXML.PWXMLHeader.OptypeId = 6 Then geoJsonString = BuildGeoJsonZoneMap(myPWXML)
             If myPWXML.PWXMLHeader.OptypeId = 9 Then geoJsonString = BuildGeoJsonContourMap(myPWXML, xmlFilename)
             If myPWXML.PWXMLHeader.OptypeId = 8 Then geoJsonString = BuildGeoJsonECData(myPWXML)

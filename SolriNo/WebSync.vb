@@ -566,7 +566,7 @@ Public Class WebSync
         If myPwXml.LoadXMLFile(filename) Then
             myPwXml.ReadWholeJob()
 
-            If myPwXml.PWXMLHeader.OptypeId = 3 And myPwXml.PWXMLHeader.JobId <> "" Then
+            If myPwXml.PWXMLHeader.OptypeId = OperationType.SOIL_SAMPLES And myPwXml.PWXMLHeader.JobId <> "" Then
                 'This is a sample job with a JobId set
                 'We need to delete it from the Web Service
                 BBCoreWSHelper.DeleteJobByGuid(myPwXml.PWXMLHeader.JobId)
@@ -654,7 +654,7 @@ Public Class WebSync
                 planFile = System.IO.Path.GetFileName(plans(counter))
                 If PWXMLFile.LoadXMLFile(plans(counter)) = True Then
                     PWXMLFile.ReadWholeJob()
-                    If PWXMLFile.PWXMLHeader.OptypeId = 3 Then
+                    If PWXMLFile.PWXMLHeader.OptypeId = OperationType.SOIL_SAMPLES Then
                         sw.WriteLine(PWXMLFile.PWXMLHeader.FarmName)
                         sw.WriteLine(PWXMLFile.PWXMLHeader.FieldName)
                         sw.WriteLine((counter + 1).ToString)

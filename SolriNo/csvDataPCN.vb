@@ -283,7 +283,7 @@ Public Class CSVDataPCN
 
     Public Shared Function ConvertCSVDataToSoilSamplesPwxml() As PWXML
         Dim PWXMLData As New PWXML
-        PWXMLData.PWXMLHeader.OptypeId = 3
+        PWXMLData.PWXMLHeader.OptypeId = OperationType.SOIL_SAMPLES
         PWXMLData.PWXMLHeader.OpTypeName = "PointJob"
 
         PWXMLData.PWXMLHeader.JobId = "-1"

@@ -61,7 +61,7 @@ Public Class frmBuildPlanFromField
         drpSamplePlan.ValueMember = "Value"
         drpSamplePlan.Items.Clear()
         For Cnt = 0 To CustomerData.Jobs.Count - 1
-            If CustomerData.Jobs(Cnt).OperationTypeId = 3 Then 'add all sample plans
+            If CustomerData.Jobs(Cnt).OperationTypeId = OperationType.SOIL_SAMPLES Then 'add all sample plans
                 drpSamplePlan.Items.Add(CustomerData.Jobs(Cnt))
             End If
         Next

@@ -61,7 +61,7 @@ Public Class frmRestoreData
                 ' object into a boundary.
                 thispwxml.WriteXMLDataToDisk(localstoragefolder + IO.Path.GetFileName(xmlfiles(i)), "Core", True, "WT3")
                 ' A 36-character id is the length of a GUID string in 8-4-4-4-12 form.
-                If thispwxml.PWXMLHeader.OptypeId = 3 And fieldid.Length = 36 Then
+                If thispwxml.PWXMLHeader.OptypeId = OperationType.SOIL_SAMPLES And fieldid.Length = 36 Then
                     If IO.File.Exists(inputfolder + fieldid + ".bnd") Then
                         ConvertPointJobToBoundary(inputfolder + fieldid + ".bnd", thispwxml, localstoragefolder, lblRoot.Text + "\ProcessedGUIDs\" + fieldid + ".bnd")
                     End If
