@@ -83,7 +83,7 @@ Public Class CSVImportHelper
             .PWXMLHeader.StartOfJob = .ConvertNowToISODateandTime
             .PWXMLHeader.EndOfJob = .ConvertNowToISODateandTime
             .PWXMLHeader.JobSizeHa = 0
-            .PWXMLHeader.OptypeId = 8
+            .PWXMLHeader.OptypeId = Alriria.Libraries.PWXML.Win32.PWXMLOperationType.POINTVALUES
             .PWXMLHeader.OpTypeName = "PointValues"
             .AddPointValueColumn("wetYield")
             .AddPointValueColumn("dryYield")
@@ -201,7 +201,7 @@ Public Class CSVImportHelper
             .PWXMLHeader.StartOfJob = .ConvertNowToISODateandTime
             .PWXMLHeader.EndOfJob = .ConvertNowToISODateandTime
             .PWXMLHeader.JobSizeHa = 0
-            .PWXMLHeader.OptypeId = 8
+            .PWXMLHeader.OptypeId = Alriria.Libraries.PWXML.Win32.PWXMLOperationType.POINTVALUES
             .PWXMLHeader.OpTypeName = "PointValues"
 
             If template.PColumn > 0 Then .AddPointValueColumn("P")
@@ -275,7 +275,7 @@ Public Class CSVImportHelper
             .PWXMLHeader.StartOfJob = .ConvertNowToISODateandTime
             .PWXMLHeader.EndOfJob = .ConvertNowToISODateandTime
             .PWXMLHeader.JobSizeHa = 0
-            .PWXMLHeader.OptypeId = 8
+            .PWXMLHeader.OptypeId = Alriria.Libraries.PWXML.Win32.PWXMLOperationType.POINTVALUES
             .PWXMLHeader.OpTypeName = "PointValues"
             .AddPointValueColumn("pH")
 

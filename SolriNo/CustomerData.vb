@@ -660,7 +660,7 @@ Public Class CustomerData
         pwxml.PWXMLHeader.FarmName = CustomerData.Customers(CustomerIndex).Farms(FarmIndex).Name
         pwxml.PWXMLHeader.FieldId = CStr(-1)
         pwxml.PWXMLHeader.FieldName = CustomerData.Customers(CustomerIndex).Farms(FarmIndex).Fields(FieldIndex).Name
-        pwxml.PWXMLHeader.OptypeId = 8
+        pwxml.PWXMLHeader.OptypeId = Alriria.Libraries.PWXML.Win32.PWXMLOperationType.POINTVALUES
         pwxml.PWXMLHeader.OpTypeName = "PointValues"
         pwxml.PWXMLHeader.OpTypeTiedToForm = True
 

@@ -621,7 +621,7 @@ Public Class ISOXMLHelper
             ' are written even when this job yields no task.
             customerId = ISOXMLHelper.CheckCustomer(isoxml, pwxmlfile)
             farmId = ISOXMLHelper.CheckFarm(isoxml, pwxmlfile, customerId)
-            If (pwxmlfile.PWXMLHeader.OptypeId = 7) Then
+            If (pwxmlfile.PWXMLHeader.OptypeId = PWXMLOperationType.VARIABLERATEAPPLICATION) Then
                 Dim showVRTPrescription As Boolean = True
                 ' Only Rates(0) of each polygon is checked. showVRTPrescription stays True only
                 ' when every rate is 0, and then no task, field or grid is produced for this job.

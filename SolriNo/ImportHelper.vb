@@ -54,7 +54,7 @@ Public Class ImportHelper
             XMLForExport.ReadXMLReadForm()
             XMLForExport.ReadXMLReadNoteResults()
             XMLForExport.ReadWholeJob()
-            If XMLForExport.PWXMLHeader.OptypeId = 7 Then
+            If XMLForExport.PWXMLHeader.OptypeId = PWXMLOperationType.VARIABLERATEAPPLICATION Then
                 AddVRTRatesToDBase()
                 AddVRTPolygonsToShape()
                 Return True

@@ -158,7 +158,7 @@ Public Class JobBuilder
         pwx.PWXMLHeader.EndOfJob = pwx.ConvertNowToISODateandTime
 
         pwx.PWXMLHeader.JobSizeHa = 0.0
-        pwx.PWXMLHeader.OptypeId = 8
+        pwx.PWXMLHeader.OptypeId = PWXMLOperationType.POINTVALUES
 
         pwx.PWXMLHeader.OpTypeName = "PointValues"
         pwx.PWXMLHeader.OpSubtypename = "EC Data"

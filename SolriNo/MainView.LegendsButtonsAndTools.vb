@@ -415,7 +415,7 @@ Partial Public Class MainView
                 Dim item As Object = JobGrid.Rows(i).Cells(6).Value
                 Dim fileName As String = If(TypeOf item Is JobDTO, APIFileIO.GetXMLFilenameForJob(item), APIFileIO.GetXMLFilenameForMap(item))
                 If fileName <> "" Then
-                    If frmJobReportWithMap.ReadHeader(fileName).OptypeId <> 7 Then JobisNOTVRTproduct = False
+                    If frmJobReportWithMap.ReadHeader(fileName).OptypeId <> Alriria.Libraries.PWXML.Win32.PWXMLOperationType.VARIABLERATEAPPLICATION Then JobisNOTVRTproduct = False
                     'OperationTypeId 7 = lime
                     frmJobReportWithMap.SelectedJobFiles.Add(fileName)
                     frmJobReportWithVRTMap.SelectedJobFiles.Add(fileName)

@@ -1235,12 +1235,12 @@ Public Class MapHelper
             If thispwxml.PWXMLHeader.OptypeId = 6 Then
                 AddPWXMLZoneMap(thispwxml)
             End If
-            If thispwxml.PWXMLHeader.OptypeId = 7 Then
+            If thispwxml.PWXMLHeader.OptypeId = PWXMLOperationType.VARIABLERATEAPPLICATION Then
                 AddPWXMLVRTToMap(thispwxml)
             End If
 
 
-            If thispwxml.PWXMLHeader.OptypeId = 8 Then
+            If thispwxml.PWXMLHeader.OptypeId = PWXMLOperationType.POINTVALUES Then
                 AddPWXMLPointValues(thispwxml, MainMap)
             End If
 
@@ -1271,7 +1271,7 @@ Public Class MapHelper
             End If
 
 
-            If thispwxml.PWXMLHeader.OptypeId = 8 Then
+            If thispwxml.PWXMLHeader.OptypeId = PWXMLOperationType.POINTVALUES Then
                 AddPWXMLToMapForJob = AddPWXMLPointValues(thispwxml, JobMap)
             End If
 

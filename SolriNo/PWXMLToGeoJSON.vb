@@ -26,7 +26,7 @@ Partial Public Class PWXMLToGeoJson
             If myPWXML.PWXMLHeader.OptypeId = OperationType.SOIL_SAMPLES Then geoJsonString = BuildGeoJsonPointJob(myPWXML)
             If myPWXML.PWXMLHeader.OptypeId = 6 Then geoJsonString = BuildGeoJsonZoneMap(myPWXML)
             If myPWXML.PWXMLHeader.OptypeId = 9 Then geoJsonString = BuildGeoJsonContourMap(myPWXML, xmlFilename)
-            If myPWXML.PWXMLHeader.OptypeId = 8 Then geoJsonString = BuildGeoJsonECData(myPWXML)
+            If myPWXML.PWXMLHeader.OptypeId = PWXMLOperationType.POINTVALUES Then geoJsonString = BuildGeoJsonECData(myPWXML)
             If geoJsonString <> "" Then
                 Return SaveGeoJsonFile(geoJsonFilename, geoJsonString)
             End If

@@ -360,7 +360,7 @@ Public Class ShapeImportHelper
         PWXML.PWXMLHeader.StartOfJob = PWXML.ConvertDateToISODateandTime(Now)
         PWXML.PWXMLHeader.EndOfJob = PWXML.ConvertDateToISODateandTime(Now)
         PWXML.PWXMLHeader.JobSizeHa = 0
-        PWXML.PWXMLHeader.OptypeId = 7
+        PWXML.PWXMLHeader.OptypeId = PWXMLOperationType.VARIABLERATEAPPLICATION
         PWXML.PWXMLHeader.OpTypeName = layerName
 
         'load the polygon data
@@ -491,7 +491,7 @@ Public Class ShapeImportHelper
         PWXML.PWXMLHeader.StartOfJob = PWXML.ConvertNowToISODateandTime
         PWXML.PWXMLHeader.EndOfJob = PWXML.ConvertNowToISODateandTime
         PWXML.PWXMLHeader.JobSizeHa = 0
-        PWXML.PWXMLHeader.OptypeId = 8
+        PWXML.PWXMLHeader.OptypeId = PWXMLOperationType.POINTVALUES
         PWXML.PWXMLHeader.OpTypeName = "PointValues"
         PWXML.PWXMLHeader.OpSubtypename = "EC Data"
 
@@ -563,7 +563,7 @@ Public Class ShapeImportHelper
         PWXML.PWXMLHeader.StartOfJob = PWXML.ConvertNowToISODateandTime
         PWXML.PWXMLHeader.EndOfJob = PWXML.ConvertNowToISODateandTime
         PWXML.PWXMLHeader.JobSizeHa = 0
-        PWXML.PWXMLHeader.OptypeId = 8
+        PWXML.PWXMLHeader.OptypeId = PWXMLOperationType.POINTVALUES
         PWXML.PWXMLHeader.OpTypeName = "PointValues"
         PWXML.PWXMLHeader.OpSubtypename = "EMI Data"
 

@@ -323,7 +323,7 @@ Public Class CSVDataPCN
     ''' </summary>
     Public Shared Function ConvertCSVDataToPointDataPwxml(Filename As String) As PWXML
         Dim PWXMLData As New PWXML
-        PWXMLData.PWXMLHeader.OptypeId = 8
+        PWXMLData.PWXMLHeader.OptypeId = PWXMLOperationType.POINTVALUES
         PWXMLData.PWXMLHeader.OpTypeName = "PointValues"
 
         PWXMLData.PWXMLHeader.JobId = "-1"
@@ -364,7 +364,7 @@ Public Class CSVDataPCN
     ''' </summary>
     Public Shared Function ConvertCSVDataToPointDataConductivityPwxml(LongitudeColumn As Int16, LatitudeColumn As Int16, ShallowColumn As Int16, DeepColumn As Int16, AlititudeColumn As Int16) As PWXML
         Dim PWXMLData As New PWXML
-        PWXMLData.PWXMLHeader.OptypeId = 8
+        PWXMLData.PWXMLHeader.OptypeId = PWXMLOperationType.POINTVALUES
         PWXMLData.PWXMLHeader.OpTypeName = "PointValues"
 
         PWXMLData.PWXMLHeader.JobId = "-1"
@@ -402,7 +402,7 @@ Public Class CSVDataPCN
 
     Public Shared Function ConvertCSVDataToGPSLogPwxml(Filename As String) As PWXML
         Dim PWXMLData As New PWXML
-        PWXMLData.PWXMLHeader.OptypeId = 8
+        PWXMLData.PWXMLHeader.OptypeId = PWXMLOperationType.POINTVALUES
         PWXMLData.PWXMLHeader.OpTypeName = "PointValues"
 
         PWXMLData.PWXMLHeader.JobId = "-1"

@@ -83,7 +83,7 @@ Public Class frmBuildPlanFromField
         drpSampleResults.Items.Clear()
         drpSampleResults.Items.Add(dommyRecord)
         For Cnt = 0 To CustomerData.Jobs.Count - 1
-            If CustomerData.Jobs(Cnt).OperationTypeId = 8 Then 'add all sample results
+            If CustomerData.Jobs(Cnt).OperationTypeId = Alriria.Libraries.PWXML.Win32.PWXMLOperationType.POINTVALUES Then 'add all sample results
                 drpSampleResults.Items.Add(CustomerData.Jobs(Cnt))
             End If
         Next

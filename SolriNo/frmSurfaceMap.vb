@@ -96,7 +96,7 @@ Public Class frmSurfaceMap
             xml.ReadWholeJob()
             ' For optype 8 the column list follows ValueNames order, so drpColumns.SelectedIndex
             ' can index each point's Values later. Optype 15 offers only "Altitude".
-            If xml.PWXMLHeader.OptypeId = 8 Then
+            If xml.PWXMLHeader.OptypeId = PWXMLOperationType.POINTVALUES Then
                 For i As Integer = 0 To xml.PWXMLPointValues.ValueCount - 1
                     drpColumns.Items.Add(xml.PWXMLPointValues.ValueNames(i))
                 Next
@@ -113,7 +113,7 @@ Public Class frmSurfaceMap
         Dim xml As Alriria.Libraries.PWXML.Win32.PWXML = New Alriria.Libraries.PWXML.Win32.PWXML
         If xml.LoadXMLFile(FileHelper.LocalStorage & strTempFile) Then 'Loads header info
             xml.ReadWholeJob()
-            If xml.PWXMLHeader.OptypeId = 8 Then
+            If xml.PWXMLHeader.OptypeId = PWXMLOperationType.POINTVALUES Then
                 ' Clearing first leaves only the selected column's points. Other optypes leave
                 ' SourcePoints untouched.
                 SurfaceMapHelper.SourcePoints.Clear()

@@ -83,7 +83,7 @@ Public Class pHMapBuilder
         xml.PWXMLHeader.FarmName = farm.Name
         xml.PWXMLHeader.FieldId = field.Id.ToString
         xml.PWXMLHeader.FieldName = field.Name
-        xml.PWXMLHeader.OptypeId = 8 'pointvalues
+        xml.PWXMLHeader.OptypeId = PWXMLOperationType.POINTVALUES 'pointvalues
         xml.PWXMLHeader.OpTypeName = "PointValues"
         xml.PWXMLHeader.OpTypeTiedToForm = -1
         xml.AddPointValueColumn("pH")
@@ -379,7 +379,7 @@ Public Class pHMapBuilder
         phXML.ReadContourMapJob()
 
         'change some headers so we can use it for limeapplication instead
-        phXML.PWXMLHeader.OptypeId = 7
+        phXML.PWXMLHeader.OptypeId = PWXMLOperationType.VARIABLERATEAPPLICATION
         phXML.PWXMLHeader.OpTypeName = "VRT- Lime"
         phXML.PWXMLHeader.OpSubtypename = "Lime"
 
@@ -708,7 +708,7 @@ Public Class pHMapBuilder
         phXml.ReadContourMapJob()
 
         'change some headers so we can use it for limeapplication instead
-        phXml.PWXMLHeader.OptypeId = 7
+        phXml.PWXMLHeader.OptypeId = PWXMLOperationType.VARIABLERATEAPPLICATION
         phXml.PWXMLHeader.OpTypeName = "VRT- Lime"
         phXml.PWXMLHeader.OpSubtypename = "Lime"
 

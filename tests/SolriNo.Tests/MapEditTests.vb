@@ -137,7 +137,7 @@ Public Class MapEditTests
     Private Shared Function AddVrtPlan(c As FieldWithBoundary) As JobDTO
         Dim pw As New Alriria.Libraries.PWXML.Win32.PWXML
         pw.PWXMLHeader.FieldName = c.Field.Name
-        pw.PWXMLHeader.OptypeId = 7
+        pw.PWXMLHeader.OptypeId = Alriria.Libraries.PWXML.Win32.PWXMLOperationType.VARIABLERATEAPPLICATION
         pw.PWXMLHeader.OpTypeName = "VRT- Potash"
         For Each part In {New With {.West = 0.0, .Rate = 100.0}, New With {.West = 100.0, .Rate = 200.0}}
             Dim poly As Integer = pw.AddShapeVRTPolygon()

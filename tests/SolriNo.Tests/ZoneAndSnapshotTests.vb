@@ -100,7 +100,7 @@ Public Class ZoneAndSnapshotTests
         pw.PWXMLHeader.CustomerName = "Cust"
         pw.PWXMLHeader.FarmName = "Home Farm"
         pw.PWXMLHeader.FieldName = "Long Field"
-        pw.PWXMLHeader.OptypeId = 7
+        pw.PWXMLHeader.OptypeId = PWXMLOperationType.VARIABLERATEAPPLICATION
         pw.PWXMLHeader.OpTypeName = "VRT- Potash"
         For Each part In {New With {.West = 0.0, .Rate = 100.0, .Colour = "FF0000"}, New With {.West = 100.0, .Rate = 200.0, .Colour = "0000FF"}}
             Dim poly As Integer = pw.AddShapeVRTPolygon()
