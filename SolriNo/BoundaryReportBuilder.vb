@@ -117,7 +117,7 @@ Public Class BoundaryReportBuilder
 
         ' Only the column heading label changes; the values are printed as supplied. Any value
         ' other than 2 is labelled as hectares.
-        areaUnit = If(selectedFarm.DefaultAreaUnit = 2, " (ac)", " (ha)")
+        areaUnit = If(selectedFarm.DefaultAreaUnit = FarmDTO.DefaultAreaUnitEnum.ACRES, " (ac)", " (ha)")
 
         SetupDocument()
 

@@ -285,8 +285,8 @@ Public Class DuplicateFarm
 
     ' SizeType 1 feeds FieldArea and SizeType 2 feeds FieldWorkArea; a missing size gives an area
     ' of 0.
-    Dim FieldSize As FieldSizeDTO = field.FieldSizes.Where(Function(size) size.SizeType = 1).FirstOrDefault()
-    Dim FieldWorkSize As FieldSizeDTO = field.FieldSizes.Where(Function(size) size.SizeType = 2).FirstOrDefault()
+    Dim FieldSize As FieldSizeDTO = field.FieldSizes.Where(Function(size) size.SizeType = FieldSizeDTO.SizeTypeEnum.FIELD).FirstOrDefault()
+    Dim FieldWorkSize As FieldSizeDTO = field.FieldSizes.Where(Function(size) size.SizeType = FieldSizeDTO.SizeTypeEnum.WORKING).FirstOrDefault()
 
     newField.MapReference = If(field.MapReference = "", Nothing, field.MapReference)
     newField.FieldArea = If(FieldSize IsNot Nothing, FieldSize.Size, 0)

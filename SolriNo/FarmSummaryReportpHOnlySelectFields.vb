@@ -417,7 +417,7 @@ Public Class FarmSummaryReportpHOnlySelectFields
 
                 ' Find returns Nothing when no size has SizeType 2, and reading Size then throws.
                 ' Rounding is to 3 decimals, for example 12.34567 becomes 12.346.
-                Dim fieldSizeAcres = Math.Round(reportSummary.Field.FieldSizes.Find(Function(size) size.SizeType = 2).Size, 3)
+                Dim fieldSizeAcres = Math.Round(reportSummary.Field.FieldSizes.Find(Function(size) size.SizeType = FieldSizeDTO.SizeTypeEnum.WORKING).Size, 3)
                 Dim field = New pHReportDTO(reportSummary.Field.Id, reportSummary.Field.Name, fieldSizeAcres, boundaryFile)
 
                 field.pH = GetpHResult(reportSummary)

@@ -533,7 +533,7 @@ Public Class ISOXMLExportSelectFields
                     ' boundary. With ExportBoundary off, WorkingBoundary stays Nothing and no
                     ' boundary is downloaded.
                     If exportTemplate.ExportBoundary Then
-                        If map.MapType = 4 Then
+                        If map.MapType = Alriria.BlackBoxAPI.Client.Model.MapDTO.MapTypeEnum.WorkingBoundary Then
                             ' We always want to force a zoom map upload if they want to export the maps.  If the user then does a VRT Ops file upload or
                             ' sampling points are moved manually from the cloud, then the boundary will have to be overwritten by the user
                             isoXMLExportDto.WorkingBoundary = map

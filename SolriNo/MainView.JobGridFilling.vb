@@ -103,7 +103,7 @@ Partial Public Class MainView
         For Each map In FilteredMapList
             ' Boundary files (types 4 and 1, the ones ShowBoundaries draws) are kept out of the
             ' grid.
-            If Not map.MapType = 4 AndAlso Not map.MapType = 1 Then
+            If Not map.MapType = MapDTO.MapTypeEnum.WorkingBoundary AndAlso Not map.MapType = MapDTO.MapTypeEnum.FieldBoundary Then
 
                 JobGrid.Rows.Add(1)
                 ' idx matches the row just added only because the grid is cleared first and not
@@ -188,8 +188,8 @@ Partial Public Class MainView
         ' When no boundary list comes back, overlays are left as they are and the map is not
         ' refreshed.
         If latestBoundaries IsNot Nothing Then
-            Dim workingBoundary As MapDTO = latestBoundaries.Find(Function(map) map.MapType = 4)
-            Dim fieldBoundary As MapDTO = latestBoundaries.Find(Function(map) map.MapType = 1)
+            Dim workingBoundary As MapDTO = latestBoundaries.Find(Function(map) map.MapType = MapDTO.MapTypeEnum.WorkingBoundary)
+            Dim fieldBoundary As MapDTO = latestBoundaries.Find(Function(map) map.MapType = MapDTO.MapTypeEnum.FieldBoundary)
             Dim alreadyZoomedToMap As Boolean = False
 
             If MapViewMenuShowWorkingBoundaries.Checked AndAlso workingBoundary IsNot Nothing Then

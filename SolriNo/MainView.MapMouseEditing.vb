@@ -170,7 +170,7 @@ Partial Public Class MainView
     End Sub
 
     Private Sub UpdateZoneSize()
-        frmEditZoneMap.ZoneSizeText.Text = ZoneMapHelper.FormatPolygonArea(CustomerStoreAPI.GetState().selectedFarm.DefaultAreaUnit = 2, True, MainMapDisplay.currentZoneSize)
+        frmEditZoneMap.ZoneSizeText.Text = ZoneMapHelper.FormatPolygonArea(CustomerStoreAPI.GetState().selectedFarm.DefaultAreaUnit = FarmDTO.DefaultAreaUnitEnum.ACRES, True, MainMapDisplay.currentZoneSize)
     End Sub
 
     Private Sub UpdateRotatedGrid()

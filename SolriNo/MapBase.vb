@@ -494,7 +494,7 @@ Public MustInherit Class MapBase
             Dim boundaryPen As System.Drawing.Pen
             ' A map type of 1 gets a white outline and a half-transparent white fill. Every other
             ' type gets black with half-transparent grey. Alpha 128 is about half opacity.
-            If mapType = 1 Then
+            If mapType = MapDTO.MapTypeEnum.FieldBoundary Then
                 boundaryPen = New Pen(Color.White, 3)
             Else
                 boundaryPen = New Pen(Color.Black, 3)
@@ -502,7 +502,7 @@ Public MustInherit Class MapBase
 
             Dim brush As SolidBrush
 
-            If mapType = 1 Then
+            If mapType = MapDTO.MapTypeEnum.FieldBoundary Then
                 brush = New SolidBrush(Color.FromArgb(128, 255, 255, 255))
             Else
                 brush = New SolidBrush(Color.FromArgb(128, 128, 128, 128))
@@ -599,7 +599,7 @@ Public MustInherit Class MapBase
             Dim boundaryPolygon As New GMapPolygon(pointList, boundaryLayerName)
 
             Dim boundaryPen As System.Drawing.Pen
-            If mapType = 1 Then
+            If mapType = MapDTO.MapTypeEnum.FieldBoundary Then
                 boundaryPen = New Pen(Color.White, 3)
             Else
                 boundaryPen = New Pen(Color.Black, 3)
@@ -607,7 +607,7 @@ Public MustInherit Class MapBase
 
             Dim brush As SolidBrush
 
-            If mapType = 1 Then
+            If mapType = MapDTO.MapTypeEnum.FieldBoundary Then
                 brush = New SolidBrush(Color.FromArgb(128, 255, 255, 255))
             Else
                 brush = New SolidBrush(Color.FromArgb(128, 128, 128, 128))
@@ -1172,7 +1172,7 @@ Public MustInherit Class MapBase
         ' the shape's points.
         If pwShape.PWShapePoints.Count > 0 Then
             If existingBoundaryXMLFilename IsNot Nothing Then
-                AddBoundaryMap(existingBoundaryXMLFilename, 4, tag:=Nothing, showFill:=False)
+                AddBoundaryMap(existingBoundaryXMLFilename, MapDTO.MapTypeEnum.WorkingBoundary, tag:=Nothing, showFill:=False)
             End If
 
             AddShapePoints(pwShape)

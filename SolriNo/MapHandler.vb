@@ -235,8 +235,8 @@ Public Class MapHandler
         Dim fieldMaps As List(Of MapDTO) = GetLatestBoundaryMapFilesForField(customer, field)
 
         ' Find Working Boundary, and if no Working Boundary is found use the Field Boundary
-        Dim workingBoundary As MapDTO = fieldMaps.Find(Function(map) map.MapType = 4)
-        Dim fieldBoundary As MapDTO = fieldMaps.Find(Function(map) map.MapType = 1)
+        Dim workingBoundary As MapDTO = fieldMaps.Find(Function(map) map.MapType = MapDTO.MapTypeEnum.WorkingBoundary)
+        Dim fieldBoundary As MapDTO = fieldMaps.Find(Function(map) map.MapType = MapDTO.MapTypeEnum.FieldBoundary)
 
         If workingBoundary IsNot Nothing Then Return workingBoundary.Id
         If fieldBoundary IsNot Nothing Then Return fieldBoundary.Id

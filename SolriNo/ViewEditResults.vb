@@ -290,7 +290,7 @@ Public Class ViewEditResults
         Dim farmDataShareInfo = CustomerStoreAPI.GetState.selectedFarmDataShareInfo
         ' A share with DataSharePermissionType 1 hides the contour and VR checkboxes through
         ' UpdateControls. No share means full access.
-        Dim farmReadOnly As Boolean? = If(farmDataShareInfo Is Nothing, False, farmDataShareInfo.DataSharePermissionType = 1)
+        Dim farmReadOnly As Boolean? = If(farmDataShareInfo Is Nothing, False, farmDataShareInfo.DataSharePermissionType = FarmDataShareDTO.DataSharePermissionTypeEnum.READ)
 
         UpdateControls(sampleResultSelected, pHOnly(), farmReadOnly)
 
@@ -991,7 +991,7 @@ Public Class ViewEditResults
                 Dim sampleResult = DirectCast(SampleResultsComboBox.SelectedItem, KeyValuePair(Of SampleResultDTO, String))
                 Dim sampleResultSelected = sampleResult.Value <> "No Items Available..."
                 Dim farmDataShareInfo = CustomerStoreAPI.GetState.selectedFarmDataShareInfo
-                Dim farmReadOnly As Boolean? = If(farmDataShareInfo Is Nothing, False, farmDataShareInfo.DataSharePermissionType = 1)
+                Dim farmReadOnly As Boolean? = If(farmDataShareInfo Is Nothing, False, farmDataShareInfo.DataSharePermissionType = FarmDataShareDTO.DataSharePermissionTypeEnum.READ)
                 UpdateControls(sampleResultSelected, pHOnly(), farmReadOnly)
                 If pHOnly() Then
 

@@ -46,7 +46,7 @@ Public Class pHMapBuilder
         BuildpHXmlFileForSamples(customer, farm, field, sampleResults, sampleXMLFilename)
 
         'find a zone map and use it create a pH map
-        Dim relatedMap As MapAssociationDTO = associatedMaps.Find(Function(mapAssociation) mapAssociation.RelatedMap.MapType = 2)
+        Dim relatedMap As MapAssociationDTO = associatedMaps.Find(Function(mapAssociation) mapAssociation.RelatedMap.MapType = AssociatedMapDTO.MapTypeEnum.ZONE)
         ' associatedMaps must contain a map of type 2. Find returns Nothing otherwise, and it is
         ' dereferenced here.
         Dim relatedMapDTO = MapHandler.GetMapByMapId(customer, relatedMap.RelatedMap.Id)
