@@ -106,7 +106,7 @@ Public Class FieldRecordingView
         Dim infoDialog As New FieldInfoDialog()
         ' A field that has its info record opens it for editing; one without gets a new record.
         Dim existing = FieldInfoWS.GetFieldInfoByFieldGuid(CustomerStore.IdGuid(CustomerStoreAPI.GetState.selectedField.Id))
-        If existing?.data IsNot Nothing AndAlso CInt(existing.err) = 0 Then
+        If existing?.data IsNot Nothing AndAlso existing.err = RecordingWS.WebServiceHelperEnum.SUCCESS Then
             infoDialog.fieldInfo = New FieldInfo()
             Call New FieldInfoMapper().Map(existing.data, infoDialog.fieldInfo)
         End If

@@ -692,10 +692,10 @@ Public Class WebSync
 
                     Dim customerResponse = CustomerInfoWS.AddCustomerWithExternalId(item.CustomerName, KnowledgeBaseCustomerId)
 
-                    If customerResponse.err = 0 Or customerResponse.err = RecordingWS.WebServiceHelperEnum.RECORD_ALREADY_EXISTS Then
+                    If customerResponse.err = RecordingWS.WebServiceHelperEnum.SUCCESS Or customerResponse.err = RecordingWS.WebServiceHelperEnum.RECORD_ALREADY_EXISTS Then
                         Dim Farm = item.Name
                         Dim FarmResponse = FarmInfoWS.AddFarmWithExternalId(customerResponse.data.CustomerGuid, Farm, pwCustomerId)
-                        If FarmResponse.err = 0 Or FarmResponse.err = RecordingWS.WebServiceHelperEnum.RECORD_ALREADY_EXISTS Then
+                        If FarmResponse.err = RecordingWS.WebServiceHelperEnum.SUCCESS Or FarmResponse.err = RecordingWS.WebServiceHelperEnum.RECORD_ALREADY_EXISTS Then
                             For Each field In item.Areas
                                 FieldInfoWS.AddFieldWithExternalId(FarmResponse.data.FarmGuid, field.Name, field.Id)
                             Next
