@@ -200,7 +200,7 @@ Partial Public Class MainView
     Private Sub toolJobEditBoundaryPoints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         ' Boundary editing starts only when no point job mode is active (mode 0).
-        If NewPointJob.CurrentPointMode <> 0 Then
+        If NewPointJob.CurrentPointMode <> NewPointMode.None Then
             Exit Sub
         End If
 
@@ -459,7 +459,7 @@ Partial Public Class MainView
 
 
         ' Zero means no zone map edit mode is active.
-        If ZoneMapHelper.CurrentEditZoneMapMode <> 0 Then
+        If ZoneMapHelper.CurrentEditZoneMapMode <> EditZoneMapMode.None Then
             If marker.Tag Is Nothing OrElse Not IsNumeric(marker.Tag) Then
                 ZoneMapHelper.SelectedPointToMove = Nothing
                 Exit Sub

@@ -212,7 +212,7 @@ Partial Public Class MainView
     ''' other value in cell 5 gives False.
     ''' </summary>
     Private Function rowIsEditable(rowIndex As Integer) As Boolean
-        If ZoneMapHelper.CurrentEditZoneMapMode <> 0 Then
+        If ZoneMapHelper.CurrentEditZoneMapMode <> EditZoneMapMode.None Then
             Return False
         End If
         Dim row As DataGridViewRow = JobGrid.Rows(rowIndex)
@@ -233,7 +233,7 @@ Partial Public Class MainView
 
 
     Private Function rowIsExportable(rowIndex As Integer) As Boolean
-        If ZoneMapHelper.CurrentEditZoneMapMode <> 0 Then
+        If ZoneMapHelper.CurrentEditZoneMapMode <> EditZoneMapMode.None Then
             Return False
         End If
         Dim row As DataGridViewRow = JobGrid.Rows(rowIndex)

@@ -1637,7 +1637,7 @@ Public Class MapHelper
                             ' cyan. An actual rate of 0 is black whatever the percentage. Example:
                             ' target 100 with actual 85 gives 85%, which is green; actual 135
                             ' gives cyan.
-                            If ColourMapBy = 0 Then
+                            If ColourMapBy = ColourMapMode.TARGET_ACTUAL_RATE Then
                                 ' A target of 0 skips the division and draws plain green.
                                 If Not mypwxml.PWXMLPoints(x).TargetRate = 0 Then
                                     Dim percentrate As Double = (mypwxml.PWXMLPoints(x).ActualRate / mypwxml.PWXMLPoints(x).TargetRate) * 100
@@ -2162,7 +2162,7 @@ Public Class MapHelper
                                     GPSHelper.ConvertGPSToMap(lx, ly, telkx1, telky1)
                                     GPSHelper.ConvertGPSToMap(x, y, telkx2, telky2)
 
-                                    If ColourMapBy = 0 Then
+                                    If ColourMapBy = ColourMapMode.TARGET_ACTUAL_RATE Then
 
                                         If Not ltargetrate = 0 Then
                                             'find percentage
@@ -2473,7 +2473,7 @@ Public Class MapHelper
                                 GPSHelper.ConvertGPSToMap(lx, ly, telkx1, telky1)
                                 GPSHelper.ConvertGPSToMap(x, y, telkx2, telky2)
 
-                                If ColourMapBy = 0 Then
+                                If ColourMapBy = ColourMapMode.TARGET_ACTUAL_RATE Then
 
                                     If Not ltargetrate = 0 Then
                                         'find percentage
