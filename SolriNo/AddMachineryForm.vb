@@ -50,8 +50,12 @@ Public Class AddMachineryForm
             Me.formValidatorMain.addValidationError("Please enter a Machine name", MachineNameGroupBox, 12)
         End If
 
-        If Not FormValidation.isInputEmpty(Integer.Parse(CapacityNumericEntry.Value).ToString) And Regex.IsMatch(Integer.Parse(CapacityNumericEntry.Value).ToString, "[^0-9]") Then
+        If Not FormValidation.isInputEmpty(Long.Parse(CapacityNumericEntry.Value).ToString) And Regex.IsMatch(Long.Parse(CapacityNumericEntry.Value).ToString, "[^0-9]") Then
             Me.formValidatorMain.addValidationError("Please only enter a number", CapacityGroupBox, 12)
+        End If
+
+        If CapacityNumericEntry.Value > Integer.MaxValue Then
+            Me.formValidatorMain.addValidationError("Please enter a smaller number", CapacityGroupBox, 12)
         End If
 
     End Sub

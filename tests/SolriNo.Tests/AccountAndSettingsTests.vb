@@ -221,6 +221,26 @@ Public Class AccountAndSettingsTests
     End Sub
 
     <Fact>
+    Public Sub MachineCapacityBeyondTheStoredRangeIsShownAsAnErrorOnSave()
+        Dim main = OpenMain()
+        Try
+            Dim config = OpenSettings(main)
+            config.MachineryButton.PerformClick()
+            Page(Of MachineryConfigView)(config).AddMachineryButton.PerformClick()
+            Dim add = Form(Of AddMachineryForm)(config)
+            add.MachineNameInput.Text = "Spreader 1"
+            add.MachineTypeCombo.SelectedIndex = 1
+            add.CapacityNumericEntry.Value = 3000000000D
+            config.formView.SaveButton.PerformClick()
+            Assert.Contains(add.MainLayoutPanel.Controls.OfType(Of Label)(), Function(label) label.Text = "Please enter a smaller number")
+            Dim groupId = CoreSecurity.LoggedInUserContext.Group.Id
+            Assert.Empty(BlackBoxAPI.machineControllerApi.QueryMachinesByGroupId(groupId, TemplateHandler.GetPageableByName(0, 100), Nothing).Content)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OperationTypeIsAdded()
         Dim main = OpenMain()
         Try
