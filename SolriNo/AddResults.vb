@@ -92,16 +92,18 @@ Public Class AddResults
             End If
         End If
 
-        Dim mainFont As New Font(FontFamily.GenericSansSerif, 10, FontStyle.Bold)
-        Dim subFont As New Font(FontFamily.GenericSansSerif, 8)
+        Using mainFont As New Font(FontFamily.GenericSansSerif, 10, FontStyle.Bold), subFont As New Font(FontFamily.GenericSansSerif, 8)
+        Using mainBrush As New SolidBrush(If(darkMode, Color.White, Color.Black)), subBrush As New SolidBrush(If(darkMode, Color.White, Color.FromArgb(255, 60, 60, 60)))
 
         Dim mainLength As Single = gr.MeasureString(mainString, mainFont).Width
         Dim subLength As Single = gr.MeasureString(subHeading, subFont).Width
         Dim fileLength As Single = gr.MeasureString(fileString, subFont).Width
 
-        gr.DrawString(mainString, mainFont, New SolidBrush(If(darkMode, Color.White, Color.Black)), New PointF(CSng((ImportResultsPanel.Width / 2) - (mainLength / 2)), 10))
-        gr.DrawString(subHeading, subFont, New SolidBrush(If(darkMode, Color.White, Color.FromArgb(255, 60, 60, 60))), New PointF(CSng((ImportResultsPanel.Width / 2) - (subLength / 2)), 25))
-        gr.DrawString(fileString, subFont, New SolidBrush(If(darkMode, Color.White, Color.FromArgb(255, 60, 60, 60))), New PointF(CSng((ImportResultsPanel.Width / 2) - (fileLength / 2)), 45))
+        gr.DrawString(mainString, mainFont, mainBrush, New PointF(CSng((ImportResultsPanel.Width / 2) - (mainLength / 2)), 10))
+        gr.DrawString(subHeading, subFont, subBrush, New PointF(CSng((ImportResultsPanel.Width / 2) - (subLength / 2)), 25))
+        gr.DrawString(fileString, subFont, subBrush, New PointF(CSng((ImportResultsPanel.Width / 2) - (fileLength / 2)), 45))
+        End Using
+        End Using
 
     End Sub
 
@@ -113,7 +115,7 @@ Public Class AddResults
         Dim response As APIResponsePayload(Of PageSoilAnalysisTemplateDTO) = ExceptionHandling.HandleRequest(Of PageSoilAnalysisTemplateDTO)(
             Function() BlackBoxAPI.soilAnalysisTemplateControllerApi.QuerySoilAnalysisTemplates(loggedInUser.Group.Id, pageable, Nothing, shouldFilterByModules), Nothing, True, True)
 
-        If Not response.isSuccessful Then Return Nothing
+        If Not response.isSuccessful Then Return New List(Of SoilAnalysisTemplateDTO)
 
         ' Without the PCN module, templates holding any Cyst test item are dropped.
         If Not CoreSecurity.PCNModuleContext Then
@@ -697,13 +699,13 @@ Public Class AddResults
     ''' Keeps the sample cells and the average cell of one column consistent. An average typed by
     ''' hand blanks and locks the sample cells. Sample values lock the average cell and fill it with
     ''' their mean. cellValue is the editor's live text, so the stored Value of the cell being
-    ''' edited may not be updated yet. Whether the edit counts as an average-row edit is decided by
-    ''' SampleGrid.CurrentRow, while the column comes from currentCell.
+    ''' edited may not be updated yet. Both the row and the column of the edit come from
+    ''' currentCell.
     ''' </summary>
     Private Sub updateAverage(cellValue As String, currentCell As DataGridViewCell)
 
         '' Check if the current row is the Average row
-        Dim currentRowIsAverage As Boolean = SampleGrid.Rows.Count() - 1 = SampleGrid.CurrentRow.Cells(0).RowIndex
+        Dim currentRowIsAverage As Boolean = SampleGrid.Rows.Count() - 1 = currentCell.RowIndex
 
         ' The current cell is in the 'Average' row, the value has changed and is not blank
         ' Clear the other rows in the column and prevent them from being edited
@@ -1017,9 +1019,10 @@ Public Class AddResults
     End Sub
 
     Private Function tableContainsZeros() As Boolean
+        Dim numericValue As Double
         For j As Integer = 1 To SampleGrid.Columns.Count - 1
             For Each row As DataGridViewRow In SampleGrid.Rows
-                If Not row.Cells(j).Value Is Nothing AndAlso Not row.Cells(j).Value.Equals("") AndAlso row.Cells(j).Value.Equals(0.0) Then
+                If Not row.Cells(j).Value Is Nothing AndAlso Not row.Cells(j).Value.Equals("") AndAlso Double.TryParse(row.Cells(j).Value.ToString(), numericValue) AndAlso numericValue = 0 Then
                     Return True
                 End If
             Next
@@ -1172,8 +1175,8 @@ Public Class AddResults
                 Dim hasMg As Boolean = Not CSVData.LabResultMgColumn = -1
 
                 ' hasOM looks only at the first data row of the file.
-                Dim hasOM As Object = CSVData.CSVData.First.Values(CSVData.LabResultOMColumn) <> "" Or
-                                      CSVData.CSVData.First.Values(CSVData.LabResultOM2Column) <> ""
+                Dim hasOM As Object = (CSVData.LabResultOMColumn <> -1 AndAlso CSVData.CSVData.First.Values(CSVData.LabResultOMColumn) <> "") Or
+                                      (CSVData.LabResultOM2Column <> -1 AndAlso CSVData.CSVData.First.Values(CSVData.LabResultOM2Column) <> "")
 
                 ' hasTwoOM needs both OM columns to exist and an OM value in the first row. It
                 ' feeds only the warning below.
@@ -1183,7 +1186,7 @@ Public Class AddResults
                     If col.HeaderText.Equals("pH") Then
                         hasPH = False
                         For i As Integer = 0 To CSVData.CSVData.Count - 1
-                            Dim hasSampleRef As Boolean = CSVData.CSVData(i).Values(CSVData.LabResultSampleRefColumn) <> ""
+                            Dim hasSampleRef As Boolean = CSVData.LabResultSampleRefColumn = -1 OrElse CSVData.CSVData(i).Values(CSVData.LabResultSampleRefColumn) <> ""
 
                             If CSVData.LabResultSampleRefColumn = -1 OrElse hasSampleRef Then
                                 SampleGrid.Rows(i).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultpHColumn)
@@ -1205,7 +1208,7 @@ Public Class AddResults
                     If col.HeaderText.Equals("P") Then
                         hasP = False
                         For i As Integer = 0 To CSVData.CSVData.Count - 1
-                            Dim hasSampleRef As Boolean = CSVData.CSVData(i).Values(CSVData.LabResultSampleRefColumn) <> ""
+                            Dim hasSampleRef As Boolean = CSVData.LabResultSampleRefColumn = -1 OrElse CSVData.CSVData(i).Values(CSVData.LabResultSampleRefColumn) <> ""
                             If CSVData.LabResultSampleRefColumn = -1 OrElse hasSampleRef Then
                                 SampleGrid.Rows(i).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultPColumn)
                                 Dim cellValue As Object = SampleGrid.Rows(i).Cells(col.Index).Value
@@ -1222,7 +1225,7 @@ Public Class AddResults
                     If col.HeaderText.Equals("K") Then
                         hasK = False
                         For i As Integer = 0 To CSVData.CSVData.Count - 1
-                            Dim hasSampleRef As Boolean = CSVData.CSVData(i).Values(CSVData.LabResultSampleRefColumn) <> ""
+                            Dim hasSampleRef As Boolean = CSVData.LabResultSampleRefColumn = -1 OrElse CSVData.CSVData(i).Values(CSVData.LabResultSampleRefColumn) <> ""
                             If CSVData.LabResultSampleRefColumn = -1 OrElse hasSampleRef Then
                                 SampleGrid.Rows(i).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultKColumn)
                                 Dim cellValue As Object = SampleGrid.Rows(i).Cells(col.Index).Value
@@ -1239,7 +1242,7 @@ Public Class AddResults
                     If col.HeaderText.Equals("Mg") Then
                         hasMg = False
                         For i As Integer = 0 To CSVData.CSVData.Count - 1
-                            Dim hasSampleRef As Boolean = CSVData.CSVData(i).Values(CSVData.LabResultSampleRefColumn) <> ""
+                            Dim hasSampleRef As Boolean = CSVData.LabResultSampleRefColumn = -1 OrElse CSVData.CSVData(i).Values(CSVData.LabResultSampleRefColumn) <> ""
                             If CSVData.LabResultSampleRefColumn = -1 OrElse hasSampleRef Then
                                 SampleGrid.Rows(i).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultMgColumn)
                                 Dim cellValue As Object = SampleGrid.Rows(i).Cells(col.Index).Value
@@ -1261,9 +1264,9 @@ Public Class AddResults
                         End If
                         hasTwoOM = False
                         For i As Integer = 0 To CSVData.CSVData.Count - 1
-                            Dim hasSampleRef As Boolean = CSVData.CSVData(i).Values(CSVData.LabResultSampleRefColumn) <> ""
-                            Dim hasOMimmediate As Boolean = CSVData.CSVData(i).Values(CSVData.LabResultOMColumn) <> ""
-                            Dim hasOMalternative As Boolean = CSVData.CSVData(i).Values(CSVData.LabResultOM2Column) <> ""
+                            Dim hasSampleRef As Boolean = CSVData.LabResultSampleRefColumn = -1 OrElse CSVData.CSVData(i).Values(CSVData.LabResultSampleRefColumn) <> ""
+                            Dim hasOMimmediate As Boolean = CSVData.LabResultOMColumn <> -1 AndAlso CSVData.CSVData(i).Values(CSVData.LabResultOMColumn) <> ""
+                            Dim hasOMalternative As Boolean = CSVData.LabResultOM2Column <> -1 AndAlso CSVData.CSVData(i).Values(CSVData.LabResultOM2Column) <> ""
                             If hasSampleRef AndAlso (hasOMimmediate Or hasOMalternative) Then
                                 ' Uses the first OM column when it has a value, and otherwise the
                                 ' second.
@@ -1571,7 +1574,7 @@ Public Class AddResults
 
 
     Private Sub ImportResultsPanel_Paint(sender As Object, e As PaintEventArgs) Handles ImportResultsPanel.Paint
-        Dim gr As Graphics = ImportResultsPanel.CreateGraphics()
+        Dim gr As Graphics = e.Graphics
         PaintImportPanel(gr)
     End Sub
 
@@ -1596,7 +1599,7 @@ Public Class AddResults
 
             Dim files As String() = DirectCast(e.Data.GetData(DataFormats.FileDrop, False), String())
 
-            If files.Length <> 1 Then
+            If files Is Nothing OrElse files.Length <> 1 Then
                 MsgBox("Please only import 1 file at a time")
                 Return
             End If

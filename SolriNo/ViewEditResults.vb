@@ -1189,12 +1189,13 @@ Public Class ViewEditResults
     End Sub
 
     Private Function tableContainsZeros() As Boolean
+        Dim numericValue As Double
 
         For columnIndex As Integer = 1 To SampleGrid.Columns.Count - 1
             For Each row In SampleGrid.Rows
-                ' Equals(0.0) matches only a boxed Double zero, such as a computed average. A
-                ' String "0" in a cell does not match.
-                If DirectCast(row, DataGridViewRow).Cells(columnIndex).Value IsNot Nothing AndAlso Not DirectCast(row, DataGridViewRow).Cells(columnIndex).Value.Equals("") AndAlso DirectCast(row, DataGridViewRow).Cells(columnIndex).Value.Equals(0.0) Then
+                ' A cell counts as zero whether it holds a Double, such as a computed average, or
+                ' text such as "0".
+                If DirectCast(row, DataGridViewRow).Cells(columnIndex).Value IsNot Nothing AndAlso Not DirectCast(row, DataGridViewRow).Cells(columnIndex).Value.Equals("") AndAlso Double.TryParse(DirectCast(row, DataGridViewRow).Cells(columnIndex).Value.ToString(), numericValue) AndAlso numericValue = 0 Then
                     Return True
                 End If
             Next

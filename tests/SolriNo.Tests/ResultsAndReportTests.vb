@@ -204,6 +204,45 @@ Public Class ResultsAndReportTests
     End Sub
 
     <Fact>
+    Public Sub LabFileWithoutSampleReferenceOrOmColumnsFillsTheGrid()
+        Dim c = OpenFieldWithPlan()
+        ' Mono hands an exception thrown inside the dialog to this event.
+        Dim errors As New List(Of Exception)
+        Dim handler As Threading.ThreadExceptionEventHandler = Sub(sender, e) errors.Add(e.Exception)
+        AddHandler Application.ThreadException, handler
+        Try
+            Dim csv = Path.Combine(FileHelper.TempFolder.Replace("\"c, Path.DirectorySeparatorChar), "lab_" & c.Field.Id & ".csv")
+            Dim grid As New List(Of String)
+            Dialogs.OnShown(Of EnterResultsDialog)(
+                Sub(dialog)
+                    Try
+                        Dim add = OpenAddResults(dialog)
+                        ' A lab file in the plan's point order with only the template's results.
+                        Dim lines As New List(Of String) From {"pH,P,K"}
+                        For row = 0 To add.SampleGrid.Rows.Count - 2
+                            lines.Add(String.Format("{0},{1},{2}", 6 + row / 10, 20 + row, 150 + row))
+                        Next
+                        File.WriteAllLines(csv, lines)
+                        AnswerPathDialog(add.openFile, csv)
+                        Click(add.ImportResultsPanel)
+                        grid.AddRange(add.SampleGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell)().Skip(1).Select(Function(cell) CStr(cell.Value)))))
+                    Finally
+                        dialog.Close()
+                    End Try
+                End Sub)
+            c.Main.MainLayout1.mainView.CustomerView.FieldContextMenuViewAddSampleResults.PerformClick()
+            Application.DoEvents()
+
+            Assert.Empty(errors)
+            Assert.Equal("6 20 150", grid(0))
+            Assert.Equal("6.1 21 151", grid(1))
+        Finally
+            RemoveHandler Application.ThreadException, handler
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SavedResultsAreEditedWithANewContourMapAndThenDeletedWithIt()
         Dim c = OpenFieldWithPlan()
         Try
