@@ -52,9 +52,9 @@ Public Class AddSoilAnalysisTemplate
 																					  Return BlackBoxAPI.testItemControllerApi.GetTestItems(loggedinUser.Group.Id, False)
 																				  End Function, Nothing, True, True)
 
-		' On failure the caller receives Nothing.
+		' On failure the caller receives an empty list.
 		If Not (result.isSuccessful) Then
-			Return Nothing
+			Return New List(Of TestItemDTO)
 		End If
 
 		testItems = result.getData
