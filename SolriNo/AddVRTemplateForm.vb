@@ -307,12 +307,13 @@ Public Class AddVRTemplateForm
     End Sub
 
     Private Sub changeColour(rowIndex As Integer)
-        Dim colourPicker As New ColorDialog
+        Using colourPicker As New ColorDialog
 
-        ' Cancelling the dialog leaves the colour unchanged.
-        If colourPicker.ShowDialog() = DialogResult.OK Then
-            bandValues(rowIndex).Colour = String.Format("#{0:X2}{1:X2}{2:X2}", colourPicker.Color.R, colourPicker.Color.G, colourPicker.Color.B)
-        End If
+            ' Cancelling the dialog leaves the colour unchanged.
+            If colourPicker.ShowDialog() = DialogResult.OK Then
+                bandValues(rowIndex).Colour = String.Format("#{0:X2}{1:X2}{2:X2}", colourPicker.Color.R, colourPicker.Color.G, colourPicker.Color.B)
+            End If
+        End Using
     End Sub
 
     Private Sub ShowRangeCheckBox_CheckedChanged(sender As CheckBox, e As EventArgs) Handles ShowRangeCheckBox.CheckedChanged
@@ -516,7 +517,7 @@ Public Class AddVRTemplateForm
             formValidatorMain.addValidationError("Please enter a template name", TemplateNameGroupBox, 12.0F)
         End If
 
-        If LimeInputDropDown.SelectedItem.key Is Nothing Then
+        If LimeInputDropDown.SelectedItem Is Nothing OrElse LimeInputDropDown.SelectedItem.key Is Nothing Then
             formValidatorMain.addValidationError("Please select a lime input", LimeInputGroupBox, 12.0F)
         End If
 
@@ -525,13 +526,13 @@ Public Class AddVRTemplateForm
             formValidatorMain.addValidationError("Please enter a target ph value", TargetPHGroupBox, 12.0F)
         End If
 
-        If MaxLimeRateNumeric.Value = 0 Then
-            formValidatorBand.addValidationError("Please enter a max lime rate value", MaxLimeGroupBox, 12.0F)
-        End If
-
     End Sub
     Private Sub validateBandsForm()
         formValidatorBand.clearValidationErrors()
+
+        If MaxLimeRateNumeric.Value = 0 Then
+            formValidatorBand.addValidationError("Please enter a max lime rate value", MaxLimeGroupBox, 12.0F)
+        End If
 
         Dim rows As List(Of DataGridViewRow) = New List(Of DataGridViewRow)
 
