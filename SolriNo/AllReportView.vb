@@ -2,27 +2,33 @@ Public Class AllReportView
 
 
     ''' <summary>
-    ''' One colour field is shared by all six tiles. MouseIn and MouseOut set it just before
-    ''' drawing, and every Paint handler uses whatever value was set last.
+    ''' One colour field is shared by all six tiles. DrawBorder sets it just before drawing,
+    ''' from whether the tile being drawn is the one under the pointer.
     ''' </summary>
     Dim borderColour As Color = Color.LightSlateGray
+    Dim hoveredControl As Control
 
     Private Sub MouseIn(ByVal control As Control)
-        borderColour = Color.DarkSlateGray
+        hoveredControl = control
         ' CreateGraphics draws straight onto the tile, outside a Paint event. Anything drawn this
         ' way is lost on the next repaint, which the Paint handler then redraws using the current
         ' colour.
-        DrawBorder(control, control.CreateGraphics)
+        Using gr As Graphics = control.CreateGraphics
+            DrawBorder(control, gr)
+        End Using
     End Sub
 
     Private Sub MouseOut(control As Control)
-        borderColour = Color.LightSlateGray
-        DrawBorder(control, control.CreateGraphics)
+        hoveredControl = Nothing
+        Using gr As Graphics = control.CreateGraphics
+            DrawBorder(control, gr)
+        End Using
     End Sub
 
     Private Sub DrawBorder(ByVal control As Control, ByVal gr As Graphics)
         ' Draws a solid 3-pixel border on all four sides, inside the client rectangle, in the
         ' single shared colour.
+        borderColour = If(control Is hoveredControl, Color.DarkSlateGray, Color.LightSlateGray)
         ControlPaint.DrawBorder(gr, control.ClientRectangle, borderColour, 3,
             ButtonBorderStyle.Solid, borderColour, 3, ButtonBorderStyle.Solid,
             borderColour, 3, ButtonBorderStyle.Solid, borderColour,
