@@ -92,7 +92,7 @@ Partial Public Class BBCoreWSHelper
         End If
         If UserGuid <> "" Then
             If BlackBoxCoreWebService.DeleteJobType(APIKey, UserGuid, id) = "" Then
-                CustomerData.DeleteOperator(id)
+                CustomerData.JobTypes.RemoveAll(Function(t) t.id = id)
                 Return True
             End If
         End If
@@ -376,14 +376,14 @@ Partial Public Class BBCoreWSHelper
         End If
         If UserGuid <> "" Then
             Dim latlngtext As String = ""
-            ' Service errors are swallowed and leave latlngtext empty.
+            ' Service errors are passed on to the caller.
             Try
                 latlngtext = BlackBoxCoreWebService.GetLatLngFromSearch(APIKey, UserGuid, searchtext)
             Catch ex As Exception
-
+                Throw
             End Try
 
-            ' A result of (0,0) can mean no session, a failed service call or an empty reply, so
+            ' A result of (0,0) can mean no session or an empty reply, so
             ' callers cannot tell it apart from a real origin. Errors while parsing the reply are
             ' not caught here and reach the caller.
             If latlngtext <> "" Then
@@ -407,7 +407,7 @@ Partial Public Class BBCoreWSHelper
             Try
                 latlngtext = BlackBoxCoreWebService.GetFarmLatLngFromCustomerPostcode(APIKey, UserGuid, pc)
             Catch ex As Exception
-
+                Throw
             End Try
 
             ' Same reply format and (0,0) fallback as GetLocationFromSearch.
