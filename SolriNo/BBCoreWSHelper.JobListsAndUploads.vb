@@ -522,7 +522,7 @@ Partial Public Class BBCoreWSHelper
                 BlackBoxCoreWebService.UploadFileToInbox(APIKey, UserGuid, SubFolderName, myfilefromdatabase, SubFolder, ErrorMessage)
 
             Catch ex As Exception
-
+                Throw
             End Try
         End If
     End Sub
@@ -549,7 +549,7 @@ Partial Public Class BBCoreWSHelper
                 BlackBoxCoreWebService.UploadFileToFolder(APIKey, UserGuid, RemoteFilename, myfilefromdatabase, FolderName, SubFolder, ErrorMessage)
 
             Catch ex As Exception
-
+                Throw
             End Try
         End If
     End Sub
@@ -577,7 +577,7 @@ Partial Public Class BBCoreWSHelper
                 BlackBoxCoreWebService.UploadFileToDeviceFolder(APIKey, UserGuid, SerialNo, DeviceFolderFilename, myfilefromdatabase, subFolder, tempSubFolder, ErrorMessage)
 
             Catch ex As Exception
-
+                Throw
             End Try
         End If
     End Sub
