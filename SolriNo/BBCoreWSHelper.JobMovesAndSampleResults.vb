@@ -552,9 +552,9 @@ Partial Public Class BBCoreWSHelper
                         extra1 = Convert.ToSingle(CropDetails(35))
                         extra2 = Convert.ToSingle(CropDetails(36))
                         extra3 = Convert.ToSingle(CropDetails(37))
-                    End If
 
-                    Crops.UpdateCrop(PlannedCropID, cP, cK, cPH, cMG, NRate, PRate, KRate, MgRate, marginN, marginP, marginK, marginMg, acidity, nv, pv, kv, mgv, fNForPDate, fPForPDate, fKForPDate, fMgForPDate, tNForPDate, tPForPDate, tKForPDate, tMgForPDate, excessP, excessK, excessMg, deficitP, deficitK, deficitMg, planP, planK, planMg, extra1, extra2, extra3)
+                        Crops.UpdateCrop(PlannedCropID, cP, cK, cPH, cMG, NRate, PRate, KRate, MgRate, marginN, marginP, marginK, marginMg, acidity, nv, pv, kv, mgv, fNForPDate, fPForPDate, fKForPDate, fMgForPDate, tNForPDate, tPForPDate, tKForPDate, tMgForPDate, excessP, excessK, excessMg, deficitP, deficitK, deficitMg, planP, planK, planMg, extra1, extra2, extra3)
+                    End If
 
                 End If
 
@@ -584,6 +584,7 @@ Partial Public Class BBCoreWSHelper
                     ' Rate are narrowed to Single first.
                     BlackBoxCoreWebService.AddLimeProductRangeItem(APIKey, UserGuid, ProductId, CSng(Ranges(i).Lower), CSng(Ranges(i).Higher), CSng(Ranges(i).Rate))
                 Next
+                Return True
             End If
         End If
 
