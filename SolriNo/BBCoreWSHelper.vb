@@ -50,11 +50,13 @@ Partial Public Class BBCoreWSHelper
     End Function
 
     ''' <summary>
-    ''' This clears only the Guid cache. UserGuid, CurrentUser and AccountExpired keep their values,
-    ''' so methods that test UserGuid still treat the session as signed in.
+    ''' This clears the Guid cache, UserGuid and CurrentUser, so methods that test UserGuid no
+    ''' longer treat the session as signed in. AccountExpired keeps its value.
     ''' </summary>
     Public Shared Sub LogOut()
         UserGuidAsGuid = Guid.Empty
+        UserGuid = ""
+        CurrentUser = ""
     End Sub
 
 
@@ -279,7 +281,7 @@ Partial Public Class BBCoreWSHelper
                       For recordnumber = 0 To customers.Count - 1
                           Dim words As String() = customers(recordnumber).Split(","c)
                           j = 0
-                          If words.Count >= 3 Then
+                          If words.Count >= 4 Then
                               Dim customerguid As String = words(j)
                               j = j + 1
                               CustomerName = words(j)
@@ -289,10 +291,12 @@ Partial Public Class BBCoreWSHelper
                               CustomerLongitude = Convert.ToInt32(words(j))
                               j = j + 1
                               ' Country is read only when the record has more than four values.
-                              ' Otherwise the value left from the previous record is passed on.
+                              ' Otherwise an empty country is passed on.
                               If words.Count > 4 Then
                                   CustomerCountry = words(j)
                                   j = j + 1
+                              Else
+                                  CustomerCountry = ""
                               End If
 
                               Dim CustomerIndex As Integer = CustomerData.AddCustomer(customerguid, CustomerName, CustomerLatitude, CustomerLongitude, CustomerCountry)
@@ -360,14 +364,14 @@ Partial Public Class BBCoreWSHelper
                       Dim FieldBoundaryId As Int32 = -1
                       For recordnumber3 = 0 To Fields.Count - 1
                           Dim words As String() = Fields(recordnumber3).Split(","c)
-                          If words.Count > 0 Then
+                          If words.Count >= 2 Then
                               j = 0
                               Dim Fieldguid As String = words(j)
 
                               j = j + 1
                               FieldName = words(j)
                               j = j + 1
-                              If words.Count >= 2 Then
+                              If words.Count >= 3 Then
                                   FieldBoundaryId = Convert.ToInt32(words(j))
                               End If
                           End If
@@ -714,12 +718,13 @@ Partial Public Class BBCoreWSHelper
             End If
             If UserGuid <> "" Then
                 Dim s As String = BlackBoxCoreWebService.GetListOfDeviceLocations(APIKey, UserGuid)
-                ' Records are separated by semicolons and values by commas. There is no check for
-                ' an empty response, and Split always returns at least one record, so an empty
-                ' string still goes through the parsing below and fails when it reads words(1).
+                ' Records are separated by semicolons and values by commas. Split always returns
+                ' at least one record, so an empty response or a trailing semicolon gives a short
+                ' record; records with fewer than 17 values are skipped.
                 Dim locations As String() = s.Split(";"c)
                 For recordnumber = 0 To locations.Count - 1
                     Dim words As String() = locations(recordnumber).Split(","c)
+                    If words.Count < 17 Then Continue For
                     Dim j As Integer = 0
                     Dim DeviceGuid As String = ""
                     Dim deviceName As String = ""
