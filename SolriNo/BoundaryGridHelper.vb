@@ -36,13 +36,21 @@ Public Class BoundaryGridHelper
         GridCells = New List(Of BoundaryGridCell)
     End Sub
 
+    Private Function SidecarFileName(BoundaryXMLFilename As String, ext As String) As String
+        Dim name As String = BoundaryXMLFilename.Replace("xml", ext)
+        If String.Equals(System.IO.Path.GetExtension(name), ".xml", System.StringComparison.OrdinalIgnoreCase) Then
+            name = System.IO.Path.ChangeExtension(name, ext)
+        End If
+        Return name
+    End Function
+
     Private Function ReadGridFromFile(BoundaryXMLFilename As String) As Boolean
         Dim FileReader As System.IO.StreamReader
 
         Try
             ' Replace is case-sensitive and changes every lowercase "xml" in the whole path, not
             ' just the extension.
-            FileReader = New System.IO.StreamReader(BoundaryXMLFilename.Replace("xml", "bgf"))
+            FileReader = New System.IO.StreamReader(SidecarFileName(BoundaryXMLFilename, "bgf"))
         Catch ex As Exception
             Return False
         End Try
@@ -76,6 +84,7 @@ Public Class BoundaryGridHelper
             Next
         Catch ex As Exception
             FileReader.Close()
+            GridCells.Clear()
             Return False
         End Try
         FileReader.Close()
@@ -86,9 +95,8 @@ Public Class BoundaryGridHelper
         Dim FileWriter As System.IO.StreamWriter
 
         Try
-            ' The file is opened for appending, so any existing content stays ahead of what is
-            ' written.
-            FileWriter = New System.IO.StreamWriter(BoundaryXMLFilename.Replace("xml", "bgf"), True)
+            ' The file is opened with append False, so an existing .bgf file is overwritten.
+            FileWriter = New System.IO.StreamWriter(SidecarFileName(BoundaryXMLFilename, "bgf"), False)
         Catch ex As Exception
             Return False
         End Try
@@ -125,7 +133,7 @@ Public Class BoundaryGridHelper
         Dim FileReader As System.IO.StreamReader
 
         Try
-            FileReader = New System.IO.StreamReader(BoundaryXMLFilename.Replace("xml", "gdv"))
+            FileReader = New System.IO.StreamReader(SidecarFileName(BoundaryXMLFilename, "gdv"))
         Catch ex As Exception
             Return False
         End Try
@@ -167,7 +175,7 @@ Public Class BoundaryGridHelper
 
         Try
             ' The file is opened with append False, so an existing .gdv file is overwritten.
-            FileWriter = New System.IO.StreamWriter(BoundaryXMLFilename.Replace("xml", "gdv"), False)
+            FileWriter = New System.IO.StreamWriter(SidecarFileName(BoundaryXMLFilename, "gdv"), False)
         Catch ex As Exception
             Return False
         End Try
@@ -299,8 +307,8 @@ Public Class BoundaryGridHelper
                             ' the count stands in for the percentage.
                             Me.GridCells(GridIndex).PercentageInside = 0
 
-                            For Dx As Double = x1 To x2 Step dDeltax
-                                For Dy As Double = y1 To y2 Step dDeltay
+                            For Dx As Double = x1 To x2 - dDeltax / 2 Step dDeltax
+                                For Dy As Double = y1 To y2 - dDeltay / 2 Step dDeltay
                                     If pwxml.InBoundaryByLatLng(Dx, Dy) Then
                                         Me.GridCells(GridIndex).PercentageInside += 1
                                     End If
