@@ -253,9 +253,10 @@ Partial Public Class BBCoreWSHelper
                 Dim coords() As String = points(i).Split(",")
                 ' Each point arrives as longitude then latitude, but BoundaryPoint takes latitude
                 ' first, so the two are swapped here. Every non-empty entry needs at least two
-                ' comma-separated parts.
-                Dim lng As Double = ConvertStringToDouble(coords(0))
-                Dim lat As Double = ConvertStringToDouble(coords(1))
+                ' comma-separated parts. Val always takes "." as the decimal point, as the
+                ' boundary file is written, whatever the regional setting.
+                Dim lng As Double = Val(coords(0))
+                Dim lat As Double = Val(coords(1))
                 CustomerData.CurrentBoundary.Add(New BoundaryPoint(lat, lng))
             End If
         Next

@@ -97,7 +97,7 @@ Public Class BoundaryHelper
             Dim minx, maxx, miny, maxy As Double
             For i = 0 To NewBoundary.GetNumPoints - 1
                 Dim bpt As NewBoundaryPoint = NewBoundary.GetPoint(i)
-                sw.Write(bpt.x.ToString() & "," & bpt.y.ToString() & ";")
+                sw.Write(bpt.x.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & bpt.y.ToString(System.Globalization.CultureInfo.InvariantCulture) & ";")
                 ' The first point seeds all four extents. With zero points, an empty boundary file
                 ' is written and the extents are saved as 0, 0, 0, 0.
                 If (i = 0) Then
