@@ -44,7 +44,7 @@ Public Class BoundaryReportBuilder
 
             ' Doubling width and height while zooming in one level keeps roughly the same ground
             ' extent at twice the pixel density, because each zoom step doubles the map scale.
-            ' Only width and height are restored afterwards.
+            ' Width, height and zoom are restored afterwards.
             mapDisplay.Map.Width = width * 2
             mapDisplay.Map.Height = height * 2
             mapDisplay.Map.Zoom = zoom + 1
@@ -63,11 +63,14 @@ Public Class BoundaryReportBuilder
         ' AddFarmMap reads this same path back, so this method must run before BuildReport. Each
         ' run overwrites the previous capture.
         bmp.Save(FileHelper.TempFolder & "boundary.png")
+        gr.Dispose()
+        bmp.Dispose()
 
         'Reset
         If isBing Then
             mapDisplay.Map.Width = width
             mapDisplay.Map.Height = height
+            mapDisplay.Map.Zoom = zoom
         End If
         Exit Sub
     End Sub
@@ -94,7 +97,7 @@ Public Class BoundaryReportBuilder
                 ' relative to the map.
                 Dim fontSize = If(zoomMap = True, 18, 9)
 
-                ReportHelper.DrawOutlineText(gr, ps, field.FieldName, New Font("Calibri", fontSize))
+                ReportHelper.DrawOutlineText(gr, ps, field.FieldName & " " & text, New Font("Calibri", fontSize))
             Next
 
         Else
@@ -123,14 +126,15 @@ Public Class BoundaryReportBuilder
 
         AddFarmMap(selectedCustomer, selectedFarm, template, fieldnames)
 
-        ' When saving fails, only a message is shown. The exception is not rethrown and
-        ' ReleaseDocument is skipped.
+        ' When saving fails, only a message is shown. The exception is not rethrown;
+        ' ReleaseDocument still runs.
         Try
             doc.Save(filename)
             doc.Dispose()
-            ReleaseDocument()
         Catch ex As Exception
             MsgBox("Unable to create the PDF file. The file maybe open in another application.")
+        Finally
+            ReleaseDocument()
         End Try
 
 
