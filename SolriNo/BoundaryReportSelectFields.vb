@@ -275,6 +275,8 @@ Public Class BoundaryReportSelectFields
 
         ' These tests use the whole farm's boundary lists, not the filtered selection.
         If (Not BoundaryReportTemplateHelper.BoundaryReportTemplate.FieldBoundaries And workingBoundariesForFarm.Count = 0) Or (Not BoundaryReportTemplateHelper.BoundaryReportTemplate.WorkingBoundaries And fieldBoundariesForFarm.Count = 0) Then
+            ResetMap()
+            fieldNames.Clear()
             MapDisplay.Map.Invalidate()
             Exit Sub
         End If
@@ -387,9 +389,7 @@ Public Class BoundaryReportSelectFields
             BoundaryReportTemplateHelper.BoundaryReportTemplate.FieldNamesOnMap = ReportOptions.GetItemChecked(2)
         End If
 
-        If BoundaryReportTemplateHelper.BoundaryReportTemplate.WorkingBoundaries Or BoundaryReportTemplateHelper.BoundaryReportTemplate.FieldBoundaries Then
-            DisplayMap()
-        End If
+        DisplayMap()
         'Enable or disable next button
 
         UpdateNextButton()
@@ -504,6 +504,7 @@ Public Class BoundaryReportSelectFields
     Private Sub MapTypeDropdown_SelectedIndexChanged(sender As Object, e As EventArgs) Handles MapTypeDropdown.SelectedIndexChanged
         ' The dropdown order (Road Map, Satellite, None) must match the MapType values, because
         ' the index is cast directly.
+        BoundaryReportTemplateHelper.BoundaryReportTemplate.MapType = CType(MapTypeDropdown.SelectedIndex, MapType)
         MapDisplay.UpdateMapType(CType(MapTypeDropdown.SelectedIndex, MapType))
 
         'Update extents

@@ -86,6 +86,30 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub BoundaryReportSavesTheChosenMapType()
+        Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
+        Dim main = c.Main
+        Try
+            MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Rectangle(), MapDTO.MapTypeEnum.FieldBoundary)
+            ' No saved options: the report starts on the road map.
+            If File.Exists(BoundaryReportTemplateHelper.BoundaryReportTemplateFilename) Then File.Delete(BoundaryReportTemplateHelper.BoundaryReportTemplateFilename)
+            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+            Application.DoEvents()
+            Dim wizard = ClickTile(main, "FarmBoundaryReportTable")
+            Dim page = wizard.FormPanel.Controls.OfType(Of BoundaryReportSelectFields)().Single()
+            page.ReportOptions.SetItemChecked(1, True)
+            page.ReportOptions.SelectedIndex = 1
+            ' The user picks the satellite map.
+            page.MapTypeDropdown.SelectedIndex = 1
+            BuildAndCloseReport(wizard)
+            ' The choice is saved with the report's options.
+            Assert.Contains("""MapType"":1", File.ReadAllText(BoundaryReportTemplateHelper.BoundaryReportTemplateFilename))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PhSummaryReportFallsBackToTheWorkingBoundaryWithoutAContour()
         Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
         Dim main = c.Main
