@@ -31,7 +31,9 @@ Public Class BoundaryReportTemplateHelper
         Try
             ' Replaces the shared template as a whole; properties missing from the file keep their
             ' declared defaults, such as MapType RoadMap.
-            BoundaryReportTemplate = Newtonsoft.Json.JsonConvert.DeserializeObject(Of BoundaryReportTemplate)(sr.ReadToEnd)
+            Dim loaded As BoundaryReportTemplate = Newtonsoft.Json.JsonConvert.DeserializeObject(Of BoundaryReportTemplate)(sr.ReadToEnd)
+            If loaded Is Nothing Then Throw New System.IO.InvalidDataException()
+            BoundaryReportTemplate = loaded
         Catch ex As Exception
             sr.Close()
             Return False

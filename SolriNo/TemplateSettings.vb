@@ -35,7 +35,9 @@ Public Class TemplateSettingsHelper
             Return False
         End Try
         Try
-            settings = JsonConvert.DeserializeObject(Of TemplateSettings)(reader.ReadToEnd)
+            Dim loaded As TemplateSettings = JsonConvert.DeserializeObject(Of TemplateSettings)(reader.ReadToEnd)
+            If loaded Is Nothing Then Throw New InvalidDataException()
+            settings = loaded
         Catch ex As Exception
             reader.Close()
             Return False
