@@ -198,7 +198,7 @@ Public Class BuildMaps
         End If
 
         ' contourMap may be the new map, the existing map, or Nothing when neither is available.
-        If createVRTMap Then
+        If createVRTMap AndAlso sampleJob IsNot Nothing Then
             'now the recommendation maps
             Dim limeResults = ProcessLimeMap(customer, farm, field, sampleJob, resultTestItem, contourMap, vrtLimeTemplate)
 
@@ -287,7 +287,9 @@ Public Class BuildMaps
                 If existingReportSummary.ContourSummary IsNot Nothing Then
                     ' The existing contour map is queued for deletion because a new one replaces
                     ' it.
-                    mapsToDelete.Add(existingReportSummary.ContourSummary.ContourMap)
+                    If existingReportSummary.ContourSummary.ContourMap IsNot Nothing Then
+                        mapsToDelete.Add(existingReportSummary.ContourSummary.ContourMap)
+                    End If
                 End If
             End If
         Else
@@ -306,7 +308,7 @@ Public Class BuildMaps
 
         ' Only the years that pkRecommendation fills are rebuilt. Summaries for the other years
         ' are carried over below.
-        If createVRTMap Then
+        If createVRTMap AndAlso sampleJob IsNot Nothing Then
             'now the recommendation maps
             Dim fertiliserResults = ProcessFertiliserMap(customer, farm, field, sampleJob, resultTestItem, nutrient, contourMap, pkRecommendation)
             newReportSummary.VrtSummary = New List(Of NewReportSummaryDTOVrtSummaryInner)
