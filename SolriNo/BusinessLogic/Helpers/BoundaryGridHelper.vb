@@ -19,14 +19,15 @@ Public Class BoundaryGridHelper
     Public GridCells As New List(Of BoundaryGridCell)
 
     ''' <summary>
-    ''' Reads the cached grid from the .bgf file beside the boundary XML. Every "xml" in the path is
-    ''' replaced, not only the extension. The line order must match WriteGridToFile exactly. Returns
+    ''' Reads the cached grid from the .bgf file beside the boundary XML. When the name ends in
+    ''' "xml", every "xml" in the path is replaced, not only the extension; otherwise the extension
+    ''' is changed to .bgf. The line order must match WriteGridToFile exactly. Returns
     ''' False if the file cannot be opened or any line fails to convert.
     ''' </summary>
     Private Function ReadGridFromFile(ByVal BoundaryXMLFilename As String) As Boolean
         Dim DataLoader As StreamReader
         Try
-            DataLoader = New StreamReader(BoundaryXMLFilename.Replace("xml", "bgf"))
+            DataLoader = New StreamReader(GridCacheFilename(BoundaryXMLFilename))
         Catch ex As Exception
             Return False
         End Try
@@ -60,12 +61,20 @@ Public Class BoundaryGridHelper
                 GridCells.Add(TempCell)
             Next
         Catch ex As Exception
+            GridCells.Clear()
             DataLoader.Close()
             Return False
         End Try
 
         DataLoader.Close()
         Return True
+    End Function
+
+    Private Function GridCacheFilename(ByVal BoundaryXMLFilename As String, Optional ByVal ext As String = "bgf") As String
+        If BoundaryXMLFilename.EndsWith("xml", StringComparison.Ordinal) Then
+            Return BoundaryXMLFilename.Replace("xml", ext)
+        End If
+        Return Path.ChangeExtension(BoundaryXMLFilename, ext)
     End Function
 
     ''' <summary>
@@ -76,7 +85,7 @@ Public Class BoundaryGridHelper
     Private Function WriteGridToFile(ByVal BoundaryXMLFilename As String) As Boolean
         Dim DataLoader As StreamWriter
         Try
-            DataLoader = New StreamWriter(BoundaryXMLFilename.Replace("xml", "bgf"), False)
+            DataLoader = New StreamWriter(GridCacheFilename(BoundaryXMLFilename), False)
         Catch ex As Exception
             Return False
         End Try
@@ -118,7 +127,7 @@ Public Class BoundaryGridHelper
     Public Function ReadGridValuesFromFile(ByVal BoundaryXMLFilename As String) As Boolean
         Dim DataLoader As StreamReader
         Try
-            DataLoader = New StreamReader(BoundaryXMLFilename.Replace("xml", "gdv"))
+            DataLoader = New StreamReader(GridCacheFilename(BoundaryXMLFilename, "gdv"))
         Catch ex As Exception
             Return False
         End Try
@@ -149,6 +158,7 @@ Public Class BoundaryGridHelper
                 GridCells.Add(TempCell)
             Next
         Catch ex As Exception
+            GridCells.Clear()
             DataLoader.Close()
             Return False
         End Try
@@ -160,7 +170,7 @@ Public Class BoundaryGridHelper
     Public Function WriteGridValuesToFile(ByVal BoundaryXMLFilename As String) As Boolean
         Dim DataLoader As StreamWriter
         Try
-            DataLoader = New StreamWriter(BoundaryXMLFilename.Replace("xml", "gdv"), False)
+            DataLoader = New StreamWriter(GridCacheFilename(BoundaryXMLFilename, "gdv"), False)
         Catch ex As Exception
             Return False
         End Try
