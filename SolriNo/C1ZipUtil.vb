@@ -84,13 +84,16 @@ Public Class C1ZipUtil
     End Function
 
     ''' <summary>
-    ''' Returns "OK", or the exception message if building the name or deleting the xml file throws.
+    ''' Returns "OK", a failure message if compression fails, or the exception message if building
+    ''' the name or deleting the xml file throws.
     ''' </summary>
     Public Function CompressThisFileWithRemove(ByVal xmlfile As String) As String
         Try
             Dim zipfile As String = Microsoft.VisualBasic.Left(xmlfile, xmlfile.Length - 3) & "zip"
 
-            Call CompressFile(zipfile, xmlfile)
+            If Not CompressFile(zipfile, xmlfile) Then
+                Return "Compression failed"
+            End If
 
             'remove the xml file
             System.IO.File.Delete(xmlfile)
