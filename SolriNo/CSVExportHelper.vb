@@ -80,7 +80,7 @@ Public Class CSVExportHelper
 
                 sw.WriteLine(pw.PWXMLPoints(PTCount).Longitude.ToString + "," +
                                  pw.PWXMLPoints(PTCount).Latitude.ToString + "," +
-                                 pw.PWXMLPoints(PTCount).Text)
+                                 CsvField(pw.PWXMLPoints(PTCount).Text))
 
             Next PTCount
             sw.Flush()
@@ -89,4 +89,10 @@ Public Class CSVExportHelper
         Next
 
     End Sub
+
+    Private Shared Function CsvField(value As String) As String
+        If value Is Nothing Then Return ""
+        If value.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0 Then Return value
+        Return """" & value.Replace("""", """""") & """"
+    End Function
 End Class
