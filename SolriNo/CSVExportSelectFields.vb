@@ -128,12 +128,13 @@ Public Class CSVExportSelectFields
     CheckedListBoxOfFields.DisplayMember = "DeviceDisplayName"
     CheckedListBoxOfFields.ValueMember = "Value"
 
-    ' Rebuilding drops every tick, and each field is re-added unchecked; render runs on every
+    ' Rebuilding keeps the ticks of fields that are still listed; render runs on every
     ' Paint.
+    UpdateSelectedFieldGuids()
     CheckedListBoxOfFields.Items.Clear()
 
     For Each field As Field In fields
-      CheckedListBoxOfFields.Items.Add(field, False)
+      CheckedListBoxOfFields.Items.Add(field, selectedFieldGuids.Contains(field.Guid.ToString))
     Next
   End Sub
 
