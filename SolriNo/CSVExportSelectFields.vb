@@ -56,6 +56,10 @@ Public Class CSVExportSelectFields
     AddHandler CustomerStore.stateChange, AddressOf HandleCustomerStateChange
   End Sub
 
+  Private Sub CSVExportSelectFields_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+    RemoveHandler CustomerStore.stateChange, AddressOf HandleCustomerStateChange
+  End Sub
+
   Private Sub InitForm()
     UpdateButtons()
     ButtonHelper.UpdateGeneralButtonStyle(SelectAllButton)

@@ -41,6 +41,10 @@ Public Class CSVExportSelectOptions
         AddHandler CustomerStore.stateChange, AddressOf HandleCustomerStateChange
     End Sub
 
+    Private Sub CSVExportSelectOptions_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        RemoveHandler CustomerStore.stateChange, AddressOf HandleCustomerStateChange
+    End Sub
+
     Private Sub HandleCustomerStateChange(customerState As CustomerState)
         RenderLayout(customerState)
     End Sub
