@@ -24,7 +24,12 @@ Public Class CSVExportTemplateHelper
         Try
             ' The list is replaced only when the whole file parses; on any failure the current
             ' list is kept.
-            CSVExportTemplates = JsonConvert.DeserializeObject(Of List(Of CSVExportTemplate))(sr.ReadToEnd())
+            Dim loaded As List(Of CSVExportTemplate) = JsonConvert.DeserializeObject(Of List(Of CSVExportTemplate))(sr.ReadToEnd())
+            If loaded Is Nothing Then
+                sr.Close()
+                Return False
+            End If
+            CSVExportTemplates = loaded
         Catch ex As Exception
             sr.Close()
             Return False
