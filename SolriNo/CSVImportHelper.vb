@@ -39,7 +39,7 @@ Public Class CSVImportHelper
         Dim ecvalues As New List(Of ECValue)
         For Each row As CSVRowString In CSVData.CSVDataString
             If template.LatitudeColumn < row.Values.Count And template.LongitudeColumn < row.Values.Count Then
-                If (row.Values(template.ShallowColumn) <> "" And row.Values(template.DeepColumn) <> "" And row.Values(template.AltitudeColumn) <> "") Then
+                If template.ShallowColumn < row.Values.Count AndAlso template.DeepColumn < row.Values.Count AndAlso template.AltitudeColumn < row.Values.Count AndAlso (row.Values(template.ShallowColumn) <> "" And row.Values(template.DeepColumn) <> "" And row.Values(template.AltitudeColumn) <> "") Then
                     Dim newval As New ECValue
                     newval.Longitude = Convert.ToDouble(row.Values(template.LongitudeColumn))
                     newval.Latitutde = Convert.ToDouble(row.Values(template.LatitudeColumn))
@@ -154,7 +154,7 @@ Public Class CSVImportHelper
 
                 Dim lat As Double = Convert.ToDouble(row.Values(template.LatitudeColumn))
                 Dim lng As Double = Convert.ToDouble(row.Values(template.LongitudeColumn))
-                Dim sampleNumber As String = row.Values(template.SampleNumber)
+                Dim sampleNumber As String = If(template.SampleNumber < row.Values.Count, row.Values(template.SampleNumber), "")
 
                 If boundaryPolygon IsNot Nothing AndAlso excludePointsOutsideBoundary <> 0 AndAlso boundaryPolygon.IsInside(New GMap.NET.PointLatLng(lat, lng)) = False Then
                     Continue For
