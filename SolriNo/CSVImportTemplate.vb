@@ -75,7 +75,12 @@ Public Class CSVImportTemplateHelper
         End Try
 
         Try
-            CSVImportTemplates = JsonConvert.DeserializeObject(Of List(Of CSVImportTemplate))(reader.ReadToEnd())
+            Dim loaded As List(Of CSVImportTemplate) = JsonConvert.DeserializeObject(Of List(Of CSVImportTemplate))(reader.ReadToEnd())
+            If loaded Is Nothing Then
+                reader.Close()
+                Return False
+            End If
+            CSVImportTemplates = loaded
         Catch ex As Exception
             reader.Close()
             Return False
