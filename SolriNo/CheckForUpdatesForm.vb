@@ -32,6 +32,7 @@ Public Class CheckForUpdatesForm
                                 Application.Exit()
                                 End
                             Catch ex As Exception
+                                MsgBox("The upgrade could not be started: " & ex.Message, MsgBoxStyle.Exclamation, "Upgrade failed")
                             End Try
                         End If
                     End If
