@@ -179,6 +179,8 @@ Public Class ConfigView
 
         ' Unlike ShowFormView, this page hides cancel and cannot be closed.
         formView.hideCancelButton()
+        formView.hideDeleteButton()
+        formView.Enabled = True
         formView.SetCanClose(False)
         ConfigPanel.Controls.Add(formView)
     End Sub
@@ -314,6 +316,12 @@ Public Class ConfigView
 
     Private Sub LoadColourBandings()
         ConfigPanel.Controls.Clear()
+
+        If colourBandsView IsNot Nothing Then
+            ' The shared formView may sit inside the old view; it is taken out so it is not disposed with it.
+            If colourBandsView.Contains(formView) Then formView.Parent.Controls.Remove(formView)
+            colourBandsView.Dispose()
+        End If
 
         colourBandsView = New ColourBandingsView()
         ConfigPanel.Controls.Add(colourBandsView)
