@@ -67,13 +67,13 @@ Public Class ConnectionErrorUtil
         Catch ex As Exception When TypeOf ex Is WebException OrElse
                                    TypeOf ex Is TargetInvocationException
 #If DEBUG Then
-            ' The message is read from the inner exception, where the async completion args carry
-            ' the underlying error.
-            If (handleWebException(ex.InnerException.Message)) Then
+            ' The message is read from the inner exception when present, where the async completion
+            ' args carry the underlying error.
+            If (handleWebException(If(ex.InnerException, ex).Message)) Then
                 functionToReRun.Invoke()
             End If
 #Else
-            If (handleWebException(ex.InnerException.Message)) Then
+            If (handleWebException(If(ex.InnerException, ex).Message)) Then
                 functionToReRun.Invoke()
             End If
 #End If
