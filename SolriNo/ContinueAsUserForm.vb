@@ -29,7 +29,8 @@ Public Class ContinueAsUserForm
     ''' KeyPreview is on, so Enter reaches the form even while a button has focus.
     ''' </summary>
     Private Sub ContinueAsUserForm_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
-        If e.KeyChar = vbCr Then
+        If e.KeyChar = vbCr AndAlso Not e.Handled Then
+            e.Handled = True
             ContinueAsButton.PerformClick()
         End If
     End Sub
@@ -101,7 +102,8 @@ Public Class ContinueAsUserForm
     End Sub
 
     Private Sub LoginForm_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
-        If e.KeyChar = vbCr Then
+        If e.KeyChar = vbCr AndAlso Not e.Handled Then
+            e.Handled = True
             ContinueAsButton.PerformClick()
         End If
     End Sub
