@@ -58,9 +58,9 @@ Public Class CoreSecurity
                 File.Delete(myTrackingFile)
             End If
 
-            ' Retries after the cookie file has been deleted. A second TypeInitializationException
-            ' goes through this same handler again.
-            Return AmIAlreadyLoggedIn()
+            ' The cookie file has been deleted. The runtime keeps the type initialization failure,
+            ' so a retry in this session would fail the same way; report not logged in.
+            Return False
         Catch ex As WebException
             ' we believe this is if we get redirected to the email confirm screen. can simulate by disabling new account
             Return False
