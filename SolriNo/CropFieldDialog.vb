@@ -37,7 +37,7 @@ Public Class CropFieldDialog
             WholeFieldOption.Enabled = False
         End If
 
-        CropCombo.SelectedIndex = existingCroppingFieldRecord.crop.id
+        CropCombo.SelectedValue = CLng(existingCroppingFieldRecord.crop.id)
         CroppingAreaInput.Text = Math.Round(CDbl(existingCroppingFieldRecord.cropArea), 3)
 
         ' A Date compared with Nothing is its default value, so a record with no actual date is
@@ -230,20 +230,20 @@ Public Class CropFieldDialog
 
             e.Graphics.FillRectangle(Brushes.White, e.CellBounds)
             If e.Column = 0 Then
-                e.Graphics.DrawLine(New Pen(Color.Black),
+                e.Graphics.DrawLine(Pens.Black,
                                 New PointF(e.CellBounds.X, e.CellBounds.Y),
                                 New PointF(e.CellBounds.X, e.CellBounds.Y + e.CellBounds.Height))
             End If
-            e.Graphics.DrawLine(New Pen(Color.Black),
+            e.Graphics.DrawLine(Pens.Black,
                             New PointF(e.CellBounds.X, e.CellBounds.Y),
                             New PointF(e.CellBounds.X + e.CellBounds.Width, e.CellBounds.Y))
 
-            e.Graphics.DrawLine(New Pen(Color.Black),
+            e.Graphics.DrawLine(Pens.Black,
                             New PointF(e.CellBounds.X, e.CellBounds.Y + e.CellBounds.Height),
                             New PointF(e.CellBounds.X + e.CellBounds.Width, e.CellBounds.Y + e.CellBounds.Height))
 
             ' Subtracting 1 keeps the right border inside the cell so it is not clipped.
-            e.Graphics.DrawLine(New Pen(Color.Black),
+            e.Graphics.DrawLine(Pens.Black,
                             New PointF(e.CellBounds.X + e.CellBounds.Width - 1, e.CellBounds.Y),
                             New PointF(e.CellBounds.X + e.CellBounds.Width - 1, e.CellBounds.Y + e.CellBounds.Height))
         End If
