@@ -933,7 +933,7 @@ Public Class CustomerData
     End Function
 
     Public Shared Sub EditJobType(ByVal JobType As String, ByVal Id As Integer)
-        Dim ToEdit As Integer = FindJobTypesIndexByName(JobType)
+        Dim ToEdit As Integer = JobTypes.FindIndex(Function(t) t.id = Id)
         If ToEdit <> -1 Then
             JobTypes.Item(ToEdit).Name = JobType
         End If
