@@ -155,6 +155,7 @@ Public Class DoubleSlider
 
         g.FillRectangle(backgroundBrush,
                         backgroundRectangle)
+        backgroundBrush.Dispose()
 
         ' Pixels per unit of the scale, which drawing and dragging both use. With width 336 and
         ' range -10 to 100 it is (336 - 36) / 110 ≈ 2.73. Equal Minimum and Maximum divide by
@@ -182,6 +183,7 @@ Public Class DoubleSlider
 
         g.FillRectangle(selectedBrush,
                         selectedRectangle)
+        selectedBrush.Dispose()
     End Sub
 
     Private Sub DrawSelectors(ByVal g As Graphics)
@@ -193,11 +195,12 @@ Public Class DoubleSlider
         ' empty, so no handle can be grabbed.
         selectorArea1 = New Rectangle(selectedStartX - 5, selectedStartY - 5, 14, 14)
         g.FillEllipse(selectorBrush, selectorArea1)
-        g.DrawEllipse(New Pen(Color.Black), selectorArea1)
+        g.DrawEllipse(Pens.Black, selectorArea1)
 
         selectorArea2 = New Rectangle(selectedStartX + selectedWidth - 5, selectedStartY - 5, 14, 14)
         g.FillEllipse(selectorBrush, selectorArea2)
-        g.DrawEllipse(New Pen(Color.Black), selectorArea2)
+        g.DrawEllipse(Pens.Black, selectorArea2)
+        selectorBrush.Dispose()
 
     End Sub
 
@@ -221,7 +224,7 @@ Public Class DoubleSlider
             inMinimumSelector = True _
             AndAlso (e.X > backgroundStartX _
             And e.X < backgroundStartX + backgroundWidth) _
-            AndAlso (e.X - backgroundStartX - minimumValue) / backgroundScale + minimumValue < selectedMaximumValue _
+            AndAlso (e.X - backgroundStartX) / backgroundScale + minimumValue < selectedMaximumValue _
             Then
 
             ' Converts the pointer X back to a value rounded to one decimal. At X = 168 with the
@@ -237,7 +240,7 @@ Public Class DoubleSlider
             inMaximumSelector = True _
             AndAlso (e.X > backgroundStartX _
             And e.X < backgroundStartX + backgroundWidth) _
-            AndAlso (e.X - backgroundStartX - minimumValue) / backgroundScale + minimumValue > selectedMinimumValue _
+            AndAlso (e.X - backgroundStartX) / backgroundScale + minimumValue > selectedMinimumValue _
             Then
 
             SelectedMaximum = Math.Round(((e.X - backgroundStartX) / backgroundScale + minimumValue), 1)
