@@ -78,6 +78,7 @@ Public Class DuplicateFarm
         HideWaitCursor()
         Return
       End If
+      HideWaitCursor()
     ElseIf OperatorViews.getSelectedLink().Tag = OperatorSelectionEnum.OTHER_OPS.ToString() Then
       ShowWaitCursor()
       Dim fieldOpsResp As APIResponsePayload(Of List(Of AppUserDTO))
@@ -89,8 +90,8 @@ Public Class DuplicateFarm
       End If
       If fieldOpsResp IsNot Nothing AndAlso fieldOpsResp.isSuccessful Then
         populateFieldOps(fieldOpsResp.getData)
-        HideWaitCursor()
       End If
+      HideWaitCursor()
     End If
   End Sub
 
@@ -246,7 +247,7 @@ Public Class DuplicateFarm
 
     If Not farm.Contact Is Nothing Then
       ' Empty contact strings are sent as Nothing; the telephone is always given the "GB" region.
-      newFarm.Contact = New NewContactDTO(If(farm.Contact.ContactName = "", Nothing, farm.Contact.ContactName), If(farm.Contact.Email.Equals(""), Nothing, farm.Contact.Email), Nothing, Nothing, If(farm.Contact.Telephone = "", Nothing, New NewPhoneNumberDTO("GB", farm.Contact.Telephone)))
+      newFarm.Contact = New NewContactDTO(If(farm.Contact.ContactName = "", Nothing, farm.Contact.ContactName), If(farm.Contact.Email = "", Nothing, farm.Contact.Email), Nothing, Nothing, If(farm.Contact.Telephone = "", Nothing, New NewPhoneNumberDTO("GB", farm.Contact.Telephone)))
     End If
 
     Dim addFarmResp = ExceptionHandling.HandleRequest(Function()
