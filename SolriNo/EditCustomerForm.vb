@@ -128,7 +128,7 @@ Public Class EditCustomerForm
         ElseIf (FormValidation.isInvalidCustomerFarmFieldName(Me.CompanyNameInput.Text)) Then
             Me.editCustomerValidator.addValidationError("Company name must not contain bad characters", Me.CompanyNameGroupBox, 12.0F)
         End If
-        If (FormValidation.isInputTooLong(Me.ExternalIdInput.Text, 30)) Then
+        If (FormValidation.isInputTooLong(Me.ExternalIdInput.Text, 50)) Then
             Me.editCustomerValidator.addValidationError("Company Reference must not exceed 50 characters", Me.ExternalIdGroupBox, 12.0F)
         End If
         If (Me.TeamGroupBox.Visible AndAlso Me.TeamCombo.SelectedValue Is Nothing) Then
@@ -204,13 +204,13 @@ Public Class EditCustomerForm
     End Function
 
     ''' <summary>
-    ''' Returns Nothing if the data share cannot be fetched, and no error is shown on this panel.
+    ''' Returns Nothing if the data share cannot be fetched, and the error is shown on this panel.
     ''' The caller sets _Version before sending.
     ''' </summary>
     Public Function SerializeCustomerShareAttributes() As UpdateCustomerShareAttributesDTO
         Dim shareAttributesUpdate As UpdateCustomerShareAttributesDTO = New UpdateCustomerShareAttributesDTO(0, 0, Nothing, Nothing, 0, 0)
         shareAttributesUpdate.Reference = Me.ExternalIdInput.Text
-        Dim getDataShareResponse = ExceptionHandling.HandleRequest(Function() BlackBoxAPI.dataShareApi.GetDataShareForCustomer(Me.existingCustomerDTO.Team.Id, Me.existingCustomerDTO.Id), Nothing, True, False)
+        Dim getDataShareResponse = ExceptionHandling.HandleRequest(Function() BlackBoxAPI.dataShareApi.GetDataShareForCustomer(Me.existingCustomerDTO.Team.Id, Me.existingCustomerDTO.Id), ErrorPanel, True, True)
         If (Not getDataShareResponse.isSuccessful()) Then
             Return Nothing
         End If
@@ -234,11 +234,13 @@ Public Class EditCustomerForm
                 Return False
             End If
             Dim SerializedUpdateCustomerDTO = Serialize()
-            ' If this returns Nothing, the reference update is skipped but the customer update
-            ' still goes ahead.
+            ' If this returns Nothing, nothing is written.
             Dim SerializedUpdateCustomerShareAttributes = SerializeCustomerShareAttributes()
+            If (SerializedUpdateCustomerShareAttributes Is Nothing) Then
+                Return False
+            End If
             ' The customer is updated before the share attributes. If the second call fails, the
-            ' customer change is already stored. isDirty is already False, and the tree stays
+            ' customer change is already stored. isDirty is set back to True, and the tree stays
             ' disabled.
             Dim updateCustomerResponse As APIResponsePayload(Of CustomerDTO) = ExceptionHandling.HandleRequest(Function() BlackBoxAPI.customerControllerApi.UpdateCustomer(teamId, SerializedUpdateCustomerDTO.id, SerializedUpdateCustomerDTO), ErrorPanel, True, True)
             If Not updateCustomerResponse.isSuccessful Then
@@ -255,6 +257,8 @@ Public Class EditCustomerForm
                     ' the shared reference.
                     updatedCustomer.ExternalLink = New ExternalLinkDTO("ExternalLinkDTO", updateCustomerShareAttributesResponse.getData().Reference, "Data Share")
                 Else
+                    Me.existingCustomerDTO._Version = updatedCustomer._Version
+                    Me.editCustomerValidator.isDirty = True
                     Return False
                 End If
             End If

@@ -86,6 +86,23 @@ Public Class CustomerFarmFieldTests
     End Sub
 
     <Fact>
+    Public Sub EditCustomerSavesAFortyCharacterReference()
+        Dim main = OpenMain()
+        Try
+            Dim made = AddCustomerFarmField(main)
+            SelectNode(main, "Brook Farms")
+            main.MainLayout1.mainView.CustomerView.CustomerContextMenuEditCustomer.PerformClick()
+            ' The form allows a reference of up to 50 characters.
+            Dim reference = New String("R"c, 40)
+            Form(Of EditCustomerForm)(main).ExternalIdInput.Text = reference
+            Save(main)
+            Assert.Equal(reference, BlackBoxAPI.customerControllerApi.GetCustomerById(Team().Id, made.Item1.Id).ExternalLink.ReferenceId)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SyncIconOfANewCustomerOpensTheSyncFormWhichSaves()
         Dim main = OpenMain()
         Try
