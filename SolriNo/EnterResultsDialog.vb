@@ -28,6 +28,8 @@ Public Class EnterResultsDialog
     ''' Builds a fresh list control on each switch rather than reusing the earlier instance.
     ''' </summary>
     Private Sub showViewEditResults()
+        If addResults IsNot Nothing Then addResults.Dispose()
+        If viewEditResults IsNot Nothing Then viewEditResults.Dispose()
         ResultsPanel.Controls.Clear()
         viewEditResults = New ViewEditResults(selectedCustomer, selectedField, Me)
         viewEditResults.Dock = DockStyle.Fill
@@ -45,6 +47,8 @@ Public Class EnterResultsDialog
 
     Private Sub showAddResults()
         ' Clearing first keeps exactly one screen in the panel.
+        If viewEditResults IsNot Nothing Then viewEditResults.Dispose()
+        If addResults IsNot Nothing Then addResults.Dispose()
         ResultsPanel.Controls.Clear()
 
 
