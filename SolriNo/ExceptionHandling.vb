@@ -28,6 +28,7 @@ Public Class ExceptionHandling
                 Dim errorMessage As String = "Something went wrong: " & vbNewLine & "Error Message: " & ex.message & vbNewLine
                 Dim ExceptionMsgBox As ExceptionMsgBox = New ExceptionMsgBox(errorMessage, MsgBoxStyle.OkOnly, "Error making request.", ex.StackTrace)
                 ExceptionMsgBox.ShowDialog()
+                ExceptionMsgBox.Dispose()
             End If
             Console.WriteLine("Exception: " & ex.message)
             ' The API exception's own throwable text is passed on as the detail.
@@ -39,6 +40,7 @@ Public Class ExceptionHandling
                 Dim errorMessage As String = "Something went wrong, would you like to try again?" & vbNewLine & "Error Message: " & ex.Message & vbNewLine
                 Dim ExceptionMsgBox As ExceptionMsgBox = New ExceptionMsgBox(errorMessage, MsgBoxStyle.YesNo, "Error making request.", ex.StackTrace)
                 Dim result As DialogResult = ExceptionMsgBox.ShowDialog()
+                ExceptionMsgBox.Dispose()
                 If result = DialogResult.Yes Then
                     ' The retry passes no control and the default flags, so each failed retry
                     ' offers another retry and adds a recursion level.
