@@ -18,9 +18,10 @@ Public Class ExceptionMsgBox
     End Sub
 
     Private Sub MoreDetailsButton_Click(sender As Object, e As EventArgs) Handles MoreDetailsButton.Click
-        Dim detailsForm As ExceptionMoreDetail = New ExceptionMoreDetail()
-        detailsForm.moreDetailsMessage = moreDetailedInformation
-        detailsForm.ShowDialog()
+        Using detailsForm As ExceptionMoreDetail = New ExceptionMoreDetail()
+            detailsForm.moreDetailsMessage = moreDetailedInformation
+            detailsForm.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>
