@@ -31,15 +31,17 @@ Public Class ExportView
     End Sub
 
     Private Sub FenviliaButton_MouseLeave(sender As Object, e As EventArgs) Handles FenviliaButton.MouseLeave
-        Dim gr As Graphics = FenviliaButton.CreateGraphics()
-        DrawButtonBorder(FenviliaButton, gr, Color.LightSlateGray, 3)
+        Using gr As Graphics = FenviliaButton.CreateGraphics()
+            DrawButtonBorder(FenviliaButton, gr, Color.LightSlateGray, 3)
+        End Using
     End Sub
 
     Private Sub FenviliaButton_MouseEnter(sender As Object, e As EventArgs) Handles FenviliaButton.MouseEnter
         ' Drawing through CreateGraphics is not kept, so the dark hover border lasts only until
         ' the control next repaints.
-        Dim gr As Graphics = FenviliaButton.CreateGraphics()
-        DrawButtonBorder(FenviliaButton, gr, Color.DarkSlateGray, 3)
+        Using gr As Graphics = FenviliaButton.CreateGraphics()
+            DrawButtonBorder(FenviliaButton, gr, Color.DarkSlateGray, 3)
+        End Using
     End Sub
 
     Private Sub FenviliaButton_Click(sender As Object, e As EventArgs) Handles FenviliaButton.Click
@@ -56,13 +58,15 @@ Public Class ExportView
     End Sub
 
     Private Sub ShapeFileButton_MouseLeave(sender As Object, e As EventArgs) Handles ShapeFileButton.MouseLeave
-        Dim gr As Graphics = ShapeFileButton.CreateGraphics()
-        DrawButtonBorder(ShapeFileButton, gr, Color.LightSlateGray, 3)
+        Using gr As Graphics = ShapeFileButton.CreateGraphics()
+            DrawButtonBorder(ShapeFileButton, gr, Color.LightSlateGray, 3)
+        End Using
     End Sub
 
     Private Sub ShapeFileButton_MouseEnter(sender As Object, e As EventArgs) Handles ShapeFileButton.MouseEnter
-        Dim gr As Graphics = ShapeFileButton.CreateGraphics()
-        DrawButtonBorder(ShapeFileButton, gr, Color.DarkSlateGray, 3)
+        Using gr As Graphics = ShapeFileButton.CreateGraphics()
+            DrawButtonBorder(ShapeFileButton, gr, Color.DarkSlateGray, 3)
+        End Using
     End Sub
 
     Private Sub ShapeFileButton_Click(sender As Object, e As EventArgs) Handles ShapeFileButton.Click
@@ -75,13 +79,15 @@ Public Class ExportView
     End Sub
 
     Private Sub ISOXMLButton_MouseEnter(sender As Object, e As EventArgs) Handles ISOXMLButton.MouseEnter
-        Dim gr As Graphics = ISOXMLButton.CreateGraphics()
-        DrawButtonBorder(ISOXMLButton, gr, Color.DarkSlateGray, 3)
+        Using gr As Graphics = ISOXMLButton.CreateGraphics()
+            DrawButtonBorder(ISOXMLButton, gr, Color.DarkSlateGray, 3)
+        End Using
     End Sub
 
     Private Sub ISOXMLButton_MouseLeave(sender As Object, e As EventArgs) Handles ISOXMLButton.MouseLeave
-        Dim gr As Graphics = ISOXMLButton.CreateGraphics()
-        DrawButtonBorder(ISOXMLButton, gr, Color.LightSlateGray, 3)
+        Using gr As Graphics = ISOXMLButton.CreateGraphics()
+            DrawButtonBorder(ISOXMLButton, gr, Color.LightSlateGray, 3)
+        End Using
     End Sub
 
     Private Sub ISOXMLButton_Paint(sender As Object, e As PaintEventArgs) Handles ISOXMLButton.Paint
