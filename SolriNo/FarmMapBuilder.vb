@@ -56,6 +56,7 @@ Public Class FarmMapBuilder
         ' Restore the size
         mapDisplay.Map.Width = originalWidth
         mapDisplay.Map.Height = originalHeight
+        mapDisplay.Map.Zoom = originalZoom
     End Sub
 
     ''' <summary>
@@ -128,6 +129,7 @@ Public Class FarmMapBuilder
             If template.ShowSampleResultsForNutrient And template.DisplayTypeForNutrient = DisplayType.INDICIES Then
                 DrawIndexOnMap(gr, mapDisplay, summaryRecords, nutrient)
             End If
+            gr.Dispose()
 
             ' make the background transparent for the empty provider
             If mapDisplay.Map.MapProvider Is GMap.NET.MapProviders.GMapProviders.EmptyProvider Then
@@ -158,7 +160,7 @@ Public Class FarmMapBuilder
 
             ' The average is used as the condition, so a field whose OM average is zero gets no
             ' boundary or zone map and is left out of the OM image.
-            If r.OM.AverageValue Then
+            If r.OM IsNot Nothing AndAlso r.OM.AverageValue Then
                 ' Extents are stored on the record itself rather than in a local list. The
                 ' labelling loop below reads r.FieldBoundaryExtents, so this changes the caller's
                 ' record.
@@ -187,11 +189,11 @@ Public Class FarmMapBuilder
                 ' minimum and maximum agree and Samples is empty. The average is then written once
                 ' at the field centre instead of per sample. For example, 3.2, 3.2 and 3.2 with no
                 ' samples draws "3.2%". Samples must not be Nothing here.
-                Dim IsHideCaption As Boolean = ((r.OM.AverageValue = r.OM.MinimumValue) AndAlso (r.OM.AverageValue = r.OM.MaximumValue) AndAlso r.OM.Samples.Count = 0)
+                Dim IsHideCaption As Boolean = r.OM IsNot Nothing AndAlso ((r.OM.AverageValue = r.OM.MinimumValue) AndAlso (r.OM.AverageValue = r.OM.MaximumValue) AndAlso r.OM.Samples.Count = 0)
 
                 ' Only the loop above sets FieldBoundaryExtents in this method. A record it
                 ' skipped keeps whatever value the property already held.
-                If r.FieldBoundaryExtents IsNot Nothing Then
+                If r.OM IsNot Nothing AndAlso r.FieldBoundaryExtents IsNot Nothing Then
                     If IsHideCaption = True Then
                         ' draw a text at the center of r.FieldBoundaryExtents
                         Dim posExtents As New GMap.NET.PointLatLng(r.FieldBoundaryExtents.CenterOfExtentsY, r.FieldBoundaryExtents.CenterOfExtentsX)
@@ -216,6 +218,7 @@ Public Class FarmMapBuilder
                 NutrientMapBmp.MakeTransparent(TransparentColor)
             End If
             NutrientMapBmp.Save(FileHelper.TempFolder & "farmnutrient_OM.png")
+            gr.Dispose()
         End If
     End Sub
 
@@ -247,6 +250,7 @@ Public Class FarmMapBuilder
         ' Restore the size
         mapDisplay.Map.Width = originalWidth
         mapDisplay.Map.Height = originalHeight
+        mapDisplay.Map.Zoom = originalZoom
 
     End Sub
 
@@ -305,6 +309,7 @@ Public Class FarmMapBuilder
             End If
             ' For example, year 2 gives farmnutrient_Lime2.png.
             NutrientMapBmp.Save(FileHelper.TempFolder & "farmnutrient_Lime" & year.ToString & ".png")
+            gr.Dispose()
         End If
     End Sub
 
@@ -332,6 +337,7 @@ Public Class FarmMapBuilder
         ' Restore the size
         mapDisplay.Map.Width = originalWidth
         mapDisplay.Map.Height = originalHeight
+        mapDisplay.Map.Zoom = originalZoom
 
     End Sub
 
@@ -370,6 +376,7 @@ Public Class FarmMapBuilder
             If template.ShowSampleResultsForNutrient Then
                 DrawpHOnMap(gr, mapDisplay, summaryRecords, nutrient)
             End If
+            gr.Dispose()
 
             ' make the background transparent for the empty provider
             If mapDisplay.Map.MapProvider Is GMap.NET.MapProviders.GMapProviders.EmptyProvider Then
@@ -504,9 +511,11 @@ Public Class FarmMapBuilder
         Dim gr As Graphics = Graphics.FromImage(mapBmp)
 
         DrawFieldNames(gr, mapDisplay, mapFieldNames, True)
+        gr.Dispose()
 
         'Save map
         mapBmp.Save(FileHelper.TempFolder + "boundary.png")
+        mapBmp.Dispose()
     End Sub
 
     ''' <summary>
@@ -556,9 +565,12 @@ Public Class FarmMapBuilder
         End If
         'Save map
         mapBmp.Save(FileHelper.TempFolder + "boundary.png")
+        gr.Dispose()
+        mapBmp.Dispose()
 
         mapDisplay.Map.Width = originalWidth
         mapDisplay.Map.Height = originalHeight
+        mapDisplay.Map.Zoom = originalZoom
     End Sub
 
     ''' <summary>
@@ -609,9 +621,12 @@ Public Class FarmMapBuilder
         End If
         'Save map
         mapBmp.Save(FileHelper.TempFolder + "boundary.png")
+        gr.Dispose()
+        mapBmp.Dispose()
 
         mapDisplay.Map.Width = originalWidth
         mapDisplay.Map.Height = originalHeight
+        mapDisplay.Map.Zoom = originalZoom
     End Sub
 
 #Region "Combined Application Functions"
@@ -812,6 +827,7 @@ Public Class FarmMapBuilder
 
             ' There is no transparency pass here, so this image keeps an opaque background.
             NutrientMapBmp.Save(FileHelper.TempFolder + "combinedvrt_" & nutrient & "_" & Year.ToString & ".png")
+            gr.Dispose()
         End If
     End Sub
 

@@ -170,4 +170,33 @@ Public Class ReportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub FarmSoilReportWithOmTickedIsBuiltForAFieldWithNoOmResult()
+        Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
+        Dim main = c.Main
+        Try
+            MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
+            ' The field was analysed for P only; the options also tick OM and the farm status maps.
+            AddResultWithSummary(c.Customer, c.Field, "P", "18")
+            Dim templates = FileHelper.TemplateFolder & "PKReport.json"
+            If File.Exists(templates) Then File.Delete(templates)
+            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+            Application.DoEvents()
+            Dim wizard = ClickTile(main, "PKFarmReportTable")
+            Dim options = wizard.FormPanel.Controls.OfType(Of FarmSoilReportOptions)().Single()
+            options.pCheckBox.Checked = True
+            options.omCheckBox.Checked = True
+            options.FarmMapCheckBox.Checked = True
+            options.FarmNutrientStatusCheckBox.Checked = True
+            AnswerInputBox("Options", "P and OM")
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim pdf = BuildAndCloseReport(wizard)
+            ' The farm map; neither nutrient has a status map to show.
+            Assert.Equal(1, PdfPages(pdf))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
 End Class
