@@ -46,10 +46,12 @@ Partial Public Class FarmReportBuilder
 
             ' The border starts 30 units above the map, so it also encloses the band between the
             ' section header and the map. It ends at the map's bottom edge.
-            doc.DrawRectangle(New Pen(Color.Black), New RectangleF(margin, _
+            Using borderPen As New Pen(Color.Black)
+                doc.DrawRectangle(borderPen, New RectangleF(margin, _
                                                                       margin + 75, _
                                                                       pageWidth - margin * 2, _
                                                                       pageWidth + 30 - margin * 2))
+            End Using
 
 
             If nutrient <> "OM" Then
@@ -59,7 +61,9 @@ Partial Public Class FarmReportBuilder
                 ' no box because its legend is a full-width image.
                 DrawSmallSectionHeader(nutrient & " Range", CInt(margin), CInt(margin + 120 + (pageWidth - margin * 2)), CInt(pageWidth / 2 - margin))
 
-                doc.DrawRectangle(New Pen(Color.Black), New RectangleF(margin, margin + 120 + (pageWidth - margin * 2), pageWidth / 2 - margin, 120))
+                Using rangePen As New Pen(Color.Black)
+                    doc.DrawRectangle(rangePen, New RectangleF(margin, margin + 120 + (pageWidth - margin * 2), pageWidth / 2 - margin, 120))
+                End Using
 
             End If
 
