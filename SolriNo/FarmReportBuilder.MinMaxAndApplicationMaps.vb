@@ -20,32 +20,34 @@ Partial Public Class FarmReportBuilder
             result = CType(mapObject, PKReportMapDTO)
         End If
 
-        doc.DrawString("Date:", New Font("Arial", 6, FontStyle.Bold), New SolidBrush(Color.Black), New Point(startPosition.X, startPosition.Y))
-        doc.DrawString("Low:", New Font("Arial", 6, FontStyle.Bold), New SolidBrush(Color.Black), New Point(startPosition.X, startPosition.Y + 7))
-        doc.DrawString("High:", New Font("Arial", 6, FontStyle.Bold), New SolidBrush(Color.Black), New Point(startPosition.X, startPosition.Y + 14))
-        doc.DrawString("Avg:", New Font("Arial", 6, FontStyle.Bold), New SolidBrush(Color.Black), New Point(startPosition.X, startPosition.Y + 21))
+        Using boldFont As New Font("Arial", 6, FontStyle.Bold), regularFont As New Font("Arial", 6), blackBrush As New SolidBrush(Color.Black)
+            doc.DrawString("Date:", boldFont, blackBrush, New Point(startPosition.X, startPosition.Y))
+            doc.DrawString("Low:", boldFont, blackBrush, New Point(startPosition.X, startPosition.Y + 7))
+            doc.DrawString("High:", boldFont, blackBrush, New Point(startPosition.X, startPosition.Y + 14))
+            doc.DrawString("Avg:", boldFont, blackBrush, New Point(startPosition.X, startPosition.Y + 21))
 
-        doc.DrawString(result.SampleDate, New Font("Arial", 6), New SolidBrush(Color.Black), New Point(startPosition.X + 20, startPosition.Y))
+            doc.DrawString(result.SampleDate, regularFont, blackBrush, New Point(startPosition.X + 20, startPosition.Y))
 
-        If nutrient = "pH" Then
-            ' pH keeps one decimal, for example 6.47 prints as 6.5.
-            doc.DrawString(Math.Round(result.Nutrient.MinimumValue, 1).ToString(), New Font("Arial", 6), New SolidBrush(Color.Black), New Point(startPosition.X + 20, startPosition.Y + 7))
-            doc.DrawString(Math.Round(result.Nutrient.MaximumValue, 1).ToString(), New Font("Arial", 6), New SolidBrush(Color.Black), New Point(startPosition.X + 20, startPosition.Y + 14))
-            doc.DrawString(Math.Round(result.Nutrient.AverageValue, 1).ToString(), New Font("Arial", 6), New SolidBrush(Color.Black), New Point(startPosition.X + 20, startPosition.Y + 21))
-        Else
-            ' Indices are printed as they come, with no rounding and no unit.
-            If template.DisplayTypeForFieldNutrient = DisplayType.INDICIES Then
-                doc.DrawString(result.Nutrient.MinimumIndex, New Font("Arial", 6), New SolidBrush(Color.Black), New Point(startPosition.X + 20, startPosition.Y + 7))
-                doc.DrawString(result.Nutrient.MaximumIndex, New Font("Arial", 6), New SolidBrush(Color.Black), New Point(startPosition.X + 20, startPosition.Y + 14))
-                doc.DrawString(result.Nutrient.AverageIndex, New Font("Arial", 6), New SolidBrush(Color.Black), New Point(startPosition.X + 20, startPosition.Y + 21))
+            If nutrient = "pH" Then
+                ' pH keeps one decimal, for example 6.47 prints as 6.5.
+                doc.DrawString(Math.Round(result.Nutrient.MinimumValue, 1).ToString(), regularFont, blackBrush, New Point(startPosition.X + 20, startPosition.Y + 7))
+                doc.DrawString(Math.Round(result.Nutrient.MaximumValue, 1).ToString(), regularFont, blackBrush, New Point(startPosition.X + 20, startPosition.Y + 14))
+                doc.DrawString(Math.Round(result.Nutrient.AverageValue, 1).ToString(), regularFont, blackBrush, New Point(startPosition.X + 20, startPosition.Y + 21))
             Else
-                ' Values are rounded to whole ppm with Math.Round's default to-even rule, so 12.5
-                ' prints as "12 ppm".
-                doc.DrawString(Math.Round(result.Nutrient.MinimumValue).ToString() + " ppm", New Font("Arial", 6), New SolidBrush(Color.Black), New Point(startPosition.X + 20, startPosition.Y + 7))
-                doc.DrawString(Math.Round(result.Nutrient.MaximumValue).ToString() + " ppm", New Font("Arial", 6), New SolidBrush(Color.Black), New Point(startPosition.X + 20, startPosition.Y + 14))
-                doc.DrawString(Math.Round(result.Nutrient.AverageValue).ToString() + " ppm", New Font("Arial", 6), New SolidBrush(Color.Black), New Point(startPosition.X + 20, startPosition.Y + 21))
+                ' Indices are printed as they come, with no rounding and no unit.
+                If template.DisplayTypeForFieldNutrient = DisplayType.INDICIES Then
+                    doc.DrawString(result.Nutrient.MinimumIndex, regularFont, blackBrush, New Point(startPosition.X + 20, startPosition.Y + 7))
+                    doc.DrawString(result.Nutrient.MaximumIndex, regularFont, blackBrush, New Point(startPosition.X + 20, startPosition.Y + 14))
+                    doc.DrawString(result.Nutrient.AverageIndex, regularFont, blackBrush, New Point(startPosition.X + 20, startPosition.Y + 21))
+                Else
+                    ' Values are rounded to whole ppm with Math.Round's default to-even rule, so 12.5
+                    ' prints as "12 ppm".
+                    doc.DrawString(Math.Round(result.Nutrient.MinimumValue).ToString() + " ppm", regularFont, blackBrush, New Point(startPosition.X + 20, startPosition.Y + 7))
+                    doc.DrawString(Math.Round(result.Nutrient.MaximumValue).ToString() + " ppm", regularFont, blackBrush, New Point(startPosition.X + 20, startPosition.Y + 14))
+                    doc.DrawString(Math.Round(result.Nutrient.AverageValue).ToString() + " ppm", regularFont, blackBrush, New Point(startPosition.X + 20, startPosition.Y + 21))
+                End If
             End If
-        End If
+        End Using
     End Sub
 
 #Region "Application Maps"
@@ -164,35 +166,35 @@ Partial Public Class FarmReportBuilder
 
         DrawSmallSectionHeader(nutrientName + " Application Summary", (pageWidth / 2) + margin, margin + 120 + (pageWidth - (margin * 2)), (pageWidth / 2) - (margin * 2))
 
-        doc.DrawRectangle(New Pen(Color.Black), New RectangleF((pageWidth / 2) + margin, margin + 120 + (pageWidth - (margin * 2)), (pageWidth / 2) - (margin * 2), 120))
+        doc.DrawRectangle(blackPen, New RectangleF((pageWidth / 2) + margin, margin + 120 + (pageWidth - (margin * 2)), (pageWidth / 2) - (margin * 2), 120))
 
         ' Text starts 10 in and 20 down from the box corner. Seven rows 14 apart end at +84,
         ' inside the 120-high box.
         Dim startPosition As Point = New Point(pageWidth / 2 + margin + 10, margin + 120 + (pageWidth - (margin * 2)) + 20)
 
-        doc.DrawString("Layer Name:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(startPosition.X, startPosition.Y))
-        doc.DrawString("Target Index:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(startPosition.X, startPosition.Y + 14))
-        doc.DrawString("Product:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(startPosition.X, startPosition.Y + 28))
+        doc.DrawString("Layer Name:", smallBoldArialFont, blackBrush, New Point(startPosition.X, startPosition.Y))
+        doc.DrawString("Target Index:", smallBoldArialFont, blackBrush, New Point(startPosition.X, startPosition.Y + 14))
+        doc.DrawString("Product:", smallBoldArialFont, blackBrush, New Point(startPosition.X, startPosition.Y + 28))
         ' The requirement label is prefixed with the cropping year text.
-        doc.DrawString(croppingYear + " Req:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(startPosition.X, startPosition.Y + 42))
-        doc.DrawString("Low App Rate:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(startPosition.X, startPosition.Y + 56))
-        doc.DrawString("High App Rate:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(startPosition.X, startPosition.Y + 70))
-        doc.DrawString("Avg App Rate:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(startPosition.X, startPosition.Y + 84))
+        doc.DrawString(croppingYear + " Req:", smallBoldArialFont, blackBrush, New Point(startPosition.X, startPosition.Y + 42))
+        doc.DrawString("Low App Rate:", smallBoldArialFont, blackBrush, New Point(startPosition.X, startPosition.Y + 56))
+        doc.DrawString("High App Rate:", smallBoldArialFont, blackBrush, New Point(startPosition.X, startPosition.Y + 70))
+        doc.DrawString("Avg App Rate:", smallBoldArialFont, blackBrush, New Point(startPosition.X, startPosition.Y + 84))
 
         ' Names of 30 or more characters are cut to 25 plus "...", so 28 characters at most are
         ' shown. Names up to 29 characters print whole. A Nothing LayerName throws here.
         Dim lName As String = If(map.LayerName.Length < 30, map.LayerName, Left(map.LayerName, 25) + "...")
 
-        doc.DrawString(lName, New Font("Arial", 10), New SolidBrush(Color.Black), New Point(startPosition.X + 80, startPosition.Y))
-        doc.DrawString(targetIndex, New Font("Arial", 10), New SolidBrush(Color.Black), New Point(startPosition.X + 80, startPosition.Y + 14))
-        doc.DrawString(productName, New Font("Arial", 10), New SolidBrush(Color.Black), New Point(startPosition.X + 80, startPosition.Y + 28))
+        doc.DrawString(lName, smallArialFont, blackBrush, New Point(startPosition.X + 80, startPosition.Y))
+        doc.DrawString(targetIndex, smallArialFont, blackBrush, New Point(startPosition.X + 80, startPosition.Y + 14))
+        doc.DrawString(productName, smallArialFont, blackBrush, New Point(startPosition.X + 80, startPosition.Y + 28))
         ' TotalProduct is divided by 1000 and shown with two decimals in tonnes, for example 12340
         ' prints as "12.34 t".
-        doc.DrawString((map.TotalProduct / 1000).ToString("0.00") + " t", New Font("Arial", 10), New SolidBrush(Color.Black), New Point(startPosition.X + 80, startPosition.Y + 42))
+        doc.DrawString((map.TotalProduct / 1000).ToString("0.00") + " t", smallArialFont, blackBrush, New Point(startPosition.X + 80, startPosition.Y + 42))
         ' Rates are rounded to whole kg/ha with Math.Round's to-even rule.
-        doc.DrawString(Math.Round(map.MinimumValue).ToString + " kg/ha", New Font("Arial", 10), New SolidBrush(Color.Black), New Point(startPosition.X + 80, startPosition.Y + 56))
-        doc.DrawString(Math.Round(map.MaximumValue).ToString + " kg/ha", New Font("Arial", 10), New SolidBrush(Color.Black), New Point(startPosition.X + 80, startPosition.Y + 70))
-        doc.DrawString(Math.Round(map.AverageValue).ToString + " kg/ha", New Font("Arial", 10), New SolidBrush(Color.Black), New Point(startPosition.X + 80, startPosition.Y + 84))
+        doc.DrawString(Math.Round(map.MinimumValue).ToString + " kg/ha", smallArialFont, blackBrush, New Point(startPosition.X + 80, startPosition.Y + 56))
+        doc.DrawString(Math.Round(map.MaximumValue).ToString + " kg/ha", smallArialFont, blackBrush, New Point(startPosition.X + 80, startPosition.Y + 70))
+        doc.DrawString(Math.Round(map.AverageValue).ToString + " kg/ha", smallArialFont, blackBrush, New Point(startPosition.X + 80, startPosition.Y + 84))
     End Sub
 
 #End Region
