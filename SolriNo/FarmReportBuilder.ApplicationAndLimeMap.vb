@@ -4,6 +4,9 @@ Imports C1.C1Pdf
 
 Partial Public Class FarmReportBuilder
 
+    Private Shared ReadOnly limeSummaryLabelFont As New Font("Arial", 10, FontStyle.Bold)
+    Private Shared ReadOnly limeSummaryValueFont As New Font("Arial", 10)
+
     ''' <summary>
     ''' Draws the summary box in the right half, level with the rates box. With pageWidth 612 and
     ''' margin 36 its top is 36+120+540 = 696.
@@ -11,29 +14,29 @@ Partial Public Class FarmReportBuilder
     Private Shared Sub AddDetailedLimeMapMinMax(ByVal template As FarmSoilReportSettings, ByVal result As PKReportDTO, ByVal map As pHReportVRTMapDTO, ByVal year As Short, ByVal croppingYear As String)
         'pH Application Summary
         DrawSmallSectionHeader("pH Application Summary", pageWidth / 2 + margin, margin + 120 + (pageWidth - (margin * 2)), pageWidth / 2 - (margin * 2))
-        doc.DrawRectangle(New Pen(Color.Black), New RectangleF(pageWidth / 2 + margin, margin + 120 + (pageWidth - (margin * 2)), pageWidth / 2 - (margin * 2), 120))
+        doc.DrawRectangle(blackPen, New RectangleF(pageWidth / 2 + margin, margin + 120 + (pageWidth - (margin * 2)), pageWidth / 2 - (margin * 2), 120))
 
         ' Labels start 40 in and 20 down from the box; rows are 14 apart and values sit 80 to the
         ' right.
         Dim labelColumn As New Point((pageWidth / 2 + margin) + 40, (margin + 120 + (pageWidth - (margin * 2))) + 20)
 
-        doc.DrawString("Layer Name:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(labelColumn.X, labelColumn.Y))
-        doc.DrawString("Target pH:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(labelColumn.X, labelColumn.Y + 14))
-        doc.DrawString("Product:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(labelColumn.X, labelColumn.Y + 28))
-        doc.DrawString(croppingYear & " Req:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(labelColumn.X, labelColumn.Y + 42))
-        doc.DrawString("Low App Rate:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(labelColumn.X, labelColumn.Y + 56))
-        doc.DrawString("High App Rate:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(labelColumn.X, labelColumn.Y + 70))
-        doc.DrawString("Avg App Rate:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(labelColumn.X, labelColumn.Y + 84))
+        doc.DrawString("Layer Name:", limeSummaryLabelFont, Brushes.Black, New Point(labelColumn.X, labelColumn.Y))
+        doc.DrawString("Target pH:", limeSummaryLabelFont, Brushes.Black, New Point(labelColumn.X, labelColumn.Y + 14))
+        doc.DrawString("Product:", limeSummaryLabelFont, Brushes.Black, New Point(labelColumn.X, labelColumn.Y + 28))
+        doc.DrawString(croppingYear & " Req:", limeSummaryLabelFont, Brushes.Black, New Point(labelColumn.X, labelColumn.Y + 42))
+        doc.DrawString("Low App Rate:", limeSummaryLabelFont, Brushes.Black, New Point(labelColumn.X, labelColumn.Y + 56))
+        doc.DrawString("High App Rate:", limeSummaryLabelFont, Brushes.Black, New Point(labelColumn.X, labelColumn.Y + 70))
+        doc.DrawString("Avg App Rate:", limeSummaryLabelFont, Brushes.Black, New Point(labelColumn.X, labelColumn.Y + 84))
 
-        doc.DrawString(map.LayerName, New Font("Arial", 10), New SolidBrush(Color.Black), New Point(labelColumn.X + 80, labelColumn.Y))
-        doc.DrawString(Math.Round(result.pH.Nutrient.TargetIndex, 1).ToString, New Font("Arial", 10), New SolidBrush(Color.Black), New Point(labelColumn.X + 80, labelColumn.Y + 14))
-        doc.DrawString(result.pH.VRTProductName, New Font("Arial", 10), New SolidBrush(Color.Black), New Point(labelColumn.X + 80, labelColumn.Y + 28))
+        doc.DrawString(map.LayerName, limeSummaryValueFont, Brushes.Black, New Point(labelColumn.X + 80, labelColumn.Y))
+        doc.DrawString(Math.Round(result.pH.Nutrient.TargetIndex, 1).ToString, limeSummaryValueFont, Brushes.Black, New Point(labelColumn.X + 80, labelColumn.Y + 14))
+        doc.DrawString(result.pH.VRTProductName, limeSummaryValueFont, Brushes.Black, New Point(labelColumn.X + 80, labelColumn.Y + 28))
         ' TotalProduct is divided by 1000 to match the "t" suffix, e.g. 12345 gives "12.35 t".
-        doc.DrawString((map.TotalProduct / 1000).ToString("0.00") & " t", New Font("Arial", 10), New SolidBrush(Color.Black), New Point(labelColumn.X + 80, labelColumn.Y + 42))
+        doc.DrawString((map.TotalProduct / 1000).ToString("0.00") & " t", limeSummaryValueFont, Brushes.Black, New Point(labelColumn.X + 80, labelColumn.Y + 42))
         ' Math.Round rounds halves to even, so 12.5 shows as 12 kg/ha.
-        doc.DrawString(Math.Round(map.MinimumValue).ToString & " kg/ha", New Font("Arial", 10), New SolidBrush(Color.Black), New Point(labelColumn.X + 80, labelColumn.Y + 56))
-        doc.DrawString(Math.Round(map.MaximumValue).ToString & " kg/ha", New Font("Arial", 10), New SolidBrush(Color.Black), New Point(labelColumn.X + 80, labelColumn.Y + 70))
-        doc.DrawString(Math.Round(map.AverageValue).ToString & " kg/ha", New Font("Arial", 10), New SolidBrush(Color.Black), New Point(labelColumn.X + 80, labelColumn.Y + 84))
+        doc.DrawString(Math.Round(map.MinimumValue).ToString & " kg/ha", limeSummaryValueFont, Brushes.Black, New Point(labelColumn.X + 80, labelColumn.Y + 56))
+        doc.DrawString(Math.Round(map.MaximumValue).ToString & " kg/ha", limeSummaryValueFont, Brushes.Black, New Point(labelColumn.X + 80, labelColumn.Y + 70))
+        doc.DrawString(Math.Round(map.AverageValue).ToString & " kg/ha", limeSummaryValueFont, Brushes.Black, New Point(labelColumn.X + 80, labelColumn.Y + 84))
     End Sub
 
     Private Shared Sub AddApplicationMap(ByVal map As PKReportVRTMapDTO, ByVal nutrient As PKReportMapDTO, ByVal template As FarmSoilReportSettings, ByVal selectedCustomer As CustomerDTO, ByVal selectedFarm As FarmDTO, ByVal [field] As PKReportDTO, ByVal year As Short, ByVal croppingYear As String)
@@ -76,7 +79,7 @@ Partial Public Class FarmReportBuilder
         doc.DrawRectangle(blackPen, New RectangleF(xPos, yPos - 10, colWidth, colWidth + 20))
 
         DrawSmallSectionHeader("Application Rates", margin, margin + 120 + (pageWidth - (margin * 2)), pageWidth / 2 - margin)
-        doc.DrawRectangle(New Pen(Color.Black), New RectangleF(margin, margin + 120 + (pageWidth - (margin * 2)), pageWidth / 2 - margin, 120))
+        doc.DrawRectangle(blackPen, New RectangleF(margin, margin + 120 + (pageWidth - (margin * 2)), pageWidth / 2 - margin, 120))
 
         PDFHelper.DrawApplicationLegend(doc, margin + 20, margin + 140 + (pageWidth - (margin * 2)), map.Filename)
 
@@ -117,7 +120,7 @@ Partial Public Class FarmReportBuilder
         doc.DrawRectangle(blackPen, New RectangleF(xPos, yPos - 10, colWidth, colWidth + 20))
 
         DrawSmallSectionHeader("Application Rates", margin, margin + 120 + (pageWidth - (margin * 2)), pageWidth / 2 - margin)
-        doc.DrawRectangle(New Pen(Color.Black), New RectangleF(margin, margin + 120 + (pageWidth - (margin * 2)), pageWidth / 2 - margin, 120))
+        doc.DrawRectangle(blackPen, New RectangleF(margin, margin + 120 + (pageWidth - (margin * 2)), pageWidth / 2 - margin, 120))
 
         PDFHelper.DrawApplicationLegend(doc, margin + 20, margin + 140 + (pageWidth - (margin * 2)), map.Filename)
 
