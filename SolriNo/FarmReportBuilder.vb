@@ -28,6 +28,7 @@ Partial Public Class FarmReportBuilder
     Private Shared smallerArialFont As New Drawing.Font("Arial", 9)
     Private Shared smallestArialFont As New Drawing.Font("Arial", 8)
     Private Shared smallBoldArialFont As New Drawing.Font("Arial", 10, FontStyle.Bold)
+    Private Shared fieldListArialFont As New Drawing.Font("Arial", 11, FontStyle.Regular)
 
     Public Shared Sub Build(summaryRecords As List(Of PKReportDTO), template As FarmSoilReportSettings, filename As String, selectedCustomer As CustomerDTO,
                             selectedFarm As FarmDTO)
@@ -89,10 +90,10 @@ Partial Public Class FarmReportBuilder
         Try
             doc.Save(filename)
             doc.Dispose()
-
-            ReleaseDocument()
         Catch ex As Exception
             MsgBox("Unable to create the PDF file. The file maybe open in another application.")
+        Finally
+            ReleaseDocument()
         End Try
     End Sub
 
@@ -130,7 +131,7 @@ Partial Public Class FarmReportBuilder
     Private Shared Sub AddFrontPages(filename As String)
         ' A PDF is first turned into PNGs in the temp folder under the given prefix, and each PNG
         ' becomes one full page. Any other file is loaded directly as a single full-page image.
-        If filename.EndsWith("pdf") Then
+        If filename.EndsWith("pdf", StringComparison.OrdinalIgnoreCase) Then
             Dim convert As New PDFConvert
             convert.ConvertPDFToPNGs(filename, "front")
             Dim files As String() = System.IO.Directory.GetFiles(FileHelper.TempFolder, "front*.png")
@@ -152,7 +153,7 @@ Partial Public Class FarmReportBuilder
     End Sub
 
     Private Shared Sub AddBackPages(filename As String)
-        If filename.EndsWith("pdf") Then
+        If filename.EndsWith("pdf", StringComparison.OrdinalIgnoreCase) Then
             Dim convert As New PDFConvert
             convert.ConvertPDFToPNGs(filename, "back")
             Dim files As String() = System.IO.Directory.GetFiles(FileHelper.TempFolder, "back*.png")
@@ -164,6 +165,7 @@ Partial Public Class FarmReportBuilder
                 firstPage = False
             Next
         Else
+            If Not firstPage Then doc.NewPage()
             Dim image As New Drawing.Bitmap(filename)
             images.Add(image)
             doc.DrawImage(images.Last, doc.PageRectangle)
@@ -193,11 +195,11 @@ Partial Public Class FarmReportBuilder
             ' pageNo selects the column (0 is left, 1 is right), not the page.
             If pageNo = 0 Then
                 doc.DrawString("• " & record.FieldName & " (" & Math.Round(record.FieldSize, 2).ToString & "Ha)",
-                                   New Drawing.Font("Arial", 11, FontStyle.Regular), New SolidBrush(Drawing.Color.Black),
+                                   fieldListArialFont, blackBrush,
                                    New Point(margin * 2.6, margin + 140 + yPos))
             Else
                 doc.DrawString("• " & record.FieldName & " (" & Math.Round(record.FieldSize, 2).ToString & "Ha)",
-                                   New Drawing.Font("Arial", 11, FontStyle.Regular), New SolidBrush(Drawing.Color.Black),
+                                   fieldListArialFont, blackBrush,
                                    New Point(margin * 10, margin + 140 + yPos))
             End If
 

@@ -199,4 +199,37 @@ Public Class ReportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub FarmSoilReportEndsWithTheChosenBackPageImageOnAPageOfItsOwn()
+        Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
+        Dim main = c.Main
+        Try
+            MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
+            AddResultWithSummary(c.Customer, c.Field, "P", "18")
+            Dim templates = FileHelper.TemplateFolder & "PKReport.json"
+            If File.Exists(templates) Then File.Delete(templates)
+            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+            Application.DoEvents()
+            Dim wizard = ClickTile(main, "PKFarmReportTable")
+            Dim options = wizard.FormPanel.Controls.OfType(Of FarmSoilReportOptions)().Single()
+            options.pCheckBox.Checked = True
+            options.FarmMapCheckBox.Checked = True
+            ' A PNG image is chosen as the back page.
+            Dim back = Path.Combine(TempFolder(), "back.png")
+            Using image As New Drawing.Bitmap(200, 280)
+                image.Save(back, Drawing.Imaging.ImageFormat.Png)
+            End Using
+            AnswerPathDialog(options.OpenFileDialog, back)
+            options.ChooseBackPage.PerformClick()
+            AnswerInputBox("Options", "Back page")
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim pdf = BuildAndCloseReport(wizard)
+            ' The farm map, then the back page after it.
+            Assert.Equal(2, PdfPages(pdf))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
 End Class
