@@ -20,8 +20,8 @@ Public Class FarmReportBuilderpHOnly
     ''' </summary>
     Private Shared firstPage As Boolean = True
     ''' <summary>
-    ''' Every bitmap drawn into the PDF is kept here. ReleaseDocument disposes them only after
-    ''' the document has been saved.
+    ''' Every bitmap drawn into the PDF is kept here. ReleaseDocument disposes them after the
+    ''' document has been saved, and SetupDocument disposes any left from an earlier build.
     ''' </summary>
     Private Shared images As New List(Of Bitmap)
     Private Shared PIndexValues As New List(Of String)
@@ -119,6 +119,9 @@ Public Class FarmReportBuilderpHOnly
         margin = pageWidth * 0.05
         firstPage = True
 
+        For Each image As Bitmap In images
+            image.Dispose()
+        Next
         images.Clear()
     End Sub
 
@@ -135,9 +138,9 @@ Public Class FarmReportBuilderpHOnly
     End Sub
 
     Private Shared Sub AddFrontPages(ByVal filename As String)
-        ' The test is case-sensitive and checks no dot. Only names ending in lower-case pdf
-        ' are converted; anything else is loaded directly as an image file.
-        If (filename.EndsWith("pdf")) Then
+        ' The test ignores case and checks no dot. Names ending in pdf are converted;
+        ' anything else is loaded directly as an image file.
+        If (filename.EndsWith("pdf", StringComparison.OrdinalIgnoreCase)) Then
             Dim c As New PDFConvert()
             c.ConvertPDFToPNGs(filename, "front")
 
@@ -165,7 +168,7 @@ Public Class FarmReportBuilderpHOnly
     End Sub
 
     Private Shared Sub AddBackPages(ByVal filename As String)
-        If (filename.EndsWith("pdf")) Then
+        If (filename.EndsWith("pdf", StringComparison.OrdinalIgnoreCase)) Then
             Dim c As New PDFConvert()
             c.ConvertPDFToPNGs(filename, "back")
 
@@ -181,6 +184,10 @@ Public Class FarmReportBuilderpHOnly
                 firstPage = False
             Next
         Else
+            If (firstPage = False) Then
+                doc.NewPage()
+            End If
+
             Dim img As New Bitmap(filename)
             images.Add(img)
             doc.DrawImage(images.Last, doc.PageRectangle)
@@ -410,7 +417,7 @@ Public Class FarmReportBuilderpHOnly
     Private Shared Sub AddDetailedNutrientMaps(ByVal summaryRecords As List(Of pHReportDTO), ByVal template As FarmSoilReportSettings, ByVal selectedCustomer As CustomerDTO, ByVal selectedFarm As FarmDTO)
         For Each field In summaryRecords
             If (field.pH Is Nothing OrElse field.pH.Nutrient.Filename Is Nothing) Then
-                Exit Sub
+                Continue For
             End If
 
             If (firstPage = False) Then
