@@ -18,8 +18,8 @@ Public Class FarmReportBuilderpHOnlySummary
     Private Shared firstPage As Boolean = True
 
     ''' <summary>
-    ''' Bitmaps drawn into the document are kept here and disposed only in ReleaseDocument, which
-    ''' runs after Save.
+    ''' Bitmaps drawn into the document are kept here and disposed in ReleaseDocument, which
+    ''' runs after Save, or in SetupDocument when a build left them behind.
     ''' </summary>
     Private Shared images As New List(Of Bitmap)
     Private Shared PIndexValues As New List(Of String)
@@ -78,6 +78,9 @@ Public Class FarmReportBuilderpHOnlySummary
 
         firstPage = True
 
+        For Each image As Bitmap In images
+            image.Dispose()
+        Next
         images.Clear()
     End Sub
 
@@ -198,16 +201,16 @@ Public Class FarmReportBuilderpHOnlySummary
         ' Rows are 14 apart, and values are indented 80 from their labels.
         Dim statsStart As Point = New Point(pageWidth - 180, margin + 380)
 
-        doc.DrawString("Sample Date:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(statsStart.X, statsStart.Y))
-        doc.DrawString("Min:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(statsStart.X, statsStart.Y + 14))
-        doc.DrawString("Max:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(statsStart.X, statsStart.Y + 28))
-        doc.DrawString("Avg:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(statsStart.X, statsStart.Y + 42))
+        doc.DrawString("Sample Date:", smallBoldArialFont, blackBrush, New Point(statsStart.X, statsStart.Y))
+        doc.DrawString("Min:", smallBoldArialFont, blackBrush, New Point(statsStart.X, statsStart.Y + 14))
+        doc.DrawString("Max:", smallBoldArialFont, blackBrush, New Point(statsStart.X, statsStart.Y + 28))
+        doc.DrawString("Avg:", smallBoldArialFont, blackBrush, New Point(statsStart.X, statsStart.Y + 42))
 
-        doc.DrawString(sampleDate, New Font("Arial", 10), New SolidBrush(Color.Black), New Point(statsStart.X + 80, statsStart.Y))
+        doc.DrawString(sampleDate, smallArialFont, blackBrush, New Point(statsStart.X + 80, statsStart.Y))
         ' Statistics show one decimal, e.g. 6.3.
-        doc.DrawString(map.Nutrient.MinimumValue.ToString("0.0"), New Font("Arial", 10), New SolidBrush(Color.Black), New Point(statsStart.X + 80, statsStart.Y + 14))
-        doc.DrawString(map.Nutrient.MaximumValue.ToString("0.0"), New Font("Arial", 10), New SolidBrush(Color.Black), New Point(statsStart.X + 80, statsStart.Y + 28))
-        doc.DrawString(map.Nutrient.AverageValue.ToString("0.0"), New Font("Arial", 10), New SolidBrush(Color.Black), New Point(statsStart.X + 80, statsStart.Y + 42))
+        doc.DrawString(map.Nutrient.MinimumValue.ToString("0.0"), smallArialFont, blackBrush, New Point(statsStart.X + 80, statsStart.Y + 14))
+        doc.DrawString(map.Nutrient.MaximumValue.ToString("0.0"), smallArialFont, blackBrush, New Point(statsStart.X + 80, statsStart.Y + 28))
+        doc.DrawString(map.Nutrient.AverageValue.ToString("0.0"), smallArialFont, blackBrush, New Point(statsStart.X + 80, statsStart.Y + 42))
 
     End Sub
 
@@ -252,7 +255,7 @@ Public Class FarmReportBuilderpHOnlySummary
         If record.pH.VRTYear2 Is Nothing Then Exit Sub
 
         Dim map As pHReportVRTMapDTO = record.pH.VRTYear2
-        If map Is Nothing Then Exit Sub
+        If map Is Nothing OrElse map.Filename = "" Then Exit Sub
         Snapshot.CreateSnapshotFromPWXMLUsingMercatorForLime(map.Filename, record.FieldBoundaryFilename, 800, 800, True, record.pH.Samples)
 
         ' The right column starts near the page midpoint, just past where the year-1 header ends
@@ -286,22 +289,22 @@ Public Class FarmReportBuilderpHOnlySummary
             statsStart = New Point(margin + 293, margin + 700)
         End If
         ' Both panels show the same total: year 1 plus year 2, with year 2 counted as 0 when
-        ' absent. This line needs record.pH.VRTYear1 to be set, e.g. 3500 and 1500 show "5.00 t".
-        Dim reqyear2 = record.pH.VRTYear1.TotalProduct + If(record.pH.VRTYear2 IsNot Nothing, record.pH.VRTYear2.TotalProduct, 0)
+        ' absent. Year 1 likewise counts as 0 when absent, e.g. 3500 and 1500 show "5.00 t".
+        Dim reqyear2 = If(record.pH.VRTYear1 IsNot Nothing, record.pH.VRTYear1.TotalProduct, 0) + If(record.pH.VRTYear2 IsNot Nothing, record.pH.VRTYear2.TotalProduct, 0)
 
-        doc.DrawString("Layer Name:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(statsStart.X, statsStart.Y))
-        doc.DrawString("Target pH:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(statsStart.X, statsStart.Y + 14))
-        doc.DrawString("Product:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(statsStart.X, statsStart.Y + 28))
-        doc.DrawString("Year " + year.ToString + " Req:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(statsStart.X, statsStart.Y + 42))
-        doc.DrawString("Total Req:", New Font("Arial", 10, FontStyle.Bold), New SolidBrush(Color.Black), New Point(statsStart.X, statsStart.Y + 56))
+        doc.DrawString("Layer Name:", smallBoldArialFont, blackBrush, New Point(statsStart.X, statsStart.Y))
+        doc.DrawString("Target pH:", smallBoldArialFont, blackBrush, New Point(statsStart.X, statsStart.Y + 14))
+        doc.DrawString("Product:", smallBoldArialFont, blackBrush, New Point(statsStart.X, statsStart.Y + 28))
+        doc.DrawString("Year " + year.ToString + " Req:", smallBoldArialFont, blackBrush, New Point(statsStart.X, statsStart.Y + 42))
+        doc.DrawString("Total Req:", smallBoldArialFont, blackBrush, New Point(statsStart.X, statsStart.Y + 56))
 
-        doc.DrawString(map.LayerName, New Font("Arial", 10), New SolidBrush(Color.Black), New Point(statsStart.X + 80, statsStart.Y))
+        doc.DrawString(map.LayerName, smallArialFont, blackBrush, New Point(statsStart.X + 80, statsStart.Y))
         ' Target pH is rounded to one decimal before display.
-        doc.DrawString(Math.Round(record.pH.Nutrient.TargetIndex, 1).ToString, New Font("Arial", 10), New SolidBrush(Color.Black), New Point(statsStart.X + 80, statsStart.Y + 14))
-        doc.DrawString(record.pH.VRTProductName, New Font("Arial", 10), New SolidBrush(Color.Black), New Point(statsStart.X + 80, statsStart.Y + 28))
+        doc.DrawString(Math.Round(record.pH.Nutrient.TargetIndex, 1).ToString, smallArialFont, blackBrush, New Point(statsStart.X + 80, statsStart.Y + 14))
+        doc.DrawString(record.pH.VRTProductName, smallArialFont, blackBrush, New Point(statsStart.X + 80, statsStart.Y + 28))
         ' TotalProduct is divided by 1000 and shown with a "t" suffix, e.g. 2500 shows "2.50 t".
-        doc.DrawString((map.TotalProduct / 1000).ToString("0.00") & " t", New Font("Arial", 10), New SolidBrush(Color.Black), New Point(statsStart.X + 80, statsStart.Y + 42))
-        doc.DrawString((reqyear2 / 1000).ToString("0.00") & " t", New Font("Arial", 10), New SolidBrush(Color.Black), New Point(statsStart.X + 80, statsStart.Y + 56))
+        doc.DrawString((map.TotalProduct / 1000).ToString("0.00") & " t", smallArialFont, blackBrush, New Point(statsStart.X + 80, statsStart.Y + 42))
+        doc.DrawString((reqyear2 / 1000).ToString("0.00") & " t", smallArialFont, blackBrush, New Point(statsStart.X + 80, statsStart.Y + 56))
 
     End Sub
 
