@@ -74,9 +74,9 @@ Public Class FarmReportpHOnlyTemplateHelper
         If File.Exists(FarmReportTemplateFilenameLegacy) Then
             ' The legacy file is read into the list first, then written out as JSON, and only then
             ' deleted. Deleting before Save would lose the layouts.
-            LegacyLoad()
-            Save()
-            FileHelper.DeleteFile(FarmReportTemplateFilenameLegacy)
+            If LegacyLoad() AndAlso Save() Then
+                FileHelper.DeleteFile(FarmReportTemplateFilenameLegacy)
+            End If
         End If
     End Sub
 
@@ -205,9 +205,9 @@ Public Class FarmReportTemplateHelper
         If File.Exists(FarmReportTemplateFilenameLegacy) Then
             ' Same order as the pH-only set: read the legacy file, save it as JSON, then delete
             ' the legacy file.
-            LegacyLoad()
-            Save()
-            FileHelper.DeleteFile(FarmReportTemplateFilenameLegacy)
+            If LegacyLoad() AndAlso Save() Then
+                FileHelper.DeleteFile(FarmReportTemplateFilenameLegacy)
+            End If
         End If
     End Sub
 
