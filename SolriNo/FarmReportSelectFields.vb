@@ -193,8 +193,8 @@ Public Class FarmReportSelectFields
             Next
             availableFields.Sort(Function(x, y) x.Name.CompareTo(y.Name))
             BuildFieldList()
-            Me.Cursor = Cursors.Default
         End If
+        Me.Cursor = Cursors.Default
 
     End Sub
     '****************************************************

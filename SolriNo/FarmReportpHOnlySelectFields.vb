@@ -185,8 +185,8 @@ Public Class FarmReportpHOnlySelectFields
             Next
             availableFields.Sort(Function(x, y) x.Name.CompareTo(y.Name))
             BuildFieldList()
-            Me.Cursor = Cursors.Default
         End If
+        Me.Cursor = Cursors.Default
 
     End Sub
     '****************************************************

@@ -220,8 +220,8 @@ Public Class FarmSummaryReportpHOnlySelectFields
             ' Sorts by name with culture-sensitive String.CompareTo.
             availableFields.Sort(Function(x, y) x.Name.CompareTo(y.Name))
             BuildFieldList()
-            Me.Cursor = Cursors.Default
         End If
+        Me.Cursor = Cursors.Default
 
     End Sub
 
