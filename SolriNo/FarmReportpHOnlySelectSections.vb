@@ -51,6 +51,10 @@ Public Class FarmReportpHOnlySelectSections
         AddHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
     End Sub
 
+    Private Sub FarmReportSelectSections_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
+    End Sub
+
     Private Sub HandleCustomerStateChange(ByVal customerState As CustomerAPIState)
         RenderLayout(customerState)
     End Sub
