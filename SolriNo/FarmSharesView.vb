@@ -25,7 +25,9 @@ Public Class FarmSharesView
         ' The panel is cleared only after a successful fetch, so a failed request leaves the
         ' previous rows showing.
         If shareRes.isSuccessful Then
+            Dim oldControls = LayoutContent.Controls.Cast(Of Control).ToList()
             LayoutContent.Controls.Clear()
+            oldControls.ForEach(AddressOf DisposeControlTree)
             If shareRes.getData.Count = 0 Then
                 Dim nothingLabel As New Label()
                 nothingLabel.Text = "You haven't shared this farm with anyone yet"
@@ -128,6 +130,16 @@ Public Class FarmSharesView
             End If
 
         End If
+    End Sub
+
+    Private Sub DisposeControlTree(control As Control)
+        For Each child As Control In control.Controls.Cast(Of Control).ToList()
+            DisposeControlTree(child)
+        Next
+        ' Labels built by render each own the font assigned to them.
+        Dim ownFont As Font = If(TypeOf control Is Label, control.Font, Nothing)
+        control.Dispose()
+        If ownFont IsNot Nothing Then ownFont.Dispose()
     End Sub
 
     Private Sub ManageShareInAdminPanel(sender As Object, e As EventArgs)
