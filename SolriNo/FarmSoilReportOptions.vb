@@ -193,7 +193,7 @@ Public Class FarmSoilReportOptions
         Else
             Me.FormContent.Hide()
             Me.FormContent.Top = 36
-            Me.wizardForm.titleLabel.Text = "Detailed pH Report"
+            Me.wizardForm.titleLabel.Text = If(moduleType = ModuleDTO.ModuleTypeEnum.PH, "Detailed pH Report", "Detailed Soil Sample Report")
             Me.FieldSelectionLabel.Visible = True
         End If
     End Sub
@@ -232,7 +232,9 @@ Public Class FarmSoilReportOptions
     End Sub
 
     Private Sub EventInit()
-        ' Added once on Load; EventDestroy removes it on cancel and whenever the step is left.
+        ' Added on Load and each time the step is shown, never twice at once; EventDestroy removes
+        ' it on cancel and whenever the step is left.
+        RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
         AddHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
     End Sub
 
@@ -251,6 +253,7 @@ Public Class FarmSoilReportOptions
         nextButton.Text = "Next"
         nextButton.Visible = True
         reloadForm()
+        EventInit()
     End Sub
 
     Public Sub ProcessCancelButton() Implements IsWizardForm.ProcessCancelButton
@@ -496,7 +499,7 @@ Public Class FarmSoilReportOptions
             Return New List(Of FarmSoilReportSettings)
         End If
         Using r As StreamReader = New StreamReader(templateFileLocation)
-            Return JsonConvert.DeserializeObject(Of List(Of FarmSoilReportSettings))(r.ReadToEnd())
+            Return If(JsonConvert.DeserializeObject(Of List(Of FarmSoilReportSettings))(r.ReadToEnd()), New List(Of FarmSoilReportSettings))
         End Using
     End Function
 
@@ -728,7 +731,9 @@ Public Class FarmSoilReportOptions
     ''' not run again.
     ''' </summary>
     Private Sub reloadForm()
+        Dim oldControls = Me.Controls.Cast(Of Control)().ToList()
         Me.Controls.Clear()
+        oldControls.ForEach(Sub(oldControl) oldControl.Dispose())
         InitializeComponent()
         init(moduleType, wizardForm)
         RenderLayout()
