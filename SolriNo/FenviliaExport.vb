@@ -23,6 +23,10 @@ Public Class FenviliaExport
         AddHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
     End Sub
 
+    Private Sub FenviliaExport_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
+    End Sub
+
     Private Sub HandleCustomerStateChange(customerState As CustomerAPIState)
         RenderLayout(customerState)
     End Sub
@@ -90,8 +94,8 @@ Public Class FenviliaExport
     End Sub
 
     Private Sub UpdateFileList(customer As Alriria.BlackBoxAPI.Client.Model.CustomerDTO, field As Alriria.BlackBoxAPI.Client.Model.FieldDTO)
-        ' If either request fails, the list keeps its previous items, because it is cleared only
-        ' after both succeed.
+        ' The list is cleared first, so if either request fails it stays empty.
+        ListOfFiles.Items.Clear()
         Dim apiMapList = ExceptionHandling.HandleRequest(Function() BlackBoxAPI.MapControllerApi.GetMapsByFieldId(customer.Team.Id, field.Id, Nothing), Nothing, True, True)
         If apiMapList.isSuccessful Then
             Dim myMapList = apiMapList.getData
