@@ -106,6 +106,9 @@ Public Class FieldInfoDialog
         ElseIf (Not areaValAsNum) Then
             'The value is not a valid number
             Me.validator.addValidationError("Area value be a valid decimal number", Me.AreaInput, 12)
+        ElseIf Double.Parse(Me.AreaInput.Text) <= 0 Then
+            'The value is zero or negative
+            Me.validator.addValidationError("Area value must be greater than zero", Me.AreaInput, 12)
         ElseIf Double.Parse(Me.AreaInput.Text) >= 10000 Then
             'The value is too large
             Me.validator.addValidationError("Area value must be smaller than 10,000", Me.AreaInput, 12)
@@ -220,6 +223,10 @@ Public Class FieldInfoDialog
     Private Sub EventInit()
         ' The map search form reports the chosen reference back through this handler.
         AddHandler MapSearchForm.FormSaved, AddressOf Me.HandleMapReferneceSaved
+    End Sub
+
+    Private Sub FieldInfoDialog_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler MapSearchForm.FormSaved, AddressOf Me.HandleMapReferneceSaved
     End Sub
 
     Private Sub HandleMapReferneceSaved(ByVal savedFieldReference As FieldInfoReference)
