@@ -60,8 +60,11 @@ Public Class FieldOpSettingsForm : Implements IsForm
 
     Public Function getDirtyStatus() As Boolean Implements IsForm.getDirtyStatus
 
-        ' Needs a successful load first; fieldOpSettingsDTO stays Nothing when the settings
-        ' request fails.
+        ' fieldOpSettingsDTO stays Nothing when the settings request fails, and then nothing
+        ' is reported as changed.
+        If fieldOpSettingsDTO Is Nothing Then
+            Return False
+        End If
         Return SyncAssignedTasksOnlyCheckBox.Checked <> fieldOpSettingsDTO.SyncTasksOnly _
             Or UserCanAddFieldsCheckbox.Checked <> fieldOpSettingsDTO.CanAddFields _
             Or UserCanAddCustFarmsCheckbox.Checked <> fieldOpSettingsDTO.CanAddCustomerFarms
@@ -72,6 +75,9 @@ Public Class FieldOpSettingsForm : Implements IsForm
 
         ' The three flags come from the check boxes, and the version is passed through from the
         ' settings as loaded.
+        If fieldOpSettingsDTO Is Nothing Then
+            Return Nothing
+        End If
         Return New UpdateFieldOperatorSettingsDTO(False, False, 0, False, fieldOpSettingsDTO._Version) With {
             .SyncTasksOnly = SyncAssignedTasksOnlyCheckBox.Checked,
             .CanAddFields = UserCanAddFieldsCheckbox.Checked,
@@ -94,6 +100,9 @@ Public Class FieldOpSettingsForm : Implements IsForm
         Dim userTeam As TeamDTO = appUser.Teams.Find(Function(team) editingFieldOp.Teams.Contains(team))
 
         Dim updateModel = Serialize() 'DTO class
+        If updateModel Is Nothing Then
+            Return False
+        End If
 
         Dim apiSaveResult As APIResponsePayload(Of FieldOperatorSettingsDTO) =
             ExceptionHandling.HandleRequest(Of FieldOperatorSettingsDTO)(
