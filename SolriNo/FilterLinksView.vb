@@ -17,9 +17,15 @@ Public Class FilterLinksView
 
     Public Sub Render(Of T)(options As Dictionary(Of String, T))
         Dim filters As LinkLabel() = GetOptionLinks(options)
+        If filterLinks IsNot Nothing Then
+            For Each oldLink As LinkLabel In filterLinks
+                FilterOptionsPanel.Controls.Remove(oldLink)
+                oldLink.Dispose()
+            Next
+        End If
         filterLinks = filters
-        ' New links follow the show-all link in dictionary order. Each call adds controls, but
-        ' filterLinks keeps only this call's links.
+        ' New links follow the show-all link in dictionary order. Each call replaces the
+        ' previous call's links, so filterLinks matches the panel.
         FilterOptionsPanel.Controls.AddRange(filters)
     End Sub
 
