@@ -133,6 +133,9 @@ Public Class FormValidation
         Me.validationErrorList.ForEach(
             Sub(validationLabel As Label)
                 Me.exceptionDisplayTable.Controls.Remove(validationLabel)
+                Dim labelFont As Font = validationLabel.Font
+                validationLabel.Dispose()
+                labelFont.Dispose()
             End Sub)
         Me.validationErrorList.Clear()
     End Sub
