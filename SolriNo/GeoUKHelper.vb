@@ -31,8 +31,8 @@ Public Class GeoUKHelper
             nOffset -= 1
         End If
 
-        ' After the shift, only first letters J to T (offsets 8 to 18) are accepted.
-        If eOffset < 8 Or eOffset > 18 Then
+        ' After the shift, only first letters H to T (offsets 7 to 18) are accepted.
+        If eOffset < 7 Or eOffset > 18 Then
             Throw New InvalidExpressionException("invalid grid reference: " + mapReference)
         End If
 
@@ -83,9 +83,9 @@ Public Class GeoUKHelper
         ' the easting and northing below.
         Dim mapReferenceOriginal As String = mapRef.MapReference
 
-        ' Substring(1, n) drops the leading 100 km digit and truncates rather than rounds: easting
+        ' Mod 100000 drops the 100 km part and the digits are truncated rather than rounded: easting
         ' 312345 with 3 digits gives "123".
-        Return mapReferenceOriginal.Substring(0, 2) + " " + eastingNorthing.Easting.ToString().Substring(1, numberOfDigits) + " " + eastingNorthing.Northing.ToString().Substring(1, numberOfDigits)
+        Return mapReferenceOriginal.Substring(0, 2) + " " + (Math.Floor(eastingNorthing.Easting) Mod 100000).ToString("00000").Substring(0, numberOfDigits) + " " + (Math.Floor(eastingNorthing.Northing) Mod 100000).ToString("00000").Substring(0, numberOfDigits)
     End Function
 
     Public Shared Function ConvertToOSMapReference(ByVal point As EastingNorthing, ByVal numberOfDigits As Integer) As String
@@ -96,7 +96,7 @@ Public Class GeoUKHelper
         Dim mapRef As Osgb36 = New Osgb36(point)
         Dim mapReferenceOriginal As String = mapRef.MapReference
 
-        Return mapReferenceOriginal.Substring(0, 2) + " " + point.Easting.ToString().Substring(1, numberOfDigits) + " " + point.Northing.ToString().Substring(1, numberOfDigits)
+        Return mapReferenceOriginal.Substring(0, 2) + " " + (Math.Floor(point.Easting) Mod 100000).ToString("00000").Substring(0, numberOfDigits) + " " + (Math.Floor(point.Northing) Mod 100000).ToString("00000").Substring(0, numberOfDigits)
     End Function
 
     Public Shared Function ConvertToLatLong(ByVal mapReference As String) As LatitudeLongitude
