@@ -43,7 +43,7 @@ Public Class GoogleStorageHelper
                             If fileNodeInfo.LocalName.Equals("MetaGeneration") = True Then gbf.MetaGeneration = fileNodeInfo.InnerText
                             If fileNodeInfo.LocalName.Equals("LastModified") = True Then gbf.LastModified = fileNodeInfo.InnerText
                             If fileNodeInfo.LocalName.Equals("ETag") = True Then gbf.ETag = fileNodeInfo.InnerText
-                            If fileNodeInfo.LocalName.Equals("Size") = True Then gbf.Size = Convert.ToInt32(fileNodeInfo.InnerText)
+                            If fileNodeInfo.LocalName.Equals("Size") = True Then gbf.Size = Convert.ToInt64(fileNodeInfo.InnerText)
                         Next
 
                         ' Keeps only keys containing CoreV5/Upgrade that have a size above zero.
