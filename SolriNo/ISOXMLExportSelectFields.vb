@@ -638,6 +638,8 @@ Public Class ISOXMLExportSelectFields
 
                 If exportMapAndJobs.LimeProduct.Year1VRTJob IsNot Nothing Then jobIdsNeeded.Add(exportMapAndJobs.LimeProduct.Year1VRTJob)
                 If exportMapAndJobs.LimeProduct.Year2VRTJob IsNot Nothing Then jobIdsNeeded.Add(exportMapAndJobs.LimeProduct.Year2VRTJob)
+                If exportMapAndJobs.LimeProduct.Year3VRTJob IsNot Nothing Then jobIdsNeeded.Add(exportMapAndJobs.LimeProduct.Year3VRTJob)
+                If exportMapAndJobs.LimeProduct.Year4VRTJob IsNot Nothing Then jobIdsNeeded.Add(exportMapAndJobs.LimeProduct.Year4VRTJob)
 
             End If
 
@@ -734,6 +736,7 @@ Public Class ISOXMLExportSelectFields
         Cursor = Cursors.Default
 
         ' The wizard closes after the export, and True tells it the step succeeded.
+        EventDestroy()
         wizardForm.CloseAllFormsAndSelectMappingTab()
 
         Return True

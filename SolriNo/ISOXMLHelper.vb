@@ -671,7 +671,7 @@ Public Class ISOXMLHelper
         ' Must be the first value presentation so that it gets id VPN0, the id the treatment zones
         ' reference by name.
         AddVPN(theISODefsXML, "0", "0.01", "2", "kg/ha")
-        ' Tasks are numbered in this order: P, K and Mg for years 1-4, then lime for years 1-2,
+        ' Tasks are numbered in this order: P, K and Mg for years 1-4, then lime for years 1-4,
         ' all using the same boundary file.
         For Each ISOXMLExportDTOFile As ISOXMLExportDTO In fileList
             Dim boundaryFilename As String
@@ -726,6 +726,12 @@ Public Class ISOXMLHelper
                 End If
                 If (ISOXMLExportDTOFile.LimeProduct.Year2VRTJob IsNot Nothing) Then
                     AddVRTJobToISOXML(theISODefsXML, ISOXMLExportDTOFile.LimeProduct.Year2VRTJob, boundaryFilename, gridType, outputFolder, addFieldNameToTask, multiplier)
+                End If
+                If (ISOXMLExportDTOFile.LimeProduct.Year3VRTJob IsNot Nothing) Then
+                    AddVRTJobToISOXML(theISODefsXML, ISOXMLExportDTOFile.LimeProduct.Year3VRTJob, boundaryFilename, gridType, outputFolder, addFieldNameToTask, multiplier)
+                End If
+                If (ISOXMLExportDTOFile.LimeProduct.Year4VRTJob IsNot Nothing) Then
+                    AddVRTJobToISOXML(theISODefsXML, ISOXMLExportDTOFile.LimeProduct.Year4VRTJob, boundaryFilename, gridType, outputFolder, addFieldNameToTask, multiplier)
                 End If
             End If
         Next
