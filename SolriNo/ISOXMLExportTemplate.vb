@@ -76,7 +76,12 @@ Public Class ISOXMLExportTemplateHelper
         'Convert from JSON
         Try
             ' The whole list is replaced. On a parse failure the previous in-memory list stays.
-            ISOXMLExportTemplates = Json.JsonConvert.DeserializeObject(Of List(Of ISOXMLExportTemplate))(reader.ReadToEnd)
+            Dim loaded As List(Of ISOXMLExportTemplate) = Json.JsonConvert.DeserializeObject(Of List(Of ISOXMLExportTemplate))(reader.ReadToEnd)
+            If loaded Is Nothing Then
+                reader.Close()
+                Return False
+            End If
+            ISOXMLExportTemplates = loaded
         Catch ex As Exception
             reader.Close()
             Return False
