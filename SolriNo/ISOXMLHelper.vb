@@ -371,7 +371,7 @@ Public Class ISOXMLHelper
         NewGrid.GridCellEastSize = ((pwxmlfile.PWXMLHeader.MaxX - pwxmlfile.PWXMLHeader.MinX) / XGRIDCELLS).ToString
         NewGrid.GridCellNorthSize = ((pwxmlfile.PWXMLHeader.MaxY - pwxmlfile.PWXMLHeader.MinY) / YGRIDCELLS).ToString
         NewGrid.Filename = BuildGridName(taskId)
-        NewGrid.Filelength = XGRIDCELLS * YGRIDCELLS * 4
+        NewGrid.Filelength = XGRIDCELLS * YGRIDCELLS * If(gridType = 1, 1, 4)
         ' Grid type 2 names zone 2, whose process variable supplies the DDI the cell values belong
         ' to.
         If (gridType = 2) Then
@@ -643,22 +643,21 @@ Public Class ISOXMLHelper
                     ' populate grid information and add to the task
                     Dim isoGrid As Grid = ISOXMLHelper.AddGrid(pwxmlfile, gridType, taskId, defIsoTask)
                     ' do the rates here for VRT file only.
-                    Dim rates As List(Of Double) = ISOXMLHelper.CalculateRates(pwxmlfile, 100)
+                    Dim rates As List(Of Double) = ISOXMLHelper.CalculateRates(pwxmlfile, multiplier)
                     Dim treatmentZoneList As List(Of TreatmentZone) = ISOXMLHelper.AddTreatmentZones(gridType, rates)
                     For tzone As Integer = 0 To treatmentZoneList.Count - 1
                         ReDim Preserve defIsoTask.TreatmentZones(tzone)
                         defIsoTask.TreatmentZones(tzone) = treatmentZoneList(tzone)
                     Next
-                    ' Repeat for every VRT contained in survey.
-                    ReDim Preserve isoxml.ISO11783_TaskData.Tasks(taskId)
-                    ' taskId equals the previous task count, so this appends. The same number
-                    ' appears in the task id, the array index and the grid file name.
-                    isoxml.ISO11783_TaskData.Tasks(taskId) = defIsoTask
-
-                    ' The rates list is always built with 100, but cells are matched using
-                    ' Rates(0) * multiplier. A cell finds its zone only when both products are
-                    ' equal, so a multiplier of 100 keeps them in step.
-                    BuildBinaryFile(outputFolder, isoGrid, taskId, pwxmlfile, gridType, multiplier, rates)
+                    ' The rates list is built with the same multiplier that cells are matched
+                    ' with, Rates(0) * multiplier, so every covered cell finds its zone.
+                    If BuildBinaryFile(outputFolder, isoGrid, taskId, pwxmlfile, gridType, multiplier, rates) Then
+                        ' Repeat for every VRT contained in survey.
+                        ReDim Preserve isoxml.ISO11783_TaskData.Tasks(taskId)
+                        ' taskId equals the previous task count, so this appends. The same number
+                        ' appears in the task id, the array index and the grid file name.
+                        isoxml.ISO11783_TaskData.Tasks(taskId) = defIsoTask
+                    End If
                 End If
             End If
         End If
@@ -740,7 +739,7 @@ Public Class ISOXMLHelper
         If zipAtTheEnd Then
             ' Date and time formats come from the current culture; only "/" and ":" are replaced.
             Dim filename As String = farmName.Replace(" ", "") + "-" + Now.ToShortDateString.Replace("/", "-") + "-" + Now.ToShortTimeString.Replace(":", "") + ".zip"
-            File.Delete(outputFolder + filename)
+            File.Delete(rootFolder + filename)
             ' includeBaseDirectory set to True puts every entry under TASKDATA\ in the zip.
             System.IO.Compression.ZipFile.CreateFromDirectory(outputFolder, rootFolder + filename, IO.Compression.CompressionLevel.Optimal, True)
             FileHelper.EmptyFolder(outputFolder)

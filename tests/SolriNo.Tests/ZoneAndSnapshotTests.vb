@@ -186,4 +186,31 @@ Public Class ZoneAndSnapshotTests
         Assert.Equal("10000", zoneRate(cells(rowStart + 2)))
         Assert.Equal("20000", zoneRate(cells(rowStart + CInt(grid.GridMaximumColumn) - 3)))
     End Sub
+
+    <Fact>
+    Public Sub IsoXmlTaskDataZippedTwiceInTheSameMinuteKeepsOneZip()
+        Dim storage As String = TempFolder("zone") & Path.DirectorySeparatorChar
+        FileHelper.LocalStorage = storage
+        Directory.CreateDirectory(storage & "vrtjob")
+        WriteVrtJob(Path.Combine(storage, "vrtjob", "vrtjob.xml"))
+        Directory.CreateDirectory(storage & "boundary")
+        Dim boundary As New PWXML
+        boundary.PWXMLHeader.FieldName = "Long Field"
+        boundary.PWXMLHeader.OptypeId = 0
+        boundary.AddPointToJob(-1.0, 52.0)
+        boundary.AddPointToJob(-1.0 + 200 * DLon, 52.0)
+        boundary.AddPointToJob(-1.0 + 200 * DLon, 52.0 + 100 * DLat)
+        boundary.AddPointToJob(-1.0, 52.0 + 100 * DLat)
+        boundary.WriteXMLDataToDisk(Path.Combine(storage, "boundary", "boundary.xml"), "BBCore", True, "WT3")
+        Dim export As New ISOXMLExportDTO With {
+            .WorkingBoundary = New Alriria.BlackBoxAPI.Client.Model.MapDTO(name:="boundary"),
+            .KProduct = New ISOXMLExportProductDTO With {.Year1VRTJob = New Alriria.BlackBoxAPI.Client.Model.JobDTO With {.Name = "vrtjob"}}}
+        Dim root As String = TempFolder("zone") & Path.DirectorySeparatorChar
+
+        ' The user exports the farm again straight away: the zip of the same name is replaced.
+        ISOXMLHelper.ConvertPWXMLVRTToISOXMLTaskDataFile(root, New List(Of ISOXMLExportDTO) From {export}, 1, 100, True, False, "Home Farm")
+        ISOXMLHelper.ConvertPWXMLVRTToISOXMLTaskDataFile(root, New List(Of ISOXMLExportDTO) From {export}, 1, 100, True, False, "Home Farm")
+
+        Assert.NotEmpty(Directory.GetFiles(root, "HomeFarm-*.zip"))
+    End Sub
 End Class
