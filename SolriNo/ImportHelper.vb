@@ -240,7 +240,7 @@ Public Class ImportHelper
         MaxX = 0
         MaxY = 0
         MinX = 0
-        MaxY = 0
+        MinY = 0
         For i = 0 To XMLForExport.PWXMLPolyVRTPolygons(X).PointsCount - 1
             If First = True Then
                 MinX = XMLForExport.PWXMLPolyVRTPolygons(X).Points(i).Longitude
@@ -267,7 +267,7 @@ Public Class ImportHelper
         MaxX = 0
         MaxY = 0
         MinX = 0
-        MaxY = 0
+        MinY = 0
         For i = 0 To XMLForExport.PWXMLPolyLine(X).NumPoints - 1
             If First = True Then
                 MinX = XMLForExport.PWXMLPolyLine(X).Points(i).Longitude
@@ -331,7 +331,7 @@ Public Class ImportHelper
         DBaseForExport.AddDBFField("ID", FieldType.Numeric, 5, 1)
         XMLForExport.ReadVRTPolyJob()
 
-        If XMLForExport.PWXMLHeader.OpTypeName.Substring(0, 4) = "VRT-" And XMLForExport.PWXMLHeader.OpTypeName.Length > 4 Then
+        If XMLForExport.PWXMLHeader.OpTypeName.Length > 4 AndAlso XMLForExport.PWXMLHeader.OpTypeName.Substring(0, 4) = "VRT-" Then
             sColumnName = XMLForExport.PWXMLHeader.OpTypeName.Substring(4).Trim
         Else
             sColumnName = "Rate"
