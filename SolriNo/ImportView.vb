@@ -38,6 +38,7 @@ Public Class ImportView
     Private Sub RPAButton_MouseLeave(sender As Object, e As EventArgs) Handles RPAButton.MouseLeave
         Dim gr As Graphics = RPAButton.CreateGraphics()
         DrawButtonBorder(RPAButton, gr, Color.LightSlateGray, 3)
+        gr.Dispose()
     End Sub
 
     ''' <summary>
@@ -47,6 +48,7 @@ Public Class ImportView
     Private Sub RPAButton_MouseEnter(sender As Object, e As EventArgs) Handles RPAButton.MouseEnter
         Dim gr As Graphics = RPAButton.CreateGraphics()
         DrawButtonBorder(RPAButton, gr, Color.DarkSlateGray, 3)
+        gr.Dispose()
     End Sub
 
     Private Sub ShapeFileButton_Click(sender As Object, e As EventArgs) Handles ShapeFileButton.Click
@@ -66,11 +68,13 @@ Public Class ImportView
     Private Sub ShapeFileButton_MouseEnter(sender As Object, e As EventArgs) Handles ShapeFileButton.MouseEnter
         Dim gr As Graphics = ShapeFileButton.CreateGraphics()
         DrawButtonBorder(ShapeFileButton, gr, Color.DarkSlateGray, 3)
+        gr.Dispose()
     End Sub
 
     Private Sub ShapeFileButton_MouseLeave(sender As Object, e As EventArgs) Handles ShapeFileButton.MouseLeave
         Dim gr As Graphics = ShapeFileButton.CreateGraphics()
         DrawButtonBorder(ShapeFileButton, gr, Color.LightSlateGray, 3)
+        gr.Dispose()
     End Sub
 
     Private Sub CSVFileButton_Click(sender As Object, e As EventArgs) Handles CSVFileButton.Click
@@ -93,11 +97,13 @@ Public Class ImportView
     Private Sub CSVFileButton_MouseEnter(sender As Object, e As EventArgs) Handles CSVFileButton.MouseEnter
         Dim gr As Graphics = CSVFileButton.CreateGraphics()
         DrawButtonBorder(CSVFileButton, gr, Color.DarkSlateGray, 3)
+        gr.Dispose()
     End Sub
 
     Private Sub CSVFileButton_MouseLeave(sender As Object, e As EventArgs) Handles CSVFileButton.MouseLeave
         Dim gr As Graphics = CSVFileButton.CreateGraphics()
         DrawButtonBorder(CSVFileButton, gr, Color.LightSlateGray, 3)
+        gr.Dispose()
     End Sub
 
 End Class
