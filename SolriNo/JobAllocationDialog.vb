@@ -229,8 +229,8 @@ Public Class JobAllocationDialog
             Dim response As APIResponsePayload(Of PageAppUserDTO) = Me.getAllFieldOpsForCustomer()
             If response.isSuccessful() Then
                 populateFieldOps(response.getData.Content())
-                HideWaitCursor()
             End If
+            HideWaitCursor()
 
         ElseIf OperatorViews.getSelectedLink.Tag = OperatorSelectionEnum.OTHER_OPS.ToString Then
 
@@ -243,6 +243,7 @@ Public Class JobAllocationDialog
                 If response IsNot Nothing AndAlso response.isSuccessful Then
                     populateFieldOps(response.getData())
                 Else
+                    HideWaitCursor()
                     Exit Sub
                 End If
             Else
@@ -251,6 +252,7 @@ Public Class JobAllocationDialog
                 If response.isSuccessful Then
                     populateFieldOps(response.getData())
                 Else
+                    HideWaitCursor()
                     Exit Sub
                 End If
             End If
