@@ -58,14 +58,14 @@ Public Class JobHandler
             If job.StartDate.HasValue Then
                 dateString = job.StartDate.ToString.Split("Z")
             Else
-                Return CDate("")
+                Return Date.MinValue
             End If
 
         Else
             If job.EndDate.HasValue Then
                 dateString = job.EndDate.ToString.Split("Z")
             Else
-                Return CDate("")
+                Return Date.MinValue
             End If
         End If
         If dateString.Length < 1 Then
