@@ -104,7 +104,7 @@ Public Class JobInfoForm
             Me.formValidatorMain.addValidationError("Please provide a value", Me.AreaCoveredGroupBox, 12)
         ElseIf Double.TryParse(Me.AreaCoveredTextBox.Text, New Double) = False Then
             Me.formValidatorMain.addValidationError("Please provide a valid decimal value", Me.AreaCoveredGroupBox, 12)
-        ElseIf Double.Parse(Me.AreaCoveredTextBox.Text) > Me.croppingField.cropArea Then
+        ElseIf CSng(Double.Parse(Me.AreaCoveredTextBox.Text)) > Me.croppingField.cropArea Then
             Me.formValidatorMain.addValidationError("Area covered can't be larger than the cropping field", Me.AreaCoveredGroupBox, 12)
         End If
 
@@ -163,7 +163,7 @@ Public Class JobInfoForm
             Me.formValidatorMain.addValidationError("Please provide a value", Me.AreaCoveredGroupBox, 12)
         ElseIf Double.TryParse(Me.AreaCoveredTextBox.Text, New Double) = False Then
             Me.formValidatorMain.addValidationError("Please provide a valid decimal value", Me.AreaCoveredGroupBox, 12)
-        ElseIf Double.Parse(Me.AreaCoveredTextBox.Text) > Me.croppingField.cropArea Then
+        ElseIf CSng(Double.Parse(Me.AreaCoveredTextBox.Text)) > Me.croppingField.cropArea Then
             Me.formValidatorMain.addValidationError("Area covered can't be larger than the cropping field", Me.AreaCoveredGroupBox, 12)
         End If
 
@@ -371,12 +371,12 @@ Public Class JobInfoForm
     Private Sub setAreaCovered()
         If isEdit Then
             ' The text shows at most two decimals, so 12.3412 is shown as 12.34. Add mode starts
-            ' from the whole field area.
+            ' from the field area, rounded down to two decimals.
             AreaCoveredTextBox.Text = Math.Round(Me.jobInfoRecord.areaCovered, 2)
             Return
         End If
 
-        AreaCoveredTextBox.Text = Math.Round(Me.croppingField.cropArea, 2)
+        AreaCoveredTextBox.Text = Math.Floor(CDec(Me.croppingField.cropArea) * 100) / 100
     End Sub
 
     'This function builds the DropDown list for Job Types

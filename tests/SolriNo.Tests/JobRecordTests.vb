@@ -77,6 +77,29 @@ Public Class JobRecordTests
     End Sub
 
     <Fact>
+    Public Sub AJobRecordKeepsTheCroppingsAreaItIsOfferedByDefault()
+        Dim c = RecordingAndDialogTests.OpenFarm()
+        Try
+            Dim core = EndPoints.GetBlackBoxCoreService()
+            core.AddOperator(BBCoreWSHelper.APIKey, core.LoginNew(BBCoreWSHelper.APIKey, SolriNo.Settings.username, SolriNo.Settings.password, False, False), "Sam Driver")
+            Dim season = RecordingAndDialogTests.SelectFieldInSeason(c)
+            Dim cropping = FieldInfoWS.AddCroppingField(CustomerStore.IdGuid(c.Field.Id), FieldInfoWS.GetCrops().First().guid.ToString(), 4.29, season.Guid.ToString(), True, Date.Today, Nothing, "")
+            RecordingAndDialogTests.Page(Of FieldRecordingView)(c.Main).render()
+            ClickCell(RecordingAndDialogTests.Page(Of FieldRecordingView)(c.Main).CroppingGrid, "JobColumn", 0)
+            Dim form = JobForm(c.Main)
+            form.JobTypeCombo.SelectedValue = CLng(JobTypeValue.OTHER)
+            form.DatePicker.Value = Date.Today.AddDays(1)
+            form.OperatorComboBox.SelectedItem = "Sam Driver"
+            form.JobSubType.Text = "Rolling"
+            ' The area covered is left as the form offers it: the whole 4.29 ha cropping.
+            c.Main.MainLayout1.mainView.RecordingLayout.formView.SaveButton.PerformClick()
+            Assert.Equal(4.29, JobRecordingWS.GetJobRecordingsByCroppingField(cropping.guid).Single().areaCovered)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AJobRecordOpenedFromTheFieldPagesListIsEdited()
         Dim main As frmMain = Nothing, cropping As CroppingField = Nothing
         AddJobTo(main, cropping, JobTypeValue.OTHER).JobSubType.Text = "Rolling"
