@@ -8,6 +8,19 @@ Public Class JobsByFieldOpDialog
     ''' </summary>
     Dim lastSelectedUser As AppUserWithMoreDetailDTO
 
+    Dim farmHeadingFont As New Font("Microsoft Sans Serif", 12, FontStyle.Bold)
+
+    Private Sub JobsByFieldOpDialog_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        farmHeadingFont.Dispose()
+    End Sub
+
+    Private Sub ClearJobFieldList()
+        Dim oldControls = JobFieldList.Controls.Cast(Of Control).ToList()
+        JobFieldList.Controls.Clear()
+        oldControls.ForEach(Sub(oldControl) oldControl.Dispose())
+        checkboxClicked(Nothing, Nothing)
+    End Sub
+
     Private Sub JobsByFieldOpDialog_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.WaitCursor
         Dim sortOrder As New List(Of String)({"firstName,asc", "lastName,asc"})
@@ -74,19 +87,19 @@ Public Class JobsByFieldOpDialog
 
         Me.Cursor = Cursors.WaitCursor
         Dim selectedUser As AppUserWithMoreDetailDTO = clickedButton.Tag
-        lastSelectedUser = selectedUser
         ' Only the operator's first team is queried. This assumes Teams is not empty, because
         ' First throws otherwise.
         Dim allocatedJobs = ExceptionHandling.HandleRequest(Function() BlackBoxAPI.jobUserAllocationControllerApi.GetAllocatedJobsForUser(selectedUser.Teams.First.Id, selectedUser.Id), Nothing, True, True)
 
         If allocatedJobs.isSuccessful Then
+            lastSelectedUser = selectedUser
 
             If allocatedJobs.getData.Count = 0 Then
                 Dim noAlloctionsLabel = New Label
                 noAlloctionsLabel.AutoSize = True
                 noAlloctionsLabel.Text = "No Job Allocations found for this Field Operator"
                 ' Clearing first removes the previous operator's jobs.
-                JobFieldList.Controls.Clear()
+                ClearJobFieldList()
                 JobFieldList.Controls.Add(noAlloctionsLabel)
                 HideWaitCursor()
                 Exit Sub
@@ -107,7 +120,7 @@ Public Class JobsByFieldOpDialog
 
                                                     Dim firstLabel = New Label
                                                     firstLabel.AutoSize = True
-                                                    firstLabel.Font = New Font("Microsoft Sans Serif", 12, FontStyle.Bold)
+                                                    firstLabel.Font = farmHeadingFont
                                                     ' A heading is always present, since each farm id
                                                     ' came from these allocations.
                                                     firstLabel.Text = sortedAllocations.First.FarmName
@@ -146,7 +159,7 @@ Public Class JobsByFieldOpDialog
                                                     Return panel
 
                                                 End Function).ToArray()
-            JobFieldList.Controls.Clear()
+            ClearJobFieldList()
             JobFieldList.Controls.AddRange(controlsToAdd)
             HideWaitCursor()
 
