@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Globalization
 Imports Alriria.Libraries.PWXML.Win32
 
 Public Class KMLHelper
@@ -28,8 +29,8 @@ Public Class KMLHelper
                 output.WriteLine("<kml xmlns = ""http://www.opengis.net/kml/2.2"">")
                 output.WriteLine("<Placemark>")
 
-                ' The field name is written as given, without XML escaping.
-                output.WriteLine("<name>" & fieldname & "</name>")
+                ' The field name is written with XML escaping.
+                output.WriteLine("<name>" & System.Security.SecurityElement.Escape(fieldname) & "</name>")
                 output.WriteLine("<StyleMap id = ""default"">")
                 output.WriteLine("<Pair>")
                 output.WriteLine("<key>normal</key>")
@@ -72,8 +73,8 @@ Public Class KMLHelper
                 ' Points go out in source order and no closing point is appended, so a closed ring
                 ' relies on the source repeating its first point.
                 For i = 0 To MyPWXML.PWXMLPointCount - 1
-                    Dim PointString As String = MyPWXML.PWXMLPoints(i).Longitude.ToString & "," &
-                                                MyPWXML.PWXMLPoints(i).Latitude.ToString & ",0"
+                    Dim PointString As String = MyPWXML.PWXMLPoints(i).Longitude.ToString(CultureInfo.InvariantCulture) & "," &
+                                                MyPWXML.PWXMLPoints(i).Latitude.ToString(CultureInfo.InvariantCulture) & ",0"
                     output.WriteLine(PointString)
                 Next i
                 output.WriteLine("</coordinates></LinearRing></outerBoundaryIs></Polygon></Placemark></kml>")
@@ -112,16 +113,16 @@ Public Class KMLHelper
                 output.WriteLine("<kml xmlns = ""http://www.opengis.net/kml/2.2"">")
                 output.WriteLine("<Document>")
                 output.WriteLine("<Folder>")
-                output.WriteLine("<name>" & fieldname & "</name>")
+                output.WriteLine("<name>" & System.Security.SecurityElement.Escape(fieldname) & "</name>")
                 output.WriteLine("<open>1</open>")
 
-                ' One Placemark per point, named by the point's Text without escaping.
+                ' One Placemark per point, named by the point's Text with XML escaping.
                 For i = 0 To MyPWXML.PWXMLPointCount - 1
                     output.WriteLine("<Placemark>")
-                    output.WriteLine("<name>" & MyPWXML.PWXMLPoints(i).Text & "</name>")
+                    output.WriteLine("<name>" & System.Security.SecurityElement.Escape(MyPWXML.PWXMLPoints(i).Text) & "</name>")
                     output.WriteLine("<Point>")
-                    Dim PointString As String = "<coordinates>" & MyPWXML.PWXMLPoints(i).Longitude.ToString & "," &
-                                                MyPWXML.PWXMLPoints(i).Latitude.ToString & ",0" & "</coordinates>"
+                    Dim PointString As String = "<coordinates>" & MyPWXML.PWXMLPoints(i).Longitude.ToString(CultureInfo.InvariantCulture) & "," &
+                                                MyPWXML.PWXMLPoints(i).Latitude.ToString(CultureInfo.InvariantCulture) & ",0" & "</coordinates>"
                     output.WriteLine(PointString)
                     output.WriteLine("</Point></Placemark>")
                 Next i
