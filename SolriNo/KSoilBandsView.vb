@@ -156,7 +156,7 @@ Public Class KSoilBandsView
 
         MsgBox("K bands saved successfully", , "Saved complete")
 
-        Return False
+        Return True
     End Function
 
     Private Sub kDataGrid_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles kDataGrid.CellValueChanged
@@ -225,6 +225,7 @@ Public Class KSoilBandsView
     End Sub
 
     Private Sub UpdateButton_Click() Handles UpdateButton.Click
+        If kBandValues Is Nothing Then Exit Sub
         Dim currentNumBands = kDataGrid.Rows.Count
         Dim numBandChange = CDec(NumberOfBands.Value - currentNumBands)
 
@@ -276,7 +277,7 @@ Public Class KSoilBandsView
     End Sub
 
     Private Sub kDataGrid_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles kDataGrid.CellClick
-        If e.ColumnIndex = 3 Then changeColour(e.RowIndex)
+        If e.ColumnIndex = 3 AndAlso e.RowIndex >= 0 Then changeColour(e.RowIndex)
     End Sub
 
     Private Sub changeColour(rowIndex As Integer)
@@ -324,6 +325,7 @@ Public Class KSoilBandsView
             ' Attach the KeyPress event handler to restrict input
             Dim editBox As TextBox = TryCast(e.Control, TextBox)
             If editBox IsNot Nothing Then
+                RemoveHandler editBox.KeyPress, AddressOf DataGridViewTextBox_KeyPress
                 AddHandler editBox.KeyPress, AddressOf DataGridViewTextBox_KeyPress
             End If
         End If
