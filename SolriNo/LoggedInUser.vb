@@ -54,6 +54,13 @@ Public Class LoggedInUser
             gRR.DrawString(Username, loggedinbrush, solidblackbrush, 26, 2)
         End If
 
+        solidgreybrush.Dispose()
+        solidwhitebrush.Dispose()
+        solidblackbrush.Dispose()
+        userbrush.Dispose()
+        loggedinbrush.Dispose()
+        gRR.Dispose()
+
     End Sub
 
     Private Sub LoggedInUser_MouseEnter(sender As Object, e As EventArgs) Handles MyBase.MouseEnter
