@@ -35,8 +35,8 @@ Partial Public Class MainView
                 JobGrid.InvalidateCell(e.ColumnIndex, e.RowIndex)
                 Return
             End If
-            Dim allocationPosition = MousePosition
-            ' MousePosition is in screen coordinates. The -50 lifts the tip above the pointer, and
+            Dim allocationPosition = PointToClient(MousePosition)
+            ' The pointer position is converted to control coordinates. The -50 lifts the tip above the pointer, and
             ' the x shift is larger for longer tip text: Edit -40, Export -55, Delete -60, Job
             ' Allocation -100, Open in new map window -165.
             allocationPosition.Offset(-100, -50)
@@ -45,7 +45,7 @@ Partial Public Class MainView
 
         End If
         If Not actionsDisabled AndAlso e.ColumnIndex = JobGrid.Columns("DeleteIconColumn").Index AndAlso e.RowIndex >= 0 AndAlso ZoneMapHelper.CurrentEditZoneMapMode = EditZoneMapMode.None Then
-            Dim deletePosition = MousePosition
+            Dim deletePosition = PointToClient(MousePosition)
             deletePosition.Offset(-60, -50)
             hoverTooltip.Show("Delete", Me, deletePosition)
             Me.Cursor = Cursors.Hand
@@ -59,7 +59,7 @@ Partial Public Class MainView
                 JobGrid.InvalidateCell(e.ColumnIndex, e.RowIndex)
                 Return
             End If
-            Dim editPosition = MousePosition
+            Dim editPosition = PointToClient(MousePosition)
             editPosition.Offset(-40, -50)
             hoverTooltip.Show("Edit", Me, editPosition)
             Me.Cursor = Cursors.Hand
@@ -76,7 +76,7 @@ Partial Public Class MainView
                 JobGrid.InvalidateCell(e.ColumnIndex, e.RowIndex)
                 Return
             End If
-            Dim splitPosition = MousePosition
+            Dim splitPosition = PointToClient(MousePosition)
             splitPosition.Offset(-165, -50)
             hoverTooltip.Show("Open in new map window", Me, splitPosition)
             Me.Cursor = Cursors.Hand
@@ -90,7 +90,7 @@ Partial Public Class MainView
                 JobGrid.InvalidateCell(e.ColumnIndex, e.RowIndex)
                 Return
             End If
-            Dim exportPosition = MousePosition
+            Dim exportPosition = PointToClient(MousePosition)
             exportPosition.Offset(-55, -50)
             hoverTooltip.Show("Export", Me, exportPosition)
             Me.Cursor = Cursors.Hand
@@ -113,6 +113,7 @@ Partial Public Class MainView
         If dialog.ShowDialog(Me) = DialogResult.OK Then
             UpdateJobGrid()
         End If
+        dialog.Dispose()
 
         HideWaitCursor()
 
@@ -147,13 +148,17 @@ Partial Public Class MainView
 
     Private Sub JobGrid_Paint(sender As Object, e As PaintEventArgs) Handles JobGrid.Paint
         'draw a box around the job grid to separate it from the customer grid
-        e.Graphics.DrawRectangle(New Pen(Color.FromArgb(229, 229, 229), 1), 0, 0, JobGrid.Width - 1, JobGrid.Height)
+        Using borderPen As New Pen(Color.FromArgb(229, 229, 229), 1)
+            e.Graphics.DrawRectangle(borderPen, 0, 0, JobGrid.Width - 1, JobGrid.Height)
+        End Using
 
         ' Level 2 is a field node. With anything else selected, only the header underline is
         ' drawn.
         If CustomerView.TreeCustomerList.SelectedNode Is Nothing OrElse Not CustomerView.TreeCustomerList.SelectedNode.Level.Equals(2) Then
             ' if no field selected, draw a line under the column header to segment it from the empty row underneath
-            e.Graphics.DrawLine(New Pen(Color.FromArgb(200, 200, 200), 1), 1, JobGrid.ColumnHeadersHeight - 2, JobGrid.Width - 2, JobGrid.ColumnHeadersHeight - 2)
+            Using headerLinePen As New Pen(Color.FromArgb(200, 200, 200), 1)
+                e.Graphics.DrawLine(headerLinePen, 1, JobGrid.ColumnHeadersHeight - 2, JobGrid.Width - 2, JobGrid.ColumnHeadersHeight - 2)
+            End Using
             Return
         End If
 
@@ -164,14 +169,20 @@ Partial Public Class MainView
         actionsHeaderCellRect.Width = 180
 
         ' The fill paints over the separate action headers so one Actions label spans them.
-        e.Graphics.FillRectangle(New SolidBrush(JobGrid.ColumnHeadersDefaultCellStyle.SelectionForeColor), actionsHeaderCellRect)
+        Using fillBrush As New SolidBrush(JobGrid.ColumnHeadersDefaultCellStyle.SelectionForeColor)
+            e.Graphics.FillRectangle(fillBrush, actionsHeaderCellRect)
+        End Using
         Dim p As New StringFormat
         p.Alignment = StringAlignment.Near
         p.LineAlignment = StringAlignment.Center
-        e.Graphics.DrawString("Actions", JobGrid.ColumnHeadersDefaultCellStyle.Font, New SolidBrush(JobGrid.ColumnHeadersDefaultCellStyle.ForeColor), actionsHeaderCellRect, p)
+        Using textBrush As New SolidBrush(JobGrid.ColumnHeadersDefaultCellStyle.ForeColor)
+            e.Graphics.DrawString("Actions", JobGrid.ColumnHeadersDefaultCellStyle.Font, textBrush, actionsHeaderCellRect, p)
+        End Using
 
         'draw a line under the column header to segment it from the empty row underneath
-        e.Graphics.DrawLine(New Pen(Color.FromArgb(200, 200, 200), 1), 1, JobGrid.ColumnHeadersHeight - 2, JobGrid.Width - 2, JobGrid.ColumnHeadersHeight - 2)
+        Using linePen As New Pen(Color.FromArgb(200, 200, 200), 1)
+            e.Graphics.DrawLine(linePen, 1, JobGrid.ColumnHeadersHeight - 2, JobGrid.Width - 2, JobGrid.ColumnHeadersHeight - 2)
+        End Using
 
     End Sub
 
@@ -314,7 +325,10 @@ Partial Public Class MainView
             'More than one ECJob available to select.  User must must select from those available
             Dim selectjobform As New SelectConductivityJob(availableECJobs)
             selectjobform.ShowDialog()
-            frmBuildContourMap.SelectedJob = selectjobform.selectedConductivityJob
+            Dim selectedJob = selectjobform.selectedConductivityJob
+            selectjobform.Dispose()
+            If selectedJob Is Nothing Then Return
+            frmBuildContourMap.SelectedJob = selectedJob
         Else
             frmBuildContourMap.SelectedJob = availableECJobs.First
         End If
