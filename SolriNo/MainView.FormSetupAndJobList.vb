@@ -236,6 +236,10 @@ Partial Public Class MainView
 
         ' Removing the previous checkbox keeps exactly one, so First in the show, hide and change
         ' handlers finds the current one.
+        For Each oldCh As CheckBox In JobGrid.Controls.OfType(Of CheckBox)().ToList()
+            RemoveHandler oldCh.CheckedChanged, AddressOf HeaderCheckboxChanged
+            oldCh.Dispose()
+        Next
         JobGrid.Controls.Clear()
         JobGrid.Controls.Add(ch)
         AddHandler ch.CheckedChanged, AddressOf HeaderCheckboxChanged
