@@ -57,6 +57,7 @@ Partial Public Class MainView
                     If job.JobType = JobDTO.JobTypeEnum.SAMPLE OrElse job.JobType = JobDTO.JobTypeEnum.SCAN OrElse job.JobType = JobDTO.JobTypeEnum.VRT Then
                         Dim editAllocationDialog = New JobAllocationDialog(job)
                         Dim returnValue As DialogResult = editAllocationDialog.ShowDialog(Me)
+                        editAllocationDialog.Dispose()
                         If returnValue = Windows.Forms.DialogResult.OK Then
                             Dim customer = CustomerStoreAPI.GetState().selectedCustomer
 
@@ -88,22 +89,24 @@ Partial Public Class MainView
                     End If
 
                     Dim returnValue As DialogResult = removeLayerDialog.ShowDialog(Me)
+                    Dim navigateRequested = removeLayerDialog.navigateToFieldRecordScreen
+                    removeLayerDialog.Dispose()
                     ' Cancel means nothing was deleted. The dialog can still ask to go to the
                     ' field record screen instead.
                     If returnValue = Windows.Forms.DialogResult.Cancel Then
-                        If removeLayerDialog.navigateToFieldRecordScreen Then
+                        If navigateRequested Then
                             navigateToFieldRecordScreen()
                         End If
                         Exit Sub
 
                     End If
 
-                    ' The MapSplit value must match the Name of a display in MapDisplays, because
+                    ' The MapSplit value must be a display in MapDisplays, because
                     ' First needs a match. Clearing the cell afterwards keeps the row from
                     ' pointing at a window that was closed.
                     Dim mapDisplayStr = JobGrid.Rows(e.RowIndex).Cells("MapSplit").Value
                     If mapDisplayStr IsNot Nothing Then
-                        Dim mapDisplay As MapMainForm = (From C In MapTablePanel.MapDisplays Where C.Name = mapDisplayStr).First
+                        Dim mapDisplay As MapMainForm = (From C In MapTablePanel.MapDisplays Where C Is mapDisplayStr).First
                         mapDisplay.Map.Dispose()
                         MapTablePanel.MapDisplays.Remove(mapDisplay)  'note the MapTablePanel ReloadMaps issues a layout.Add which calls dispose on the control.  
                         'So we dont actually want to dispose the map display here. It is done by reloadmaps
@@ -222,7 +225,7 @@ Partial Public Class MainView
                         mapDisplayStr = MapTablePanel.MapDisplays(MapTablePanel.MapDisplays.Count - 1)
 
                     Else    'remove the map
-                        Dim mapDisplayToRemove As MapMainForm = (From C In MapTablePanel.MapDisplays Where C.Name = mapDisplayStr).First
+                        Dim mapDisplayToRemove As MapMainForm = (From C In MapTablePanel.MapDisplays Where C Is mapDisplayStr).First
                         mapDisplayToRemove.Map.Dispose()
                         MapTablePanel.MapDisplays.Remove(mapDisplayToRemove)  'note the MapTablePanel ReloadMaps issues a layout.Add which calls dispose on the control. So we dont actually want to dispose the map display here. It is done by reloadmaps
                         MapTablePanel.reloadMaps(MapTablePanel.MapDisplays.Count, "")
