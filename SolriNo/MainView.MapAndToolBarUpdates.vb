@@ -25,14 +25,14 @@ Partial Public Class MainView
         For Each selectedRow In JobGrid.Rows
             If selectedRow.Cells(0).Value = True Then
                 Dim value = selectedRow.Cells(5).value
-                If value = "Map" Then
+                If TypeOf value Is String AndAlso value = "Map" Then
                     Dim selectedMap As MapDTO = selectedRow.Cells(6).value
                     'Check to see if the maps needs to be download before we draw it
                     MapHandler.GetMissingMapFiles(customer, selectedMap)
                     MapTablePanel.MainMapDisplay.DrawMap(selectedMap, False)
                 End If
                 'Do not uncheck the point job if it is the one being edited, even if other map elements have been selected.
-                If value = "Job" AndAlso Not selectedRow.Cells(6).value.Equals(SelectedPointJob) Then
+                If TypeOf value Is String AndAlso value = "Job" AndAlso Not selectedRow.Cells(6).value.Equals(SelectedPointJob) Then
                     ' Unchecking the other jobs leaves the edited point job as the only checked
                     ' job.
                     selectedRow.Cells(0).Value = False
