@@ -37,11 +37,11 @@ Partial Public Class MainView
                             End If
 
                             If (selectedFormat = ExportFormatType.KML) Then
-                                ' The KML file is named after the currently selected field, not
-                                ' the map: field "North" gives "North-boundary.kml" in the chosen
-                                ' folder.
+                                ' The KML file is named after the currently selected field and the
+                                ' map Id: field "North" and map 7 give "North-7-boundary.kml" in the
+                                ' chosen folder.
                                 Dim fieldName = CustomerStoreAPI.GetState().selectedField.Name
-                                thisStatus = KMLHelper.ExportBoundaryAsKML(APIFileIO.GetXMLFilenameForMap(thisMap), frmMain.FolderBrowserDialog1.SelectedPath + "\" + fieldName + "-boundary.kml", fieldName)
+                                thisStatus = KMLHelper.ExportBoundaryAsKML(APIFileIO.GetXMLFilenameForMap(thisMap), frmMain.FolderBrowserDialog1.SelectedPath + "\" + fieldName + "-" + thisMap.Id.ToString() + "-boundary.kml", fieldName)
                             End If
                         End If
 
@@ -72,7 +72,7 @@ Partial Public Class MainView
 
                             If selectedFormat = ExportFormatType.KML Then
                                 Dim fieldName = CustomerStoreAPI.GetState().selectedField.Name
-                                thisStatus = KMLHelper.ExportPointJobAsKML(APIFileIO.GetXMLFilenameForJob(thisJob), frmMain.FolderBrowserDialog1.SelectedPath & "\" & fieldName & "-samples.kml", fieldName)
+                                thisStatus = KMLHelper.ExportPointJobAsKML(APIFileIO.GetXMLFilenameForJob(thisJob), frmMain.FolderBrowserDialog1.SelectedPath & "\" & fieldName & "-" & thisJob.Id.ToString() & "-samples.kml", fieldName)
                             End If
                         End If
 
@@ -372,7 +372,11 @@ Partial Public Class MainView
         HideLegend()
 
         ' With no customer or farm the overlays and grid are left as they were.
-        If selectedCustomer Is Nothing OrElse selectedFarm Is Nothing Then Exit Sub
+        If selectedCustomer Is Nothing OrElse selectedFarm Is Nothing Then
+            frmPleaseWait.Close()
+            HideWaitCursor()
+            Exit Sub
+        End If
 
         MapTablePanel.MainMapDisplay.ClearAllOverlays()
         MapTablePanel.MainMapDisplay.ResetSavedExtents()
@@ -529,9 +533,11 @@ Partial Public Class MainView
         Dim g As Graphics = e.Graphics
         Dim tText As String = tabMain.TabPages(e.Index).Text
         ' TabsEnabled is an untyped field; Nothing converts to False and greys every tab's text.
-        Dim brush As SolidBrush = New SolidBrush(If(CBool(TabsEnabled), Color.Black, Color.DarkGray))
-        g.DrawString(tText, New Font("Microsoft Sans Serif", 8.25), brush,
-        New PointF(If(e.Index = CurrentTab, e.Bounds.X + 3, e.Bounds.X), e.Bounds.Y + 3))
+        Using brush As SolidBrush = New SolidBrush(If(CBool(TabsEnabled), Color.Black, Color.DarkGray)),
+              tabFont As New Font("Microsoft Sans Serif", 8.25)
+            g.DrawString(tText, tabFont, brush,
+            New PointF(If(e.Index = CurrentTab, e.Bounds.X + 3, e.Bounds.X), e.Bounds.Y + 3))
+        End Using
     End Sub
 
     Private Sub MainMapDisplay_MarkerLeaveEvent() Handles MainMapDisplay.MarkerLeaveEvent
