@@ -65,6 +65,9 @@ Partial Public Class MainView
                     e.Graphics.DrawImage(FilterImage, New Rectangle(x, y, FilterImage.Width, FilterImage.Height))
                 End If
             End If
+            FilterImage.Dispose()
+            MouseOverImage.Dispose()
+            DisabledImage.Dispose()
             ' Marks the cell as painted so the grid does not draw its default content over the
             ' icon.
             e.Handled = True
@@ -96,6 +99,9 @@ Partial Public Class MainView
                 e.Graphics.DrawImage(DeleteImage, New Rectangle(x, y, DeleteImage.Width, DeleteImage.Height))
             End If
 
+            DeleteImage.Dispose()
+            MouseOverImage.Dispose()
+            DisabledImage.Dispose()
             e.Handled = True
 
         End If
@@ -127,6 +133,9 @@ Partial Public Class MainView
             End If
 
 
+            EditImage.Dispose()
+            MouseOverImage.Dispose()
+            DisabledImage.Dispose()
             e.Handled = True
 
         End If
@@ -168,6 +177,9 @@ Partial Public Class MainView
 
             End If
 
+            SplitImage.Dispose()
+            MouseOverImage.Dispose()
+            DisabledImage.Dispose()
             e.Handled = True
 
         End If
@@ -201,6 +213,9 @@ Partial Public Class MainView
                 e.Graphics.DrawImage(ExportImage, New Rectangle(x, y, ExportImage.Width, ExportImage.Height))
             End If
 
+            ExportImage.Dispose()
+            MouseOverImage.Dispose()
+            DisabledImage.Dispose()
             e.Handled = True
 
         End If
