@@ -137,7 +137,7 @@ Public Class MapFieldBoundary
     Private Sub ViewButton_Click(sender As Object, e As EventArgs)
         searchTable.Visible = False
         searchBar.Visible = False
-        AddBoundaryForm.MapEditContextMenu.Show(sender, New Drawing.Point(36, 0))
+        AddBoundaryForm?.MapEditContextMenu.Show(sender, New Drawing.Point(36, 0))
     End Sub
 
     ''' <summary>
@@ -740,7 +740,8 @@ Public Class MapFieldBoundary
             If (Integer.Parse(marker.Tag) = (points.Count - 1)) Then
                 Dim Node1 As GMapMarker = marker.Overlay.Markers.First
                 Dim Node As GMapMarker = marker.Overlay.Markers(1)
-                updateMarkerLocation(Node1, Node.Position)
+                updateMarkerLocation(marker, Node.Position)
+                marker = Node1
             End If
         End If
 
