@@ -185,6 +185,7 @@ Public Class MapHelper
         Catch ex As Exception
 
         End Try
+        b.Dispose()
 
     End Sub
 
@@ -1618,7 +1619,7 @@ Public Class MapHelper
                                     Dim date1 As DateTime = mypwxml.ConvertISODateTimeToDateTime(mypwxml.PWXMLPoints(x).TimeStamp)
                                     Dim date2 As DateTime = mypwxml.ConvertISODateTimeToDateTime(mypwxml.PWXMLPoints(x + 1).TimeStamp)
                                     Dim timedif As TimeSpan = date2 - date1
-                                    If timedif.Seconds > 300 Then
+                                    If timedif.TotalSeconds > 300 Then
                                         status = False
                                     End If
                                 End If
@@ -1927,7 +1928,7 @@ Public Class MapHelper
                                     Dim date1 As DateTime = mypwxml.ConvertISODateTimeToDateTime(mypwxml.PWXMLPoints(x).TimeStamp)
                                     Dim date2 As DateTime = mypwxml.ConvertISODateTimeToDateTime(mypwxml.PWXMLPoints(x + 1).TimeStamp)
                                     Dim timedif As TimeSpan = date2 - date1
-                                    If timedif.Seconds > 300 Then
+                                    If timedif.TotalSeconds > 300 Then
                                         status = False
                                     End If
                                 End If
@@ -2225,13 +2226,13 @@ Public Class MapHelper
                                         If speed < 0.5 Then
                                             fillColor = Color.FromArgb(Alpha, 0, 0, 0)
                                         End If
-                                        If speed >= 0.5 And spd < 1.0 Then
+                                        If speed >= 0.5 And speed < 1.0 Then
                                             fillColor = Color.FromArgb(Alpha, 255, 0, 0)
                                         End If
-                                        If speed >= 1.0 And spd < 2.5 Then
+                                        If speed >= 1.0 And speed < 2.5 Then
                                             fillColor = Color.FromArgb(Alpha, 0, 255, 0)
                                         End If
-                                        If speed >= 2.5 And spd < 5.0 Then
+                                        If speed >= 2.5 And speed < 5.0 Then
                                             fillColor = Color.FromArgb(Alpha, 0, 255, 255)
                                         End If
                                         If speed >= 5.0 Then
@@ -2252,16 +2253,16 @@ Public Class MapHelper
                                         If speed < 0.5 Then
                                             fillColor = Color.FromArgb(Alpha, 0, 0, 0)
                                         End If
-                                        If speed >= 0.5 And spd < 5.5 Then
+                                        If speed >= 0.5 And speed < 5.5 Then
                                             fillColor = Color.FromArgb(Alpha, 255, 0, 0)
                                         End If
-                                        If speed >= 5.5 And spd < 6.5 Then
+                                        If speed >= 5.5 And speed < 6.5 Then
                                             fillColor = Color.FromArgb(Alpha, 255, 128, 0)
                                         End If
-                                        If speed >= 6.5 And spd < 7.5 Then
+                                        If speed >= 6.5 And speed < 7.5 Then
                                             fillColor = Color.FromArgb(Alpha, 0, 255, 0)
                                         End If
-                                        If speed >= 7.5 And spd < 8.5 Then
+                                        If speed >= 7.5 And speed < 8.5 Then
                                             fillColor = Color.FromArgb(Alpha, 0, 255, 255)
                                         End If
                                         If speed >= 8.5 Then
@@ -2282,16 +2283,16 @@ Public Class MapHelper
                                         If speed < 0.5 Then
                                             fillColor = Color.FromArgb(Alpha, 0, 0, 0)
                                         End If
-                                        If speed >= 0.5 And spd < 5.0 Then
+                                        If speed >= 0.5 And speed < 5.0 Then
                                             fillColor = Color.FromArgb(Alpha, 255, 0, 0)
                                         End If
-                                        If speed >= 5.0 And spd < 10.0 Then
+                                        If speed >= 5.0 And speed < 10.0 Then
                                             fillColor = Color.FromArgb(Alpha, 255, 128, 0)
                                         End If
-                                        If speed >= 10.0 And spd < 15.0 Then
+                                        If speed >= 10.0 And speed < 15.0 Then
                                             fillColor = Color.FromArgb(Alpha, 0, 255, 0)
                                         End If
-                                        If speed >= 15.0 And spd < 20.0 Then
+                                        If speed >= 15.0 And speed < 20.0 Then
                                             fillColor = Color.FromArgb(Alpha, 0, 255, 255)
                                         End If
                                         If speed >= 20.0 Then
@@ -2322,7 +2323,7 @@ Public Class MapHelper
 
                                     If ColourMapBy = ColourMapMode.INJOB_STATUS Then
                                         Dim fillColor As Color = Color.FromArgb(Alpha, 128, 128, 128)
-                                        If blueStatus = 0 Then
+                                        If injobStatus = 0 Then
                                             fillColor = Color.FromArgb(Alpha, 255, 0, 0)
                                         Else
                                             fillColor = Color.FromArgb(Alpha, 0, 255, 0)
@@ -2534,13 +2535,13 @@ Public Class MapHelper
                                     If speed < 0.5 Then
                                         fillColor = Color.FromArgb(Alpha, 0, 0, 0)
                                     End If
-                                    If speed >= 0.5 And spd < 1.0 Then
+                                    If speed >= 0.5 And speed < 1.0 Then
                                         fillColor = Color.FromArgb(Alpha, 255, 0, 0)
                                     End If
-                                    If speed >= 1.0 And spd < 2.5 Then
+                                    If speed >= 1.0 And speed < 2.5 Then
                                         fillColor = Color.FromArgb(Alpha, 0, 255, 0)
                                     End If
-                                    If speed >= 2.5 And spd < 5.0 Then
+                                    If speed >= 2.5 And speed < 5.0 Then
                                         fillColor = Color.FromArgb(Alpha, 0, 255, 255)
                                     End If
                                     If speed >= 5.0 Then
@@ -2561,16 +2562,16 @@ Public Class MapHelper
                                     If speed < 0.5 Then
                                         fillColor = Color.FromArgb(Alpha, 0, 0, 0)
                                     End If
-                                    If speed >= 0.5 And spd < 5.5 Then
+                                    If speed >= 0.5 And speed < 5.5 Then
                                         fillColor = Color.FromArgb(Alpha, 255, 0, 0)
                                     End If
-                                    If speed >= 5.5 And spd < 6.5 Then
+                                    If speed >= 5.5 And speed < 6.5 Then
                                         fillColor = Color.FromArgb(Alpha, 255, 128, 0)
                                     End If
-                                    If speed >= 6.5 And spd < 7.5 Then
+                                    If speed >= 6.5 And speed < 7.5 Then
                                         fillColor = Color.FromArgb(Alpha, 0, 255, 0)
                                     End If
-                                    If speed >= 7.5 And spd < 8.5 Then
+                                    If speed >= 7.5 And speed < 8.5 Then
                                         fillColor = Color.FromArgb(Alpha, 0, 255, 255)
                                     End If
                                     If speed >= 8.5 Then
@@ -2591,16 +2592,16 @@ Public Class MapHelper
                                     If speed < 0.5 Then
                                         fillColor = Color.FromArgb(Alpha, 0, 0, 0)
                                     End If
-                                    If speed >= 0.5 And spd < 5.0 Then
+                                    If speed >= 0.5 And speed < 5.0 Then
                                         fillColor = Color.FromArgb(Alpha, 255, 0, 0)
                                     End If
-                                    If speed >= 5.0 And spd < 10.0 Then
+                                    If speed >= 5.0 And speed < 10.0 Then
                                         fillColor = Color.FromArgb(Alpha, 255, 128, 0)
                                     End If
-                                    If speed >= 10.0 And spd < 15.0 Then
+                                    If speed >= 10.0 And speed < 15.0 Then
                                         fillColor = Color.FromArgb(Alpha, 0, 255, 0)
                                     End If
-                                    If speed >= 15.0 And spd < 20.0 Then
+                                    If speed >= 15.0 And speed < 20.0 Then
                                         fillColor = Color.FromArgb(Alpha, 0, 255, 255)
                                     End If
                                     If speed >= 20.0 Then
