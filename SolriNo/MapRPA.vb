@@ -85,7 +85,7 @@ Public Class MapRPA
 		' Inserted at index 0 so the boundaries are drawn beneath marker overlays added later.
 		Map.Overlays.Insert(0, boundaryOverlay)
 
-		Map.SetZoomToFitRect(New RectLatLng(New PointLatLng(MinY, MinX), New SizeLatLng(MaxY - MinY, MaxX - MinX)))
+		Map.SetZoomToFitRect(New RectLatLng(New PointLatLng(MaxY, MinX), New SizeLatLng(MaxY - MinY, MaxX - MinX)))
 		' Centre is the bounding-box midpoint, e.g. MinY 52.0 and MaxY 52.2 give latitude 52.1.
 		Map.Position = New PointLatLng(MinY + (MaxY - MinY) / 2, MinX + (MaxX - MinX) / 2)
 
@@ -110,17 +110,18 @@ Public Class MapRPA
 		Return result
 	End Function
 	Public Function SearchByMapReference(mapReference As String, maptype As Alriria.BlackBoxAPI.Client.Model.AssociatedMapDTO.MapTypeEnum) As Boolean
-
+		Dim found As Boolean = False
 		For Each _overlay As GMapOverlay In Map.Overlays
 			For Each p As GMapPolygon In _overlay.Polygons
 				p.Stroke = If(maptype = AssociatedMapDTO.MapTypeEnum._4, New Pen(Color.Black, 2), New Pen(Color.White, 2))
 				If (p.Name = mapReference) Then
 					p.Stroke = New Pen(New SolidBrush(Color.Red), 4)
+					found = True
 				End If
 			Next
 		Next
 		Me.Refresh(True)
-		Return False
+		Return found
 
 	End Function
 
