@@ -115,7 +115,7 @@ Public Class MapSearchForm
     End Sub
 
     Private Sub CancelButton_Click(sender As Object, e As EventArgs) Handles CancelButton.Click
-        Me.DialogResult = DialogResult.OK
+        Me.DialogResult = DialogResult.Cancel
         Me.Dispose()
     End Sub
 
