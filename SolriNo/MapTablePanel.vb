@@ -147,6 +147,7 @@ Public Class MapTablePanel
         Dim reportForm As New ReportDialog(fileName)
         reportForm.WindowState = FormWindowState.Maximized
         reportForm.ShowDialog()
+        reportForm.Dispose()
     End Sub
 
     Private Sub AddSearchTextBox()
@@ -266,7 +267,7 @@ Public Class MapTablePanel
 
     Private Sub AddMapHeader(mapDisplay As MapMainForm, headerText As String)
         mapHeader = New Label()
-        mapHeader.CreateGraphics()
+        mapHeader.CreateGraphics().Dispose()
         mapHeader.ForeColor = Color.White
         ' An alpha of 50 makes the label a faint dark strip over the imagery.
         mapHeader.BackColor = Color.FromArgb(50, 0, 0, 0)
