@@ -140,6 +140,7 @@ Public Class MgSoilBandsView
             End If
 
             MsgBox("Mg bands saved successfully", MsgBoxStyle.OkOnly, "Saved complete")
+            Return True
         End If
         Return False
     End Function
@@ -218,6 +219,7 @@ Public Class MgSoilBandsView
     End Sub
 
     Private Sub UpdateButton_Click() Handles UpdateButton.Click
+        If mgBandValues Is Nothing Then Exit Sub
         Dim mgDataGridLength = mgDataGrid.Rows.Count()
         Dim difference As Decimal = NumberOfBands.Value - mgDataGridLength
         If difference > 0 Then
@@ -268,7 +270,7 @@ Public Class MgSoilBandsView
 
     Private Sub mgDataGrid_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles mgDataGrid.CellClick
 
-        If e.ColumnIndex = 3 Then
+        If e.ColumnIndex = 3 AndAlso e.RowIndex >= 0 Then
             changeColour(e.RowIndex)
         End If
     End Sub
@@ -319,6 +321,7 @@ Public Class MgSoilBandsView
             Dim tb = TryCast(e.Control, TextBox)
 
             If tb IsNot Nothing Then
+                RemoveHandler tb.KeyPress, AddressOf DataGridViewTextBox_KeyPress
                 AddHandler tb.KeyPress, AddressOf DataGridViewTextBox_KeyPress
             End If
         End If
