@@ -37,10 +37,13 @@ Public Class MoveFieldDialog
             Dim customerList = customerHashSet.OrderBy(Function(s) s.Value).ToList()
 
             CustomerCombo.DataSource = customerList
-            ' Customers are matched by display name, not Id. First throws if the current customer
-            ' is not in the list. Setting DataSource already selected the first entry and loaded
+            ' Customers are matched by Id. If the current customer is not in the list, the first
+            ' entry stays selected. Setting DataSource already selected the first entry and loaded
             ' its farms; this selection reloads them.
-            CustomerCombo.SelectedItem = customerList.First(Function(customer) buildCustomerName(customer.Key).Equals(buildCustomerName(selectedCustomer)))
+            Dim selectedIndex As Integer = customerList.FindIndex(Function(customer) customer.Key.Id.Equals(selectedCustomer.Id))
+            If selectedIndex >= 0 Then
+                CustomerCombo.SelectedIndex = selectedIndex
+            End If
         End If
     End Sub
 
