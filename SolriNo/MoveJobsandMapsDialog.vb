@@ -14,6 +14,7 @@ Public Class MoveJobsandMapsDialog
     Private selectedField As FieldDTO
     Private selectedMaps As List(Of MapDTO)
     Private selectedJobs As List(Of JobDTO)
+    Private boundaryRetypeFailed As Boolean
 
 
     ''' <summary>
@@ -206,7 +207,8 @@ Public Class MoveJobsandMapsDialog
                 ' Latest boundary maps of the destination field. Those of a ticked type are
                 ' retyped to OTHER below, so the destination's current boundary of that type is
                 ' replaced by the source's.
-                Dim fieldBoundaries As List(Of MapDTO) = MapHandler.GetLatestBoundaryMapFilesForField(selectedCustomer, currentField)
+                Dim fieldBoundaries As List(Of MapDTO) = MapHandler.GetLatestBoundaryMapFilesForField(currentCustomer, currentField)
+                boundaryRetypeFailed = False
                 ' If the check box of the working boundary to move is checked
                 If IncludeWorkingBoundaryCheckBox.Checked Then
                     Dim boundariesToMove As List(Of MapDTO) = fieldBoundaries.Where(Function(map) map.MapType = MapDTO.MapTypeEnum.WORKINGBOUNDARY).ToList
@@ -241,6 +243,11 @@ Public Class MoveJobsandMapsDialog
 
 
 
+                If boundaryRetypeFailed Then
+                    HideWaitCursor()
+                    Exit Sub
+                End If
+
                 Dim mapIdlist As List(Of Long) = selectedMaps.Select(Function(map) map.Id).ToList
                 ' move the maps
                 If mapIdlist.Count > 0 Then
@@ -248,6 +255,7 @@ Public Class MoveJobsandMapsDialog
                     ' On failure the dialog stays open and no jobs are moved. Destination
                     ' boundaries retyped above stay retyped.
                     If Not success.isSuccessful Then
+                        HideWaitCursor()
                         Exit Sub
                     End If
                     ' Sizes are copied only when a map move ran and succeeded. If the box is
@@ -278,6 +286,7 @@ Public Class MoveJobsandMapsDialog
                 If jobIdlist.Count > 0 Then
                     Dim success = ExceptionHandling.HandleRequest(Function() jobControllerApi.MoveJobsToField(currentCustomer.Team.Id, currentField.Id, jobIdlist))
                     If Not success.isSuccessful Then
+                        HideWaitCursor()
                         Exit Sub
                     End If
                 End If
@@ -297,7 +306,7 @@ Public Class MoveJobsandMapsDialog
     Private Sub changeBoundaryToOther(teamId As Long, boundary As MapDTO)
 
         ' The map's id, name, creation date and _Version are carried over; only the type changes
-        ' to OTHER. The update result is not checked.
+        ' to OTHER. A failed update is recorded in boundaryRetypeFailed.
         Dim updatedMapDto As UpdateMapDTO = New UpdateMapDTO(Nothing, Nothing, Nothing, Nothing, Nothing, boundary.Id, Nothing, boundary.Name, Nothing, Nothing)
         updatedMapDto.MapType = UpdateMapDTO.MapTypeEnum.OTHER
         updatedMapDto.CreationDate = boundary.CreationDate
@@ -305,7 +314,10 @@ Public Class MoveJobsandMapsDialog
         ' Zero when the map has no file list.
         updatedMapDto.FilesToUpload = If(boundary.MapFiles Is Nothing, 0, boundary.MapFiles.Count)
 
-        ExceptionHandling.HandleRequest(Function() MapControllerApi.UpdateMap(teamId, boundary.Id, updatedMapDto))
+        Dim updateResponse = ExceptionHandling.HandleRequest(Function() MapControllerApi.UpdateMap(teamId, boundary.Id, updatedMapDto))
+        If Not updateResponse.isSuccessful Then
+            boundaryRetypeFailed = True
+        End If
     End Sub
 
     Private Sub FieldCombo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles FieldCombo.SelectedIndexChanged
