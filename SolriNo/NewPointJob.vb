@@ -230,7 +230,7 @@ Public Class NewPointJob
                   Dim numberpoints As Int16 = Math.Round(distance / GridSize)
                   Dim spacing As Double = (distance / numberpoints)
 
-                  For testpoint As Double = Beg_X + (spacing / 2) To endofline_x - (spacing / 2) Step spacing
+                  For testpoint As Double = Beg_X + (spacing / 2) To endofline_x Step spacing
                      GPSHelper.ConvertMapToGPS(testpoint, Beg_Y, lat, lon)
                      AddNewPointJobPoint(lat, lon, pointnumber.ToString)
                      pointnumber += 1
@@ -250,7 +250,7 @@ Public Class NewPointJob
             Dim numberpoints As Int16 = Math.Round(distance / GridSize)
             Dim spacing As Double = (distance / numberpoints)
 
-            For testpoint = Beg_X + (spacing / 2) To endofline_x - (spacing / 2) Step spacing
+            For testpoint = Beg_X + (spacing / 2) To endofline_x Step spacing
                GPSHelper.ConvertMapToGPS(testpoint, Beg_Y, lat, lon)
                AddNewPointJobPoint(lat, lon, pointnumber.ToString)
                pointnumber += 1
@@ -310,7 +310,7 @@ Public Class NewPointJob
                   Dim spacing As Double = (distance / numberpoints)
 
                   ' Points go down the column at Beg_X, so only y changes between them.
-                  For testpoint = Beg_Y + (spacing / 2) To endofline_y - (spacing / 2) Step spacing
+                  For testpoint = Beg_Y + (spacing / 2) To endofline_y Step spacing
                      GPSHelper.ConvertMapToGPS(Beg_X, testpoint, lat, lon)
                      AddNewPointJobPoint(lat, lon, pointnumber.ToString)
                      pointnumber += 1
@@ -328,7 +328,7 @@ Public Class NewPointJob
             Dim numberpoints As Int16 = Math.Round(distance / GridSize)
             Dim spacing As Double = (distance / numberpoints)
 
-            For testpoint = Beg_Y + (spacing / 2) To endofline_y - (spacing / 2) Step spacing
+            For testpoint = Beg_Y + (spacing / 2) To endofline_y Step spacing
                GPSHelper.ConvertMapToGPS(Beg_X, testpoint, lat, lon)
                AddNewPointJobPoint(lat, lon, pointnumber.ToString)
                pointnumber += 1
@@ -404,7 +404,7 @@ Public Class NewPointJob
 
 
                      If linecount Mod 2 > 0 Then
-                        For testpoint = Beg_X + (spacing / 2) To endofline_x - (spacing / 2) Step spacing
+                        For testpoint = Beg_X + (spacing / 2) To endofline_x Step spacing
                            GPSHelper.ConvertMapToGPS(testpoint, Beg_Y, lat, lon)
                            AddNewPointJobPoint(lat, lon, pointnumber.ToString)
                            pointnumber += 1
@@ -412,7 +412,7 @@ Public Class NewPointJob
                      Else
                         ' On reverse rows Beg_X is greater than endofline_x, so the points step by
                         ' negative spacing.
-                        For testpoint = Beg_X - (spacing / 2) To endofline_x + (spacing / 2) Step spacing * -1
+                        For testpoint = Beg_X - (spacing / 2) To endofline_x Step spacing * -1
                            GPSHelper.ConvertMapToGPS(testpoint, Beg_Y, lat, lon)
                            AddNewPointJobPoint(lat, lon, pointnumber.ToString)
                            pointnumber += 1
@@ -439,7 +439,7 @@ Public Class NewPointJob
                End If
 
 
-               For testpoint = Beg_X + (spacing / 2) To endofline_x - (spacing / 2) Step spacing
+               For testpoint = Beg_X + (spacing / 2) To endofline_x Step spacing
                   GPSHelper.ConvertMapToGPS(testpoint, Beg_Y, lat, lon)
                   AddNewPointJobPoint(lat, lon, pointnumber.ToString)
                   pointnumber += 1
