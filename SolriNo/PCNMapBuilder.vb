@@ -65,6 +65,7 @@ Public Class PCNMapBuilder
 		If (reportSettings.ShowFieldNamesOnMapForFarm) Then
 			DrawFieldNames(graph, mapDisplay, fieldnames, True)
 		End If
+		graph.Dispose()
 		If mapDisplay.Map.MapProvider Is GMap.NET.MapProviders.GMapProviders.EmptyProvider Then
 			' With no tiles the corner pixel is the plain background, and every pixel of that
 			' exact colour becomes transparent.
@@ -72,6 +73,7 @@ Public Class PCNMapBuilder
 			finalMapImage.MakeTransparent(origColor)
 		End If
 		finalMapImage.Save(FileHelper.TempFolder & "boundary.png")
+		finalMapImage.Dispose()
 		mapDisplay.Map.Width = origWidth
 		mapDisplay.Map.Height = origHeight
 
@@ -85,11 +87,13 @@ Public Class PCNMapBuilder
 				' The conversion uses the current zoom and position, so it must run after
 				' ZoomToExtents.
 				Dim p = mapDisplay.Map.FromLatLngToLocal(labelAt)
-				If displayFieldSize Then
-					ReportHelper.DrawOutlineText(gr, p, item.FieldName, New Font("Arial", 18))
-				Else
-					ReportHelper.DrawOutlineText(gr, p, item.FieldName, New Font("Arial", 18))
-				End If
+				Using labelFont As New Font("Arial", 18)
+					If displayFieldSize Then
+						ReportHelper.DrawOutlineText(gr, p, item.FieldName, labelFont)
+					Else
+						ReportHelper.DrawOutlineText(gr, p, item.FieldName, labelFont)
+					End If
+				End Using
 			End If
 		Next
 	End Sub
