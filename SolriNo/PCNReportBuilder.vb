@@ -89,6 +89,9 @@ Public Class PCNReportBuilder
         ' Five percent of the width. For an A4 width of about 595, this gives about 30.
         margin = pageWidth * 0.05
         firstPage = True
+        For Each image As Bitmap In images
+            image.Dispose()
+        Next
         images.Clear()
     End Sub
 
@@ -101,9 +104,9 @@ Public Class PCNReportBuilder
     End Sub
 
     Private Shared Sub AddFrontPages(filename As String)
-        ' Only a lower-case "pdf" ending is converted page by page. Any other file is opened
+        ' Only a "pdf" ending, in any case, is converted page by page. Any other file is opened
         ' directly as a single Bitmap.
-        If filename.EndsWith("pdf") Then
+        If filename.EndsWith("pdf", StringComparison.OrdinalIgnoreCase) Then
             Dim converter As New PDFConvert
             converter.ConvertPDFToPNGs(filename, "front")
             ' The local array shadows the shared field, which is why the Bitmap list is named in
@@ -129,7 +132,7 @@ Public Class PCNReportBuilder
     End Sub
 
     Private Shared Sub AddBackPages(filename As String)
-        If filename.EndsWith("pdf") Then
+        If filename.EndsWith("pdf", StringComparison.OrdinalIgnoreCase) Then
             Dim converter As New PDFConvert
             converter.ConvertPDFToPNGs(filename, "back")
             Dim images As String() = System.IO.Directory.GetFiles(FileHelper.TempFolder, "back*.png")
@@ -303,6 +306,7 @@ Public Class PCNReportBuilder
         Dim numberOfTablesPerPage As Long = CalculateNumberOfTablesPerPage(template)
 
         Dim countOfTables As Integer = 0
+        Dim fieldsDrawn As Integer = 0
         ' The first page starts lower to clear the section header. On A4 (842 high) this is about
         ' 151; continuation pages have no section header and start at about 109.
         Dim topOfTable As Short = pageHeight * 0.18
@@ -310,19 +314,16 @@ Public Class PCNReportBuilder
         For Each field As PCNField In selectedFields
             topOfTable = AddSampleResultsSectionLayout(field, template, topOfTable)
             countOfTables += 1
-            If countOfTables >= numberOfTablesPerPage Then
+            fieldsDrawn += 1
+            If countOfTables >= numberOfTablesPerPage AndAlso fieldsDrawn < selectedFields.Count Then
                 doc.NewPage()
                 DrawPageHeaderAndFooter(selectedCustomer, selectedFarm)
                 countOfTables = 0
-                ' A new page after the last table still gets a header even if no fields remain.
+                ' A new page is started only while fields remain to be drawn.
                 topOfTable = pageHeight * 0.13
             End If
         Next
 
-        If countOfTables >= numberOfTablesPerPage Then
-            doc.NewPage()
-            topOfTable = margin * 2
-        End If
         firstPage = False
     End Sub
 

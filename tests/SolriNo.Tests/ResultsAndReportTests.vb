@@ -558,4 +558,40 @@ Public Class ResultsAndReportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub PcnResultSummaryOfAFullPageEndsWithoutAnEmptyPage()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim templates = Path.Combine(Alriria.BlackBoxAPI.Client.Client.FileUtils.getAlririaDirectory, "BlackBoxCore", "templates", "PCNReport.json")
+            Directory.CreateDirectory(Path.GetDirectoryName(templates))
+            If File.Exists(templates) Then File.Delete(templates)
+            ' Three more fields of the farm with a PCN result each: four tables, one full page of the summary.
+            For Each name In {"Second Field", "Third Field", "Fourth Field"}
+                Dim field = BlackBoxAPI.fieldControllerApi.AddField(c.Team.Id, c.Farm.Id, FieldHandler.BuildNewFieldDTO(name, 1))
+                MapBuilder.UploadBoundary(c.Customer, c.Farm, field, Square(), MapDTO.MapTypeEnum.WorkingBoundary)
+                Dim items = {7L, 9L, 10L, 11L, 12L}.Select(Function(itemId) New NewResultTestItemDTO(False, NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (itemId + i Mod 4).ToString())).ToList(), itemId)).ToList()
+                BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(c.Customer.Team.Id, field.Id, New NewSampleResultDTO(Date.Today.AddDays(-1), Nothing, items, Nothing, "PCN"))
+            Next
+            c.Farm = BlackBoxAPI.farmControllerApi.GetFarmById(c.Team.Id, c.Farm.Id)
+            c.Main.MainLayout1.mainView.CustomerView.updateFarmNode(c.Customer, c.Farm)
+            c.Main.MainLayout1.mainView.CustomerView.selectFarmNode(c.Customer, c.Farm)
+            Application.DoEvents()
+            Dim wizard = StorePcnResultAndOpen(c, "PCNReportTable")
+            Dim options = wizard.FormPanel.Controls.OfType(Of PCNReportOptions)().Single()
+            For Each section In {options.ResultSummaryCheckBox, options.SummaryDeadCheckBox, options.SummaryHalfFullCheckBox}
+                section.Checked = True
+            Next
+            AnswerInputBox("Options", "PCN summary")
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(4, wizard.Controls.OfType(Of PCNReportSelectFields)().Single().CheckedListBoxOfFields.CheckedItems.Count)
+            Dim pdf = ReportTests.BuildAndCloseReport(wizard)
+            Using doc = PdfSharp.Pdf.IO.PdfReader.Open(pdf.Replace("\"c, Path.DirectorySeparatorChar), PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+                Assert.Equal(1, doc.PageCount)
+            End Using
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
 End Class
