@@ -135,7 +135,7 @@ Public Class PCNReportOptions
             Return New List(Of PCNReportSettings)
         End If
         Using reader = New StreamReader(templateFileLocation)
-            Return JsonConvert.DeserializeObject(Of List(Of PCNReportSettings))(reader.ReadToEnd())
+            Return If(JsonConvert.DeserializeObject(Of List(Of PCNReportSettings))(reader.ReadToEnd()), New List(Of PCNReportSettings))
         End Using
     End Function
 
@@ -315,9 +315,9 @@ Public Class PCNReportOptions
     Private Function updateSettingInFile(selectedSetting As PCNReportSettings) As PCNReportSettings
         Dim existingSettingBeforeChanges As PCNReportSettings
         Dim existingSettings As List(Of PCNReportSettings) = getExistingSettings(templatesOptionsFileLocation)
-        ' The template is matched by name, and the first match wins. First throws if no template
-        ' has that name.
-        existingSettingBeforeChanges = existingSettings.First(Function(existingSetting) existingSetting.TemplateName.Equals(selectedSetting.TemplateName))
+        ' The template is matched by content against the selected entry, so templates sharing a
+        ' name are told apart. First throws if no template matches.
+        existingSettingBeforeChanges = existingSettings.First(Function(existingSetting) existingSetting.Equals(DirectCast(ReportOptions.SelectedValue, PCNReportSettings)))
         ' The lambda changes each item in place. ToList forces it to run before the list is
         ' serialised.
         Dim updatedSettingsBeforeReplacement As List(Of PCNReportSettings) = existingSettings.Select(Function(existingSetting)
@@ -342,8 +342,7 @@ Public Class PCNReportOptions
     End Function
 
     ''' <summary>
-    ''' Names are not checked for duplicates. A repeated name adds a second entry, and
-    ''' updateSettingInFile then only updates the first one.
+    ''' Names are not checked for duplicates. A repeated name adds a second entry.
     ''' </summary>
     Private Sub addNewSettingToFile(newSettings As PCNReportSettings)
         Dim existingSettings As List(Of PCNReportSettings) = getExistingSettings(templatesOptionsFileLocation)
@@ -470,7 +469,9 @@ Public Class PCNReportOptions
     Private Sub reloadForm()
         ' The old controls are dropped and new ones built, then the template list, layout and
         ' buttons are all derived again from the file and the store.
+        Dim oldControls As List(Of Control) = Controls.Cast(Of Control)().ToList()
         Controls.Clear()
+        oldControls.ForEach(Sub(oldControl) oldControl.Dispose())
         InitializeComponent()
         init(wizardForm)
         RenderLayout()
