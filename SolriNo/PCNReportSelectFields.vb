@@ -162,8 +162,8 @@ Public Class PCNReportSelectFields
     Private Function GetPCNResultsForFarm(ByVal customer As CustomerDTO, ByVal farm As FarmDTO, ByVal testItemIds As List(Of Long)) As List(Of Alriria.BlackBoxAPI.Client.Model.SampleResultDTO)
         Dim payload = ExceptionHandling.HandleRequest(Of List(Of SampleResultDTO))(Function() BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFarmIdAndTestItems(customer.Team.Id, farm.Id, testItemIds), Nothing, True, True)
 
-        If payload Is Nothing Then
-            Return Nothing
+        If payload Is Nothing OrElse Not payload.isSuccessful OrElse payload.getData() Is Nothing Then
+            Return New List(Of SampleResultDTO)
         Else
             Dim results As List(Of SampleResultDTO) = payload.getData()
 
@@ -230,11 +230,11 @@ Public Class PCNReportSelectFields
 
             ' Check if correct field
             Dim existingField As PCNField = availableFields.FirstOrDefault(Function(listField) listField.Id.Equals(sresult.FieldId))
-            ' Only one entry is kept per field. A result created later replaces the stored one,
-            ' and an equal or older result is skipped.
+            ' Only one entry is kept per field. A result created later within the date range
+            ' replaces the stored one, and any other result is skipped.
             If existingField IsNot Nothing Then
                 ' If current soil result is newer than the listfield result then remove listfield from list
-                If sresult.CreationDate > existingField.SampleResults.CreationDate Then
+                If sresult.CreationDate > existingField.SampleResults.CreationDate AndAlso sresult.CreationDate >= FromDateTimePicker.Value AndAlso sresult.CreationDate <= ToDateTimePicker.Value Then
                     availableFields.Remove(existingField)
                 Else
                     Continue For
@@ -260,7 +260,8 @@ Public Class PCNReportSelectFields
                 ' The zone map is the first map associated with the sample job, looked up among
                 ' the farm's zone maps.
                 fieldItem.ZoneMap = If(fieldItem.SampleJob IsNot Nothing AndAlso fieldItem.SampleJob.AssociatedMaps.Count > 0, zoneMapsForFarm.Find(Function(zone) zone.Id = fieldItem.SampleJob.AssociatedMaps.First().RelatedMap.Id), Nothing)
-                fieldItem.FieldSize = fieldData.FieldSizes.FirstOrDefault(Function(fieldSize) fieldSize.SizeType.Equals(FieldSizeDTO.SizeTypeEnum.ACRES)).Size
+                Dim acresSize As FieldSizeDTO = fieldData.FieldSizes.FirstOrDefault(Function(fieldSize) fieldSize.SizeType.Equals(FieldSizeDTO.SizeTypeEnum.ACRES))
+                fieldItem.FieldSize = If(acresSize IsNot Nothing, acresSize.Size, Nothing)
                 availableFields.Add(fieldItem)
             End If
         Next

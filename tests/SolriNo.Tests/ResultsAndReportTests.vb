@@ -429,6 +429,32 @@ Public Class ResultsAndReportTests
     End Sub
 
     <Fact>
+    Public Sub PcnReportListsTheFieldByItsResultInsideTheChosenDates()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim templates = Path.Combine(Alriria.BlackBoxAPI.Client.Client.FileUtils.getAlririaDirectory, "BlackBoxCore", "templates", "PCNReport.json")
+            Directory.CreateDirectory(Path.GetDirectoryName(templates))
+            If File.Exists(templates) Then File.Delete(templates)
+            ' An earlier PCN result, ten days ago, before the one of yesterday.
+            Dim points = NewPointJob.NewPointJobPoints.Select(Function(p, i) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, (3 + i Mod 4).ToString())).ToList()
+            BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(c.Customer.Team.Id, c.Field.Id, New NewSampleResultDTO(Date.Today.AddDays(-10), Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 7)}, c.Plan.Id, "PCN"))
+            Dim wizard = StorePcnResultAndOpen(c, "PCNReportTable")
+            wizard.FormPanel.Controls.OfType(Of PCNReportOptions)().Single().ResultSummaryCheckBox.Checked = True
+            AnswerInputBox("Options", "PCN dates")
+            wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim page = wizard.Controls.OfType(Of PCNReportSelectFields)().Single()
+            ' Dates up to five days ago leave out yesterday's result; the field is listed by the earlier one.
+            page.ToDateTimePicker.Value = Date.Today.AddDays(-5)
+            Application.DoEvents()
+            Assert.Equal(1, page.CheckedListBoxOfFields.Items.Count)
+            wizard.WizardCancelButton.PerformClick()
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PcnSpeciesReportIsBuiltFromTheStoredPcnResult()
         Dim c = OpenFieldWithPlan()
         Try
