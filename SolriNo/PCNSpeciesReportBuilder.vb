@@ -45,10 +45,10 @@ Public Class PCNSpeciesReportBuilder
             doc.Save(filename)
             doc.Dispose()
 
-            ReleaseDocument()
-
         Catch
             MsgBox("Unable to create the PDF file. The file maybe open in another application.")
+        Finally
+            ReleaseDocument()
         End Try
 
     End Sub
@@ -374,7 +374,7 @@ Public Class PCNSpeciesReportBuilder
 
             Dim bm As Bitmap = Snapshot.CreateSnapshotFromPWXMLUsingMercatorForClubRoot(workingBoundaryXMLFileName, zoneMapXMLFileName, 800, 800, map.ResultPoints)
 
-            ' Full printable width, for example 600 - 60 = 540. This gives a 540x570 image box and
+            ' Full printable width, for example 600 - 60 = 540. This gives a 540x555 image box and
             ' a 540x660 frame.
             Dim singleColumnWidth = pageWidth - (margin * 2)
             Dim singleColumnHeight = singleColumnWidth / 2
@@ -389,7 +389,7 @@ Public Class PCNSpeciesReportBuilder
             If bm IsNot Nothing Then
 
                 images.Add(bm)
-                doc.DrawImage(images.Last, New RectangleF(xPos, yPos + 15, singleColumnWidth, singleColumnWidth + 30), Drawing.ContentAlignment.TopLeft, ImageSizeModeEnum.Scale)
+                doc.DrawImage(images.Last, New RectangleF(xPos, yPos + 30, singleColumnWidth, singleColumnWidth + 15), Drawing.ContentAlignment.TopLeft, ImageSizeModeEnum.Scale)
                 doc.DrawRectangle(blackPen, New RectangleF(xPos, yPos, singleColumnWidth, singleColumnWidth + 120))
                 ' Uses the full-size legend and the club root colour range, not the species range.
                 PDFHelper.DrawPCNSpeciesLegend(doc, xPos + 10, yPos + singleColumnWidth + 50, PCNSpeciesHelper.PCNClubRootColourRange)
