@@ -27,6 +27,7 @@ Public Class BoundaryReportSelectFields
 
     Private workingBoundariesForFarm As List(Of MapDTO) = New List(Of MapDTO)
     Private fieldBoundariesForFarm As List(Of MapDTO) = New List(Of MapDTO)
+    Private boundaryUpdatePending As Boolean = False
 
     ''' <summary>
     ''' The control must sit exactly two levels inside a WizardView, because Parent.Parent is
@@ -396,11 +397,20 @@ Public Class BoundaryReportSelectFields
 
     End Sub
 
+    Private Sub CheckedListBoxOfFields_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedIndexChanged, CheckedListBoxOfFields.ItemCheck
+        ' ItemCheck fires before the check state changes, so the redraw runs after it is applied.
+        If Not boundaryUpdatePending Then
+            boundaryUpdatePending = True
+            BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
+        End If
+    End Sub
+
     ''' <summary>
     ''' LoadFields must run first, because DisplayMap and UpdateNextButton both read
     ''' selectedFieldIds.
     ''' </summary>
-    Private Sub CheckedListBoxOfFields_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedIndexChanged
+    Private Sub DeferredCheckBoxUpdate()
+        boundaryUpdatePending = False
         LoadFields()
         DisplayMap()
         UpdateNextButton()

@@ -18,6 +18,7 @@ Public Class FarmReportSelectFields
     Dim summaryRecords As List(Of ReportSummaryDTO)
     Dim formLoading = True
     Dim workingBoundariesForFarm As New List(Of MapDTO)
+    Dim boundaryUpdatePending As Boolean = False
     '****************************************************
     Private Sub FarmReportSelectFields_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         '****************************************************
@@ -233,8 +234,17 @@ Public Class FarmReportSelectFields
     End Sub
 
     '****************************************************
-    Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged
+    Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged, CheckedListBoxOfFields.ItemCheck
         '****************************************************
+        ' ItemCheck fires before the check state changes, so the redraw runs after it is applied.
+        If Not boundaryUpdatePending Then
+            boundaryUpdatePending = True
+            BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
+        End If
+    End Sub
+
+    Private Sub DeferredCheckBoxUpdate()
+        boundaryUpdatePending = False
         CheckBoxUpdated()
     End Sub
 

@@ -19,6 +19,7 @@ Public Class FarmSummaryReportpHOnlySelectFields
     Private formLoading = True
 
     Private workingBoundariesForFarm As List(Of MapDTO) = New List(Of MapDTO)
+    Private boundaryUpdatePending As Boolean = False
 
 
     Private Sub FarmReportSelectFields_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -139,8 +140,8 @@ Public Class FarmSummaryReportpHOnlySelectFields
     End Sub
 
     Private Sub SelectAllButton_Click(sender As Object, e As EventArgs) Handles SelectAllButton.Click
-        ' The list raises SelectedValueChanged, not ItemCheck, for the map redraw. Setting states
-        ' in code therefore needs an explicit CheckBoxUpdated after the loop.
+        ' The map redraw from ItemCheck is deferred, so the explicit CheckBoxUpdated after the loop
+        ' redraws at once.
         For i = 0 To CheckedListBoxOfFields.Items.Count - 1
             CheckedListBoxOfFields.SetItemCheckState(i, CheckState.Checked)
         Next
@@ -264,7 +265,16 @@ Public Class FarmSummaryReportpHOnlySelectFields
     ''' With CheckOnClick, one click both selects and toggles an item. The map is rebuilt from
     ''' CheckedItems here.
     ''' </summary>
-    Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged
+    Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged, CheckedListBoxOfFields.ItemCheck
+        ' ItemCheck fires before the check state changes, so the redraw runs after it is applied.
+        If Not boundaryUpdatePending Then
+            boundaryUpdatePending = True
+            BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
+        End If
+    End Sub
+
+    Private Sub DeferredCheckBoxUpdate()
+        boundaryUpdatePending = False
         CheckBoxUpdated()
     End Sub
 

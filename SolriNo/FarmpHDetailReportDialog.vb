@@ -17,6 +17,7 @@ Public Class FarmpHDetailReportDialog
 
 	Dim startPoint As New GMap.NET.PointLatLng
 	Dim startZoom As Double
+	Dim boundaryUpdatePending As Boolean = False
 
 
 	Dim totalLime1 As Double
@@ -101,7 +102,16 @@ Public Class FarmpHDetailReportDialog
 		End If
 	End Sub
 
-	Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As System.Object, e As System.EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged
+	Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As System.Object, e As System.EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged, CheckedListBoxOfFields.ItemCheck
+		' ItemCheck fires before the check state changes, so the redraw runs after it is applied.
+		If Not boundaryUpdatePending Then
+			boundaryUpdatePending = True
+			BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
+		End If
+	End Sub
+
+	Private Sub DeferredCheckBoxUpdate()
+		boundaryUpdatePending = False
 		CheckBoxUpdated()
 	End Sub
 
@@ -118,8 +128,8 @@ Public Class FarmpHDetailReportDialog
 	End Sub
 
 	Private Sub SelectAllButton_Click(sender As System.Object, e As System.EventArgs) Handles SelectAllButton.Click
-		' Setting check states in code does not change the selection, so the SelectedValueChanged
-		' handler is not raised and the refresh is called here.
+		' The refresh that setting check states raises through ItemCheck is deferred, so it is also
+		' called here to run at once.
 		For i As Integer = 0 To CheckedListBoxOfFields.Items.Count - 1
 			CheckedListBoxOfFields.SetItemCheckState(i, CheckState.Checked)
 		Next

@@ -23,6 +23,7 @@ Public Class ISOXMLExportSelectFields
     Private formLoading = True
 
     Private workingBoundariesForFarm As New List(Of Alriria.BlackBoxAPI.Client.Model.MapDTO)
+    Private boundaryUpdatePending As Boolean = False
 
     Private Sub ShapeExportSelectFields_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         wizardForm = DirectCast(Parent, WizardView)
@@ -211,8 +212,8 @@ Public Class ISOXMLExportSelectFields
 
         Next
 
-        ' Ids and map are refreshed right away, because adding checked items raises none of the
-        ' handled events.
+        ' Ids and map are refreshed right away, because the update that adding checked items
+        ' raises through ItemCheck is deferred.
         Call UpdateSelectedCheckedIds()
         Call CheckBoxUpdated()
 
@@ -758,8 +759,19 @@ Public Class ISOXMLExportSelectFields
         End If
     End Sub
 
-    Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged
+    Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged, CheckedListBoxOfFields.ItemCheck
 
+        ' ItemCheck fires before the check state changes, so the redraw runs after it is applied.
+        If Not boundaryUpdatePending Then
+            boundaryUpdatePending = True
+            BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
+        End If
+
+    End Sub
+
+    Private Sub DeferredCheckBoxUpdate()
+
+        boundaryUpdatePending = False
         UpdateSelectedCheckedIds()
         CheckBoxUpdated()
 

@@ -21,6 +21,7 @@ Public Class PCNSpeciesReportSelectFields
     Private workingBoundariesForFarm As New List(Of MapDTO)
     Private zoneMapsForFarm As New List(Of MapDTO)
     Private sampleJobsForFarm As New List(Of JobDTO)
+    Private boundaryUpdatePending As Boolean = False
 
 #Region "Form functions"
     Private Sub PCNReportSelectFields_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -140,8 +141,8 @@ Public Class PCNSpeciesReportSelectFields
     Private Function GetPCNResultsForFarm(ByVal customer As CustomerDTO, ByVal farm As FarmDTO, ByVal testItemIds As System.Collections.Generic.List(Of Long)) As System.Collections.Generic.List(Of SampleResultDTO)
         Dim response = ExceptionHandling.HandleRequest(Function() BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFarmIdAndTestItems(customer.Team.Id, farm.Id, testItemIds), Nothing, True, True)
 
-        If response Is Nothing Then
-            Return Nothing
+        If response Is Nothing OrElse Not response.isSuccessful OrElse response.getData Is Nothing Then
+            Return New List(Of SampleResultDTO)
         End If
 
         Dim pcnResults = response.getData
@@ -198,16 +199,15 @@ Public Class PCNSpeciesReportSelectFields
             If result.WholeFieldSample = False Then
                 fieldAssociatedWithResults = farm.Fields.Find(Function(fa As FieldDTO) fa.Id = result.FieldId)
 
-                ' Keeps one entry per field, the newest by CreationDate. An equal or older result
-                ' is skipped.
+                ' Keeps one entry per field, the newest by CreationDate. An equal or older result,
+                ' or one failing the date-range or job check, is skipped.
                 Dim listField As PCNSpeciesField = availableFields.FirstOrDefault(Function(existingField) existingField.Id.Equals(result.FieldId))
                 If listField IsNot Nothing Then
-                    If result.CreationDate <= listField.SampleResults.CreationDate Then
+                    If result.CreationDate <= listField.SampleResults.CreationDate OrElse Not (result.SamplePlanJobId.HasValue AndAlso result.CreationDate >= FromDateTimePicker.Value AndAlso result.CreationDate <= ToDateTimePicker.Value) Then
                         Continue For
                     Else
-                        ' The older entry is dropped before the date-range and job checks below.
-                        ' If the newer result then fails those checks, the field has no entry at
-                        ' all.
+                        ' The older entry is dropped only when the newer result passes the
+                        ' date-range and job checks below.
                         availableFields.Remove(listField)
                     End If
                 End If
@@ -233,7 +233,10 @@ Public Class PCNSpeciesReportSelectFields
                         ' farm.
                         pcnField.ZoneMap = If(pcnField.SampleJob IsNot Nothing AndAlso pcnField.SampleJob.AssociatedMaps.Count > 0, zoneMapsForFarm.Find(Function(zone As MapDTO) zone.Id = pcnField.SampleJob.AssociatedMaps.First().RelatedMap.Id), Nothing)
 
-                        pcnField.FieldSize = fieldAssociatedWithResults.FieldSizes.Where(Function(fieldSize) fieldSize.SizeType.Equals(FieldSizeDTO.SizeTypeEnum.CALCULATED_GIS)).FirstOrDefault().Size
+                        Dim gisFieldSize = fieldAssociatedWithResults.FieldSizes.Where(Function(fieldSize) fieldSize.SizeType.Equals(FieldSizeDTO.SizeTypeEnum.CALCULATED_GIS)).FirstOrDefault()
+                        If gisFieldSize IsNot Nothing Then
+                            pcnField.FieldSize = gisFieldSize.Size
+                        End If
 
                         availableFields.Add(pcnField)
                     End If
@@ -314,7 +317,16 @@ Public Class PCNSpeciesReportSelectFields
         End If
     End Sub
 
-    Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged
+    Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged, CheckedListBoxOfFields.ItemCheck
+        ' ItemCheck fires before the check state changes, so the redraw runs after it is applied.
+        If Not boundaryUpdatePending Then
+            boundaryUpdatePending = True
+            BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
+        End If
+    End Sub
+
+    Private Sub DeferredCheckBoxUpdate()
+        boundaryUpdatePending = False
         CheckBoxUpdated()
     End Sub
 

@@ -21,6 +21,7 @@ Public Class ShapeExportSelectFields
     Private exportTemplate As ShapeExportTemplate = New ShapeExportTemplate
     Private formLoading As Object = True
     Dim workingBoundariesForFarm As List(Of MapDTO) = New List(Of MapDTO)
+    Private boundaryUpdatePending As Boolean = False
 
     Private Sub ShapeExportSelectFields_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Assumes the control is hosted directly in a WizardView; any other parent fails this
@@ -113,7 +114,7 @@ Public Class ShapeExportSelectFields
 
     Private Sub SelectAllButton_Click(sender As Object, e As EventArgs) Handles SelectAllButton.Click
         Dim i As Integer
-        ' SetItemCheckState does not raise SelectedValueChanged, so the map is redrawn explicitly
+        ' The ItemCheck redraw is deferred, so the map is redrawn explicitly
         ' below. selectedFieldIds is not refreshed here; ProcessNextButton rereads the checked
         ' items before using them.
         For i = 0 To CheckedListBoxOfFields.Items.Count - 1
@@ -670,10 +671,18 @@ Public Class ShapeExportSelectFields
     End Sub
 
     ''' <summary>
-    ''' Reads CheckedItems after the change instead of using ItemCheck, which fires before the
-    ''' checked state updates.
+    ''' Also handles ItemCheck, which fires before the checked state updates, so CheckedItems is
+    ''' read in a deferred call after the change.
     ''' </summary>
-    Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged
+    Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged, CheckedListBoxOfFields.ItemCheck
+        If Not boundaryUpdatePending Then
+            boundaryUpdatePending = True
+            BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
+        End If
+    End Sub
+
+    Private Sub DeferredCheckBoxUpdate()
+        boundaryUpdatePending = False
         UpdateSelectedCheckedIds()
         CheckBoxUpdated()
     End Sub

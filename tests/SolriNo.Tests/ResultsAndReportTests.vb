@@ -471,6 +471,26 @@ Public Class ResultsAndReportTests
     End Sub
 
     <Fact>
+    Public Sub PcnSpeciesReportKeepsTheFieldWhenTheRangeEndsBeforeItsLatestResult()
+        Dim c = OpenFieldWithPlan()
+        Try
+            Dim wizard = StorePcnResultAndOpen(c, "PCNSpeciesReportTable")
+            ' Today's PCN sampling of the same field comes after yesterday's.
+            Dim points = NewPointJob.NewPointJobPoints.Select(Function(p) New NewResultPointDTO(New NewLocationDTO(p.Lat, p.Lng), p.SampleId, "3")).ToList()
+            BlackBoxAPI.sampleResultControllerApi.AddSampleResultForField(c.Customer.Team.Id, c.Field.Id, New NewSampleResultDTO(Date.Today, Nothing, New List(Of NewResultTestItemDTO) From {New NewResultTestItemDTO(False, points, 13L)}, c.Plan.Id, "PCN"))
+            Dim page = wizard.FormPanel.Controls.OfType(Of PCNSpeciesReportSelectFields)().Single()
+            ' The user ends the range yesterday, so yesterday's result is the one reported.
+            page.ToDateTimePicker.Value = Date.Today.AddMinutes(-1)
+            Application.DoEvents()
+            Dim listed = page.CheckedListBoxOfFields.CheckedItems.Count
+            wizard.WizardCancelButton.PerformClick()
+            Assert.Equal(1, listed)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PrintReportShowsTheTickedLimePlan()
         Dim c = OpenFieldWithPlan()
         Try
