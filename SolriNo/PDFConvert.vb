@@ -36,12 +36,18 @@ Public Class PDFConvert
 
             Next
 
-            binaryReader.Close()
-            binaryReader.Dispose()
+        Catch ex As Exception
+
+            MsgBox("Unable to read the pages of " & pdfFilename & ". " & ex.Message)
+
+        Finally
+
+            If binaryReader IsNot Nothing Then
+                binaryReader.Close()
+                binaryReader.Dispose()
+            End If
 
             viewer.Dispose()
-
-        Catch ex As Exception
 
         End Try
 
