@@ -13,6 +13,7 @@ Public Class PDFViewer
 
     Public Sub Init(ByVal filename As String, ByVal saveFilename As String)
         pdfFilename = filename
+        pdfSaveFilename = saveFilename
     End Sub
 
     Private Sub PDFViewer_Load(sender As Object, e As System.EventArgs) Handles Me.Load
@@ -30,6 +31,7 @@ Public Class PDFViewer
                 ' sizes.
                 Dim bitmap As Image = p.Render(CInt(p.Width), CInt(p.Height), settings, Nothing)
                 bitmap.Save(FileHelper.TempFolder & i.ToString & ".png")
+                bitmap.Dispose()
                 i += 1
             Next
         Catch ex As Exception
