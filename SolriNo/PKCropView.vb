@@ -56,6 +56,7 @@ Public Class PKCropView
 
         If resultsCropR.isSuccessful Then
             cropsRecommendationsList = resultsCropR.getData
+            yieldValueChanged = False
 
             ' Reset the view
             HideAdjustmentInputs()
@@ -142,13 +143,15 @@ Public Class PKCropView
         Option1Label.Visible = False
         Option1ComboBox.Visible = False
         Option2Label.Visible = False
+        Option2Label.Tag = Nothing
         Option2ComboBox.Visible = False
+        Option2ComboBox.Items.Clear()
     End Sub
 
     Public Sub ValidateCropping()
         pkValidator.clearValidationErrors()
         If CropComboBox.SelectedIndex = 0 Then pkValidator.addValidationError("Please select a crop", CropComboBox, 8.25F)
-        If CropComboBox.SelectedIndex > 0 And (ProjectedYieldTextBox.Text = "0" Or ProjectedYieldTextBox.Text = "") Then pkValidator.addValidationError("Please enter a yield value", ProjectedYieldTextBox, 8.25F)
+        If CropComboBox.SelectedIndex > 0 And (ProjectedYieldTextBox.Text = "0" Or ProjectedYieldTextBox.Text = "" Or FormValidation.isNotNumeric(ProjectedYieldTextBox.Text)) Then pkValidator.addValidationError("Please enter a yield value", ProjectedYieldTextBox, 8.25F)
         If Option1ComboBox.Visible And Option1ComboBox.SelectedIndex = 0 Then pkValidator.addValidationError("Please select a crop option", Option1ComboBox, 8.25F)
         If Option2ComboBox.Visible And Option2ComboBox.SelectedIndex = 0 Then pkValidator.addValidationError("Please select a crop option", Option2ComboBox, 8.25F)
 
@@ -172,7 +175,7 @@ Public Class PKCropView
         End If
 
         Dim ss1 = Option1ComboBox.SelectedItem
-        Dim ss2 = Option2ComboBox.SelectedItem
+        Dim ss2 = If(Option2ComboBox.SelectedIndex > 0, Option2ComboBox.SelectedItem, Nothing)
 
         If ss1 Is Nothing AndAlso ss2 Is Nothing Then Return Nothing
 
@@ -249,7 +252,7 @@ Public Class PKCropView
     End Sub
 
     Private Sub ProjectedYieldTextBox_KeyDown(sender As Object, e As KeyEventArgs) Handles ProjectedYieldTextBox.KeyDown
-        ' Any key press counts, even one that changes no text. Nothing in this class sets the flag
+        ' Any key press counts, even one that changes no text. Selecting a new crop sets the flag
         ' back to False.
         yieldValueChanged = True
     End Sub
