@@ -94,11 +94,15 @@ Public Class PKMapBuilder
 
 #Region "XML Helpers"
     ''' <summary>
-    ''' Strips only "&amp;" and "." from the text. For example, "St. Mary &amp; Hill" becomes "St
-    ''' Mary  Hill", with two spaces.
+    ''' Strips "&amp;", "." and any character not allowed in file names from the text. For example,
+    ''' "St. Mary &amp; Hill" becomes "St Mary  Hill", with two spaces.
     ''' </summary>
     Private Shared Function CorrectBadChars(ByVal text As String) As String
-        Return text.Replace("&", "").Replace(".", "")
+        text = text.Replace("&", "").Replace(".", "")
+        For Each badChar As Char In Path.GetInvalidFileNameChars()
+            text = text.Replace(badChar.ToString(), "")
+        Next
+        Return text
     End Function
 
     ''' <summary>
@@ -266,14 +270,16 @@ Public Class PKMapBuilder
         pwContour32.OutputFile = outputXMLFilename
         pwContour32.ColorRangeFileName = colorfile
 
-        ' When the run reports failure, no snapshot or legend is written and nothing is reported
-        ' to the caller.
+        ' When the run reports failure, no snapshot or legend is written and an exception is
+        ' thrown to the caller.
         If pwContour32.GStatRunInverseDistance(FileHelper.GStatFolder) Then
             Snapshot.CreateSnapshotFromPWXMLUsingMercator(pwContour32.OutputFile, pwContour32.InputFile, 1000, 1000, True, nutrient, Drawing.Color.Red, "", Nothing)
             ' The legend reads ColorRanges.ColorRangeList, which at this point holds only the
             ' range the colour file step put there. Building another colour file in between would
             ' change what the legend shows.
             PKMapBuilder.BuildNutrientLegendFromColourFile(nutrient, outputXMLFilename)
+        Else
+            Throw New InvalidOperationException("Interpolation of the " & nutrient & " map failed.")
         End If
     End Sub
 
@@ -886,7 +892,7 @@ Public Class PKMapBuilder
         If boundaryGrid IsNot Nothing Then
             boundaryGrid.WriteGridValuesToFile(filename)
         End If
-        Snapshot.CreateSnapshotFromPWXMLUsingMercator(filename, "", 1000, 1000, False, "Lime", Color.AliceBlue, "", Nothing)
+        Snapshot.CreateSnapshotFromPWXMLUsingMercator(filename, "", 1000, 1000, False, nutrientXml.PWXMLHeader.OpSubtypename, Color.AliceBlue, "", Nothing)
         legend.WriteLegendFile(legend.LegendFileNameFromFilename(filename))
     End Sub
 

@@ -99,6 +99,9 @@ Public Class pHMapBuilder
     Private Shared Function CorrectBadChars(text As String) As String
         'remove invalid file chars
         CorrectBadChars = text.Replace("&", "").Replace(".", "")
+        For Each badChar As Char In IO.Path.GetInvalidFileNameChars()
+            CorrectBadChars = CorrectBadChars.Replace(badChar.ToString(), "")
+        Next
     End Function
 
     Private Shared Function CreateXMLFilenameWithoutExtention(farm As FarmDTO, field As FieldDTO, operationType As String, Optional subType As String = Nothing) As String
@@ -215,6 +218,8 @@ Public Class pHMapBuilder
         If PWGrid.GStatRunInverseDistance(FileHelper.GStatFolder) Then 'no deleting of gstat var for pcirde method it causes to error :)
             Snapshot.CreateSnapshotFromPWXMLUsingMercator(PWGrid.OutputFile, PWGrid.InputFile, 1000, 1000, True, "pH", Color.Red, "", Nothing)
             BuildpHLegendFromColourFile(outputXMLFilename)
+        Else
+            Throw New InvalidOperationException("Interpolation of the pH map failed.")
         End If
     End Sub
 
