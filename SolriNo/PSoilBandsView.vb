@@ -146,7 +146,7 @@ Public Class PSoilBandsView
         End If
 
         MsgBox("P bands saved successfully", MsgBoxStyle.OkOnly, "Saved complete")
-        Return False
+        Return True
     End Function
     Private Sub pDataGrid_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles pDataGrid.CellValueChanged
         ' Edits are ignored until the first load has filled pBandValues, which this handler
@@ -249,7 +249,7 @@ Public Class PSoilBandsView
 
     Private Sub pDataGrid_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles pDataGrid.CellClick
         ' Clicking the colour column opens the picker, since that column is read-only for typing.
-        If e.ColumnIndex = 3 Then
+        If e.ColumnIndex = 3 AndAlso e.RowIndex >= 0 Then
             changeColour(e.RowIndex)
         End If
     End Sub
@@ -298,6 +298,7 @@ Public Class PSoilBandsView
             Dim textbox As TextBox = TryCast(e.Control, TextBox)
             If textbox IsNot Nothing Then
                 ' Attach the KeyPress event handler
+                RemoveHandler textbox.KeyPress, AddressOf DataGridViewTextBox_KeyPress
                 AddHandler textbox.KeyPress, AddressOf DataGridViewTextBox_KeyPress
             End If
         End If

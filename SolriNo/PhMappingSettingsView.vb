@@ -244,7 +244,7 @@ Public Class PhMappingSettingsView
 
     'open a colour dialog window when the use clicks on a colour record and let them select a colour
     Private Sub phDataGrid_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles phDataGrid.CellClick
-        If e.ColumnIndex <> 2 Then Return
+        If e.ColumnIndex <> 2 OrElse e.RowIndex < 0 Then Return
         changeColour(e.RowIndex)
     End Sub
 
