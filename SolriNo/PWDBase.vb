@@ -20,6 +20,7 @@ Public Class PWDBase
             DBFHeader.DBFBlankHeader = reader.ReadChars(20)
 
             DBFFieldCount = CInt((DBFHeader.DBFHeaderLength - 1) / 32) - 1
+            DBFFields.Clear()
             For I As Integer = 1 To DBFFieldCount
                 Field.FieldName = reader.ReadChars(11)
                 Field.FieldType = reader.ReadChar
@@ -93,7 +94,7 @@ Public Class PWDBase
                 Record.DBFRecordField = New String(DBFFieldCount - 1) {}
                 Record.DBFFieldDeleted = reader.ReadByte()
                 For intPos = 0 To DBFFieldCount - 1
-                    Record.DBFRecordField(intPos) = reader.ReadChars(DBFFields(intPos).FieldLength)
+                    Record.DBFRecordField(intPos) = System.Text.Encoding.GetEncoding("iso-8859-1").GetString(reader.ReadBytes(DBFFields(intPos).FieldLength))
                 Next intPos
                 DBFRecords.Add(Record)
             Next
@@ -116,7 +117,7 @@ Public Class PWDBase
                 For intFld = 0 To DBFFieldCount - 1
                     For intLen = 1 To DBFFields.Item(intFld).FieldLength
                         'pad numeric fields with spaces
-                        If JDFlag Then
+                        If JDFlag AndAlso DBFFields.Item(intFld).FieldType = "N" Then
                             DBFRecords(intPos).DBFRecordField(intFld) = FormatNumber(DBFRecords.Item(intPos).DBFRecordField(intFld), 1, , , False).PadLeft(DBFFields.Item(intFld).FieldLength)
                         End If
 
@@ -158,7 +159,7 @@ Public Class PWDBase
                         End If
 
                         'pad numeric fields with spaces
-                        DBFRecords.Item(intPos).DBFRecordField(intFld) = FormatNumber(DBFRecords.Item(intPos).DBFRecordField(intFld), 1, , , False).PadLeft(DBFFields.Item(intFld).FieldLength)
+                        If DBFFields.Item(intFld).FieldType = "N" Then DBFRecords.Item(intPos).DBFRecordField(intFld) = FormatNumber(DBFRecords.Item(intPos).DBFRecordField(intFld), 1, , , False).PadLeft(DBFFields.Item(intFld).FieldLength)
                         If Record.DBFRecordField(intFld).Length >= intLen Then
                             If DBFRecords.Item(intPos).DBFRecordField(intFld).ToString.Substring((intLen - 1), 1) = "" Then
                                 writer.Write(Convert.ToByte(32))
@@ -183,7 +184,7 @@ Public Class PWDBase
         Dim err As Exception
       
         Try
-            reader = New System.IO.BinaryReader(CType(File.Open(filename, FileMode.Open), System.IO.Stream))
+            reader = New System.IO.BinaryReader(CType(File.Open(filename, FileMode.Open, FileAccess.Read, FileShare.ReadWrite), System.IO.Stream))
             If Not DBFReadHeader(reader) Then
                 reader.Close()
                 Return False

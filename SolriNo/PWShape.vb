@@ -414,7 +414,7 @@ Public Class PWShape
         Dim reader As BinaryReader = Nothing
 
         Try
-            reader = New BinaryReader(File.Open(filename, FileMode.Open))
+            reader = New BinaryReader(File.Open(filename, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
             If Not ShapeReadHeader(reader) Then
                 reader.Close()
                 Return False

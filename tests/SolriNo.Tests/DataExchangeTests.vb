@@ -414,6 +414,33 @@ Public Class DataExchangeTests
     End Sub
 
     <Fact>
+    Public Sub JohnDeereShapefileExportWritesTheFieldNamesOfTheBoundaries()
+        Dim c = OpenField(selectFarm:=True, boundary:=MapDTO.MapTypeEnum.WorkingBoundary)
+        Try
+            File.Delete(FileHelper.TemplateFolder & "ShapeExport.tem")
+            ShapeExportTemplateHelper.ShapeExportTemplates.Clear()
+            ClickTile(New ExportView().ShapeFileButton)
+            Dim options = c.Wizard.FormPanel.Controls.OfType(Of ShapeExportSelectOptions)().Single()
+            options.WorkingBoundariesCheckBox.Checked = True
+            options.ShapefileJohnDeereButton.PerformClick()
+            Using AnswerInputBox("Options", "Boundaries")
+                c.Wizard.NextButton.PerformClick()
+                Application.DoEvents()
+            End Using
+            Dim folder = TempFolder("exchange")
+            c.Wizard.Controls.OfType(Of ShapeExportSelectFields)().Single().ExportFolderText.Text = folder
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+
+            Dim table As New PWDBase
+            Assert.True(table.DBFReadFile(Path.Combine(folder, "Vale Farm-Boundaries.dbf")))
+            Assert.Equal("Top Field", table.DBFRecords.Single().DBFRecordField(1).Trim())
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ShapefileExportWritesAnImportedNitrogenPlan()
         Dim shapefile = WritePolygons("RATE", FieldType.Numeric, {"40", "60"})
         Dim c = OpenField()
