@@ -56,9 +56,9 @@ Public Class PWShape
                 shapelength = shapelength + (4 * PWShapePolygons.Count)
                 For index = 0 To PWShapePolygons.Count - 1
 
-                    ' 24 words cover the type, the box, the two counts and one part index. This
-                    ' matches the single-part polygons AddPolygonObject creates.
-                    shapelength = shapelength + 8 * 3
+                    ' 22 words cover the type, the box and the two counts, plus 2 words per part
+                    ' index. A single-part polygon from AddPolygonObject gives 24.
+                    shapelength = shapelength + 22 + 2 * PWShapePolygons(index).PWShapeNumParts
                     shapelength = shapelength + PWShapePolygons(index).PWShapeNumPoints * 8
 
                 Next
@@ -114,6 +114,7 @@ Public Class PWShape
 
                 If CurrentRecord.PWShapeType = ShapeType.Polygon Then
                     CurrentRecord.PWShapeIndex = ReadShapePolygon(reader)
+                    If CurrentRecord.PWShapeIndex = -1 Then Return False
                 Else
                     If CurrentRecord.PWShapeType = ShapeType.PointZ Then
                         CurrentRecord.PWShapeIndex = ReadShapePointZ(reader)
@@ -124,10 +125,13 @@ Public Class PWShape
                         If CurrentRecord.PWShapeType = ShapeType.PolygonZ Then
 
                             CurrentRecord.PWShapeIndex = ReadShapePolygonZ(reader)
+                            If CurrentRecord.PWShapeIndex = -1 Then Return False
                         Else
                             If CurrentRecord.PWShapeType = ShapeType.Point Then
                                 CurrentRecord.PWShapeIndex = ReadShapePoint(reader)
                                 If CurrentRecord.PWShapeIndex = -1 Then Return False
+                            Else
+                                reader.BaseStream.Seek(CurrentRecord.PWShapeContentLength * 2L - 4, SeekOrigin.Current)
                             End If
 
                         End If
@@ -162,9 +166,9 @@ Public Class PWShape
                 WriteInt32Swap(currentrecord.PWShapeRecordNumber, writer)
 
                 If currentrecord.PWShapeType = ShapeType.Polygon Then
-                    ' Content in words is 24 fixed plus 8 per point. A 5-point polygon gives 24 +
-                    ' 40 = 64 words.
-                    contentlength = PWShapePolygons(currentrecord.PWShapeIndex).PWShapeNumPoints * 8 + 24
+                    ' Content in words is 22 fixed plus 2 per part and 8 per point. A 5-point
+                    ' single-part polygon gives 22 + 2 + 40 = 64 words.
+                    contentlength = PWShapePolygons(currentrecord.PWShapeIndex).PWShapeNumPoints * 8 + 22 + PWShapePolygons(currentrecord.PWShapeIndex).PWShapeNumParts * 2
 
                     currentrecord.PWShapeContentLength = contentlength
                     WriteInt32Swap(contentlength, writer)
@@ -177,7 +181,7 @@ Public Class PWShape
                     currentrecord.PWShapeContentLength = contentlength
                     WriteInt32Swap(contentlength, writer)
                     writer.Write(Convert.ToInt32(currentrecord.PWShapeType))
-                    WriteShapePoint(writer, currentrecord.PWShapeIndex)
+                    If WriteShapePoint(writer, currentrecord.PWShapeIndex) = -1 Then Return False
                 End If
                 If currentrecord.PWShapeType = ShapeType.PointZ Then
                     ' 36 bytes = 18 words: type, X, Y, Z, M.
@@ -202,7 +206,7 @@ Public Class PWShape
     End Function
 
     ''' <summary>
-    ''' Keeps X and Y. Returns the new point count, or -1 if the stream ran out.
+    ''' Keeps X and Y. Returns the new point's index, or -1 if the stream ran out.
     ''' </summary>
     Private Function ReadShapePoint(reader As BinaryReader) As Integer
         Try
@@ -216,7 +220,7 @@ Public Class PWShape
             Return -1
         End Try
 
-        Return PWShapePoints.Count
+        Return PWShapePoints.Count - 1
     End Function
 
     ''' <summary>
@@ -236,7 +240,7 @@ Public Class PWShape
             Return -1
         End Try
 
-        Return PWShapePoints.Count
+        Return PWShapePoints.Count - 1
     End Function
 
     ''' <summary>
@@ -463,13 +467,16 @@ Public Class PWShape
     End Function
 
     ''' <summary>
-    ''' Replaces the header, records and polygons with new empty ones.
+    ''' Replaces the header, records, polygons and points with new empty ones; the header keeps
+    ''' only the file code.
     ''' </summary>
     Public Function StartShapeFile() As Boolean
         'starts and initialaises a new shapefile in memory
         PWShapeHeader = New PWShapeHeaderType
+        PWShapeHeader.PWShapeFileCode = 9994
         PWShapeRecords = New List(Of PWShapeRecordType)
         PWShapePolygons = New List(Of PWShapePolygonType)
+        PWShapePoints = New List(Of PWShapePointType)
         Return True
     End Function
 
