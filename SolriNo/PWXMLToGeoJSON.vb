@@ -324,7 +324,7 @@ Partial Public Class PWXMLToGeoJson
         ' Indexes run from Count-2 down to 1, so the first and last points are never compared here
         ' and a closing point equal to the first survives. Example: [A,B,C,B,A] becomes [A,C,B,A].
         For idx1 As Integer = points.Count - 2 To 1 Step -1
-            If idx1 > points.Count Then idx1 = points.Count - 1
+            If idx1 > points.Count - 2 Then idx1 = points.Count - 2
             Dim idx1Point As PointLatLng = points(idx1)
             For idx2 As Integer = points.Count - 2 To 1 Step -1
                 Dim idx2Point As PointLatLng = points(idx2)
