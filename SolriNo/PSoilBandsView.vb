@@ -255,16 +255,17 @@ Public Class PSoilBandsView
     End Sub
 
     Private Sub changeColour(rowIndex As Integer)
-        Dim colorDialog As New ColorDialog()
+        Using colorDialog As New ColorDialog()
 
-        If colorDialog.ShowDialog() = DialogResult.OK Then
-            pDataGrid(3, rowIndex).Style.BackColor = colorDialog.Color
-            Dim hexColor As String = String.Format("#{0:X2}{1:X2}{2:X2}", colorDialog.Color.R, colorDialog.Color.G, colorDialog.Color.B)
-            ' The band's colour is kept in step with the cell so that later re-renders keep the
-            ' chosen colour.
-            pBandValues.Item(rowIndex).Colour = hexColor
-            pDataGrid(3, rowIndex).Selected = False
-        End If
+            If colorDialog.ShowDialog() = DialogResult.OK Then
+                pDataGrid(3, rowIndex).Style.BackColor = colorDialog.Color
+                Dim hexColor As String = String.Format("#{0:X2}{1:X2}{2:X2}", colorDialog.Color.R, colorDialog.Color.G, colorDialog.Color.B)
+                ' The band's colour is kept in step with the cell so that later re-renders keep the
+                ' chosen colour.
+                pBandValues.Item(rowIndex).Colour = hexColor
+                pDataGrid(3, rowIndex).Selected = False
+            End If
+        End Using
     End Sub
 
     Private Sub DataGridView1_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs) Handles pDataGrid.CellValidating

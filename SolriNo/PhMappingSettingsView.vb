@@ -143,7 +143,7 @@ Public Class PhMappingSettingsView
             Return False
         End If
 
-        Return False
+        Return True
     End Function
 
     Private Sub phDataGrid_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles phDataGrid.CellValueChanged
@@ -250,13 +250,15 @@ Public Class PhMappingSettingsView
 
     'opens colour box and changes grid colour
     Private Sub changeColour(rowIndex As Integer)
-        Dim colourBox = New ColorDialog
-        Dim dr As DialogResult = colourBox.ShowDialog
-        If dr = Windows.Forms.DialogResult.OK Then
-            phDataGrid.Item(2, rowIndex).Style.BackColor = colourBox.Color
-            ' Deselecting lets the cell show its new back colour instead of the selection style.
-            phDataGrid.Item(2, rowIndex).Selected = False
-        End If
+        Using colourBox = New ColorDialog
+            Dim dr As DialogResult = colourBox.ShowDialog
+            If dr = Windows.Forms.DialogResult.OK Then
+                phDataGrid.Item(2, rowIndex).Style.BackColor = colourBox.Color
+                phBandValues(rowIndex).Colour = String.Format("#{0:X2}{1:X2}{2:X2}", colourBox.Color.R, colourBox.Color.G, colourBox.Color.B)
+                ' Deselecting lets the cell show its new back colour instead of the selection style.
+                phDataGrid.Item(2, rowIndex).Selected = False
+            End If
+        End Using
     End Sub
 
     Private Sub DataGridView1_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs) Handles phDataGrid.CellValidating
@@ -296,6 +298,8 @@ Public Class PhMappingSettingsView
     Private Sub DataGridView1_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles phDataGrid.EditingControlShowing
         ' Check if the current cell is in the column that should allow decimal numbers
         Dim decimalColumnIndex As Integer = 0
+        Dim editBox As TextBox = TryCast(e.Control, TextBox)
+        If editBox IsNot Nothing Then RemoveHandler editBox.KeyPress, AddressOf DataGridViewTextBox_KeyPress
         If phDataGrid.CurrentCell.ColumnIndex = decimalColumnIndex Then
             ' Get the editing control, which is a TextBox
             Dim textBox As TextBox = TryCast(e.Control, TextBox)
