@@ -88,6 +88,8 @@ Public Class PrintMapReportBuilder
 
         '/ Save to temporary storage
         screen_capture.Save(FileHelper.TempFolder & "boundary.png")
+        screen_graphics.Dispose()
+        screen_capture.Dispose()
 
         '/ Reinstate docking
         mapPanel.Dock = DockStyle.Fill
@@ -114,6 +116,7 @@ Public Class PrintMapReportBuilder
             ReleaseDocument()
 
         Catch ex As Exception
+            map.Dispose()
             MsgBox("Unable to create the PDF file. The file maybe open in another application.")
         End Try
     End Sub
