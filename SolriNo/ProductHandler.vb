@@ -53,10 +53,10 @@ Public Class ProductHandler
             For index As Integer = 0 To list.Count - 1
                 Dim alririaBandDTO As PSoilBandDTO = list.Item(index)
 
-                ' Index 0 reads the next item, so at least two bands are needed once any are
-                ' returned. An empty list leaves no ranges, and every lookup then returns "0".
+                ' Index 0 reads the next item only when there is one. An empty list leaves no
+                ' ranges, and every lookup then returns "0".
                 If index = 0 Then
-                    Dim nextalririaBandDTO As PSoilBandDTO = list.Item(index + 1)
+                    Dim nextalririaBandDTO As PSoilBandDTO = If(index + 1 < list.Count, list.Item(index + 1), Nothing)
                     lowervalue = alririaBandDTO.Value
                     ' The top band is capped at ten times its lower bound.
                     uppervalue = CSng(alririaBandDTO.Value * 10)
@@ -90,7 +90,7 @@ Public Class ProductHandler
                 Dim alririaBandDTO As KSoilBandDTO = list.Item(index)
 
                 If index = 0 Then
-                    Dim nextalririaBandDTO As KSoilBandDTO = list.Item(index + 1)
+                    Dim nextalririaBandDTO As KSoilBandDTO = If(index + 1 < list.Count, list.Item(index + 1), Nothing)
                     lowervalue = alririaBandDTO.Value
                     uppervalue = CSng(alririaBandDTO.Value * 10)
                 ElseIf index <> list.Count - 1 Then
@@ -123,7 +123,7 @@ Public Class ProductHandler
                 Dim alririaBandDTO As MgSoilBandDTO = list.Item(index)
 
                 If index = 0 Then
-                    Dim nextalririaBandDTO As MgSoilBandDTO = list.Item(index + 1)
+                    Dim nextalririaBandDTO As MgSoilBandDTO = If(index + 1 < list.Count, list.Item(index + 1), Nothing)
                     lowervalue = alririaBandDTO.Value
                     uppervalue = CSng(alririaBandDTO.Value * 10)
                 ElseIf index <> list.Count - 1 Then
