@@ -136,8 +136,11 @@ Public Class ZoneAndSnapshotTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub IsoXmlTaskDataForAVrtGridReadsBackWithItsCells()
+    ''' <summary>
+    ''' Writes a K VRT job and the boundary of "Long Field", 200 by 100 cells, to local storage and
+    ''' returns their export.
+    ''' </summary>
+    Private Function LongFieldPotashExport() As ISOXMLExportDTO
         Dim storage As String = TempFolder("zone") & Path.DirectorySeparatorChar
         FileHelper.LocalStorage = storage
         Directory.CreateDirectory(storage & "vrtjob")
@@ -151,10 +154,14 @@ Public Class ZoneAndSnapshotTests
         boundary.AddPointToJob(-1.0 + 200 * DLon, 52.0 + 100 * DLat)
         boundary.AddPointToJob(-1.0, 52.0 + 100 * DLat)
         boundary.WriteXMLDataToDisk(Path.Combine(storage, "boundary", "boundary.xml"), "BBCore", True, "WT3")
-
-        Dim export As New ISOXMLExportDTO With {
+        Return New ISOXMLExportDTO With {
             .WorkingBoundary = New Alriria.BlackBoxAPI.Client.Model.MapDTO(name:="boundary"),
             .KProduct = New ISOXMLExportProductDTO With {.Year1VRTJob = New Alriria.BlackBoxAPI.Client.Model.JobDTO With {.Name = "vrtjob"}}}
+    End Function
+
+    <Fact>
+    Public Sub IsoXmlTaskDataForAVrtGridReadsBackWithItsCells()
+        Dim export As ISOXMLExportDTO = LongFieldPotashExport()
         Dim root As String = TempFolder("zone") & Path.DirectorySeparatorChar
         ISOXMLHelper.ConvertPWXMLVRTToISOXMLTaskDataFile(root, New List(Of ISOXMLExportDTO) From {export}, 1, 100, False, False, "Home Farm")
 
@@ -189,22 +196,7 @@ Public Class ZoneAndSnapshotTests
 
     <Fact>
     Public Sub IsoXmlTaskDataZippedTwiceInTheSameMinuteKeepsOneZip()
-        Dim storage As String = TempFolder("zone") & Path.DirectorySeparatorChar
-        FileHelper.LocalStorage = storage
-        Directory.CreateDirectory(storage & "vrtjob")
-        WriteVrtJob(Path.Combine(storage, "vrtjob", "vrtjob.xml"))
-        Directory.CreateDirectory(storage & "boundary")
-        Dim boundary As New PWXML
-        boundary.PWXMLHeader.FieldName = "Long Field"
-        boundary.PWXMLHeader.OptypeId = 0
-        boundary.AddPointToJob(-1.0, 52.0)
-        boundary.AddPointToJob(-1.0 + 200 * DLon, 52.0)
-        boundary.AddPointToJob(-1.0 + 200 * DLon, 52.0 + 100 * DLat)
-        boundary.AddPointToJob(-1.0, 52.0 + 100 * DLat)
-        boundary.WriteXMLDataToDisk(Path.Combine(storage, "boundary", "boundary.xml"), "BBCore", True, "WT3")
-        Dim export As New ISOXMLExportDTO With {
-            .WorkingBoundary = New Alriria.BlackBoxAPI.Client.Model.MapDTO(name:="boundary"),
-            .KProduct = New ISOXMLExportProductDTO With {.Year1VRTJob = New Alriria.BlackBoxAPI.Client.Model.JobDTO With {.Name = "vrtjob"}}}
+        Dim export As ISOXMLExportDTO = LongFieldPotashExport()
         Dim root As String = TempFolder("zone") & Path.DirectorySeparatorChar
 
         ' The user exports the farm again straight away: the zip of the same name is replaced.
