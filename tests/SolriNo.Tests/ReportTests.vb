@@ -128,19 +128,28 @@ Public Class ReportTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Gives the field a working boundary and a P result, removes the saved report templates and
+    ''' opens the detailed soil report from the field.
+    ''' </summary>
+    Private Shared Function OpenFarmSoilReport(c As FieldContext) As WizardView
+        MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
+        AddResultWithSummary(c.Customer, c.Field, "P", "18")
+        Dim templates = FileHelper.TemplateFolder & "PKReport.json"
+        If File.Exists(templates) Then File.Delete(templates)
+        c.Main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+        Application.DoEvents()
+        Return ClickTile(c.Main, "PKFarmReportTable")
+    End Function
+
     <Fact>
     Public Sub FarmSoilReportSavesTheNamedTemplateAndBuildsThePdfAfterTheChosenFrontPage()
         Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
         Dim main = c.Main
         Try
-            MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
-            AddResultWithSummary(c.Customer, c.Field, "P", "18")
             ' No saved templates: the options are saved under the name the user types.
+            Dim wizard = OpenFarmSoilReport(c)
             Dim templates = FileHelper.TemplateFolder & "PKReport.json"
-            If File.Exists(templates) Then File.Delete(templates)
-            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
-            Application.DoEvents()
-            Dim wizard = ClickTile(main, "PKFarmReportTable")
             Assert.Equal("Detailed Soil Sample Report for Hill Farm", wizard.titleLabel.Text)
             Dim options = wizard.FormPanel.Controls.OfType(Of FarmSoilReportOptions)().Single()
             options.pCheckBox.Checked = True
@@ -175,14 +184,8 @@ Public Class ReportTests
         Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
         Dim main = c.Main
         Try
-            MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
             ' The field was analysed for P only; the options also tick OM and the farm status maps.
-            AddResultWithSummary(c.Customer, c.Field, "P", "18")
-            Dim templates = FileHelper.TemplateFolder & "PKReport.json"
-            If File.Exists(templates) Then File.Delete(templates)
-            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
-            Application.DoEvents()
-            Dim wizard = ClickTile(main, "PKFarmReportTable")
+            Dim wizard = OpenFarmSoilReport(c)
             Dim options = wizard.FormPanel.Controls.OfType(Of FarmSoilReportOptions)().Single()
             options.pCheckBox.Checked = True
             options.omCheckBox.Checked = True
@@ -204,13 +207,7 @@ Public Class ReportTests
         Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
         Dim main = c.Main
         Try
-            MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Rectangle(), MapDTO.MapTypeEnum.WorkingBoundary)
-            AddResultWithSummary(c.Customer, c.Field, "P", "18")
-            Dim templates = FileHelper.TemplateFolder & "PKReport.json"
-            If File.Exists(templates) Then File.Delete(templates)
-            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
-            Application.DoEvents()
-            Dim wizard = ClickTile(main, "PKFarmReportTable")
+            Dim wizard = OpenFarmSoilReport(c)
             Dim options = wizard.FormPanel.Controls.OfType(Of FarmSoilReportOptions)().Single()
             options.pCheckBox.Checked = True
             options.FarmMapCheckBox.Checked = True
