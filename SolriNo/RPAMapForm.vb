@@ -501,6 +501,7 @@ Public Class RPAMapForm
                     ' Stops at the first failed add. Fields and maps created for earlier records
                     ' stay in place.
                     If Not fieldResponseCode.isSuccessful Then
+                        UtilHelper.HidePleaseWait()
                         Return False
                     Else
                         thisField = fieldResponseCode.getData
