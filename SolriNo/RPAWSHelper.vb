@@ -22,18 +22,19 @@ Public Class RPAWSHelper
         Dim httpReq As HttpWebRequest = WebRequest.Create(My.Settings.RPAWSBaseURL & "/RPA/LandCovers/wfs?version=2.0.0&request=GetFeature&typeNames=RPA:LandCovers&cql_filter=SBI=" & SBI & "&srsname=EPSG:4326&outputFormat=application/json")
 
         Try
-            Dim webResponse As WebResponse = httpReq.GetResponse()
+            Using webResponse As WebResponse = httpReq.GetResponse()
 
-            If CType(webResponse, HttpWebResponse).StatusCode = HttpStatusCode.OK Then
-                Dim recstream As Stream = webResponse.GetResponseStream()
-                Dim streamReader As New StreamReader(recstream)
+                If CType(webResponse, HttpWebResponse).StatusCode = HttpStatusCode.OK Then
+                    Dim recstream As Stream = webResponse.GetResponseStream()
+                    Using streamReader As New StreamReader(recstream)
 
-                Dim geoJson As String = streamReader.ReadToEnd()
+                        Dim geoJson As String = streamReader.ReadToEnd()
 
-                rpaBoundaries = MapRPABoundary(BAMCIS.GeoJSON.FeatureCollection.FromJson(geoJson), chosenParcelCodes, UseRPAAsFieldName)
+                        rpaBoundaries = MapRPABoundary(BAMCIS.GeoJSON.FeatureCollection.FromJson(geoJson), chosenParcelCodes, UseRPAAsFieldName)
+                    End Using
 
-            End If
-            webResponse.Close()
+                End If
+            End Using
         Catch ex As Exception
             Return Nothing
         End Try
@@ -47,7 +48,7 @@ Public Class RPAWSHelper
         Dim boundaries As New List(Of RPABoundary)
 
         For Each feature As Feature In rpaGeoJson.Features
-            Dim landCoverCode As Integer
+            Dim landCoverCode As Integer = 0
             Dim boundary As New RPABoundary
             Dim sheet As String = ""
             Dim parcel As String = ""
@@ -90,17 +91,10 @@ Public Class RPAWSHelper
                 End If
             End If
 
-            Dim result As Integer? = Nothing
-
             If chosenParcelCodes IsNot Nothing Then
-                ' List.Find returns 0 when nothing matches, and that 0 becomes a real value of
-                ' result. Example with codes {110, 130}: feature 140 gives 0, 0 ≠ 140, so it is
-                ' skipped; feature 130 is kept. A feature whose code is 0 always passes.
-                result = chosenParcelCodes.Find(Function(code) code = landCoverCode)
-            End If
-
-            If result.HasValue Then
-                If Not (result = landCoverCode) Then
+                ' Features whose code is not in the list are skipped. Example with codes
+                ' {110, 130}: feature 140 is skipped; feature 130 is kept.
+                If Not chosenParcelCodes.Contains(landCoverCode) Then
                     Continue For
                 End If
             End If
@@ -124,13 +118,13 @@ Public Class RPAWSHelper
 
         ' Parcels sharing a map reference are compared pairwise in both orders. The larger area
         ' keeps the name; the others are cleared but stay in the list. Example: areas 5, 3 and 2
-        ' keep only 5. Equal areas take the Else branch both ways, so both are cleared.
+        ' keep only 5. With equal areas the earlier parcel in the list keeps the name.
         If UseRPAAsFieldName Then
             For b1 As Integer = 0 To boundaries.Count - 1
                 For b2 As Integer = 0 To boundaries.Count - 1
                     If Not (b1 = b2) And boundaries(b1).mapReference = boundaries(b2).mapReference Then
                         'Select field with the most amount of area
-                        If boundaries(b1).fieldArea > boundaries(b2).fieldArea Then
+                        If boundaries(b1).fieldArea > boundaries(b2).fieldArea OrElse (boundaries(b1).fieldArea = boundaries(b2).fieldArea AndAlso b1 < b2) Then
                             boundaries(b2).bbFieldName = ""
                             boundaries(b2).newField = False
                             boundaries(b2).import = False

@@ -96,4 +96,15 @@ Public Class ImportExportTests
         Assert.Equal("", arable.Single(Function(b) Not b.import).bbFieldName)
     End Sub
 
+    <Fact>
+    Public Sub RpaRequestLeavesOutAParcelWithNoCoverClassAndNamesOneOfTwinParcelsOfEqualArea()
+        Dim unclassed = Parcel("200400", "SP2", "30", -1.03).Replace(",""LAND_COVER_CLASS_CODE"":110", "")
+        File.WriteAllText(Path.Combine(Server.DataFolder, "rpa_parcels.json"), "{""type"":""FeatureCollection"",""features"":[" &
+            Parcel("200400", "SP2", "20", -1.02) & "," & unclassed & "," & Parcel("200400", "SP2", "40", -1.04) & "," & Parcel("200400", "SP2", "40", -1.05) & "]}")
+
+        ' The parcel with no land-cover class is not arable; of the two "SP2 40" parcels of equal area, one keeps the name.
+        Dim arable = RPAWSHelper.RPARequest("200400", New List(Of Integer) From {110}, True)
+        Assert.Equal({"SP2 20", "SP2 40", ""}, arable.Select(Function(b) b.bbFieldName))
+    End Sub
+
 End Class
