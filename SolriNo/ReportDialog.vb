@@ -28,6 +28,9 @@ Public Class ReportDialog
             PdfViewer1.ScrollViewer.MouseWheelDeltaFactor = 20
         Catch ex As Exception
             ' Probably does not exists
+            MsgBox("Unable to open the report file.",
+                   MsgBoxStyle.OkOnly,
+                   "Problem opening file")
         End Try
 
         Init()
@@ -59,14 +62,29 @@ Public Class ReportDialog
             Try
                 ' File.Copy without overwrite throws if the target exists, so any existing file is
                 ' removed first.
-                FileHelper.DeleteFile(saveFileDialog.FileName)
-                IO.File.Copy(pdfFilename, saveFileDialog.FileName)
+                If Not String.Equals(IO.Path.GetFullPath(pdfFilename),
+                                     IO.Path.GetFullPath(saveFileDialog.FileName),
+                                     StringComparison.OrdinalIgnoreCase) Then
+                    FileHelper.DeleteFile(saveFileDialog.FileName)
+                    IO.File.Copy(pdfFilename, saveFileDialog.FileName)
+                End If
             Catch ex As Exception
                 MsgBox("Unable to save file. Maybe the file is already in use by another program.",
                            MsgBoxStyle.OkOnly,
                            "Problem saving file")
 
             End Try
+            ' The report file is opened again so the viewer can keep reading from it.
+            If pdfReader IsNot Nothing Then
+                Try
+                    pdfReader = New IO.BinaryReader(IO.File.Open(pdfFilename, IO.FileMode.Open))
+                    PdfViewer1.Document = New Apitron.PDF.Rasterizer.Document(pdfReader.BaseStream)
+                Catch ex As Exception
+                    MsgBox("Unable to open the report file.",
+                           MsgBoxStyle.OkOnly,
+                           "Problem opening file")
+                End Try
+            End If
         End If
     End Sub
 

@@ -81,6 +81,15 @@ Public Class ReportViewer
             Catch ex As Exception
                 MsgBox("Unable to save file. Maybe the file is already in use by another program.", , "Problem saving file")
             End Try
+            ' The report file is opened again so the viewer can keep reading from it.
+            If pdfReader IsNot Nothing Then
+                Try
+                    pdfReader = New System.IO.BinaryReader(File.Open(pdfFilename, System.IO.FileMode.Open))
+                    PdfViewer1.Document = New Apitron.PDF.Rasterizer.Document(pdfReader.BaseStream, Nothing)
+                Catch ex As Exception
+                    MsgBox("Unable to open the report file.", , "Problem opening file")
+                End Try
+            End If
         End If
     End Sub
 
