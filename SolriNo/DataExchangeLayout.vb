@@ -11,6 +11,8 @@ Public Class DataExchangeLayout
     Private inAWizard As Boolean = False
 
     Public Sub New()
+        InitializeComponent()
+
         Me.Controls.Add(dataExchangeView)
         Me.Controls.Add(wizardView)
         Me.Controls.Add(buyALicenseView)

@@ -6,6 +6,8 @@ Public Class ReportLayout : Inherits UserControl : Implements HasForms
 
     Public Sub New()
 
+        InitializeComponent()
+
         Controls.Add(reportView)
         Controls.Add(wizardView)
 
