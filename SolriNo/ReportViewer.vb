@@ -31,12 +31,13 @@ Public Class ReportViewer
 
         Try
             ' File.Open with only a mode opens for read and write with no sharing. The reader
-            ' keeps the file locked while it is shown. Any failure is ignored, leaving pdfReader
-            ' Nothing.
+            ' keeps the file locked while it is shown. Any failure is reported to the user and may
+            ' leave pdfReader Nothing.
             pdfReader = New System.IO.BinaryReader(File.Open(pdfFilename, System.IO.FileMode.Open))
             PdfViewer1.Document = New Apitron.PDF.Rasterizer.Document(pdfReader.BaseStream, Nothing)
             PdfViewer1.ScrollViewer.MouseWheelDeltaFactor = 20
         Catch ex As Exception
+            MsgBox("Unable to open the report file.", , "Problem opening file")
         End Try
 
         Init()
@@ -71,13 +72,15 @@ Public Class ReportViewer
         saveFileDialog.DefaultExt = "pdf"
         If (saveFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK) Then
             ' The reader and builder must let go of the file before it can be copied.
-            pdfReader.Dispose()
+            If pdfReader IsNot Nothing Then pdfReader.Dispose()
             FarmReportBuilder.ReleaseDocument()
             Try
                 ' File.Copy without overwrite throws if the target exists, so the target is
                 ' deleted first.
-                FileHelper.DeleteFile(saveFileDialog.FileName)
-                File.Copy(pdfFilename, saveFileDialog.FileName)
+                If Not String.Equals(Path.GetFullPath(saveFileDialog.FileName), Path.GetFullPath(pdfFilename), StringComparison.OrdinalIgnoreCase) Then
+                    FileHelper.DeleteFile(saveFileDialog.FileName)
+                    File.Copy(pdfFilename, saveFileDialog.FileName)
+                End If
             Catch ex As Exception
                 MsgBox("Unable to save file. Maybe the file is already in use by another program.", , "Problem saving file")
             End Try
