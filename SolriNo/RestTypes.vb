@@ -149,9 +149,8 @@ Public Class JobInfoForFarmMapper
                 Return source.WaterVolume
 
             Case RecordingWS.JobType.FERTILISER, RecordingWS.JobType.ORGANIC_FERTILISER
-                ' Fertiliser jobs need at least one product, because First throws on an empty
-                ' list.
-                Return source.Products.First.Rate
+                ' Fertiliser jobs with no products fall through to "-".
+                If source.Products.Count > 0 Then Return source.Products.First.Rate
 
             Case RecordingWS.JobType.PLANTING
                 Return source.SeedRate
@@ -173,7 +172,7 @@ Public Class JobInfoForFarmMapper
 
             Case RecordingWS.JobType.FERTILISER, RecordingWS.JobType.ORGANIC_FERTILISER
                 ' First product's rate times its total, e.g. 2 * 3.456 = 6.912 gives 6.91.
-                Return Math.Round(source.Products.First.Rate * source.Products.First.Total, 2)
+                If source.Products.Count > 0 Then Return Math.Round(source.Products.First.Rate * source.Products.First.Total, 2)
 
             Case RecordingWS.JobType.PLANTING
                 Return source.SeedTotal
