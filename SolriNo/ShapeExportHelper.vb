@@ -1062,7 +1062,7 @@ Public Class ShapeExportHelper
         MaxX = 0
         MaxY = 0
         MinX = 0
-        MaxY = 0
+        MinY = 0
 
 
         'Find min/max longs and lats of the given polygon
@@ -1093,7 +1093,7 @@ Public Class ShapeExportHelper
         MaxX = 0
         MaxY = 0
         MinX = 0
-        MaxY = 0
+        MinY = 0
 
 
         'Find min/max longs and lats of the given polygon
@@ -1179,6 +1179,8 @@ Public Class ShapeExportHelper
             End If
 
         Next
+
+        If exportXSF.PWShapeRecords.Count = 0 Then Exit Sub
 
         exportXSF.PWShapeHeader.PWShapeMinX = gminx
         exportXSF.PWShapeHeader.PWShapeMinY = gminy
@@ -1601,7 +1603,7 @@ Public Class ShapeExportHelper
         MaxX = 0
         MaxY = 0
         MinX = 0
-        MaxY = 0
+        MinY = 0
 
 
         'Find min/max longs and lats of the given polygon
