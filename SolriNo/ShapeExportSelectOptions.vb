@@ -514,7 +514,9 @@ Public Class ShapeExportSelectOptions : Implements IsWizardForm
     Private Sub SomethingChanged(sender As Object, e As EventArgs) Handles ExportSeperateFilesCheckBox.CheckedChanged, pHProductCheckBox.CheckedChanged, PProductCheckBox.CheckedChanged, KProductCheckBox.CheckedChanged, MgProductCheckBox.CheckedChanged,
         Year1CheckBox.CheckedChanged, Year2CheckBox.CheckedChanged, Year3CheckBox.CheckedChanged, Year4CheckBox.CheckedChanged, WorkingBoundariesCheckBox.CheckedChanged, ZoneMapsCheckBox.CheckedChanged,
         pHMapCheckBox.CheckedChanged, PMapCheckBox.CheckedChanged, KMapCheckBox.CheckedChanged, MgMapCheckBox.CheckedChanged, ECShallowCheckBox.CheckedChanged, ECShallow3ColourCheckBox.CheckedChanged, ECDeepCheckBox.CheckedChanged, ECAltitudeCheckBox.CheckedChanged,
-        FieldBoundariesCheckBox.CheckedChanged, SamplePlansCheckBox.CheckedChanged, ECRawDataCheckBox.CheckedChanged
+        FieldBoundariesCheckBox.CheckedChanged, SamplePlansCheckBox.CheckedChanged, ECRawDataCheckBox.CheckedChanged, SeedCheckBox.CheckedChanged,
+        N1appCheckBox.CheckedChanged, N2appCheckBox.CheckedChanged, N3appCheckBox.CheckedChanged, N4appCheckBox.CheckedChanged, N5appCheckBox.CheckedChanged,
+        PCNEggsCheckBox.CheckedChanged, PCNCystsCheckBox.CheckedChanged, IncludeIDInVRTCheckBox.CheckedChanged
         ' Programmatic updates raise CheckedChanged too: load, template switch, delete and the
         ' parent-box cascades. initComplete is False during those, so only user edits mark the
         ' settings as changed or touch the wizard buttons.
@@ -528,7 +530,7 @@ Public Class ShapeExportSelectOptions : Implements IsWizardForm
 
         ' With no templates, the combo holds only the placeholder, so there is nothing to compare
         ' against. Any change means saving as a new template.
-        If ShapeExportTemplateHelper.ShapeExportTemplates.Count = 0 Then
+        If ShapeExportTemplateHelper.ShapeExportTemplates.Count = 0 OrElse ExportTemplateComboBox.SelectedIndex = -1 Then
             wizardForm.NextButton.Text = "Save As & Next"
             Return
         End If
@@ -542,6 +544,7 @@ Public Class ShapeExportSelectOptions : Implements IsWizardForm
         ' it and only the option controls can make the two differ.
         Dim currentSettings = SerialiseSettings(template.TemplateName, template.lastSelected)
         If (template.Equals(currentSettings)) Then
+            hasSettingsChanged = False
             wizardForm.NextButton.Text = "Next"
         Else
             wizardForm.InfoText.Text = "Your export options have changed" & vbCrLf & "Click 'Save & Next' to update your selected template or 'Save As & Next' to create a new template"
