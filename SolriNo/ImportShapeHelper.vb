@@ -104,7 +104,7 @@ Public Class ImportShapeHelper
     Public Shared Function GetColorForRate(ByVal Rate As String) As String
         Dim i As Integer
         For i = 0 To Rates.Count - 1
-            If Convert.ToDouble(Rates(i)) = Convert.ToDouble(Rate) Then
+            If Convert.ToDouble(Rates(i), Globalization.CultureInfo.InvariantCulture) = Convert.ToDouble(Rate) Then
                 Return ConvertColorToString(i)
             End If
         Next

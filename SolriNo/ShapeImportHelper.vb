@@ -125,8 +125,8 @@ Public Class ShapeImportHelper
 
 
         shapeFile.ReadShapeFile(shapefilename)
-        ' The DBF path is taken from the shapefile path by replacing "shp".
-        dbfFile.DBFReadFile(shapefilename.Replace("shp", "dbf"))
+        ' The DBF path is taken from the shapefile path by changing its extension.
+        dbfFile.DBFReadFile(IO.Path.ChangeExtension(shapefilename, "dbf"))
 
         Dim selectedCustomer As Alriria.BlackBoxAPI.Client.Model.CustomerDTO = CustomerStoreAPI.GetState().selectedCustomer
         Dim selectedFarm As Alriria.BlackBoxAPI.Client.Model.FarmDTO = CustomerStoreAPI.GetState().selectedFarm
@@ -179,6 +179,8 @@ Public Class ShapeImportHelper
                 If Not apiFieldResponse.isSuccessful Then
                     ' The loop stops at the first field that cannot be created. Polygons
                     ' already processed keep their uploads.
+                    UtilHelper.HidePleaseWait()
+                    frmMain.MainLayout1.mainView.Cursor = Cursors.Default
                     Exit Sub
                 End If
                 foundField = apiFieldResponse.getData
@@ -329,7 +331,7 @@ Public Class ShapeImportHelper
         frmMain.MainLayout1.mainView.Cursor = Cursors.WaitCursor
 
         shapeFile.ReadShapeFile(shapefilename)
-        dbfFile.DBFReadFile(shapefilename.Replace("shp", "dbf"))
+        dbfFile.DBFReadFile(IO.Path.ChangeExtension(shapefilename, "dbf"))
 
         ' DBF field names are null padded, and the padding is removed for the column title.
         Dim selectedColFieldName As String = dbfFile.DBFFields(selectedColumn).FieldName.Replace(vbNullChar, "")
@@ -379,7 +381,7 @@ Public Class ShapeImportHelper
             ' The index of the new polygon is also used as the DBF record index, so records
             ' are expected in the same order as the polygons.
             selectedColNum = PWXML.AddShapeVRTPolygon
-            rateValue = Convert.ToDouble(dbfFile.DBFRecords(selectedColNum).DBFRecordField(selectedColumn))
+            rateValue = Convert.ToDouble(dbfFile.DBFRecords(selectedColNum).DBFRecordField(selectedColumn).Replace(vbNullChar, "").Trim(), System.Globalization.CultureInfo.InvariantCulture)
             PWXML.AddRateToShapeVRTPolygon(selectedColNum, rateValue, -1, -1, -1, -1, -1)
             newColor = ImportShapeHelper.GetColorForRate(rateValue)
             PWXML.PWXMLPolyVRTPolygons(selectedColNum).Colour = newColor
@@ -500,15 +502,15 @@ Public Class ShapeImportHelper
         PWXML.AddPointValueColumn("Deep")
         PWXML.AddPointValueColumn("Altitude")
 
-        dbfFile.DBFReadFile(shapefilename.Replace("shp", "dbf"))
+        dbfFile.DBFReadFile(IO.Path.ChangeExtension(shapefilename, "dbf"))
 
         ' Record cntr is paired with shape point cntr, so there must be at least as many
         ' points as DBF records.
         For cntr = 0 To dbfFile.DBFRecords.Count - 1
             Dim newPoint As Long = PWXML.AddPointValuePoint(shapeFile.PWShapePoints(cntr).PWShapeX, shapeFile.PWShapePoints(cntr).PWShapeY)
-            PWXML.SetPointValueValue(newPoint, 0, Convert.ToDouble(dbfFile.DBFRecords(cntr).DBFRecordField(shallowColumn)))
-            PWXML.SetPointValueValue(newPoint, 1, Convert.ToDouble(dbfFile.DBFRecords(cntr).DBFRecordField(deepColumn)))
-            PWXML.SetPointValueValue(newPoint, 2, Convert.ToDouble(dbfFile.DBFRecords(cntr).DBFRecordField(altitudeColumn)))
+            PWXML.SetPointValueValue(newPoint, 0, Convert.ToDouble(dbfFile.DBFRecords(cntr).DBFRecordField(shallowColumn), System.Globalization.CultureInfo.InvariantCulture))
+            PWXML.SetPointValueValue(newPoint, 1, Convert.ToDouble(dbfFile.DBFRecords(cntr).DBFRecordField(deepColumn), System.Globalization.CultureInfo.InvariantCulture))
+            PWXML.SetPointValueValue(newPoint, 2, Convert.ToDouble(dbfFile.DBFRecords(cntr).DBFRecordField(altitudeColumn), System.Globalization.CultureInfo.InvariantCulture))
 
         Next
 
@@ -571,12 +573,12 @@ Public Class ShapeImportHelper
         PWXML.AddPointValueColumn("EMI")
         PWXML.AddPointValueColumn("Altitude")
 
-        dbfFile.DBFReadFile(shapefilename.Replace("shp", "dbf"))
+        dbfFile.DBFReadFile(IO.Path.ChangeExtension(shapefilename, "dbf"))
 
         For cntr = 0 To dbfFile.DBFRecords.Count - 1
             Dim newPoint As Long = PWXML.AddPointValuePoint(shapeFile.PWShapePoints(cntr).PWShapeX, shapeFile.PWShapePoints(cntr).PWShapeY)
-            PWXML.SetPointValueValue(newPoint, 0, Convert.ToDouble(dbfFile.DBFRecords(cntr).DBFRecordField(emiColumn)))
-            PWXML.SetPointValueValue(newPoint, 1, Convert.ToDouble(dbfFile.DBFRecords(cntr).DBFRecordField(altitudeColumn)))
+            PWXML.SetPointValueValue(newPoint, 0, Convert.ToDouble(dbfFile.DBFRecords(cntr).DBFRecordField(emiColumn), System.Globalization.CultureInfo.InvariantCulture))
+            PWXML.SetPointValueValue(newPoint, 1, Convert.ToDouble(dbfFile.DBFRecords(cntr).DBFRecordField(altitudeColumn), System.Globalization.CultureInfo.InvariantCulture))
 
         Next
 
