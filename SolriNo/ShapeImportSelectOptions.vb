@@ -336,27 +336,22 @@ Public Class ShapeImportSelectOptions
                         End If
                         If currentFileType = ShapeFileType.ECPointValues Then
                             Column1Label.Text = "Please select the Shallow column"
-                            Column1Label.Visible = True
-                            Column1ComboBox.Visible = True
+                            SetColumn1Visible(True)
 
                             Column2Label.Text = "Please select the Deep column"
-                            Column2Label.Visible = True
-                            Column2ComboBox.Visible = True
+                            SetColumn2Visible(True)
 
                             Column3Label.Text = "Please select the Altitude column"
-                            Column3Label.Visible = True
-                            Column3ComboBox.Visible = True
+                            SetColumn3Visible(True)
 
                             EnableWizardNextButton(True)
                         End If
                         If currentFileType = ShapeFileType.EMIPointValues Then
                             Column1Label.Text = "Please select the EMI column"
-                            Column1Label.Visible = True
-                            Column1ComboBox.Visible = True
+                            SetColumn1Visible(True)
 
                             Column2Label.Text = "Please select the Altitude column"
-                            Column2Label.Visible = True
-                            Column2ComboBox.Visible = True
+                            SetColumn2Visible(True)
 
                             EnableWizardNextButton(True)
                         End If
@@ -513,9 +508,8 @@ Public Class ShapeImportSelectOptions
 
         HideError()
 
-        ' The store handler is detached before any import starts, so store changes no longer
-        ' re-render this step.
-        RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
+        ' The store handler is detached just before an import starts and before the wizard
+        ' closes, so store changes no longer re-render this step from then on.
 
         If currentFileType = ShapeFileType.FieldBoundary Then
             If Not (CustomerStoreAPI.GetState().selectedCustomer Is Nothing) AndAlso CustomerStoreAPI.GetState().selectedCustomer.FromShare AndAlso Not (CustomerStoreAPI.GetState().selectedFarmDataShareInfo Is Nothing) AndAlso Not DataShareUtils.hasValidShare(CustomerStoreAPI.GetState().selectedFarmDataShareInfo, New List(Of FarmDataShareDTO.DataSharePermissionTypeEnum)(
@@ -527,6 +521,7 @@ Public Class ShapeImportSelectOptions
                 ' Working boundary is the designer default; only an explicit Field Boundary choice
                 ' changes the map type.
                 Dim boundaryMapType As MapDTO.MapTypeEnum = If(FieldBoundaryRadioButton.Checked, MapDTO.MapTypeEnum.FIELDBOUNDARY, MapDTO.MapTypeEnum.WORKINGBOUNDARY)
+                RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
                 ImportBoundary(ShapeFilenameTextBox.Text, boundaryMapType)
             End If
         End If
@@ -543,6 +538,7 @@ Public Class ShapeImportSelectOptions
                     Return False
                 End If
                 Dim boundaryMapType As MapDTO.MapTypeEnum = If(FieldBoundaryRadioButton.Checked, MapDTO.MapTypeEnum.FIELDBOUNDARY, MapDTO.MapTypeEnum.WORKINGBOUNDARY)
+                RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
                 ImportMultiFieldBoundary(ShapeFilenameTextBox.Text, currentDBField1, boundaryMapType, ErrorPanel, multiFieldAutoNumbering)
             End If
         End If
@@ -568,10 +564,12 @@ Public Class ShapeImportSelectOptions
             End If
             ' Get the boundary for the field
             Dim boundaryPoly As GMap.NET.WindowsForms.GMapPolygon = mapDisplay.GetBoundaryAsPolygon()
+            RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
             ImportSampleJob(ShapeFilenameTextBox.Text, checkWithinBoundary, boundaryPoly)
         End If
 
         If currentFileType = ShapeFileType.ZoneMap Then
+            RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
             ImportZoneMap(ShapeFilenameTextBox.Text)
         End If
 
@@ -583,10 +581,12 @@ Public Class ShapeImportSelectOptions
 
             ' Gives e.g. "Seed", or "N - 2" for the second nitrogen application.
             Dim VRTType = If(currentVRTType = ShapeFileVRTType.Seed, "Seed", "N - " + currentVRTApplication.ToString())
+            RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
             ImportVRTFile(ShapeFilenameTextBox.Text, currentDBField1, VRTType)
         End If
 
         ' Reached after any import branch, so a successful Next always leaves the wizard.
+        RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
         wizardForm.CloseAllFormsAndSelectMappingTab()
 
         Return True
