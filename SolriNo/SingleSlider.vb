@@ -117,10 +117,11 @@ Public Class SingleSlider
         ' Leaves 18 pixels at each end, so a 336 wide control gives a 300 pixel bar.
         backgroundWidth = Me.Width - backgroundStartX * 2
         backgroundHeight = 4
-        Dim backgroundBrush As New SolidBrush(Color.FromArgb(51, 66, 121))
-        Dim backgroundArea As New Rectangle(backgroundStartX, backgroundStartY, backgroundWidth, backgroundHeight)
+        Using backgroundBrush As New SolidBrush(Color.FromArgb(51, 66, 121))
+            Dim backgroundArea As New Rectangle(backgroundStartX, backgroundStartY, backgroundWidth, backgroundHeight)
 
-        g.FillRectangle(backgroundBrush, backgroundArea)
+            g.FillRectangle(backgroundBrush, backgroundArea)
+        End Using
 
         ' Calculate scale
         backgroundScale = (backgroundWidth) / (maximumValue - minimumValue)
@@ -132,13 +133,16 @@ Public Class SingleSlider
         selectedStartX = backgroundStartX + (selectedValue - minimumValue) * backgroundScale
         selectedStartY = 9
 
-        Dim selectedBrush As New SolidBrush(Color.White)
-        ' A 14 by 14 circle centred on the knob position and on the bar's middle row, y = 9 + 4 /
-        ' 2 = 11.
-        selectorArea1 = New Rectangle(selectedStartX - 7, selectedStartY - 5, 14, 14)
+        Using selectedBrush As New SolidBrush(Color.White)
+            ' A 14 by 14 circle centred on the knob position and on the bar's middle row, y = 9 + 4 /
+            ' 2 = 11.
+            selectorArea1 = New Rectangle(selectedStartX - 7, selectedStartY - 5, 14, 14)
 
-        g.FillEllipse(selectedBrush, selectorArea1)
-        g.DrawEllipse(New Pen(Color.Black), selectorArea1)
+            g.FillEllipse(selectedBrush, selectorArea1)
+        End Using
+        Using outlinePen As New Pen(Color.Black)
+            g.DrawEllipse(outlinePen, selectorArea1)
+        End Using
 
     End Sub
 
