@@ -21,10 +21,10 @@ Public Class SoilAnalysisTemplateView
     Private configView As ConfigView
 
     ''' <summary>
-    ''' Render ignores the search box text.
+    ''' Render applies the search box text as the name filter.
     ''' </summary>
     Public Sub render() Implements CanRender.render
-        Dim soilTypeTemplates = GetSoilAnalysisTemplates(GetPageable())
+        Dim soilTypeTemplates = GetSoilAnalysisTemplates(GetPageable(), TemplateSearchBox.Text)
         InitSoilAnalysisCards(soilTypeTemplates)
 
     End Sub
@@ -37,6 +37,13 @@ Public Class SoilAnalysisTemplateView
 
         ' Hidden while cards are rebuilt and shown again once all are added.
         CardLayoutPanel.Hide()
+        For Each oldControl As Control In CardLayoutPanel.Controls.Cast(Of Control)().ToList()
+            Dim oldFont As Font = If(TypeOf oldControl Is Label, oldControl.Font, Nothing)
+            oldControl.Dispose()
+            If oldFont IsNot Nothing Then
+                oldFont.Dispose()
+            End If
+        Next
         CardLayoutPanel.Controls.Clear()
         If soilAnalysisTemplates.Count < 1 Then
             Dim emptyCard As New Label

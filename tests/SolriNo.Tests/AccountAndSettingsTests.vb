@@ -42,6 +42,13 @@ Public Class AccountAndSettingsTests
         GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(Nothing)})
     End Sub
 
+    ''' <summary>Picks the first page size of a list's pager, as the user does from its drop-down.</summary>
+    Private Shared Sub ChoosePageSize(paginationPanel As Panel)
+        Dim pager = paginationPanel.Controls.OfType(Of Pagination)().Single()
+        pager.pageSize.SelectedIndex = 0
+        pager.pageSize_Click(pager.pageSize, EventArgs.Empty)
+    End Sub
+
     <Fact>
     Public Sub ContinueAsTheRememberedUserOpensTheMainWindow()
         Dim main = OpenMain()
@@ -303,6 +310,26 @@ Public Class AccountAndSettingsTests
             edit.TemplateNameInput.Text = "Standard 2"
             config.formView.SaveButton.PerformClick()
             Assert.Contains(BlackBoxAPI.soilAnalysisTemplateControllerApi.QuerySoilAnalysisTemplates(user.Group.Id, TemplateHandler.GetPageableById(0, 100), Nothing, False).Content, Function(t) t.Name = "Standard 2")
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheSoilAnalysisTemplateSearchHoldsWhenThePageSizeChanges()
+        Dim main = OpenMain()
+        Try
+            Dim user = CoreSecurity.LoggedInUserContext
+            For Each name In {"Standard", "Extra"}
+                BlackBoxAPI.soilAnalysisTemplateControllerApi.AddSoilAnalysisTemplate(user.Company.Id, user.Group.Id, New NewSoilAnalysisTemplateDTO(name, New List(Of Long) From {1}))
+            Next
+            Dim config = OpenSettings(main)
+            config.TemplateButton.PerformClick()
+            Dim list = config.ConfigPanel.Controls.OfType(Of TemplateView)().Single().MainTemplateView.Controls.OfType(Of SoilAnalysisTemplateView)().Single()
+            list.TemplateSearchBox.Text = "Extra"
+            list.TemplateSearchButton.PerformClick()
+            ChoosePageSize(list.PaginationPanel)
+            Assert.Equal({"Extra"}, list.CardLayoutPanel.Controls.OfType(Of ConfigCard)().Select(Function(c) CStr(c.Tag.Name)))
         Finally
             main.Dispose()
         End Try
