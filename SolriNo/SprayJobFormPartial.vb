@@ -197,7 +197,7 @@ Public Class SprayJobFormPartial
             End If
         End If
 
-        If SprayQualityComboBox.SelectedIndex = 0 Then
+        If SprayQualityComboBox.SelectedIndex <= 0 Then
             sprayValidatorMain.addValidationError("Please select a Spray quality", Me.SprayQualityGroupBox, 12)
         End If
     End Sub
@@ -218,7 +218,7 @@ Public Class SprayJobFormPartial
 
         'Products Applied
 
-        If Me.ProductComboBox.SelectedIndex = 0 Then
+        If Me.ProductComboBox.SelectedIndex <= 0 Then
             formValidatorMain.addValidationError("Please select a product", Me.ProductGroupBox, 12)
         ElseIf Not Me.ProductComboBox.SelectedValue.productType = RecordingWS.ProductTypes.SPRAY Then
             formValidatorMain.addValidationError("Please select a fertiliser product", Me.ProductGroupBox, 12)
