@@ -44,19 +44,21 @@ Public Class SupportSessionForm
         'ATTEMPT LOGIN
         'RELOAD SETTINGS
         Dim GC = CType(Alriria.BlackBoxAPI.Client.Client.Configuration.Default, Alriria.BlackBoxAPI.Client.Client.GlobalConfiguration)
-        ' Runs after each file swap, so the WhoAmI call below uses the backup user's cookies.
-        GC.setupCookieContainer()
+        Try
+            ' Runs after each file swap, so the WhoAmI call below uses the backup user's cookies.
+            GC.setupCookieContainer()
 
-        ' If this throws, the current user's cookies are not copied back from the temp file.
-        Dim testUser = CoreSecurity.AttemptWhoAmi()
-        PrevUserButton.Text = testUser.FirstName & " " & testUser.LastName & vbCrLf & testUser.Email
+            ' If this throws, the current user's cookies are still copied back from the temp file.
+            Dim testUser = CoreSecurity.AttemptWhoAmi()
+            PrevUserButton.Text = testUser.FirstName & " " & testUser.LastName & vbCrLf & testUser.Email
+        Finally
+            'RESET CURRENT USER
+            'Copy back curr user
+            System.IO.File.Copy(tc, uf, True)
+            'RELOAD SETTINGS
 
-        'RESET CURRENT USER
-        'Copy back curr user
-        System.IO.File.Copy(tc, uf, True)
-        'RELOAD SETTINGS
-
-        GC.setupCookieContainer()
+            GC.setupCookieContainer()
+        End Try
     End Sub
 
 
