@@ -221,7 +221,7 @@ Public Class SurfaceMapHelper
         Try
             Writer = New StreamWriter(filename)
         Catch ex As Exception
-            Exit Sub
+            Throw
         End Try
 
         Try
@@ -239,7 +239,7 @@ Public Class SurfaceMapHelper
             Next
         Catch ex As Exception
             Writer.Close()
-            Exit Sub
+            Throw
         End Try
         Writer.Flush()
         Writer.Close()
