@@ -23,7 +23,7 @@ Public Class VRTemplateView
         Dim pageNumber As Int16 = Convert.ToInt16(paginationControl.pageNumber.Text)
         Dim pageSize As Int16 = Convert.ToInt16(paginationControl.pageSize.SelectedItem)
 
-        Dim vrTemplates = GetVrTemplates(TemplateHandler.GetPageableById(pageNumber, pageSize))
+        Dim vrTemplates = GetVrTemplates(TemplateHandler.GetPageableById(pageNumber, pageSize), TemplateSearchBox.Text)
 
         InitVRCards(vrTemplates)
     End Sub
@@ -32,7 +32,11 @@ Public Class VRTemplateView
         ' control is added.
         CardLayoutPanel.Hide()
 
+        Dim oldControls = CardLayoutPanel.Controls.Cast(Of Control)().ToArray()
         CardLayoutPanel.Controls.Clear()
+        For Each oldControl As Control In oldControls
+            oldControl.Dispose()
+        Next
 
         If vrTemplates Is Nothing OrElse vrTemplates.Count < 1 Then
             Dim l As Label = New Label()

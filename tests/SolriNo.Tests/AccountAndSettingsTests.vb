@@ -384,6 +384,29 @@ Public Class AccountAndSettingsTests
     End Sub
 
     <Fact>
+    Public Sub TheVRTemplateSearchHoldsWhenThePageSizeChanges()
+        Dim main = OpenMain()
+        Try
+            Dim user = CoreSecurity.LoggedInUserContext
+            Dim lime = BlackBoxAPI.inputProductControllerApi.AddLimeInput(user.Group.Id, New NewLimeInputDTO(Nothing, 52, "Calcium lime", New NewNutrientElementsDTO()))
+            For Each name In {"Chalk", "Dolomite"}
+                BlackBoxAPI.vrtControllerApi.AddVRTemplate(user.Company.Id, user.Group.Id, New NewVRTemplateDTO(lime.Id, 5, name, 6.5, New List(Of NewVRTBandDTO) From {New NewVRTBandDTO("#F9DA78", 6.0, 2)}))
+            Next
+            Dim config = OpenSettings(main)
+            config.TemplateButton.PerformClick()
+            Dim templates = config.ConfigPanel.Controls.OfType(Of TemplateView)().Single()
+            ClickLink(templates.FilterLinksView.GetFilterLinks().Single(Function(link) link.Text = "VR Lime"))
+            Dim list = templates.MainTemplateView.Controls.OfType(Of VRTemplateView)().Single()
+            list.TemplateSearchBox.Text = "Dolomite"
+            list.TemplateSearchButton.PerformClick()
+            ChoosePageSize(list.PaginationPanel)
+            Assert.Equal({"Dolomite"}, list.CardLayoutPanel.Controls.OfType(Of ConfigCard)().Select(Function(c) CStr(c.Tag.Name)))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ColourBandingsShowTheGroupsPhBands()
         Dim main = OpenMain()
         Try
