@@ -23,7 +23,7 @@ Public Class WebSync
                 DownloadListOfFiles(files.ToArray, ServerFolder.Processed)
 
                 If showPleaseWait Then frmPleaseWait.Hide() : Application.DoEvents()
-                Return True
+                Return System.IO.File.Exists(LocalStorage & System.IO.Path.GetFileName(Filename))
             End If
         End If
     End Function
@@ -83,8 +83,8 @@ Public Class WebSync
                 End Using
                 If File.Exists(downloadTo) Then
                     'unzip it
+                    Dim c1zip As New C1.C1Zip.C1ZipFile()
                     Try
-                        Dim c1zip As New C1.C1Zip.C1ZipFile()
                         Dim FileWithFullPath As String = ""
                         c1zip.Open(downloadTo)
                         For x = 0 To c1zip.Entries.Count - 1
@@ -95,13 +95,14 @@ Public Class WebSync
                         c1zip.Close()
                     Catch ex As Exception
                         'just ignore errors.
+                        c1zip.Close()
                     End Try
                 End If
             Else
                 MsgBox("Connection to WebTrack has failed")
             End If
         Catch ex As Exception
-            'just ignore errors.
+            MsgBox("Download from WebTrack has failed - " & ex.Message)
         End Try
         Exit Sub
 
@@ -125,8 +126,8 @@ Public Class WebSync
                 End Using
                 If File.Exists(downloadTo) Then
                     'unzip it
+                    Dim c1zip As New C1.C1Zip.C1ZipFile()
                     Try
-                        Dim c1zip As New C1.C1Zip.C1ZipFile()
                         Dim FileWithFullPath As String = ""
                         c1zip.Open(downloadTo)
                         For x = 0 To c1zip.Entries.Count - 1
@@ -137,6 +138,7 @@ Public Class WebSync
                         c1zip.Close()
                     Catch ex As Exception
                         'just ignore errors.
+                        c1zip.Close()
                     End Try
                 End If
             Else
@@ -144,7 +146,7 @@ Public Class WebSync
             End If
 
         Catch ex As Exception
-            'just ignore errors.
+            MsgBox("Download from WebTrack has failed - " & ex.Message)
         End Try
         Exit Sub
     End Sub
@@ -327,7 +329,7 @@ Public Class WebSync
                 MsgBox("Connection to WebTrack has failed")
             End If
         Catch ex As Exception
-
+            MsgBox("Upload to WebTrack has failed - " & ex.Message)
 
         End Try
     End Sub
@@ -704,10 +706,10 @@ Public Class WebSync
 
                 Next
 
-                frmPleaseWait.Hide()
-                Application.DoEvents()
             End If
 
         End If
+        frmPleaseWait.Hide()
+        Application.DoEvents()
     End Sub
 End Class
