@@ -204,15 +204,17 @@ Partial Public Class ZoneMapHelper
                 Dim lRing As LinearRing = New LinearRing(coordinateList.ToArray)
                 Dim p As NetTopologySuite.Geometries.Polygon = f.CreatePolygon(lRing)
                 If Not p.IsValid Then
-                    ' Buffer(0) rebuilds a valid geometry from the crossed outline. Its
-                    ' coordinates become a new zone before the old one is removed.
-                    p = p.Buffer(0)
-                    Dim polygonNumber As Integer = ZoneMapHelper.AddNewPolygon(zonePolygon.Island)
-                    For Each coord In p.Coordinates
-                        Dim gpsx As Double
-                        Dim gpsy As Double
-                        GPSHelper.ConvertMapToGPS(coord.X, coord.Y, gpsx, gpsy)
-                        ZoneMapHelper.AddPointToPolygon(polygonNumber, coord.X, coord.Y, gpsx, gpsy)
+                    ' Buffer(0) rebuilds a valid geometry from the crossed outline. Each of its
+                    ' pieces becomes a new zone before the old one is removed.
+                    Dim repaired As NetTopologySuite.Geometries.Geometry = p.Buffer(0)
+                    For n As Integer = 0 To repaired.NumGeometries - 1
+                        Dim polygonNumber As Integer = ZoneMapHelper.AddNewPolygon(zonePolygon.Island)
+                        For Each coord In repaired.GetGeometryN(n).Coordinates
+                            Dim gpsx As Double
+                            Dim gpsy As Double
+                            GPSHelper.ConvertMapToGPS(coord.X, coord.Y, gpsx, gpsy)
+                            ZoneMapHelper.AddPointToPolygon(polygonNumber, coord.X, coord.Y, gpsx, gpsy)
+                        Next
                     Next
                     ZoneMapHelper.DeletePolygon(i)
                 End If
@@ -463,7 +465,7 @@ Partial Public Class ZoneMapHelper
         Dim notvalidLine As Boolean = False
         Dim firstone As Boolean = True
         Dim pointNumber As Integer = 0
-        Dim intDistance As Integer = 0
+        Dim intDistance As Double = 0
 
         ' For each edge, a probe line is drawn through the cursor at right angles to the edge,
         ' reaching searchRadiusInM to each side. An edge counts when the probe meets it strictly
@@ -473,8 +475,8 @@ Partial Public Class ZoneMapHelper
             Dim tempstartx As Double = ZoneMapHelper.Polygons(polygonnumber).PolyPoints(i).gridx
             Dim tempstarty As Double = ZoneMapHelper.Polygons(polygonnumber).PolyPoints(i).gridy
 
-            Dim tempendx As Long
-            Dim tempendy As Long
+            Dim tempendx As Double
+            Dim tempendy As Double
 
             ' The final edge ends at point 1 instead of the last point, which relies on the last
             ' point repeating the first.
@@ -503,14 +505,14 @@ Partial Public Class ZoneMapHelper
                     If line1.OnSegmentExclusive(crosspoint) = True Then
                         If firstone = True Then
                             pointNumber = i
-                            intDistance = CType(comperval, Integer)
+                            intDistance = comperval
                             firstone = False
                         Else
-                            ' Distances are kept as whole numbers, so a later edge only wins if it
-                            ' is closer than the truncated best distance.
+                            ' Distances are kept at full precision, so a later edge only wins if it
+                            ' is closer than the best distance so far.
                             If comperval < intDistance Then
                                 pointNumber = i
-                                intDistance = CType(comperval, Integer)
+                                intDistance = comperval
                             End If
                         End If
                     End If
