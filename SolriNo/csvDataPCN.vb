@@ -125,7 +125,6 @@ Public Class CSVDataPCN
             CSVDataString.Clear()
             If headerRow = True Then
                 Dim CSVLineString As String = sr.ReadLine()
-                CSVLineString = CSVLineString.Replace(Chr(34), "")
                 CSVDataPartString = SplitCSVString(CSVLineString)
                 CSVHeaderRow.Header.Clear()
                 For a = 0 To CSVDataPartString.Count - 1
@@ -143,7 +142,6 @@ Public Class CSVDataPCN
                         CSVLineString &= " " & additionalLineString
                     Loop Until CountChars(additionalLineString, Chr(34)) > 0
                 End If
-                CSVLineString = CSVLineString.Replace(Chr(34), "")
                 CSVDataPartString = SplitCSVString(CSVLineString)
                 Dim NewCSVRow As New CSVRowString
                 For a = 0 To CSVDataPartString.Count - 1
@@ -172,7 +170,7 @@ Public Class CSVDataPCN
         End Try
         Dim CSVDataParts() As String = Nothing
         Try
-            CSVData.Clear()
+            CSVDataString.Clear()
             While sr.EndOfStream = False
                 CSVDataParts = sr.ReadLine().Split(",")
 
@@ -423,7 +421,7 @@ Public Class CSVDataPCN
             If CSVDataString(i).Values.Count > 1 Then
                 ' Only GGA sentences are used. Under NMEA 0183, fields 2 to 5 are latitude, N/S,
                 ' longitude and E/W.
-                If CSVDataString(i).Values(0) = "$GPGGA" Then
+                If CSVDataString(i).Values(0) = "$GPGGA" AndAlso CSVDataString(i).Values.Count > 5 AndAlso CSVDataString(i).Values(2).Length > 2 AndAlso CSVDataString(i).Values(4).Length > 3 Then
                     Dim Lat As Double = ConvertNMEALatToDecDeg(CSVDataString(i).Values(2), CSVDataString(i).Values(3))
                     Dim Lon As Double = ConvertNMEALonToDecDeg(CSVDataString(i).Values(4), CSVDataString(i).Values(5))
                     ' Adds a position only and sets no values.
@@ -440,11 +438,11 @@ Public Class CSVDataPCN
 
     ''' <summary>
     ''' Expects ddmm.mmmm. For example, "5130.1234" with "N" gives 51 + 30.1234 / 60 = 51.50206.
-    ''' Parsing uses the current culture's decimal separator.
+    ''' Parsing uses the invariant culture, so the decimal separator is a dot.
     ''' </summary>
     Public Shared Function ConvertNMEALatToDecDeg(Lat As String, Direction As String) As Double
-        Dim deg As Double = Convert.ToDouble(Left(Lat, 2))
-        Dim min As Double = Convert.ToDouble(Right(Lat, Lat.Length - 2)) / 60
+        Dim deg As Double = Convert.ToDouble(Left(Lat, 2), System.Globalization.CultureInfo.InvariantCulture)
+        Dim min As Double = Convert.ToDouble(Right(Lat, Lat.Length - 2), System.Globalization.CultureInfo.InvariantCulture) / 60
         Dim retDeg As Double = deg + min
         If Direction = "S" Then
             retDeg *= -1
@@ -456,8 +454,8 @@ Public Class CSVDataPCN
     ''' Expects dddmm.mmmm. For example, "00007.5000" with "W" gives -(0 + 7.5 / 60) = -0.125.
     ''' </summary>
     Public Shared Function ConvertNMEALonToDecDeg(Lon As String, Direction As String) As Double
-        Dim deg As Double = Convert.ToDouble(Left(Lon, 3))
-        Dim min As Double = Convert.ToDouble(Right(Lon, Lon.Length - 3)) / 60
+        Dim deg As Double = Convert.ToDouble(Left(Lon, 3), System.Globalization.CultureInfo.InvariantCulture)
+        Dim min As Double = Convert.ToDouble(Right(Lon, Lon.Length - 3), System.Globalization.CultureInfo.InvariantCulture) / 60
         Dim retDeg As Double = deg + min
         If Direction = "W" Then
             retDeg *= -1
