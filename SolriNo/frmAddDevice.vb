@@ -51,6 +51,8 @@ Public Class frmAddDevice
             comBlackBoxModel.Visible = False
             lblBlackBoxModel.Visible = False
             chkTracking.Visible = False
+            comBlackBoxModel.SelectedIndex = -1
+            chkTracking.Checked = False
         End If
 
     End Sub

@@ -99,6 +99,32 @@ Public Class DeviceFormTests
     End Sub
 
     <Fact>
+    Public Sub AFieldNoteChosenAfterABlackBoxKeepsNoModelOrTracking()
+        Dim main = OpenMain()
+        Try
+            Dialogs.OnShown(Of frmDisplayDeviceStatus)(Sub(status)
+                                                           Dialogs.OnShown(Of frmAddDevice)(Sub(add)
+                                                                                                add.txtDeviceName.Text = "Note"
+                                                                                                add.comDeviceType.SelectedIndex = 0
+                                                                                                add.comBlackBoxModel.SelectedIndex = 2
+                                                                                                add.chkTracking.Checked = True
+                                                                                                add.comDeviceType.SelectedIndex = 1
+                                                                                                add.OK_Button.PerformClick()
+                                                                                            End Sub)
+                                                           status.btnAddDevice.PerformClick()
+                                                           status.btnClose.PerformClick()
+                                                       End Sub)
+            Menu(main, "ToolsMenuDisplayDeviceStatus_Click")
+
+            BBCoreWSHelper.UpdateListOfDevices()
+            Dim device = CustomerData.Devices.Single()
+            Assert.Equal({2S, 0S, -1S}, {device.DeviceType, device.TrackingEnabled, device.DeviceBlackBoxModel})
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FieldNotesAreRegisteredOnlyUpToTheSubscriptionsLicences()
         Dim main = OpenMain()
         Try
