@@ -14,6 +14,7 @@ Public Class frmBuildContourMap
 
     Public SelectedJob As JobDTO
     Public SelectedBoundary As MapDTO
+    Private isBuilding As Boolean
     Public dialog As ModalHelper = New ModalHelper(Me) With
         {.anchorScope = frmMain.MainLayout1.mainView}
     ''' <summary>
@@ -48,9 +49,11 @@ Public Class frmBuildContourMap
     End Sub
     ''' <summary>
     ''' All work runs from Activated, so the progress label is already on screen while maps build.
-    ''' Every path ends in Close, which keeps the pipeline from running a second time.
+    ''' Every path ends in Close, and a flag keeps the pipeline from running a second time.
     ''' </summary>
     Private Sub frmBuildContourMap_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
+        If isBuilding Then Return
+        isBuilding = True
         ' Get the current customer and field
         Dim customer = CustomerStoreAPI.GetState().selectedCustomer
         Dim field = CustomerStoreAPI.GetState().selectedField
@@ -84,8 +87,8 @@ Public Class frmBuildContourMap
         My.Forms.frmMinMaxHistogram.BuildXmlFileForBoundary()
 
         ' Order matters here. Each BuildXmlFileForJob call rewrites the job data with one column
-        ' and its min/max, so every Build must follow its own regeneration. Shallow3 has no
-        ' regeneration step and uses the job file as last written.
+        ' and its min/max, so every Build must follow its own regeneration. Shallow3 regenerates
+        ' the shallow column as well.
         If My.Forms.frmMinMaxHistogram.histogramResult.ShallowMap = True Then
             UpdateStatusText("Building Shallow Map")
 
@@ -98,6 +101,9 @@ Public Class frmBuildContourMap
 
         If My.Forms.frmMinMaxHistogram.histogramResult.Shallow3Map = True Then
             UpdateStatusText("Building Shallow 3 Map")
+
+            ' Regenerate the XML file for job
+            My.Forms.frmMinMaxHistogram.BuildXmlFileForJob(CShort(My.Forms.frmMinMaxHistogram.ShallowColumn), My.Forms.frmMinMaxHistogram.histogramResult.ShallowMin, My.Forms.frmMinMaxHistogram.histogramResult.ShallowMax)
 
             Build("Shallow", 3, True, My.Forms.frmMinMaxHistogram.histogramResult.ShallowMin, My.Forms.frmMinMaxHistogram.histogramResult.ShallowMax, My.Forms.frmMinMaxHistogram.histogramResult.SizeFilter, 0)
         End If
@@ -327,5 +333,12 @@ Public Class frmBuildContourMap
 
     Private Sub frmBuildContourMap_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         dialog.UpdateSizeAndPosition()
+    End Sub
+
+    ''' <summary>
+    ''' The caller shows the same instance again for the next map, so the next showing builds again.
+    ''' </summary>
+    Private Sub frmBuildContourMap_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        isBuilding = False
     End Sub
 End Class
