@@ -155,29 +155,39 @@ Public Class frmBuildRecommendation
     Next
 
     If Me.SelectedOrganicId1 <> -1 Then
-      Me.drpOrganic1.SelectedIndex = Me.SelectedOrganicId1
+      Me.drpOrganic1.SelectedIndex = Me.FindOrganicIndexById(Me.SelectedOrganicId1)
     Else
       Me.drpOrganic1.SelectedIndex = 0
     End If
 
     If Me.SelectedOrganicId2 <> -1 Then
-      Me.drpOrganic2.SelectedIndex = Me.SelectedOrganicId2
+      Me.drpOrganic2.SelectedIndex = Me.FindOrganicIndexById(Me.SelectedOrganicId2)
     Else
       Me.drpOrganic2.SelectedIndex = 0
     End If
 
     If Me.SelectedOrganicId3 <> -1 Then
-      Me.drpOrganic3.SelectedIndex = Me.SelectedOrganicId3
+      Me.drpOrganic3.SelectedIndex = Me.FindOrganicIndexById(Me.SelectedOrganicId3)
     Else
       Me.drpOrganic3.SelectedIndex = 0
     End If
 
     If Me.SelectedOrganicId4 <> -1 Then
-      Me.drpOrganic4.SelectedIndex = Me.SelectedOrganicId4
+      Me.drpOrganic4.SelectedIndex = Me.FindOrganicIndexById(Me.SelectedOrganicId4)
     Else
       Me.drpOrganic4.SelectedIndex = 0
     End If
   End Sub
+
+  ' Items are added in OrganicProductList order, so a list position is also the combo index.
+  Private Function FindOrganicIndexById(ByVal id As Long) As Integer
+    For n As Integer = 0 To OrganicProducts.OrganicProductList.Count - 1
+      If OrganicProducts.OrganicProductList(n).Id = id Then
+        Return n
+      End If
+    Next
+    Return -1
+  End Function
 
   Private Sub FillPProduct()
     Me.drpPProduct.DataSource = Nothing
@@ -432,17 +442,22 @@ Public Class frmBuildRecommendation
 
   Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
     ' Convert.ToSingle uses the current culture and throws FormatException on empty or non-numeric
-    ' text, so bad input fails here before any validation message. The text of unticked years is
+    ' text, which is reported and keeps the dialog open. The text of unticked years is
     ' parsed too. These fields are set even when the checks below keep the dialog open.
-    Me.SelectedCropYield1 = Convert.ToSingle(Me.txtYield1.Text)
-    Me.SelectedCropYield2 = Convert.ToSingle(Me.txtYield2.Text)
-    Me.SelectedCropYield3 = Convert.ToSingle(Me.txtYield3.Text)
-    Me.SelectedCropYield4 = Convert.ToSingle(Me.txtYield4.Text)
+    Try
+      Me.SelectedCropYield1 = Convert.ToSingle(Me.txtYield1.Text)
+      Me.SelectedCropYield2 = Convert.ToSingle(Me.txtYield2.Text)
+      Me.SelectedCropYield3 = Convert.ToSingle(Me.txtYield3.Text)
+      Me.SelectedCropYield4 = Convert.ToSingle(Me.txtYield4.Text)
 
-    Me.SelectedRate1 = Convert.ToSingle(Me.txtRate1.Text)
-    Me.SelectedRate2 = Convert.ToSingle(Me.txtRate2.Text)
-    Me.SelectedRate3 = Convert.ToSingle(Me.txtRate3.Text)
-    Me.SelectedRate4 = Convert.ToSingle(Me.txtRate4.Text)
+      Me.SelectedRate1 = Convert.ToSingle(Me.txtRate1.Text)
+      Me.SelectedRate2 = Convert.ToSingle(Me.txtRate2.Text)
+      Me.SelectedRate3 = Convert.ToSingle(Me.txtRate3.Text)
+      Me.SelectedRate4 = Convert.ToSingle(Me.txtRate4.Text)
+    Catch ex As FormatException
+      MsgBox("Please enter a number for each yield and rate")
+      Exit Sub
+    End Try
 
     ' Only the first ticked year without a crop is reported. The dialog stays open so the user can
     ' correct it.
