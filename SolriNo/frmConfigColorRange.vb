@@ -143,8 +143,8 @@ Public Class frmConfigColorRange
 		End If
 	End Sub
 	Private Sub btnUpdate_Click(sender As Object, e As EventArgs) Handles btnUpdate.Click
-		If IsNumeric(txtNumColors.Text) Then
-			Dim In_NColours As Int16 = Convert.ToInt16(txtNumColors.Text)
+		Dim In_NColours As Int16
+		If Int16.TryParse(txtNumColors.Text, In_NColours) Then
 			If In_NColours <> ColorRangeList(SelectedColorRange).NumColors Then
 				' The range is checked only when the count changes.
 				If In_NColours < 5 Or In_NColours > 25 Then
