@@ -43,7 +43,8 @@ Public Class frmConvertUSBToAirMarine
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Problem")
+            Exit Sub
         End Try
 
         MsgBox("Conversion is complete", MsgBoxStyle.OkOnly, "Complete")
@@ -65,30 +66,33 @@ Public Class frmConvertUSBToAirMarine
                 sw = New IO.StreamWriter(outputfolder & txtfilename)
             Catch ex As Exception
                 ' May be write protected
-                Exit Sub
+                Throw
             End Try
 
-            pwxml.ReadBoundaryJob()
+            Try
+                pwxml.ReadBoundaryJob()
 
-            sw.WriteLine(pwxml.PWXMLHeader.FarmName & ",")
-            sw.WriteLine(pwxml.PWXMLHeader.FieldName & ",")
-            sw.WriteLine(txtfilename)
-            ' Area is rounded to three decimals, so 12.34567 is written as 12.346.
-            sw.WriteLine(Math.Round(pwxml.CalcAreaOfPolygon(), 3).ToString)
-            ' ToString uses the current culture, so decimal separators follow the Windows regional
-            ' settings.
-            sw.WriteLine(pwxml.PWXMLHeader.MinX.ToString)
-            sw.WriteLine(pwxml.PWXMLHeader.MinY.ToString)
-            sw.WriteLine(pwxml.PWXMLHeader.MaxX.ToString)
-            sw.WriteLine(pwxml.PWXMLHeader.MaxY.ToString)
-            sw.WriteLine(pwxml.PWXMLPointCount.ToString)
-            ' Each point takes two lines, longitude first, then latitude.
-            For p = 0 To pwxml.PWXMLPointCount - 1
-                sw.WriteLine(pwxml.PWXMLPoints(p).Longitude.ToString)
-                sw.WriteLine(pwxml.PWXMLPoints(p).Latitude.ToString)
-            Next
-            sw.Flush()
-            sw.Close()
+                sw.WriteLine(pwxml.PWXMLHeader.FarmName & ",")
+                sw.WriteLine(pwxml.PWXMLHeader.FieldName & ",")
+                sw.WriteLine(txtfilename)
+                ' Area is rounded to three decimals, so 12.34567 is written as 12.346.
+                sw.WriteLine(Math.Round(pwxml.CalcAreaOfPolygon(), 3).ToString)
+                ' ToString uses the current culture, so decimal separators follow the Windows
+                ' regional settings.
+                sw.WriteLine(pwxml.PWXMLHeader.MinX.ToString)
+                sw.WriteLine(pwxml.PWXMLHeader.MinY.ToString)
+                sw.WriteLine(pwxml.PWXMLHeader.MaxX.ToString)
+                sw.WriteLine(pwxml.PWXMLHeader.MaxY.ToString)
+                sw.WriteLine(pwxml.PWXMLPointCount.ToString)
+                ' Each point takes two lines, longitude first, then latitude.
+                For p = 0 To pwxml.PWXMLPointCount - 1
+                    sw.WriteLine(pwxml.PWXMLPoints(p).Longitude.ToString)
+                    sw.WriteLine(pwxml.PWXMLPoints(p).Latitude.ToString)
+                Next
+                sw.Flush()
+            Finally
+                sw.Close()
+            End Try
         End If
     End Sub
 
