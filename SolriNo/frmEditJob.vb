@@ -197,22 +197,30 @@ Public Class frmEditJob
         Dim NewOperatorName As String = comOperatorName.Text
         Dim NewImplement As String = comImplement.Text
         Dim NewJobType As String = comJobType.Text
-        ' This conversion runs before any other check, so an empty or non-numeric width raises an
-        ' exception before the service is called.
-        Dim NewWidth As Double = Convert.ToDouble(txtWidth.Text)
+        ' This conversion runs before any other check, so an empty or non-numeric width shows a
+        ' message and returns before the service is called.
+        Dim NewWidth As Double
+        If Not Double.TryParse(txtWidth.Text, NewWidth) Then
+            MsgBox("Width must be a number")
+            Return
+        End If
         Dim NewLayerName As String = txtLayerName.Text
 
         If (NewVehicleName.Length > 30) Then
             MsgBox("Vehicle Name must be no more that 30 characters")
+            Return
         End If
         If (NewImplement.Length > 30) Then
             MsgBox("Implement Name must be no more that 30 characters")
+            Return
         End If
         If (NewOperatorName.Length > 30) Then
             MsgBox("Operator Name must be no more that 30 characters")
+            Return
         End If
         If (NewJobType.Length > 30) Then
             MsgBox("Job Type must be no more that 30 characters")
+            Return
         End If
 
         ' Updated is cleared first, so a failed save reports no change.
