@@ -344,8 +344,13 @@ Public Class frmEditProduct
     End Sub
 
     Private Sub btnUpdateGrid_Click(sender As Object, e As EventArgs) Handles btnUpdateGrid.Click
-        Dim tmpnumOfValues As Int16 = Convert.ToInt16(txtNumberOfValues.Text)
+        Dim tmpnumOfValues As Int16
         Dim i As Integer
+
+        If Not Int16.TryParse(txtNumberOfValues.Text, tmpnumOfValues) OrElse tmpnumOfValues < 0 Then
+            MsgBox("Please enter a whole number for number of values", MsgBoxStyle.OkOnly, "Problem")
+            Exit Sub
+        End If
 
         ' Growing appends blank entries at the end and shrinking removes from the end, so existing
         ' entries keep their positions. The rebuild then forces the new last entry's Lower to 0.
@@ -377,18 +382,22 @@ Public Class frmEditProduct
         Dim minRange As Double = Math.Pow(10, NumDecimals * -1)
 
 
-        If ColIndex = 0 And RowIndex < ProductRange.Count Then
+        If ColIndex = 0 And RowIndex < ProductRange.Count AndAlso IsNumeric(grdColorScheme(ColIndex, RowIndex).Value) Then
             If RowIndex = 0 Then
 
                 ProductRange(RowIndex).Lower = Math.Round(Convert.ToDouble(grdColorScheme(ColIndex, RowIndex).Value), 2)
 
                 ProductRange(RowIndex).Higher = Math.Round(Convert.ToDouble(grdColorScheme(ColIndex, RowIndex).Value), 2)
 
-                ProductRange(RowIndex + 1).Higher = Math.Round(Convert.ToDouble(grdColorScheme(ColIndex, RowIndex).Value - minRange), 2)
+                If RowIndex + 1 < ProductRange.Count Then
+                    ProductRange(RowIndex + 1).Higher = Math.Round(Convert.ToDouble(grdColorScheme(ColIndex, RowIndex).Value - minRange), 2)
+                End If
 
                 grdColorScheme(ColIndex + 3, RowIndex).Value = ProductRange(RowIndex).Higher
 
-                grdColorScheme(ColIndex + 3, RowIndex + 1).Value = ProductRange(RowIndex + 1).Higher
+                If RowIndex + 1 < ProductRange.Count Then
+                    grdColorScheme(ColIndex + 3, RowIndex + 1).Value = ProductRange(RowIndex + 1).Higher
+                End If
 
             ElseIf RowIndex > 0 And RowIndex < (ProductRange.Count - 1) Then
 
@@ -397,11 +406,9 @@ Public Class frmEditProduct
                 ProductRange(RowIndex + 1).Higher = Math.Round(Convert.ToDouble(grdColorScheme(ColIndex, RowIndex).Value - 0.05 - minRange), 2)
 
                 grdColorScheme(ColIndex + 1, RowIndex).Value = ProductRange(RowIndex).Lower
-                ' When the next row is the last one, its Lower is left alone so it stays 0, the
-                ' open bottom end that PopulateGrid enforces.
+                ' The next row keeps its own Lower. The last row has no Upper cell, so only a
+                ' middle row shows its new Higher there.
                 If RowIndex <> ProductRange.Count - 2 Then
-                    ProductRange(RowIndex + 1).Lower = Math.Round(Convert.ToDouble(grdColorScheme(ColIndex, RowIndex).Value - 0.05 - minRange), 2)
-
                     grdColorScheme(ColIndex + 3, RowIndex + 1).Value = ProductRange(RowIndex + 1).Higher
 
                 End If
@@ -417,7 +424,7 @@ Public Class frmEditProduct
 
         ' Rates are kept to one decimal. A non-numeric entry is put back to the stored Rate
         ' instead of being saved.
-        If ColIndex = 4 Then
+        If ColIndex = 4 AndAlso RowIndex < ProductRange.Count Then
             If IsNumeric(grdColorScheme(ColIndex, RowIndex).Value) Then
                 ProductRange(RowIndex).Rate = Math.Round(Convert.ToDouble(grdColorScheme(ColIndex, RowIndex).Value), 1)
             Else

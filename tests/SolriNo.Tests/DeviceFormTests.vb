@@ -543,6 +543,41 @@ Public Class DeviceFormTests
     End Sub
 
     <Fact>
+    Public Sub LimeProductManualRangesKeepTheLowerEnteredForEachRow()
+        Dim main = OpenMain()
+        Try
+            Dialogs.OnShown(Of frmLimeProducts)(Sub(products)
+                                                    Dialogs.OnShown(Of frmEditProduct)(Sub(edit)
+                                                                                           edit.txtProductName.Text = "Banded Lime"
+                                                                                           edit.txtTargetpH.Text = "6.5"
+                                                                                           edit.radManualMethod.Checked = True
+                                                                                           edit.txtNumberOfValues.Text = "4"
+                                                                                           edit.btnUpdateGrid.PerformClick()
+                                                                                           ' The user types the pH of the third row, then of the second.
+                                                                                           For Each entry In {New With {.Row = 2, .pH = "6.0"}, New With {.Row = 1, .pH = "6.5"}}
+                                                                                               edit.grdColorScheme.CurrentCell = edit.grdColorScheme(0, entry.Row)
+                                                                                               edit.grdColorScheme.BeginEdit(True)
+                                                                                               edit.grdColorScheme.EditingControl.Text = entry.pH
+                                                                                               edit.grdColorScheme.EndEdit()
+                                                                                           Next
+                                                                                           edit.btnAdd.PerformClick()
+                                                                                       End Sub)
+                                                    products.btnAdd.PerformClick()
+                                                    products.Close()
+                                                End Sub)
+            main.ToolsMenupHMappingEditLimeProducts.PerformClick()
+
+            BBCoreWSHelper.GetListOfLimeProducts()
+            Dim third = LimeProducts.LimeProductList.Single(Function(p) p.Name = "Banded Lime").RangeList(2)
+            ' The third row runs from its own 5.95 up to just below the second row's 6.45.
+            Assert.Equal(5.95, third.Lower, 3)
+            Assert.Equal(6.44, third.Higher, 3)
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EditColoursChangesTheBandCountOfThePhRangeAndSavesIt()
         Dim main = OpenMain()
         Dim folder = Directory.GetCurrentDirectory()
