@@ -18,14 +18,14 @@ Public Class frmEditUser
         If txtFriendlyName.Text = "" Then
             MsgBox("Please enter a frinedly name", , "Problem")
         Else
-            ' Saves to the entry found by Settings.username, not UserIndex. If no entry matches,
-            ' nothing is written but the dialog still returns OK.
-            Dim idx As Short = Users.FindUserIndexByUserName(Settings.username)
+            ' Saves to the entry at UserIndex. If there is no such entry,
+            ' nothing is written and the dialog does not return OK.
+            Dim idx As Short = UserIndex
             If idx <> -1 Then
                 Users.UserList(idx).Name = txtFriendlyName.Text
                 Users.Write()
+                Me.DialogResult = DialogResult.OK
             End If
-            Me.DialogResult = DialogResult.OK
             Me.Close()
         End If
     End Sub

@@ -515,6 +515,36 @@ Public Class DeviceFormTests
     End Sub
 
     <Fact>
+    Public Sub LegacySettingsRenameTheChosenUser()
+        Dim main = OpenMain()
+        Try
+            Dim other = "yard" & Guid.NewGuid().ToString("N").Substring(0, 8) & "@farm.example"
+            Dialogs.OnShown(Of frmSettings)(Sub(settings)
+                                                Dialogs.OnShown(Of frmAddUser)(Sub(add)
+                                                                                   add.txtUsername.Text = other
+                                                                                   add.txtPassword.Text = "secret"
+                                                                                   add.txtFriendlyName.Text = "Office"
+                                                                                   add.btnOK.PerformClick()
+                                                                               End Sub)
+                                                settings.btnAddUser.PerformClick()
+                                                settings.drpUsers.SelectedIndex = Users.FindUserIndexByUserName(other)
+                                                Dialogs.OnShown(Of frmEditUser)(Sub(edit)
+                                                                                    edit.txtFriendlyName.Text = "Yard"
+                                                                                    edit.OK_Button.PerformClick()
+                                                                                End Sub)
+                                                settings.btnEditUser.PerformClick()
+                                                settings.btnCancel.PerformClick()
+                                            End Sub)
+            main.SettingsToolStripMenuItem.PerformClick()
+
+            Users.Read()
+            Assert.Equal("Yard", Users.UserList(Users.FindUserIndexByUserName(other)).Name)
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LimeProductIsAddedFromTheEditLimeProductsMenu()
         Dim main = OpenMain()
         Try
