@@ -137,10 +137,10 @@ Public Class frmEditZoneMap
             DeleteZoneButton.Visible = True
 
             SplitZonePanel.Controls.Remove(EndSplitTable)
-            NewPolygonButton.Controls.Remove(FinishPolygonTable)
-            EditZoneButton.Controls.Remove(SaveEditTable)
-            MergeZoneButton.Controls.Remove(ConfirmMergeTable)
-            DeleteZoneButton.Controls.Remove(ConfirmDeleteTable)
+            NewPolygonPanel.Controls.Remove(FinishPolygonTable)
+            EditZonePanel.Controls.Remove(SaveEditTable)
+            MergeZonePanel.Controls.Remove(ConfirmMergeTable)
+            DeleteZonePanel.Controls.Remove(ConfirmDeleteTable)
 
             SplitZoneButton.Enabled = True
             NewPolygonButton.Enabled = True
@@ -362,6 +362,11 @@ Public Class frmEditZoneMap
 
     Private Sub FinishPolygonButton_Click(sender As Object, e As EventArgs)
         Dim newPolygon As Integer
+
+        If ZoneMapHelper.SplitPointCount < 3 Then
+            MsgBox("A polygon needs at least three points.")
+            Return
+        End If
 
         newPolygon = ZoneMapHelper.AddNewPolygon(True)
 

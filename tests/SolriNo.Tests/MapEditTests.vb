@@ -324,6 +324,33 @@ Public Class MapEditTests
     End Sub
 
     <Fact>
+    Public Sub NewPolygonFinishedBeforeThreePointsAddsNoZone()
+        Dim c = OpenField(MapDTO.MapTypeEnum.WorkingBoundary)
+        Try
+            Dim zoneMap = MapBuilder.UploadZoneMap(c.Customer, c.Farm, c.Field, Halves())
+            c.View.UpdateJobGrid()
+            c.ClickIcon("EditIconColumn", zoneMap.Id)
+            Dim editor = SolriNo.My.MyProject.Forms.frmEditZoneMap
+
+            editor.NewPolygonButton.PerformClick()
+            ClickMap(c, 20, 20)
+            ClickMap(c, 40, 20)
+            Dim messages As New List(Of String)
+            Dialogs.AnswerMessageBox(DialogResult.OK, messages)
+            Dim finish = editor.NewPolygonPanel.Controls.OfType(Of TableLayoutPanel)().Single().Controls.OfType(Of Button)()
+            finish.Single(Function(b) b.Text = "Finish Polygon").PerformClick()
+            Assert.Equal("A polygon needs at least three points.", messages.Single())
+            Assert.Equal(2L, ZoneMapHelper.PolygonsCount)
+            ' Cancel leaves Add mode and takes the Finish/Cancel row away again.
+            finish.Single(Function(b) b.Text = "Cancel").PerformClick()
+            Assert.Empty(editor.NewPolygonPanel.Controls.OfType(Of TableLayoutPanel)())
+            editor.DiscardButton.PerformClick()
+        Finally
+            c.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ExportIconOnAZoneMapWritesItsShapefile()
         Dim c = OpenField(MapDTO.MapTypeEnum.WorkingBoundary)
         Try
