@@ -1130,7 +1130,6 @@ Public Class frmEnterPKResults
 
     Private Sub btnBuildMapsOnly_Click(sender As System.Object, e As System.EventArgs) Handles btnBuildMapsOnly.Click
 
-        Me.Cursor = Cursors.WaitCursor
 
 
         ' check to see if there is a null is the grid on each row.
@@ -1144,9 +1143,9 @@ Public Class frmEnterPKResults
                     ' CellEndEdit, so the range checks there do not apply to them. This loop is
                     ' the only gate for imported values, and it enforces just two rules: every P,
                     ' K, Mg and pH cell is numeric, and pH is not zero. The pH test sits inside
-                    ' the column loop, so it runs for each of the four columns of a row, and only
-                    ' after that column has passed IsNumeric.
-                    If Convert.ToSingle(gridResults.Rows(R).Cells(4).Value) = 0 Then
+                    ' the column loop and runs only for the pH column, after that column has
+                    ' passed IsNumeric.
+                    If C = 4 AndAlso Convert.ToSingle(gridResults.Rows(R).Cells(4).Value) = 0 Then
                         MsgBox("One of the pH values is zero, please check", , "Problem")
                         Exit Sub
                     End If
@@ -1174,6 +1173,8 @@ Public Class frmEnterPKResults
             MsgBox("Please select a sample job", , "Problem")
             Exit Sub
         End If
+
+        Me.Cursor = Cursors.WaitCursor
 
         ' Row R is saved under the sample reference R + 1 and copied into
         ' CustomerData.SampleResults(R). SampleResults must therefore hold at least as many
@@ -1217,8 +1218,6 @@ Public Class frmEnterPKResults
             Exit Sub
         End If
 
-        Me.Cursor = Cursors.WaitCursor
-
 
         ' check to see if there is a null is the grid on each row.
         For R = 0 To gridResults.Rows.Count - 1
@@ -1227,7 +1226,7 @@ Public Class frmEnterPKResults
                     MsgBox("One of the values are missing", , "Problem")
                     Exit Sub
                 Else
-                    If Convert.ToSingle(gridResults.Rows(R).Cells(4).Value) = 0 Then
+                    If C = 4 AndAlso Convert.ToSingle(gridResults.Rows(R).Cells(4).Value) = 0 Then
                         MsgBox("One of the pH values is zero, please check", , "Problem")
                         Exit Sub
                     End If
@@ -1255,6 +1254,8 @@ Public Class frmEnterPKResults
             MsgBox("Please select a sample job", , "Problem")
             Exit Sub
         End If
+
+        Me.Cursor = Cursors.WaitCursor
 
         ' This is the same save-then-copy step as in Build Maps Only, and it must also precede the
         ' Process* call.
@@ -1386,7 +1387,8 @@ Public Class frmEnterPKResults
     Private Sub btnImport_Click(sender As System.Object, e As System.EventArgs) Handles btnImport.Click
         ' "*.*" as the starting file name lets the user see every file type in the picker.
         openFile.FileName = "*.*"
-        openFile.DefaultExt = "txt|*.csv"
+        openFile.Filter = "CSV files (*.csv)|*.csv|All files (*.*)|*.*"
+        openFile.DefaultExt = "csv"
         If openFile.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
             Exit Sub
         End If
@@ -1395,7 +1397,7 @@ Public Class frmEnterPKResults
         If CSVData.ImportCSVLabData(openFile.FileName) Then
 
             ' A count mismatch only warns; the import still goes on. Rows are written from index 0
-            ' for every entry of CSVData.aey, whatever the number of grid rows.
+            ' for each entry of CSVData.aey that has a matching grid row.
             If CSVData.aey.Count <> CustomerData.SampleResults.Count Then
                 MsgBox("The number of results is different to your selected sample plan. The file contains " + CSVData.aey.Count.ToString + " results.")
             End If
@@ -1406,7 +1408,7 @@ Public Class frmEnterPKResults
             ' to them.
             If CSVData.FindLabColumns Then
                 'LabResultPColumn
-                For i = 0 To CSVData.aey.Count - 1
+                For i = 0 To Math.Min(CSVData.aey.Count, gridResults.Rows.Count) - 1
                     gridResults.Rows(i).Cells(1).Value = CSVData.aey(i).Values(CSVData.LabResultPColumn)
                     gridResults.Rows(i).Cells(2).Value = CSVData.aey(i).Values(CSVData.LabResultKColumn)
                     gridResults.Rows(i).Cells(3).Value = CSVData.aey(i).Values(CSVData.LabResultMgColumn)
