@@ -20,6 +20,8 @@ Public Class frmMain
 #Region "Private Fields"
     ' Whether or not the calling process is Visual Studio (True in designer, False at runtime)
     Dim isDesignMode = System.Diagnostics.Process.GetCurrentProcess().ProcessName = "devenv"
+    ' The map image last put on the clipboard.
+    Dim clipboardBitmap As Bitmap
 #End Region
 
 ''' <summary>
@@ -167,7 +169,7 @@ Public Sub New()
     End Sub
 
     Private Sub FileMenuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileMenuExit.Click
-        End
+        Me.Close()
     End Sub
 
     Private Sub FileMenuImportShapeVRT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -257,6 +259,10 @@ Public Sub New()
         gMap.DrawToBitmap(gMapBMP, gMapRec)
 
         Clipboard.SetImage(gMapBMP)
+        ' Under Mono the clipboard reads the bitmap when another program pastes, so it is kept
+        ' until the next copy replaces it.
+        If clipboardBitmap IsNot Nothing Then clipboardBitmap.Dispose()
+        clipboardBitmap = gMapBMP
 
         MsgBox("The map has been copied to the clipboard", MsgBoxStyle.OkOnly, "Done")
     End Sub
