@@ -293,9 +293,10 @@ Public Class frmMinMaxHistogram
             Dim lastValue As Double
             For i As Integer = 0 To numOfTenths - 1
                 ' Tenths bins are folded into whole units by the floor of their lower edge. An
-                ' entry is added only when the floor changes, and it is labelled with the unit
+                ' entry is added when the floor changes, and it is labelled with the unit
                 ' just finished. For example, zmin = 3.2 puts bins 0 to 7 (3.2 to 3.9) under floor
-                ' 3; at i = 8 the floor becomes 4, so an entry with value 3 is added.
+                ' 3; at i = 8 the floor becomes 4, so an entry with value 3 is added. The last
+                ' unit is added after the loop.
                 roundedValue = Math.Floor(zmin + (i / (10)))
                 If i = 0 Then lastValue = roundedValue
                 If roundedValue = lastValue Then
@@ -307,10 +308,14 @@ Public Class frmMinMaxHistogram
 
                     hi.count = runningCount
                     histall.Add(hi)
-                    runningCount = 0
+                    runningCount = hist(i)
                 End If
                 lastValue = roundedValue
             Next i
+            Dim lastHi As New Histogram()
+            lastHi.value = CInt(lastValue)
+            lastHi.count = runningCount
+            histall.Add(lastHi)
 
         Catch ex As Exception
             ' On any exception this returns Nothing, and the slider ranges below are not updated.
@@ -385,10 +390,14 @@ Public Class frmMinMaxHistogram
                     hi.value = CInt(roundedValue - 1)
                     hi.count = runningCount
                     histall.Add(hi)
-                    runningCount = 0
+                    runningCount = hist(i)
                 End If
                 lastValue = roundedValue
             Next i
+            Dim lastHi As New Histogram()
+            lastHi.value = CInt(lastValue)
+            lastHi.count = runningCount
+            histall.Add(lastHi)
 
         Catch ex As Exception
             Return Nothing
@@ -460,10 +469,14 @@ Public Class frmMinMaxHistogram
                     hi.value = CInt(roundedValue - 1)
                     hi.count = runningCount
                     histall.Add(hi)
-                    runningCount = 0
+                    runningCount = hist(i)
                 End If
                 lastValue = roundedValue
             Next i
+            Dim lastHi As New Histogram()
+            lastHi.value = CInt(lastValue)
+            lastHi.count = runningCount
+            histall.Add(lastHi)
 
         Catch ex As Exception
             Return Nothing
