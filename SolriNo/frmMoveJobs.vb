@@ -116,6 +116,9 @@ Public Class frmMoveJobs
     ''' </summary>
     Private Sub btnMove_Click(sender As Object, e As EventArgs) Handles btnMove.Click
         Dim state = CustomerStore.GetState
+        If SelectedCustomerGuid = "" OrElse SelectedFarmGuid = "" OrElse SelectedFieldGuid = "" Then
+            Exit Sub
+        End If
         Dim result As MsgBoxResult = MsgBox("Are you sure", MsgBoxStyle.YesNo, "Warning")
         If result = MsgBoxResult.Yes Then
             frmPleaseWait.ShowForm("Moving jobs")
