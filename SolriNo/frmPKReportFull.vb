@@ -227,7 +227,9 @@ Public Class frmPKReportFull
 
         ReportHelper.DrawCenterText(g, "Customer: " & CustomerName & "  -  Farm: " & FarmName & "  -  Field:" & FieldName & "  -  Sample Date:" & SamplePlanDate & "  -  Field Size (ha):" & FieldSize, 10, availableWidth / 2, 60, True)
 
-        g.DrawLine(New Pen(Color.Black, 2), 30, 85, availableWidth - 30, 85)
+        Using headerPen As New Pen(Color.Black, 2)
+            g.DrawLine(headerPen, 30, 85, availableWidth - 30, 85)
+        End Using
 
         Try
             Dim bmp As New Bitmap(FileHelper.DataFolder & "logo.png")
@@ -508,7 +510,9 @@ Public Class frmPKReportFull
 
             ' The X is rounded the same way as the label and the text, so all three line up on one
             ' column just right of the map image.
-            g.FillRectangle(New SolidBrush(Snap.colors(i)), CType(Convert.ToInt16(boxleft + boxwidth * 0.75), Single), boxtop + 20 + i * 15, 15, 15) ' This is the colour rectangle
+            Using legendBrush As New SolidBrush(Snap.colors(i))
+                g.FillRectangle(legendBrush, CType(Convert.ToInt16(boxleft + boxwidth * 0.75), Single), boxtop + 20 + i * 15, 15, 15) ' This is the colour rectangle
+            End Using
 
             ReportHelper.DrawLeftText(g, Snap.text(i).ToString, 7, Convert.ToInt16(boxleft + boxwidth * 0.75) + 20, boxtop + 20 + i * 15)
         Next
