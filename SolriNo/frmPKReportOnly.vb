@@ -81,7 +81,9 @@ Public Class frmPKReportOnly
         ReportHelper.DrawCenterText(g, "Nutrient Report", 24, CInt(availableWidth / 2), 0, True)
         ReportHelper.DrawCenterText(g, "Report Date: " & Now.ToShortDateString, 10, CInt(availableWidth / 2), 40, True)
         ReportHelper.DrawCenterText(g, "Customer: " & CustomerName & "  -  Farm: " & FarmName & "  -  Field:" & FieldName & "  -  Sample Date:" & SamplePlanDate & "  -  Field Size (ha):" & FieldSize, 10, CInt(availableWidth / 2), 60, True)
-        g.DrawLine(New Pen(Color.Black, 2), 30, 85, availableWidth - 30, 85)
+        Using headerPen As New Pen(Color.Black, 2)
+            g.DrawLine(headerPen, 30, 85, availableWidth - 30, 85)
+        End Using
 
 
         ' A missing or unreadable logo only leaves it out of the header instead of stopping the
@@ -192,7 +194,9 @@ Public Class frmPKReportOnly
         For i As Integer = 0 To legend.colors.Count - 1
             ' Legend swatches are 15 units tall, stacked from 20 below the map top, beside the map
             ' at 75% of the box width.
-            g.FillRectangle(New SolidBrush(legend.colors(i)), Convert.ToInt16(boxleft + boxwidth * 0.75), boxtop + 20 + i * 15, 15, 15)
+            Using swatchBrush As New SolidBrush(legend.colors(i))
+                g.FillRectangle(swatchBrush, Convert.ToInt16(boxleft + boxwidth * 0.75), boxtop + 20 + i * 15, 15, 15)
+            End Using
             ReportHelper.DrawLeftText(g, legend.text(i).ToString, 7, Convert.ToInt16(boxleft + boxwidth * 0.75) + 20, CInt(boxtop + 20 + i * 15))
         Next
     End Sub
@@ -327,7 +331,7 @@ Public Class frmPKReportOnly
 
     Private Sub btnNextPage_Click(sender As Object, e As EventArgs) Handles btnNextPage.Click
         ' The last valid StartPage is the page total minus one, which is PageNumber - 2.
-        If Me.PrintPreviewControl1.StartPage = Me.PageNumber - 1 Then Return
+        If Me.PrintPreviewControl1.StartPage >= Me.PageNumber - 2 Then Return
         Me.PrintPreviewControl1.StartPage += 1
         UpdatePageNumber()
     End Sub

@@ -390,7 +390,8 @@ Public Class frmPKSummaryReport
     '-----------------------------------------------------------------------------
     '   next page button click
     Private Sub btnNextPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNextPage.Click
-        If PrintPreviewControl1.StartPage <> PageNumber - 1 Then
+        ' The last valid StartPage is the page total minus one, which is PageNumber - 2.
+        If PrintPreviewControl1.StartPage < PageNumber - 2 Then
             PrintPreviewControl1.StartPage = PrintPreviewControl1.StartPage + 1
             UpdatePageNumber()
         End If

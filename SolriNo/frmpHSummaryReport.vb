@@ -277,7 +277,8 @@ Public Class frmpHSummaryReport
     End Sub
 
     Private Sub btnNextPage_Click(sender As System.Object, e As System.EventArgs) Handles btnNextPage.Click
-        If PrintPreviewControl1.StartPage = (PageNumber - 1) Then
+        ' The last valid StartPage is the page total minus one, which is PageNumber - 2.
+        If PrintPreviewControl1.StartPage >= (PageNumber - 2) Then
             Exit Sub
         Else
             PrintPreviewControl1.StartPage += 1
