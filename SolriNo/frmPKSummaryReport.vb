@@ -119,7 +119,9 @@ Public Class frmPKSummaryReport
         Dim pageCenter As Single = 1136
         ReportHelper.DrawCenterText(myGraphic, "Summary Report", 24, pageCenter / 2, 30, True)
         ReportHelper.DrawCenterText(myGraphic, "Report Date: " & Now.ToShortDateString, 10, pageCenter / 2, 70, True)
-        myGraphic.DrawLine(New Pen(Color.Black, 2), 30, 100, pageCenter - 30, 100)
+        Using headerPen As New Pen(Color.Black, 2)
+            myGraphic.DrawLine(headerPen, 30, 100, pageCenter - 30, 100)
+        End Using
         ' Any failure loading or drawing the logo is ignored, so a missing file just leaves the
         ' page without a logo.
         Try
@@ -163,11 +165,12 @@ Public Class frmPKSummaryReport
         'v.Loop elements of the list and draw them
         Dim startIndex As Short = 0
         Dim endIndex As Short = 0
-        ' Number of list entries each page steps through.
-        Dim lineCount As Short = 40
+        ' Number of list entries each page steps through: rows start at 220, 20 apart, and the
+        ' TOTAL row 20 below the last one, with its rule 18 under it, must stay on the page.
+        Dim lineCount As Short = CShort(Math.Max(1, Math.Floor((AreaWithoutMargins.Height - 260) / 20)))
 
         ' Page positions are counted over the whole list, not over matching rows. Rows for other
-        ' customers, farms or dates still use up slots, so a page can show fewer than 40 rows.
+        ' customers, farms or dates still use up slots, so a page can show fewer than lineCount rows.
         Dim rintContiue As Boolean = False
         ' loop either number of lines or total items 
         If ReportHistoryHelper.ReportpHList.Count < lineCount Then
@@ -175,7 +178,7 @@ Public Class frmPKSummaryReport
             endIndex = ReportHistoryHelper.ReportpHList.Count - 1
             rintContiue = False
         Else
-            ' Example with 95 entries: page 2 covers 40 to 79 and continues; page 3 covers 80 to
+            ' Example with 95 entries and 40 per page: page 2 covers 40 to 79 and continues; page 3 covers 80 to
             ' 119, which is cut to 94, and stops.
             startIndex = lineCount * (PageNumber - 1)
             endIndex = (lineCount * (PageNumber)) - 1
@@ -282,8 +285,10 @@ Public Class frmPKSummaryReport
         ReportHelper.DrawCenterText(myGraphic, LimeTotalYear1.ToString, 10, 900, currentRow, True)
         ReportHelper.DrawCenterText(myGraphic, LimeTotalYear2.ToString, 10, 1000, currentRow, True)
 
-        myGraphic.DrawLine(New Pen(Color.Black, 2), 50, currentRow - 2, 1100, currentRow - 2)
-        myGraphic.DrawLine(New Pen(Color.Black, 2), 50, currentRow + 18, 1100, currentRow + 18)
+        Using linePen As New Pen(Color.Black, 2)
+            myGraphic.DrawLine(linePen, 50, currentRow - 2, 1100, currentRow - 2)
+            myGraphic.DrawLine(linePen, 50, currentRow + 18, 1100, currentRow + 18)
+        End Using
 
         ' Only the page that reaches the end of the list gets the RTF TOTAL row.
         If endIndex = ReportHistoryHelper.ReportpHList.Count - 1 Then
@@ -294,8 +299,8 @@ Public Class frmPKSummaryReport
             myRtfBoundary(0, rtfRow).AppendText("TOTAL")
             myRtfBoundary(1, rtfRow).AppendText(Math.Round(BoundarySizeTotal, 3).ToString)
 
-            myRtfBoundary(6, rtfRow).AppendText(Math.Round(LimeTotalYear1 / 1000, 1).ToString)
-            myRtfBoundary(7, rtfRow).AppendText(Math.Round(LimeTotalYear2 / 1000, 1).ToString)
+            myRtfBoundary(6, rtfRow).AppendText(Math.Round(LimeTotalYear1, 1).ToString)
+            myRtfBoundary(7, rtfRow).AppendText(Math.Round(LimeTotalYear2, 1).ToString)
         End If
 
 
