@@ -23,6 +23,10 @@ Public Class frmRestoreData
 
 
         Dim localstoragefolder As String = lblOutput.Text
+        If Not IO.Directory.Exists(localstoragefolder) Then
+            MessageBox.Show("Choose a root folder first.")
+            Return
+        End If
         ' Both folders are emptied on every run, so output holds only this run's files.
         FileHelper.DeleteAllFilesFromDirectory(localstoragefolder)
         FileHelper.DeleteAllFilesFromDirectory(lblRoot.Text + "\ProcessedGUIDs\")
@@ -39,6 +43,8 @@ Public Class frmRestoreData
         ' Files that fail to load are skipped and do not advance the bar.
         ProgressBar1.Maximum = xmlfiles.Count
         Dim progress As Integer = 0
+        btnStart.Enabled = False
+        btnCancel.Enabled = False
 
         For i = 0 To xmlfiles.Count - 1
 
@@ -74,6 +80,8 @@ Public Class frmRestoreData
             End If
 
         Next
+        btnStart.Enabled = True
+        btnCancel.Enabled = True
 
         'now do removal of duplicate boundaries
         Dim acre8boundaries() As String
@@ -176,7 +184,7 @@ Public Class frmRestoreData
         If val = "" Then
             Return 0
         End If
-        Return Convert.ToDouble(val)
+        Return Convert.ToDouble(val, Globalization.CultureInfo.InvariantCulture)
     End Function
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
