@@ -40,6 +40,9 @@ Public Class frmSelectJobToReRunReport
     End Sub
 
     Private Sub btnShowReport_Click(sender As Object, e As EventArgs) Handles btnShowReport.Click
+        If drpSamplePlan.SelectedItem Is Nothing Then
+            Exit Sub
+        End If
         ' The file names are stored on the record before any local paths are built from them.
         ReportHistoryHelper.ReportpHList(SelectedReportRecord).pHFilename = BBCoreWSHelper.GetFilenameForJob(ReportHistoryHelper.ReportpHList(SelectedReportRecord).phJobId)
         ReportHistoryHelper.ReportpHList(SelectedReportRecord).LimeFilename = BBCoreWSHelper.GetFilenameForJob(ReportHistoryHelper.ReportpHList(SelectedReportRecord).LimeJobId)
@@ -72,6 +75,9 @@ Public Class frmSelectJobToReRunReport
 
         Snapshot.CreateSnapshotFromPWXMLUsingMercator(origAppPhFileName, origAppSampleFileName, 1000, 1000, False, "pH", Color.AliceBlue, "", Nothing)
         Snapshot.CreateSnapshotFromPWXMLUsingMercator(origAppLimeFileName, "", 1000, 1000, False, "Lime", Color.AliceBlue, "", Nothing)
+        If Not String.IsNullOrEmpty(ReportHistoryHelper.ReportpHList(SelectedReportRecord).LimeFilename2) Then
+            Snapshot.CreateSnapshotFromPWXMLUsingMercator(origAppLimeFileName2, "", 1000, 1000, False, "Lime", Color.AliceBlue, "", Nothing)
+        End If
 
         Dim SIFileName1 As String = Snapshot.SnapShotFileNameFromFilename(origAppPhFileName)
         Dim SIFileName2 As String = Snapshot.SnapShotFileNameFromFilename(origAppLimeFileName)
