@@ -171,9 +171,8 @@ Public Class frmSettingsScoutDevice
         CustomerData.ScoutDeviceSettings.VehicleName = drpVehicleName.Text
         CustomerData.ScoutDeviceSettings.OperatorName = drpOperator.Text
         CustomerData.ScoutDeviceSettings.JobType = drpJobType.Text
-        ' An implement must be selected. With none, SelectedItem is Nothing and reading Name
-        ' throws.
-        CustomerData.ScoutDeviceSettings.ImplementName = DirectCast(drpImplementName.SelectedItem, Implement).Name
+        ' With no implement selected, SelectedItem is Nothing and an empty name is stored.
+        CustomerData.ScoutDeviceSettings.ImplementName = If(drpImplementName.SelectedItem Is Nothing, "", DirectCast(drpImplementName.SelectedItem, Implement).Name)
         CustomerData.ScoutDeviceSettings.ImplementWidth = Convert.ToDouble(txtWidth.Text)
         CustomerData.ScoutDeviceSettings.Switch1MasterSwitch = chkMasterSwitch.Checked
         ' This is whole seconds only. "30.5" throws rather than rounding.

@@ -263,6 +263,33 @@ Public Class DeviceFormTests
     End Sub
 
     <Fact>
+    Public Sub ScoutSettingsAreSavedWithNoImplementChosen()
+        Dim main = OpenMain()
+        Try
+            Dim guid = NewDevice("Scout 2")
+            Dialogs.OnShown(Of frmDisplayDeviceStatus)(Sub(status)
+                                                           Dialogs.OnShown(Of frmSettingsScoutDevice)(Sub(scout)
+                                                                                                          scout.txtWidth.Text = "12"
+                                                                                                          scout.txtPulse1RateCal.Text = "100"
+                                                                                                          scout.txtPulse2RateCal.Text = "100"
+                                                                                                          scout.txtOffsetLeftRight.Text = "0"
+                                                                                                          scout.txtOffsetFrontBack.Text = "0"
+                                                                                                          scout.btnSave.PerformClick()
+                                                                                                      End Sub)
+                                                           status.btnScoutSettings.PerformClick()
+                                                           status.btnClose.PerformClick()
+                                                       End Sub)
+            Menu(main, "ToolsMenuDisplayDeviceStatus_Click")
+
+            Dim saved = BBCoreWSHelper.ReadScoutSettings(guid)
+            Assert.Equal("", saved.ImplementName)
+            Assert.Equal(12.0, saved.ImplementWidth, 3)
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DeviceLogsAreListedNewestFirstShownAndDeleted()
         Dim main = OpenMain()
         Try
