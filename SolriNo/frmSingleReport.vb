@@ -83,7 +83,9 @@ Public Class frmSingleReport
         ' differ across midnight.
         DrawCenterText(e.Graphics, "Report Date: " & Now().ToShortDateString, 10, pageWidth / 2, 70, True)
 
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), 30, 100, pageWidth - 10, 100)
+        Using linePen As New Pen(Color.Black, 2)
+            e.Graphics.DrawLine(linePen, 30, 100, pageWidth - 10, 100)
+        End Using
 
         Try
             ' A missing or unreadable logo leaves the header without it instead of stopping the
@@ -252,7 +254,9 @@ Public Class frmSingleReport
         limelegend.ReadLegend(limelegend.LegendFileNameFromFilename(LimeFilename))
         DrawLeftText(g, "kg/ha", 7, 310, boxtop + 5)
         For l As Integer = 0 To limelegend.colors.Count - 1
-            g.FillRectangle(New SolidBrush(limelegend.colors(l)), 300, boxtop + 20 + (l * 12), 12, 12)
+            Using swatchBrush As New SolidBrush(limelegend.colors(l))
+                g.FillRectangle(swatchBrush, 300, boxtop + 20 + (l * 12), 12, 12)
+            End Using
             DrawLeftText(g, limelegend.text(l).ToString, 7, 320, boxtop + 20 + (l * 12))
         Next
     End Sub
@@ -265,7 +269,9 @@ Public Class frmSingleReport
         Dim phlegend As New SnapshotLegend(False)
         phlegend.ReadLegend(phlegend.LegendFileNameFromFilename(phFilename))
         For l As Integer = 0 To phlegend.colors.Count - 1
-            g.FillRectangle(New SolidBrush(phlegend.colors(l)), 300, boxtop + 10 + (l * 14), 14, 14)
+            Using swatchBrush As New SolidBrush(phlegend.colors(l))
+                g.FillRectangle(swatchBrush, 300, boxtop + 10 + (l * 14), 14, 14)
+            End Using
             DrawLeftText(g, phlegend.text(l).ToString, 7, 320, boxtop + 10 + (l * 14))
         Next
     End Sub
