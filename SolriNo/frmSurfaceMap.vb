@@ -9,6 +9,7 @@ Public Class frmSurfaceMap
     Public dialog As ModalHelper = New ModalHelper(Me) With {.anchorScope = frmMain.MainLayout1.mainView}
     Private Sub frmSurfaceMap_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Dim f As Field = CustomerStore.GetState().selectedField
+        RemoveHandler MapHelper.SurfaceMap.MouseMove, AddressOf Map_MouseMove
         AddHandler MapHelper.SurfaceMap.MouseMove, AddressOf Map_MouseMove
         Panel1.Controls.Add(MapHelper.SurfaceMap)
         MapHelper.SurfaceMap.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
@@ -87,6 +88,7 @@ Public Class frmSurfaceMap
     ''' per job in list order.
     ''' </summary>
     Private Sub drpJobs_SelectedIndexChanged(sender As Object, e As EventArgs) Handles drpJobs.SelectedIndexChanged
+        If drpJobs.SelectedIndex < 0 Then Exit Sub
         Dim strTempFile As String
         strTempFile = CustomerData.Jobs(drpJobs.SelectedIndex).XMLFilename
         WebSync.CheckLocalFileAndDownload(strTempFile, False)
@@ -107,6 +109,7 @@ Public Class frmSurfaceMap
         End If
     End Sub
     Private Sub drpColumns_SelectedIndexChanged(sender As Object, e As EventArgs) Handles drpColumns.SelectedIndexChanged
+        If drpColumns.SelectedIndex < 0 Then Exit Sub
         Dim strTempFile As String
         strTempFile = CustomerData.Jobs(drpJobs.SelectedIndex).XMLFilename
         WebSync.CheckLocalFileAndDownload(strTempFile, False)
@@ -143,8 +146,9 @@ Public Class frmSurfaceMap
         ' The child process inherits this working directory, so the relative "gstat.cmd" argument
         ' resolves inside GStatFolder.
         ChDir(FileHelper.GStatFolder)
-        Call launchWithoutShellExec("gstat.exe", "gstat.cmd")
-        SurfaceMapHelper.GStatReadResults()
+        If launchWithoutShellExec("gstat.exe", "gstat.cmd") Then
+            SurfaceMapHelper.GStatReadResults()
+        End If
     End Sub
     ''' <summary>
     ''' WaitForExit blocks the calling thread until the process ends. Returns False only when
