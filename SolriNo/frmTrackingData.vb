@@ -73,6 +73,7 @@ Public Class frmTrackingData
                     End If
                 End If
             Catch ex As Exception
+                grdInfo.Rows.Add({"Error", ex.Message})
 
             End Try
         End If
