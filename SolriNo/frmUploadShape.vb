@@ -54,11 +54,11 @@ Public Class frmUploadShape
         proUpload.PerformStep()
         cnt += 1
         ' The .shx and .dbf are looked for beside the .shp under the same base name.
-        BBCoreWSHelper.UploadFileToDeviceFolder(shps(i).Replace("shp", "shx"), fname.Replace("shp", "shx"), "shapevrt", SelectedDeviceGuid)
+        BBCoreWSHelper.UploadFileToDeviceFolder(System.IO.Path.ChangeExtension(shps(i), "shx"), System.IO.Path.ChangeExtension(fname, "shx"), "shapevrt", SelectedDeviceGuid)
         proUpload.Value = cnt
         proUpload.PerformStep()
         cnt += 1
-        BBCoreWSHelper.UploadFileToDeviceFolder(shps(i).Replace("shp", "dbf"), fname.Replace("shp", "dbf"), "shapevrt", SelectedDeviceGuid)
+        BBCoreWSHelper.UploadFileToDeviceFolder(System.IO.Path.ChangeExtension(shps(i), "dbf"), System.IO.Path.ChangeExtension(fname, "dbf"), "shapevrt", SelectedDeviceGuid)
         proUpload.Value = cnt
         proUpload.PerformStep()
         cnt += 1
