@@ -80,7 +80,9 @@ Public Class frmpHSummaryReport
         Dim NewWidth As Single = 793 'A4 paper width in pixels
         ReportHelper.DrawCenterText(canvas, "Summary Report", 24, NewWidth / 2, 30, True)
         ReportHelper.DrawCenterText(canvas, "Report Date: " & Now.ToShortDateString, 10, NewWidth / 2, 70, True)
-        canvas.DrawLine(New Pen(Color.Black, 2), 30, 100, NewWidth - 30, 100)
+        Using headerPen As New Pen(Color.Black, 2)
+            canvas.DrawLine(headerPen, 30, 100, NewWidth - 30, 100)
+        End Using
         'add the image
         Try
             ' Any failure loading or drawing the logo is swallowed by the empty Catch, so the
@@ -133,7 +135,7 @@ Public Class frmpHSummaryReport
         Else
             StartPos = Population * (PageNumber - 1)
             EndPos = (Population * PageNumber) - 1
-            If EndPos > ReportHistoryHelper.ReportpHList.Count - 1 Then
+            If EndPos >= ReportHistoryHelper.ReportpHList.Count - 1 Then
                 EndPos = ReportHistoryHelper.ReportpHList.Count - 1
                 IsContinuing = False
             Else
@@ -187,8 +189,10 @@ Public Class frmpHSummaryReport
         ReportHelper.DrawLeftBoldText(canvas, "TOTAL Tonnes", 10, 350, nextLine)
         ReportHelper.DrawLeftBoldText(canvas, LimeTotalYear1.ToString, 10, 575, nextLine)
         ReportHelper.DrawLeftBoldText(canvas, LimeTotalYear2.ToString, 10, 650, nextLine)
-        canvas.DrawLine(New Pen(Color.Black, 2), 320, nextLine - 2, 700, nextLine - 2)
-        canvas.DrawLine(New Pen(Color.Black, 2), 320, nextLine + 18, 700, nextLine + 18)
+        Using totalPen As New Pen(Color.Black, 2)
+            canvas.DrawLine(totalPen, 320, nextLine - 2, 700, nextLine - 2)
+            canvas.DrawLine(totalPen, 320, nextLine + 18, 700, nextLine + 18)
+        End Using
 
         ' The TOTAL row goes into the table only on the page that reaches the end of the list.
         If EndPos = ReportHistoryHelper.ReportpHList.Count - 1 Then
