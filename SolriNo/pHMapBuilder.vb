@@ -25,6 +25,7 @@ Public Class pHMapBuilder
         ' The contour step writes the .grd next to this XML. BuildLimeFrompHMapGrid later finds
         ' that file by swapping the extension.
         CreatepHMapGrid(boundaryFilename, sampleXMLFilename, FileHelper.TempFolder & mapXMLFilename)
+        If Not IO.File.Exists(FileHelper.TempFolder & baseMapFilename & ".leg") Then Return Nothing
 
         'return all 4 filenames that make up the map
         Dim mapFilenames As New List(Of String)
@@ -55,6 +56,7 @@ Public Class pHMapBuilder
         Dim baseMapFilename As String = CreateXMLFilenameWithoutExtention(farm, field, "Contour", "pH")
         Dim mapXMLFilename As String = baseMapFilename & ".xml"
         CreatepHMapZone(sampleResults, sampleXMLFilename, zoneFilename, FileHelper.TempFolder & mapXMLFilename)
+        If Not IO.File.Exists(FileHelper.TempFolder & baseMapFilename & ".leg") Then Return Nothing
 
         'return all 3 filenames that make up the map
         Dim mapFilenames As New List(Of String)
@@ -140,6 +142,7 @@ Public Class pHMapBuilder
     ''' </summary>
     Private Shared Function BuildColourFile(colourFilename As String) As Integer?
         Dim pHBandValues = ReadpHColourValues()
+        If pHBandValues Is Nothing Then Return Nothing
 
         'clear out existing colour ranges before we write new ones
         ColorRanges.ColorRangeList.Clear()
@@ -201,6 +204,7 @@ Public Class pHMapBuilder
     Private Shared Sub CreatepHMapGrid(boundaryXMLfilename As String, sampleXMLFilename As String, outputXMLFilename As String)
         Dim colorFileName = FileHelper.TempFolder & "colors.txt"
         Dim pHBands As Integer? = BuildColourFile(colorFileName)
+        If pHBands Is Nothing Then Return
 
         Dim PWGrid As New PWContour
         PWGrid.BoundaryFile = boundaryXMLfilename
@@ -281,11 +285,11 @@ Public Class pHMapBuilder
             'So, the pH values are shfted half a band down to give a range
             If i = 0 Then
                 Dim nextPHBand = phBandValues(i + 1)
-                lowerpHValue = Math.Round((pHBand.Value))
+                lowerpHValue = Math.Round((pHBand.Value - 0.05), 2)
                 upperpHValue = 10.0
             ElseIf i <> phBandValues.Count - 1 Then
                 Dim nextPHBand = phBandValues(i + 1)
-                lowerpHValue = Math.Round((pHBand.Value), 2)
+                lowerpHValue = Math.Round((pHBand.Value - 0.05), 2)
                 upperpHValue = lastUpperPhValue - 0.01
             Else
                 lowerpHValue = 0
@@ -306,6 +310,7 @@ Public Class pHMapBuilder
         ' The band list is read here to colour the zones, and the colour file below is still built
         ' because the legend is taken from it.
         Dim pHBandValues = ReadpHColourValues()
+        If pHBandValues Is Nothing Then Return
 
         'create the colour file as reference
         Dim colorFileName = FileHelper.TempFolder & "colors.txt"
@@ -357,8 +362,7 @@ Public Class pHMapBuilder
     ''' </summary>
     Public Shared Function BuildLimeForGridResults(customer As CustomerDTO, farm As FarmDTO, field As FieldDTO, pHMap As MapDTO, vrTemplate As VRTemplateDTO) As List(Of LimeJobSummaryData)
         Dim boundaryMaps = MapHandler.GetAllWorkingBoundariesForField(customer, field)
-        ' An empty boundary list passes this check; First needs at least one boundary.
-        If boundaryMaps Is Nothing Then Return Nothing
+        If boundaryMaps Is Nothing OrElse boundaryMaps.Count = 0 Then Return Nothing
         Dim boundaryFilename = APIFileIO.GetXMLFilenameForMap(boundaryMaps.First)
         Dim pHFilename = APIFileIO.GetXMLFilenameForMap(pHMap)
         BuildLimeForGridResults = BuildLimeFrompHMapGrid(customer, field, boundaryFilename, pHFilename, vrTemplate, boundaryMaps.First)
@@ -366,7 +370,7 @@ Public Class pHMapBuilder
 
     Public Shared Function BuildLimeForZoneResults(customer As CustomerDTO, farm As FarmDTO, field As FieldDTO, pHMap As MapDTO, vrTemplate As VRTemplateDTO) As List(Of LimeJobSummaryData)
         Dim boundaryMaps = MapHandler.GetAllWorkingBoundariesForField(customer, field)
-        If boundaryMaps Is Nothing Then Return Nothing
+        If boundaryMaps Is Nothing OrElse boundaryMaps.Count = 0 Then Return Nothing
         Dim boundaryFilename = APIFileIO.GetXMLFilenameForMap(boundaryMaps.First)
         Dim pHFilename = APIFileIO.GetXMLFilenameForMap(pHMap)
         BuildLimeForZoneResults = BuildLimeFrompHMapZone(customer, field, boundaryFilename, pHFilename, vrTemplate)
