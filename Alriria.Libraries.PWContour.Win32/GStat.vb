@@ -159,6 +159,7 @@ Module GStat
             strw.Close()
         Else
             strw.Close()
+            Return False
         End If
 
         ' The cell size is 1.25% of the shorter side of the padded box, rounded to whole map
@@ -228,6 +229,7 @@ Module GStat
             strw.Close()
         Else
             strw.Close()
+            Return False
         End If
 
         If (GridMaxX - GridMinX) * 0.5 / 100 < (GridMaxY - GridMinY) * 0.5 / 100 Then
@@ -286,6 +288,7 @@ Module GStat
         Dim gridy As Double
         Dim strw As StreamWriter
         Dim lngGLI As Integer
+        Dim lngColumns As Integer
 
         Try
             strw = New StreamWriter("samples.txt")
@@ -296,10 +299,14 @@ Module GStat
         Try
             GridData.GlnColumnCount = 0
             GridData.GlnRowCount = 0
-            lngGLI = 0
+            ' The flags take GlardV's index, column + row * column count, so count the columns first.
+            For gridx = GridMinX To GridMaxX Step GridSize
+                lngColumns = lngColumns + 1
+            Next
             For gridx = GridMinX To GridMaxX Step GridSize
                 GridData.GldColumnCoord(GridData.GlnColumnCount) = Math.Round(gridx, 0)
                 GridData.GlnColumnCount = GridData.GlnColumnCount + 1
+                lngGLI = GridData.GlnColumnCount - 1
 
                 For gridy = GridMinY To GridMaxY Step GridSize
                     If gridx = GridMinX Then
@@ -315,7 +322,7 @@ Module GStat
                     Else
                         GridData.GlarnInB(lngGLI) = False
                     End If
-                    lngGLI = lngGLI + 1
+                    lngGLI = lngGLI + lngColumns
                 Next
             Next
         Catch ex As Exception
@@ -357,6 +364,7 @@ Module GStat
         Try
             strW = New StreamWriter(strCSVoutput)
         Catch ex As Exception
+            strR.Close()
             Return False
         End Try
 
@@ -395,6 +403,7 @@ Module GStat
 
         BuildColourSchemeOnResult(colorrangefilename)
 
+        Return True
     End Function
 
     Public Function launchWithoutShellExec(ByVal filename As String, ByVal Args As String) As Boolean
@@ -681,13 +690,13 @@ Module GStat
             End If
         Next
 
-        jump = (FiltMaxZ - FiltMinZ) / ColourCount
+        jump = (GridData.MaxZ - GridData.MinZ) / ColourCount
         ReDim Colours(ColourCount)
         ReDim Range(ColourCount)
         Range(0) = GridData.MinZ
 
         For i = 1 To ColourCount
-            Range(i) = FiltMinZ + jump * i
+            Range(i) = GridData.MinZ + jump * i
         Next
     End Sub
 
@@ -796,10 +805,13 @@ Module GStat
                     myHistogram.value = presentEntry - 1
                     myHistogram.count = sum
                     HistList.Add(myHistogram)
-                    sum = 0
+                    sum = arp(loopa)
                 End If
                 lastEntry = presentEntry
             Next
+            myHistogram.value = lastEntry
+            myHistogram.count = sum
+            HistList.Add(myHistogram)
         Catch ex As Exception
         End Try
 

@@ -69,6 +69,8 @@ Public Class GriddingTests
             Assert.True(If(kriging, contour.GStatRun(dir), contour.GStatRunInverseDistance(dir)))
             Assert.Contains(If(kriging, "Sph(800)", "idp = 4.0"), File.ReadAllText(Path.Combine(dir, "gstat.cmd")))
             CheckSurface(ReadColumns(Path.Combine(dir, "result.txt"), 1), ReadColumns(Path.Combine(dir, "data.txt"), 0))
+            ' Kriging's filter keeps the samples of the top whole-number bin (7.0).
+            If kriging Then Assert.Contains(7.0, ReadColumns(Path.Combine(dir, "data.txt"), 0).Select(Function(s) s(2)))
             Assert.True(File.Exists(contour.OutputFile))
         Next
     End Sub
