@@ -59,8 +59,8 @@ Module GridData
     'store coordinates (x,y,z,w,v) and internal boolean (due to duplicate values) as arrays
     Public GlardX(1000000) As Double 'Columns
     ''' <summary>
-    ''' Each of these arrays holds indexes 0 to 1000000, so a job with more points than that
-    ''' runs past their ends.
+    ''' Each of these arrays starts with indexes 0 to 1000000; ReadDataFile enlarges them
+    ''' when a job has more points than that.
     ''' </summary>
     Public GlardY(1000000) As Double 'Rows
     Public GlardZ(1000000) As Double
@@ -81,7 +81,7 @@ Module GridData
     '-------------------------------------------------------------
     Public Function ReadDataFile(ByVal filename As String, ByVal ColName As String, ByVal FiltPercentage As Double, ByVal ColCount As Integer) As Boolean
         Dim xmlEngine As New PWXML.Win32.PWXML
-        Dim IndexCol, Cnt, PntvalCount As Integer
+        Dim IndexCol, Cnt, PntvalCount, KeptCount As Integer
         Dim Mapx, Mapy As Double
 
         ' Stored before loading so the column match below and BuildColourSchemeOnResult read
@@ -125,8 +125,19 @@ Module GridData
                 ' 100. Above 50 percent LowerZ passes UpperZ and no point is kept.
                 UpperZ = MaxZ - (RangeZ * (GStat.FilterPercentage / 100))
 
-                ' Kept points stay at their own index, so skipped indexes keep whatever those
-                ' slots held before; the first kept point fixes the UTM zone if none is set.
+                If xmlEngine.PWXMLPointValues.PointValuesCount > GlardX.Length Then
+                    ReDim Preserve GlardX(xmlEngine.PWXMLPointValues.PointValuesCount - 1)
+                    ReDim Preserve GlardY(xmlEngine.PWXMLPointValues.PointValuesCount - 1)
+                    ReDim Preserve GlardZ(xmlEngine.PWXMLPointValues.PointValuesCount - 1)
+                    ReDim Preserve GlardW(xmlEngine.PWXMLPointValues.PointValuesCount - 1)
+                    ReDim Preserve GlardV(xmlEngine.PWXMLPointValues.PointValuesCount - 1)
+                    ReDim Preserve GlarnInB(xmlEngine.PWXMLPointValues.PointValuesCount - 1)
+                    ReDim Preserve GlarnT(xmlEngine.PWXMLPointValues.PointValuesCount - 1)
+                End If
+
+                ' Kept points are packed from index 0 in file order; the first kept point
+                ' fixes the UTM zone if none is set.
+                KeptCount = 0
                 For PntvalCount = 0 To xmlEngine.PWXMLPointValues.PointValuesCount - 1
                     If (xmlEngine.PWXMLPointValues.PointValues(PntvalCount).Values(IndexCol) >= LowerZ And _
                         xmlEngine.PWXMLPointValues.PointValues(PntvalCount).Values(IndexCol) <= UpperZ) Then
@@ -134,17 +145,18 @@ Module GridData
                         'Convert Lat/Lon into Easting/Northing
                         ConvertGPSToMap(xmlEngine.PWXMLPointValues.PointValues(PntvalCount).Point.Longitude, xmlEngine.PWXMLPointValues.PointValues(PntvalCount).Point.Latitude, Mapx, Mapy)
 
-                        GlardX(PntvalCount) = Mapx
-                        GlardY(PntvalCount) = Mapy
-                        GlardZ(PntvalCount) = xmlEngine.PWXMLPointValues.PointValues(PntvalCount).Values(IndexCol)
+                        GlardX(KeptCount) = Mapx
+                        GlardY(KeptCount) = Mapy
+                        GlardZ(KeptCount) = xmlEngine.PWXMLPointValues.PointValues(PntvalCount).Values(IndexCol)
+                        KeptCount += 1
 
                     End If
                 Next
 
 
-                ' Counts every point in the file, kept or not, so
-                ' CalculateMinMaxPointsCoordinates also scans the skipped slots.
-                GlnCount = xmlEngine.PWXMLPointValues.PointValuesCount
+                ' Counts only the kept points, so
+                ' CalculateMinMaxPointsCoordinates scans just those slots.
+                GlnCount = KeptCount
                 GStat.BuildColourSchemeOnResult("") 'just use the itsName from GStat as there's no Point Value file
 
                 Return True
@@ -160,7 +172,7 @@ Module GridData
     '--------------------------------------------------------------
     'Calculating the maximum distance between two poitns in the grid
     '--------------------------------------------------------------
-    Public Sub CalculateMaxDistance(ByVal dD As Double)
+    Public Sub CalculateMaxDistance(ByRef dD As Double)
         ' Diagonal of the bounding box; for example a 300 by 400 extent gives 500.
         dD = Sqrt((dXMax - dXMin) * (dXMax - dXMin) + (dYMax - dYMin) * (dYMax - dYMin))
     End Sub
