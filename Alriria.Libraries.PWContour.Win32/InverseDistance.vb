@@ -130,11 +130,11 @@ Module InverseDistance
         '
         Dim nResult As Integer
         nResult = InvDstCreate
-        ' Not is bitwise on an Integer, so this branch runs for every result except -1. Res is
-        ' never assigned, so the function returns 0 here.
-        If Not nResult Then
+        ' Only a zero result means success. Res is never assigned, so the function returns 0
+        ' here.
+        If nResult = 0 Then
             InitInvGridding = Res
-        ElseIf nResult = -1 Then
+        Else
             InitInvGridding = INVDIST_ERROR_CANT_CREATE_OBJECT
         End If
         ' Needed so the success path does not fall through into ErrorHandler.

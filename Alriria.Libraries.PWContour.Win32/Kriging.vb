@@ -126,7 +126,7 @@ Module Kriging
 
     ''' <summary>
     ''' Resets GridData for a new run and creates the native kriging object. GlnCount is zeroed, so
-    ''' points must be read afterwards. Returns 0 on success, 1 when creation returns -1, and 2 when
+    ''' points must be read afterwards. Returns 0 on success, 1 when creation fails, and 2 when
     ''' the DLL or entry point cannot be reached.
     ''' </summary>
     Public Function InitKrigingGridding(ByVal ColumnCount As Integer, ByVal RowCount As Integer) As Integer
@@ -149,12 +149,11 @@ Module Kriging
 
         Dim nResult As Integer
         nResult = KrigingCreate        'create the kriging object.
-        ' Not is bitwise on an Integer, so every result except -1 takes this branch and returns 0.
-        ' Both branches exit, so neither reaches ErrorHandler.
-        If Not nResult Then
+        ' Only a zero result means success. Both branches exit, so neither reaches ErrorHandler.
+        If nResult = 0 Then
             InitKrigingGridding = Res
             Exit Function
-        ElseIf nResult = -1 Then
+        Else
             InitKrigingGridding = KRIGING_ERROR_CANT_CREATE_OBJECT
             Exit Function
         End If
