@@ -279,6 +279,7 @@ Public Class PWContour
         Dim OldPath As String
         OldPath = CurDir()
         ChDir(ServerPath)
+        Try
 
         If GStat.ReadBoundaryXML(_BoundaryFile) = False Then
             ChDir(OldPath)
@@ -323,7 +324,9 @@ Public Class PWContour
         ChDir(OldPath)
         GStatRun = True
 
-
+        Finally
+            ChDir(OldPath)
+        End Try
     End Function
 
     ''' <summary>
@@ -335,6 +338,7 @@ Public Class PWContour
         Dim OldPath As String
         OldPath = CurDir()
         ChDir(ServerPath)
+        Try
 
         If GStat.ReadBoundaryXML(_BoundaryFile) = False Then
             ChDir(OldPath)
@@ -368,7 +372,9 @@ Public Class PWContour
         ChDir(OldPath)
         GStatRunInverseDistance = True
 
-
+        Finally
+            ChDir(OldPath)
+        End Try
     End Function
 
     ''' <summary>
