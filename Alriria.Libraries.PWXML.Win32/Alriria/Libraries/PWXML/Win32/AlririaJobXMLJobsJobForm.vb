@@ -117,7 +117,7 @@ Public Class AlririaJobXMLJobsJobFormFormItem
     ''' Choice entries go under an items wrapper as itemName children, and Nothing entries are
     ''' skipped.
     ''' </summary>
-    <System.Xml.Serialization.XmlArrayAttribute(Order:=5), _
+    <System.Xml.Serialization.XmlArrayAttribute(), _
      System.Xml.Serialization.XmlArrayItemAttribute("itemName", IsNullable:=False)> _
     Public Property items() As List(Of String)
         Get
