@@ -30,7 +30,7 @@ Public Class AlririaJobXMLJobsJobOperator
     ''' This is written as an operatorlist wrapper with one item child per string. Nothing entries
     ''' are skipped rather than written as nil items.
     ''' </summary>
-    <System.Xml.Serialization.XmlArrayAttribute(Order:=1), _
+    <System.Xml.Serialization.XmlArrayAttribute(), _
      System.Xml.Serialization.XmlArrayItemAttribute("item", IsNullable:=False)> _
     Public Property operatorlist() As List(Of String)
         Get
