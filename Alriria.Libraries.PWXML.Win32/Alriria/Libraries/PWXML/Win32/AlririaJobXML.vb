@@ -35,8 +35,6 @@ Public Class AlririaJobXML
         Dim lineItems As New XmlAttributes
         lineItems.XmlElements.Add(New XmlElementAttribute("point", GetType(AlririaJobXMLJobsJobRecordsPolyLinePointsPoint)))
         xmlOverrides.Add(GetType(AlririaJobXMLJobsJobRecordsPolyLinePoints), "Items", lineItems)
-        ' The generated Order values stand on some members of a class only, which the serializer
-        ' refuses; these lists are described here without them.
         AddArray(xmlOverrides, GetType(AlririaJobXMLJobsJobVehicle), "vehiclelist", "item")
         AddArray(xmlOverrides, GetType(AlririaJobXMLJobsJobOperator), "operatorlist", "item")
         AddArray(xmlOverrides, GetType(AlririaJobXMLJobsJobFormFormItem), "items", "itemName")

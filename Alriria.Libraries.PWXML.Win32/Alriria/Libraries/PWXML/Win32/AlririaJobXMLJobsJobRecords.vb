@@ -14,6 +14,11 @@ Public Class AlririaJobXMLJobsJobRecords
         Me.itemsField = New List(Of Object)
     End Sub
 
+    <System.Xml.Serialization.XmlElementAttribute("point", GetType(AlririaJobXMLJobsJobRecordsPoint)), _
+     System.Xml.Serialization.XmlElementAttribute("pointValues", GetType(AlririaJobXMLJobsJobRecordsPointValues)), _
+     System.Xml.Serialization.XmlElementAttribute("contourMap", GetType(AlririaJobXMLJobsJobRecordsContourMap)), _
+     System.Xml.Serialization.XmlElementAttribute("polyLine", GetType(AlririaJobXMLJobsJobRecordsPolyLine)), _
+     System.Xml.Serialization.XmlElementAttribute("vrtPolygons", GetType(AlririaJobXMLJobsJobRecordsVrtPolygons))> _
     Public Property Items() As List(Of Object)
         Get
             Return Me.itemsField
@@ -66,7 +71,7 @@ Public Class AlririaJobXMLJobsJobRecordsContourMapPolygon
     ''' This is written as a points wrapper holding one point child per vertex, and Nothing vertices
     ''' are skipped.
     ''' </summary>
-    <System.Xml.Serialization.XmlArrayAttribute(Order:=0), _
+    <System.Xml.Serialization.XmlArrayAttribute(), _
      System.Xml.Serialization.XmlArrayItemAttribute("point", IsNullable:=False)> _
     Public Property points() As List(Of AlririaJobXMLJobsJobRecordsContourMapPolygonPoint)
         Get
@@ -428,6 +433,7 @@ Public Class AlririaJobXMLJobsJobRecordsPolyLinePoints
         Me.itemsField = New List(Of Object)
     End Sub
 
+    <System.Xml.Serialization.XmlElementAttribute("point", GetType(AlririaJobXMLJobsJobRecordsPolyLinePointsPoint))> _
     Public Property Items() As List(Of Object)
         Get
             Return Me.itemsField
@@ -749,7 +755,7 @@ Public Class AlririaJobXMLJobsJobRecordsVrtPolygonsVrtPolygon
     ''' <summary>
     ''' Vertices go under a points wrapper as point children.
     ''' </summary>
-    <System.Xml.Serialization.XmlArrayAttribute(Order:=0), _
+    <System.Xml.Serialization.XmlArrayAttribute(), _
      System.Xml.Serialization.XmlArrayItemAttribute("point", IsNullable:=False)> _
     Public Property points() As List(Of AlririaJobXMLJobsJobRecordsVrtPolygonsVrtPolygonPoint)
         Get
@@ -763,7 +769,7 @@ Public Class AlririaJobXMLJobsJobRecordsVrtPolygonsVrtPolygon
     ''' <summary>
     ''' Rates go under a vrtRates wrapper as rate children, and Nothing entries are skipped.
     ''' </summary>
-    <System.Xml.Serialization.XmlArrayAttribute(Order:=1), _
+    <System.Xml.Serialization.XmlArrayAttribute(), _
      System.Xml.Serialization.XmlArrayItemAttribute("rate", IsNullable:=False)> _
     Public Property vrtRates() As List(Of AlririaJobXMLJobsJobRecordsVrtPolygonsVrtPolygonRate)
         Get
