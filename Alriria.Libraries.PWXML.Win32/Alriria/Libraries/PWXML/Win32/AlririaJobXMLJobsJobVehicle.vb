@@ -30,7 +30,7 @@ Public Class AlririaJobXMLJobsJobVehicle
     ''' This is serialized as a vehiclelist element holding one item child per string. Nothing
     ''' entries are skipped rather than written as nil.
     ''' </summary>
-    <System.Xml.Serialization.XmlArrayAttribute(Order:=1), _
+    <System.Xml.Serialization.XmlArrayAttribute(), _
      System.Xml.Serialization.XmlArrayItemAttribute("item", IsNullable:=False)> _
     Public Property vehiclelist() As List(Of String)
         Get
