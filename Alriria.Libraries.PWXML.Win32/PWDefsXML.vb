@@ -682,6 +682,8 @@ Partial Public Class PWDefsXML
 
         ' Build list of nodes matching path in templist
         templist = xmlDoc.SelectNodes("//features[1]/*")                ' Query the DOM and collect nodes containing Feature info
+        PWXMLFeaturesCount = 0                                          ' Start the feature count afresh for this read
+        PWXMLFeatureGroupsCount = 0                                     ' Start the feature group count afresh for this read
 
         ' Loop through thelist of features reading the data
         For i = 0 To templist.Count - 1                                 ' For every node in the list
