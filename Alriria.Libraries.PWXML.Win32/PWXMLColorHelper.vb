@@ -4,7 +4,8 @@ Public Class PWXMLColorHelper
     Private colors As New List(Of Color)
 
     Public Function NewListOfColor() As List(Of Color)
-        ' Each call appends to the shared field, so it adds another 23 entries.
+        ' Each call refills the shared field with the same 23 entries.
+        colors.Clear()
         colors.Add(Color.Red)
         colors.Add(Color.Green)
         colors.Add(Color.Blue)
