@@ -18,9 +18,16 @@ Public Class ReportDialog
             ' Error
             Exit Sub
         End Try
+        OpenReportFile()
+
+        Init()
+    End Sub
+
+    ''' <summary>
+    ''' The stream stays open while the dialog is open, because the viewer's document reads from it.
+    ''' </summary>
+    Private Sub OpenReportFile()
         Try
-            ' The stream stays open while the dialog is open, because the viewer's document reads
-            ' from it.
             pdfReader = New IO.BinaryReader(IO.File.Open(pdfFilename, IO.FileMode.Open))
             PdfViewer1.PageViewMode = Apitron.PDF.Controls.PageViewMode.MultiPage
             PdfViewer1.Document = New Apitron.PDF.Rasterizer.Document(pdfReader.BaseStream)
@@ -32,8 +39,6 @@ Public Class ReportDialog
                    MsgBoxStyle.OkOnly,
                    "Problem opening file")
         End Try
-
-        Init()
     End Sub
 
     Private Sub Init()
@@ -75,16 +80,7 @@ Public Class ReportDialog
 
             End Try
             ' The report file is opened again so the viewer can keep reading from it.
-            If pdfReader IsNot Nothing Then
-                Try
-                    pdfReader = New IO.BinaryReader(IO.File.Open(pdfFilename, IO.FileMode.Open))
-                    PdfViewer1.Document = New Apitron.PDF.Rasterizer.Document(pdfReader.BaseStream)
-                Catch ex As Exception
-                    MsgBox("Unable to open the report file.",
-                           MsgBoxStyle.OkOnly,
-                           "Problem opening file")
-                End Try
-            End If
+            If pdfReader IsNot Nothing Then OpenReportFile()
         End If
     End Sub
 

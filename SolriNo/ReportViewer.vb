@@ -29,18 +29,24 @@ Public Class ReportViewer
             Return
         End Try
 
+        OpenReportFile()
+
+        Init()
+    End Sub
+
+    ''' <summary>
+    ''' File.Open with only a mode opens for read and write with no sharing. The reader keeps the
+    ''' file locked while it is shown. Any failure is reported to the user and may leave pdfReader
+    ''' Nothing.
+    ''' </summary>
+    Private Sub OpenReportFile()
         Try
-            ' File.Open with only a mode opens for read and write with no sharing. The reader
-            ' keeps the file locked while it is shown. Any failure is reported to the user and may
-            ' leave pdfReader Nothing.
             pdfReader = New System.IO.BinaryReader(File.Open(pdfFilename, System.IO.FileMode.Open))
             PdfViewer1.Document = New Apitron.PDF.Rasterizer.Document(pdfReader.BaseStream, Nothing)
             PdfViewer1.ScrollViewer.MouseWheelDeltaFactor = 20
         Catch ex As Exception
             MsgBox("Unable to open the report file.", , "Problem opening file")
         End Try
-
-        Init()
     End Sub
 
     Private Sub Init()
@@ -85,14 +91,7 @@ Public Class ReportViewer
                 MsgBox("Unable to save file. Maybe the file is already in use by another program.", , "Problem saving file")
             End Try
             ' The report file is opened again so the viewer can keep reading from it.
-            If pdfReader IsNot Nothing Then
-                Try
-                    pdfReader = New System.IO.BinaryReader(File.Open(pdfFilename, System.IO.FileMode.Open))
-                    PdfViewer1.Document = New Apitron.PDF.Rasterizer.Document(pdfReader.BaseStream, Nothing)
-                Catch ex As Exception
-                    MsgBox("Unable to open the report file.", , "Problem opening file")
-                End Try
-            End If
+            If pdfReader IsNot Nothing Then OpenReportFile()
         End If
     End Sub
 
