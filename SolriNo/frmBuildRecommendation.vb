@@ -155,39 +155,29 @@ Public Class frmBuildRecommendation
     Next
 
     If Me.SelectedOrganicId1 <> -1 Then
-      Me.drpOrganic1.SelectedIndex = Me.FindOrganicIndexById(Me.SelectedOrganicId1)
+      Me.drpOrganic1.SelectedIndex = OrganicProducts.FindIndexById(Me.SelectedOrganicId1)
     Else
       Me.drpOrganic1.SelectedIndex = 0
     End If
 
     If Me.SelectedOrganicId2 <> -1 Then
-      Me.drpOrganic2.SelectedIndex = Me.FindOrganicIndexById(Me.SelectedOrganicId2)
+      Me.drpOrganic2.SelectedIndex = OrganicProducts.FindIndexById(Me.SelectedOrganicId2)
     Else
       Me.drpOrganic2.SelectedIndex = 0
     End If
 
     If Me.SelectedOrganicId3 <> -1 Then
-      Me.drpOrganic3.SelectedIndex = Me.FindOrganicIndexById(Me.SelectedOrganicId3)
+      Me.drpOrganic3.SelectedIndex = OrganicProducts.FindIndexById(Me.SelectedOrganicId3)
     Else
       Me.drpOrganic3.SelectedIndex = 0
     End If
 
     If Me.SelectedOrganicId4 <> -1 Then
-      Me.drpOrganic4.SelectedIndex = Me.FindOrganicIndexById(Me.SelectedOrganicId4)
+      Me.drpOrganic4.SelectedIndex = OrganicProducts.FindIndexById(Me.SelectedOrganicId4)
     Else
       Me.drpOrganic4.SelectedIndex = 0
     End If
   End Sub
-
-  ' Items are added in OrganicProductList order, so a list position is also the combo index.
-  Private Function FindOrganicIndexById(ByVal id As Long) As Integer
-    For n As Integer = 0 To OrganicProducts.OrganicProductList.Count - 1
-      If OrganicProducts.OrganicProductList(n).Id = id Then
-        Return n
-      End If
-    Next
-    Return -1
-  End Function
 
   Private Sub FillPProduct()
     Me.drpPProduct.DataSource = Nothing
