@@ -731,9 +731,7 @@ Public Class FarmSoilReportOptions
     ''' not run again.
     ''' </summary>
     Private Sub reloadForm()
-        Dim oldControls = Me.Controls.Cast(Of Control)().ToList()
-        Me.Controls.Clear()
-        oldControls.ForEach(Sub(oldControl) oldControl.Dispose())
+        UtilHelper.ClearAndDisposeControls(Me)
         InitializeComponent()
         init(moduleType, wizardForm)
         RenderLayout()

@@ -469,9 +469,7 @@ Public Class PCNReportOptions
     Private Sub reloadForm()
         ' The old controls are dropped and new ones built, then the template list, layout and
         ' buttons are all derived again from the file and the store.
-        Dim oldControls As List(Of Control) = Controls.Cast(Of Control)().ToList()
-        Controls.Clear()
-        oldControls.ForEach(Sub(oldControl) oldControl.Dispose())
+        UtilHelper.ClearAndDisposeControls(Me)
         InitializeComponent()
         init(wizardForm)
         RenderLayout()

@@ -54,11 +54,7 @@ Public Class TemplateView
 
         sender.LinkColor = Color.Black
 
-        Dim oldViews = MainTemplateView.Controls.Cast(Of Control)().ToArray()
-        MainTemplateView.Controls.Clear()
-        For Each oldView In oldViews
-            oldView.Dispose()
-        Next
+        UtilHelper.ClearAndDisposeControls(MainTemplateView)
 
         ' Needs three ancestor levels above this control; a shallower host throws a
         ' NullReferenceException.

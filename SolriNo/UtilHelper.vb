@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Shows and hides the shared "please wait" box (frmPleaseWait) over the main view while long work
-''' runs on the UI thread.
+''' runs on the UI thread, and clears rebuilt containers.
 ''' </summary>
 Public Class UtilHelper
 
@@ -22,5 +22,14 @@ Public Class UtilHelper
         If My.Forms.frmPleaseWait.Visible Then
             My.Forms.frmPleaseWait.Hide()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Removes the container's controls and disposes them, for a container that is filled again.
+    ''' </summary>
+    Public Shared Sub ClearAndDisposeControls(container As Control)
+        Dim oldControls = container.Controls.Cast(Of Control)().ToList()
+        container.Controls.Clear()
+        oldControls.ForEach(Sub(oldControl) oldControl.Dispose())
     End Sub
 End Class

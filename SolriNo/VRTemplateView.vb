@@ -32,11 +32,7 @@ Public Class VRTemplateView
         ' control is added.
         CardLayoutPanel.Hide()
 
-        Dim oldControls = CardLayoutPanel.Controls.Cast(Of Control)().ToArray()
-        CardLayoutPanel.Controls.Clear()
-        For Each oldControl As Control In oldControls
-            oldControl.Dispose()
-        Next
+        UtilHelper.ClearAndDisposeControls(CardLayoutPanel)
 
         If vrTemplates Is Nothing OrElse vrTemplates.Count < 1 Then
             Dim l As Label = New Label()
