@@ -27,7 +27,7 @@ Public Class BoundaryReportSelectFields
 
     Private workingBoundariesForFarm As List(Of MapDTO) = New List(Of MapDTO)
     Private fieldBoundariesForFarm As List(Of MapDTO) = New List(Of MapDTO)
-    Private boundaryUpdatePending As Boolean = False
+    Private ReadOnly checkBoxUpdate As New DeferredUpdate(Me, AddressOf DeferredCheckBoxUpdate)
 
     ''' <summary>
     ''' The control must sit exactly two levels inside a WizardView, because Parent.Parent is
@@ -399,10 +399,7 @@ Public Class BoundaryReportSelectFields
 
     Private Sub CheckedListBoxOfFields_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedIndexChanged, CheckedListBoxOfFields.ItemCheck
         ' ItemCheck fires before the check state changes, so the redraw runs after it is applied.
-        If Not boundaryUpdatePending Then
-            boundaryUpdatePending = True
-            BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
-        End If
+        checkBoxUpdate.Request()
     End Sub
 
     ''' <summary>
@@ -410,7 +407,6 @@ Public Class BoundaryReportSelectFields
     ''' selectedFieldIds.
     ''' </summary>
     Private Sub DeferredCheckBoxUpdate()
-        boundaryUpdatePending = False
         LoadFields()
         DisplayMap()
         UpdateNextButton()

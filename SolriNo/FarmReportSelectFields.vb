@@ -18,7 +18,7 @@ Public Class FarmReportSelectFields
     Dim summaryRecords As List(Of ReportSummaryDTO)
     Dim formLoading = True
     Dim workingBoundariesForFarm As New List(Of MapDTO)
-    Dim boundaryUpdatePending As Boolean = False
+    Private ReadOnly checkBoxUpdate As New DeferredUpdate(Me, AddressOf CheckBoxUpdated)
     '****************************************************
     Private Sub FarmReportSelectFields_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         '****************************************************
@@ -237,15 +237,7 @@ Public Class FarmReportSelectFields
     Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged, CheckedListBoxOfFields.ItemCheck
         '****************************************************
         ' ItemCheck fires before the check state changes, so the redraw runs after it is applied.
-        If Not boundaryUpdatePending Then
-            boundaryUpdatePending = True
-            BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
-        End If
-    End Sub
-
-    Private Sub DeferredCheckBoxUpdate()
-        boundaryUpdatePending = False
-        CheckBoxUpdated()
+        checkBoxUpdate.Request()
     End Sub
 
     '****************************************************

@@ -19,7 +19,7 @@ Public Class FarmSummaryReportpHOnlySelectFields
     Private formLoading = True
 
     Private workingBoundariesForFarm As List(Of MapDTO) = New List(Of MapDTO)
-    Private boundaryUpdatePending As Boolean = False
+    Private ReadOnly checkBoxUpdate As New DeferredUpdate(Me, AddressOf CheckBoxUpdated)
 
 
     Private Sub FarmReportSelectFields_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -267,15 +267,7 @@ Public Class FarmSummaryReportpHOnlySelectFields
     ''' </summary>
     Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged, CheckedListBoxOfFields.ItemCheck
         ' ItemCheck fires before the check state changes, so the redraw runs after it is applied.
-        If Not boundaryUpdatePending Then
-            boundaryUpdatePending = True
-            BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
-        End If
-    End Sub
-
-    Private Sub DeferredCheckBoxUpdate()
-        boundaryUpdatePending = False
-        CheckBoxUpdated()
+        checkBoxUpdate.Request()
     End Sub
 
     Private Sub BuildBoundaryMaps()

@@ -17,7 +17,7 @@ Public Class FarmpHDetailReportDialog
 
 	Dim startPoint As New GMap.NET.PointLatLng
 	Dim startZoom As Double
-	Dim boundaryUpdatePending As Boolean = False
+	Private ReadOnly checkBoxUpdate As New DeferredUpdate(Me, AddressOf CheckBoxUpdated)
 
 
 	Dim totalLime1 As Double
@@ -104,15 +104,7 @@ Public Class FarmpHDetailReportDialog
 
 	Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As System.Object, e As System.EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged, CheckedListBoxOfFields.ItemCheck
 		' ItemCheck fires before the check state changes, so the redraw runs after it is applied.
-		If Not boundaryUpdatePending Then
-			boundaryUpdatePending = True
-			BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
-		End If
-	End Sub
-
-	Private Sub DeferredCheckBoxUpdate()
-		boundaryUpdatePending = False
-		CheckBoxUpdated()
+		checkBoxUpdate.Request()
 	End Sub
 
 	Private Sub BuildBoundaryMaps()

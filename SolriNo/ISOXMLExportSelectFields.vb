@@ -23,7 +23,7 @@ Public Class ISOXMLExportSelectFields
     Private formLoading = True
 
     Private workingBoundariesForFarm As New List(Of Alriria.BlackBoxAPI.Client.Model.MapDTO)
-    Private boundaryUpdatePending As Boolean = False
+    Private ReadOnly checkBoxUpdate As New DeferredUpdate(Me, AddressOf DeferredCheckBoxUpdate)
 
     Private Sub ShapeExportSelectFields_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         wizardForm = DirectCast(Parent, WizardView)
@@ -762,16 +762,12 @@ Public Class ISOXMLExportSelectFields
     Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged, CheckedListBoxOfFields.ItemCheck
 
         ' ItemCheck fires before the check state changes, so the redraw runs after it is applied.
-        If Not boundaryUpdatePending Then
-            boundaryUpdatePending = True
-            BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
-        End If
+        checkBoxUpdate.Request()
 
     End Sub
 
     Private Sub DeferredCheckBoxUpdate()
 
-        boundaryUpdatePending = False
         UpdateSelectedCheckedIds()
         CheckBoxUpdated()
 

@@ -38,7 +38,7 @@ Public Class PCNReportSelectFields
     Dim workingBoundariesForFarm As New List(Of MapDTO)
     Dim zoneMapsForFarm As New List(Of MapDTO)
     Dim sampleJobsForFarm As New List(Of JobDTO)
-    Dim boundaryUpdatePending As Boolean = False
+    Private ReadOnly checkBoxUpdate As New DeferredUpdate(Me, AddressOf CheckBoxUpdated)
 
     Private Sub PCNReportSelectFields_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         wizardForm = Parent
@@ -352,15 +352,7 @@ Public Class PCNReportSelectFields
 
     Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged, CheckedListBoxOfFields.ItemCheck
         ' ItemCheck fires before the check state changes, so the redraw runs after it is applied.
-        If Not boundaryUpdatePending Then
-            boundaryUpdatePending = True
-            BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
-        End If
-    End Sub
-
-    Private Sub DeferredCheckBoxUpdate()
-        boundaryUpdatePending = False
-        CheckBoxUpdated()
+        checkBoxUpdate.Request()
     End Sub
 
     Private Sub BuildBoundaryMaps()

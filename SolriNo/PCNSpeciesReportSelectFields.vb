@@ -21,7 +21,7 @@ Public Class PCNSpeciesReportSelectFields
     Private workingBoundariesForFarm As New List(Of MapDTO)
     Private zoneMapsForFarm As New List(Of MapDTO)
     Private sampleJobsForFarm As New List(Of JobDTO)
-    Private boundaryUpdatePending As Boolean = False
+    Private ReadOnly checkBoxUpdate As New DeferredUpdate(Me, AddressOf CheckBoxUpdated)
 
 #Region "Form functions"
     Private Sub PCNReportSelectFields_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -319,15 +319,7 @@ Public Class PCNSpeciesReportSelectFields
 
     Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged, CheckedListBoxOfFields.ItemCheck
         ' ItemCheck fires before the check state changes, so the redraw runs after it is applied.
-        If Not boundaryUpdatePending Then
-            boundaryUpdatePending = True
-            BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
-        End If
-    End Sub
-
-    Private Sub DeferredCheckBoxUpdate()
-        boundaryUpdatePending = False
-        CheckBoxUpdated()
+        checkBoxUpdate.Request()
     End Sub
 
     Private Sub BuildBoundaryMaps()

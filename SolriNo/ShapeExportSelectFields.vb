@@ -21,7 +21,7 @@ Public Class ShapeExportSelectFields
     Private exportTemplate As ShapeExportTemplate = New ShapeExportTemplate
     Private formLoading As Object = True
     Dim workingBoundariesForFarm As List(Of MapDTO) = New List(Of MapDTO)
-    Private boundaryUpdatePending As Boolean = False
+    Private ReadOnly checkBoxUpdate As New DeferredUpdate(Me, AddressOf DeferredCheckBoxUpdate)
 
     Private Sub ShapeExportSelectFields_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Assumes the control is hosted directly in a WizardView; any other parent fails this
@@ -675,14 +675,10 @@ Public Class ShapeExportSelectFields
     ''' read in a deferred call after the change.
     ''' </summary>
     Private Sub CheckedListBoxOfFields_SelectedValueChanged(sender As Object, e As EventArgs) Handles CheckedListBoxOfFields.SelectedValueChanged, CheckedListBoxOfFields.ItemCheck
-        If Not boundaryUpdatePending Then
-            boundaryUpdatePending = True
-            BeginInvoke(New MethodInvoker(AddressOf DeferredCheckBoxUpdate))
-        End If
+        checkBoxUpdate.Request()
     End Sub
 
     Private Sub DeferredCheckBoxUpdate()
-        boundaryUpdatePending = False
         UpdateSelectedCheckedIds()
         CheckBoxUpdated()
     End Sub
