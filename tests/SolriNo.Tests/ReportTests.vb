@@ -57,16 +57,21 @@ Public Class ReportTests
         End Using
     End Function
 
+    ''' <summary>Gives the field a boundary and opens the boundary report with the field selected.</summary>
+    Private Shared Function OpenBoundaryReport(c As FieldContext) As WizardView
+        MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Rectangle(), MapDTO.MapTypeEnum.FieldBoundary)
+        ' The field stays selected after the upload; the report's page moves the tree to its farm.
+        c.Main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
+        Application.DoEvents()
+        Return ClickTile(c.Main, "FarmBoundaryReportTable")
+    End Function
+
     <Fact>
     Public Sub BoundaryReportIsBuiltForTheSelectedFarm()
         Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
         Dim main = c.Main
         Try
-            MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Rectangle(), MapDTO.MapTypeEnum.FieldBoundary)
-            ' The field stays selected after the upload; the report's page moves the tree to its farm.
-            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
-            Application.DoEvents()
-            Dim wizard = ClickTile(main, "FarmBoundaryReportTable")
+            Dim wizard = OpenBoundaryReport(c)
             Assert.Equal("Boundary Report for Hill Farm", wizard.titleLabel.Text)
             ' With no boundary kind ticked there is nothing to build; the user ticks field boundaries.
             Dim page = wizard.FormPanel.Controls.OfType(Of BoundaryReportSelectFields)().Single()
@@ -90,12 +95,9 @@ Public Class ReportTests
         Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
         Dim main = c.Main
         Try
-            MapBuilder.UploadBoundary(c.Customer, c.Farm, c.Field, Rectangle(), MapDTO.MapTypeEnum.FieldBoundary)
             ' No saved options: the report starts on the road map.
             If File.Exists(BoundaryReportTemplateHelper.BoundaryReportTemplateFilename) Then File.Delete(BoundaryReportTemplateHelper.BoundaryReportTemplateFilename)
-            main.MainLayout1.mainView.CustomerView.selectFieldNodeByFieldId(c.Customer, c.Farm, c.Field.Id)
-            Application.DoEvents()
-            Dim wizard = ClickTile(main, "FarmBoundaryReportTable")
+            Dim wizard = OpenBoundaryReport(c)
             Dim page = wizard.FormPanel.Controls.OfType(Of BoundaryReportSelectFields)().Single()
             page.ReportOptions.SetItemChecked(1, True)
             page.ReportOptions.SelectedIndex = 1
