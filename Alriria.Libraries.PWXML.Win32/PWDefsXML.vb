@@ -689,7 +689,7 @@ Partial Public Class PWDefsXML
         For i = 0 To templist.Count - 1                                 ' For every node in the list
 
             ' Set the temporary node to the current item in the list
-            tempnode = CType(templist.Item(CInt(i)), XmlNode)
+            tempnode = templist.Item(CInt(i))
 
             ' Check if the node is a feature
             If LCase(tempnode.Name) = "feature" Then
