@@ -1070,28 +1070,28 @@ Partial Public Class PWDefsXML
 
         ' Declare any arrays and variables
         Dim duplicate As Boolean                                        ' Duplicate flag
-        Dim form As Long                                                ' Loop counter
-        Dim formid As Long                                              ' unique id to be returned
+        Dim operation As Long                                           ' Loop counter
+        Dim operationid As Long                                         ' unique id to be returned
 
         duplicate = True
         ' Operation Ids start at 15 rather than 1, so this never returns a value below 15. For
         ' example, with 15 and 16 taken the result is "17", and with only 3 and 20 taken it is
         ' "15".
-        formid = &HF ' Start form no at 15
+        operationid = &HF ' Start operation no at 15
         Do
             ' Assume no duplicates until otherwise proven
             duplicate = False
 
-            For form = 0 To PWXMLOperationsCount - 1
-                If PWXMLOperations(form).Id = formid Then
+            For operation = 0 To PWXMLOperationsCount - 1
+                If PWXMLOperations(operation).Id = operationid Then
                     duplicate = True
                 End If
-            Next form
+            Next operation
 
-            If duplicate Then formid = formid + 1
+            If duplicate Then operationid = operationid + 1
         Loop Until duplicate = False                                    ' Keep repeating until no duplicate is found
 
-        FindOperationUniqueIdAsString = formid.ToString
+        FindOperationUniqueIdAsString = operationid.ToString
 
     End Function
 
