@@ -103,7 +103,7 @@ Module GStat
         Dim sngy As Double
         Dim gridx As Double
         Dim gridy As Double
-        Dim striper As Integer
+        Dim column As Integer
         Dim strw As StreamWriter
 
         ColumnName = ColName
@@ -130,24 +130,24 @@ Module GStat
                 LayerName = mypwxml.PWXMLHeader.OpSubtypename
                 OperatorName = mypwxml.PWXMLHeader.OperatorName
 
-                striper = mypwxml.FindPointValueColumn(ColumnName)
+                column = mypwxml.FindPointValueColumn(ColumnName)
 
-                mypwxml.CalcMinMaxOfPointValueColumn(GridData.MinZ, GridData.MaxZ, striper)
+                mypwxml.CalcMinMaxOfPointValueColumn(GridData.MinZ, GridData.MaxZ, column)
 
                 If CustomZFilter Then
-                    BuildZFilterCustom(mypwxml, striper, CentralPercentage, MostAgressiveFilter, CustomMinZ, CustomMaxZ)
+                    BuildZFilterCustom(mypwxml, column, CentralPercentage, MostAgressiveFilter, CustomMinZ, CustomMaxZ)
                 Else
-                    BuildZFilter(mypwxml, striper, CentralPercentage, MostAgressiveFilter, CustomMinZ, CustomMaxZ)
+                    BuildZFilter(mypwxml, column, CentralPercentage, MostAgressiveFilter, CustomMinZ, CustomMaxZ)
                 End If
 
                 For lngi = 0 To mypwxml.PWXMLPointValues.PointValuesCount - 1
-                    If mypwxml.PWXMLPointValues.PointValues(lngi).Values(striper) >= FiltMinZ And mypwxml.PWXMLPointValues.PointValues(lngi).Values(striper) <= FiltMaxZ Then
+                    If mypwxml.PWXMLPointValues.PointValues(lngi).Values(column) >= FiltMinZ And mypwxml.PWXMLPointValues.PointValues(lngi).Values(column) <= FiltMaxZ Then
                         Call GPSUtils.ConvertGPSToMap(mypwxml.PWXMLPointValues.PointValues(lngi).Point.Longitude, mypwxml.PWXMLPointValues.PointValues(lngi).Point.Latitude, sngx, sngy)
 
                         gridx = sngx - GridMinX
                         gridy = sngy - GridMinY
 
-                        strw.WriteLine("{0} {1} {2}", Math.Round(gridx, 1), Math.Round(gridy, 1), mypwxml.PWXMLPointValues.PointValues(lngi).Values(striper))
+                        strw.WriteLine("{0} {1} {2}", Math.Round(gridx, 1), Math.Round(gridy, 1), mypwxml.PWXMLPointValues.PointValues(lngi).Values(column))
                     End If
                 Next
 
@@ -181,7 +181,7 @@ Module GStat
         Dim sngy As Double
         Dim gridx As Double
         Dim gridy As Double
-        Dim striper As Integer
+        Dim column As Integer
         Dim strw As StreamWriter
 
         ColumnName = ColName
@@ -208,9 +208,9 @@ Module GStat
                 LayerName = mypwxml.PWXMLHeader.OpSubtypename
                 OperatorName = mypwxml.PWXMLHeader.OperatorName
 
-                striper = mypwxml.FindPointValueColumn(ColumnName)
+                column = mypwxml.FindPointValueColumn(ColumnName)
 
-                mypwxml.CalcMinMaxOfPointValueColumn(GridData.MinZ, GridData.MaxZ, striper)
+                mypwxml.CalcMinMaxOfPointValueColumn(GridData.MinZ, GridData.MaxZ, column)
 
                 For lngi = 0 To mypwxml.PWXMLPointValues.PointValuesCount - 1
                     Call GPSUtils.ConvertGPSToMap(mypwxml.PWXMLPointValues.PointValues(lngi).Point.Longitude, mypwxml.PWXMLPointValues.PointValues(lngi).Point.Latitude, sngx, sngy)
@@ -218,7 +218,7 @@ Module GStat
                     gridx = sngx - GridMinX
                     gridy = sngy - GridMinY
 
-                    strw.WriteLine("{0} {1} {2}", Math.Round(gridx, 1), Math.Round(gridy, 1), mypwxml.PWXMLPointValues.PointValues(lngi).Values(striper))
+                    strw.WriteLine("{0} {1} {2}", Math.Round(gridx, 1), Math.Round(gridy, 1), mypwxml.PWXMLPointValues.PointValues(lngi).Values(column))
                 Next
 
                 mypwxml.ReleaseXMLFile()
