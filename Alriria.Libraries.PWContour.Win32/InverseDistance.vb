@@ -202,7 +202,6 @@ ErrorHandler:
     ''' </summary>
     Public Function DistanceInThread(ByVal Power As Integer) As Integer
         Dim nResult As Integer
-        Dim dTolerance As Double
 
         '
         'Create the grid.
@@ -249,11 +248,9 @@ ErrorHandler:
         '
         'Set the tolerance
         '
-        dTolerance = InvDstGetTolerance()
-
         ' Tolerance, search radius and nearest points are written back as read, so the library
         ' defaults stay in effect.
-        nResult = InvDstSetTolerance(dTolerance)
+        nResult = InvDstSetTolerance(InvDstGetTolerance())
         '
         'Start Interpolation in a thread
         '
