@@ -832,7 +832,7 @@ public partial class BlackBoxServer
             .Where(r => x.Q["calculationType"] == null || (string) r["nutrientCalculationType"] == x.Q["calculationType"])));
 
         // sample results and report summaries
-        R("POST", "/api/teams/{teamId}/sample-results", x => { var rec = SampleIn(x.Body, new JObject { ["teamId"] = x.L("teamId") }); return Add("sampleResults", rec); });
+        R("POST", "/api/teams/{teamId}/sample-results", x => Add("sampleResults", SampleIn(x.Body, new JObject { ["teamId"] = x.L("teamId") })));
         R("POST", "/api/teams/{teamId}/fields/{fieldId}/sample-results", x =>
             Add("sampleResults", SampleIn(x.Body, new JObject { ["teamId"] = x.L("teamId"), ["fieldId"] = x.L("fieldId") })));
         R("GET", "/api/teams/{teamId}/fields/{fieldId}/sample-results", x => new JArray(Rows("sampleResults").Where(s => (long?) s["fieldId"] == x.L("fieldId"))));
