@@ -231,8 +231,7 @@ public partial class BlackBoxServer
 
     private long Delete(string table, long id)
     {
-        var rec = Get(table, id);
-        rec.Remove();
+        Get(table, id).Remove();
         return id;
     }
 
