@@ -158,8 +158,7 @@ namespace BrightIdeasSoftware
             object target = rowObject;
             for (int i = 0; i < parts.Length - 1 && target != null; i++)
             {
-                var path = new OLVColumn { AspectName = parts[i] };
-                target = path.GetValue(target);
+                target = new OLVColumn { AspectName = parts[i] }.GetValue(target);
             }
             if (target == null) return;
             MemberInfo member = FindMember(target.GetType(), parts[parts.Length - 1]);
@@ -561,8 +560,7 @@ namespace BrightIdeasSoftware
         {
             base.OnKeyDown(e);
             if (e.KeyCode != Keys.F2 || CellEditActivation == CellEditActivateMode.None || SelectedIndex < 0) return;
-            var item = Items[SelectedIndex];
-            Rectangle bounds = item.GetBounds(ItemBoundsPortion.Entire);
+            Rectangle bounds = Items[SelectedIndex].GetBounds(ItemBoundsPortion.Entire);
             OlvListViewHitTestInfo hti = OlvHitTest(bounds.Left + 1, bounds.Top + 1);
             if (hti != null && hti.Column != null) StartCellEdit(hti);
         }
