@@ -138,8 +138,7 @@ Partial Public Class BBCoreWSHelper
 
     Public Shared Function GetCropsDetail(ByVal CropId As Long)
         Return ConnectionErrorUtil.withConnection(Function()
-                                                      Dim retstr As String = ""
-                                                      Return retstr
+                                                      Return ""
                                                   End Function)
     End Function
 
@@ -297,8 +296,7 @@ Partial Public Class BBCoreWSHelper
         Return ConnectionErrorUtil.withConnection(Function()
                                                       ' No login is attempted, so UserGuid must already
                                                       ' hold a session.
-                                                      Dim retstr As String = BlackBoxCoreWebService.GetFilenameFromJobId(APIKey, UserGuid, JobId)
-                                                      Return retstr
+                                                      Return BlackBoxCoreWebService.GetFilenameFromJobId(APIKey, UserGuid, JobId)
                                                   End Function)
     End Function
 
@@ -306,8 +304,7 @@ Partial Public Class BBCoreWSHelper
         Return ConnectionErrorUtil.withConnection(Function()
                                                       ' No login is attempted, so UserGuid must already
                                                       ' hold a session.
-                                                      Dim retstr As String = BlackBoxCoreWebService.GetFilenameFromJobGUID(APIKey, UserGuid, JobGUID)
-                                                      Return retstr
+                                                      Return BlackBoxCoreWebService.GetFilenameFromJobGUID(APIKey, UserGuid, JobGUID)
                                                   End Function)
     End Function
 
