@@ -116,9 +116,7 @@ Public Class AddVRTemplateForm
 
         Dim getProducts = ExceptionHandling.HandleRequest(Of PageInputProductDTOType)(
             Function() As PageInputProductDTOType
-                Dim limeInputs = BlackBoxAPI.inputProductControllerApi.QueryInputProductsByGroupId(loggedInUser.Group.Id, pageRequest, Nothing, "LIME")
-
-                Return limeInputs
+                Return BlackBoxAPI.inputProductControllerApi.QueryInputProductsByGroupId(loggedInUser.Group.Id, pageRequest, Nothing, "LIME")
             End Function, Nothing, True, True)
 
         If getProducts.isSuccessful Then
@@ -241,8 +239,7 @@ Public Class AddVRTemplateForm
                                          End Function).ToList()
         ' Parse and SelectedItem.key.id expect checked input: the placeholder entries have a
         ' Nothing key, so Save validates before this is called.
-        Dim newVrrTemplate As NewVRTemplateDTO = New NewVRTemplateDTO(LimeInputDropDown.SelectedItem.key.id, MaxLimeRateNumeric.Value, TemplateNameInput.Text, TargetPHNumeric.Value, newVrtBandDtos)
-        Return newVrrTemplate
+        Return New NewVRTemplateDTO(LimeInputDropDown.SelectedItem.key.id, MaxLimeRateNumeric.Value, TemplateNameInput.Text, TargetPHNumeric.Value, newVrtBandDtos)
     End Function
 
     Public Function Save() As Boolean Implements IsForm.Save
@@ -260,8 +257,7 @@ Public Class AddVRTemplateForm
         Dim getVRT = ExceptionHandling.HandleRequest(Of VRTemplateDTO)(
             Function() As VRTemplateDTO
 
-                Dim resp = BlackBoxAPI.vrtControllerApi.AddVRTemplate(CoreSecurity.LoggedInUserContext.Company.Id, CoreSecurity.LoggedInUserContext.Group.Id, Serialize)
-                Return resp
+                Return BlackBoxAPI.vrtControllerApi.AddVRTemplate(CoreSecurity.LoggedInUserContext.Company.Id, CoreSecurity.LoggedInUserContext.Group.Id, Serialize)
             End Function)
 
         If getVRT.isSuccessful Then
