@@ -433,9 +433,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim ss As BBCoreWS.ScoutSettings = BlackBoxCoreWebService.ReadScoutSettings(APIKey, UserGuid, DeviceId)
-
-                Return ss
+                Return BlackBoxCoreWebService.ReadScoutSettings(APIKey, UserGuid, DeviceId)
 
             Else
                 ' Nothing here means no session could be obtained. Check for it before reading any
@@ -479,9 +477,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim txt As String = BlackBoxCoreWebService.ReadLastLog(APIKey, UserGuid, DeviceId)
-
-                Return txt
+                Return BlackBoxCoreWebService.ReadLastLog(APIKey, UserGuid, DeviceId)
 
             Else
                 ' An empty string covers both a missing session and an empty log, so callers
@@ -503,9 +499,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim success As Boolean = BlackBoxCoreWebService.ProcessDeviceCompletedScoutData(APIKey, UserGuid, DeviceId)
-
-                Return success
+                Return BlackBoxCoreWebService.ProcessDeviceCompletedScoutData(APIKey, UserGuid, DeviceId)
 
             Else
                 ' False covers both a failed login and a failed processing call.
@@ -529,9 +523,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim num As Integer = BlackBoxCoreWebService.GetNumOfJobsForField(APIKey, UserGuid, FieldId)
-
-                Return num
+                Return BlackBoxCoreWebService.GetNumOfJobsForField(APIKey, UserGuid, FieldId)
 
             Else
                 ' -1 keeps a missing session apart from a real count of zero.
@@ -552,9 +544,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim success As Boolean = BlackBoxCoreWebService.DeleteField(APIKey, UserGuid, FieldId)
-
-                Return success
+                Return BlackBoxCoreWebService.DeleteField(APIKey, UserGuid, FieldId)
 
             Else
                 ' False either when no session could be obtained or when the service reports that
@@ -577,9 +567,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim success As Boolean = BlackBoxCoreWebService.EditField(APIKey, UserGuid, FieldId, NewName)
-
-                Return success
+                Return BlackBoxCoreWebService.EditField(APIKey, UserGuid, FieldId, NewName)
 
             Else
                 ' A False result does not show whether the rename was refused or never sent.
@@ -601,9 +589,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim success As Boolean = BlackBoxCoreWebService.EditFarm(APIKey, UserGuid, FarmId, NewName)
-
-                Return success
+                Return BlackBoxCoreWebService.EditFarm(APIKey, UserGuid, FarmId, NewName)
 
             Else
                 Return False
@@ -624,9 +610,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim success As Boolean = BlackBoxCoreWebService.EditCustomer(APIKey, UserGuid, CustomerId, NewName)
-
-                Return success
+                Return BlackBoxCoreWebService.EditCustomer(APIKey, UserGuid, CustomerId, NewName)
 
             Else
                 Return False
@@ -648,9 +632,7 @@ Partial Public Class BBCoreWSHelper
             If UserGuid <> "" Then
 
                 ' The farm count takes both the customer id and the farm id.
-                Dim num As Integer = BlackBoxCoreWebService.GetNumOfJobsForFarm(APIKey, UserGuid, CustomerId, FarmId)
-
-                Return num
+                Return BlackBoxCoreWebService.GetNumOfJobsForFarm(APIKey, UserGuid, CustomerId, FarmId)
 
             Else
                 ' -1 again means no session rather than zero jobs.
@@ -671,9 +653,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim success As Boolean = BlackBoxCoreWebService.DeleteFarm(APIKey, UserGuid, FarmId)
-
-                Return success
+                Return BlackBoxCoreWebService.DeleteFarm(APIKey, UserGuid, FarmId)
 
             Else
                 Return False
@@ -693,9 +673,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim num As Integer = BlackBoxCoreWebService.GetNumOfJobsForCustomer(APIKey, UserGuid, CustomerId)
-
-                Return num
+                Return BlackBoxCoreWebService.GetNumOfJobsForCustomer(APIKey, UserGuid, CustomerId)
 
             Else
                 ' -1 means no session. A customer with no jobs returns whatever count the service
@@ -717,9 +695,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim success As Boolean = BlackBoxCoreWebService.DeleteCustomer(APIKey, UserGuid, CustomerId)
-
-                Return success
+                Return BlackBoxCoreWebService.DeleteCustomer(APIKey, UserGuid, CustomerId)
 
             Else
                 ' False when the login fails, without the delete being attempted.
