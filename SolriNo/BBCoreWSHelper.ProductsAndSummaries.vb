@@ -240,7 +240,7 @@ Partial Public Class BBCoreWSHelper
                                                       If UserGuid <> "" Then
                                                           ' As with AddLimeProduct, True reflects only that a
                                                           ' session existed and the call did not throw.
-                                                          Dim retstr As String = BlackBoxCoreWebService.EditLimeProduct(APIKey, UserGuid, ProductId, ProductName, ProductAmountPer1T, TargetpH, RangeMethod, HigherRate, RangeValues, CustomColours)
+                                                          BlackBoxCoreWebService.EditLimeProduct(APIKey, UserGuid, ProductId, ProductName, ProductAmountPer1T, TargetpH, RangeMethod, HigherRate, RangeValues, CustomColours)
                                                           Return True
                                                       End If
                                                       Return False

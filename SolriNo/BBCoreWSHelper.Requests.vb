@@ -298,7 +298,7 @@ Partial Public Class BBCoreWSHelper
             If UserGuid <> "" Then
 
 
-                Dim x = BlackBoxCoreWebService.RemoveXMLVRTJobFromDevice(APIKey, UserGuid, DeviceId, JobName)
+                BlackBoxCoreWebService.RemoveXMLVRTJobFromDevice(APIKey, UserGuid, DeviceId, JobName)
 
             End If
 
@@ -317,7 +317,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim x = BlackBoxCoreWebService.RemoveBBAVRTJobFromDevice(APIKey, UserGuid, DeviceId, JobName)
+                BlackBoxCoreWebService.RemoveBBAVRTJobFromDevice(APIKey, UserGuid, DeviceId, JobName)
 
             End If
 
@@ -336,7 +336,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim x = BlackBoxCoreWebService.RemoveShapeVRTJobFromDevice(APIKey, UserGuid, DeviceId, JobName)
+                BlackBoxCoreWebService.RemoveShapeVRTJobFromDevice(APIKey, UserGuid, DeviceId, JobName)
 
             End If
 
@@ -355,7 +355,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim x = BlackBoxCoreWebService.RemoveCompletedJobFromDevice(APIKey, UserGuid, DeviceId, JobName)
+                BlackBoxCoreWebService.RemoveCompletedJobFromDevice(APIKey, UserGuid, DeviceId, JobName)
 
             End If
 
@@ -374,7 +374,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim x = BlackBoxCoreWebService.ArchiveCompletedJobForDevice(APIKey, UserGuid, DeviceId, JobName)
+                BlackBoxCoreWebService.ArchiveCompletedJobForDevice(APIKey, UserGuid, DeviceId, JobName)
 
             End If
 
@@ -393,7 +393,7 @@ Partial Public Class BBCoreWSHelper
 
             If UserGuid <> "" Then
 
-                Dim x = BlackBoxCoreWebService.UnArchiveCompletedJobForDevice(APIKey, UserGuid, DeviceId, JobName)
+                BlackBoxCoreWebService.UnArchiveCompletedJobForDevice(APIKey, UserGuid, DeviceId, JobName)
 
             End If
 

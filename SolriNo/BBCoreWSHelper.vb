@@ -785,7 +785,7 @@ Partial Public Class BBCoreWSHelper
                 UserGuid = BlackBoxCoreWebService.LoginNew(APIKey, Settings.username, Settings.password, expired, badapi)
             End If
             If UserGuid <> "" Then
-                Dim s As String = BlackBoxCoreWebService.GetListOfBoundaryLayers(APIKey, UserGuid, fieldguid)
+                BlackBoxCoreWebService.GetListOfBoundaryLayers(APIKey, UserGuid, fieldguid)
             End If
         End Sub)
 

@@ -12,7 +12,7 @@ Public Class BlackBoxWSHelper
                     BBCoreWSHelper.Login()
                 End If
                 If BBCoreWSHelper.UserGuid <> "" Then
-                    Dim ret As String = BlackBoxWebService.UploadAndroidTextJob(BBCoreWSHelper.APIKey, BBCoreWSHelper.UserGuid, jobdata, filename)
+                    BlackBoxWebService.UploadAndroidTextJob(BBCoreWSHelper.APIKey, BBCoreWSHelper.UserGuid, jobdata, filename)
                 End If
 
             End Sub)
