@@ -1574,8 +1574,7 @@ Public Class AddResults
 
 
     Private Sub ImportResultsPanel_Paint(sender As Object, e As PaintEventArgs) Handles ImportResultsPanel.Paint
-        Dim gr As Graphics = e.Graphics
-        PaintImportPanel(gr)
+        PaintImportPanel(e.Graphics)
     End Sub
 
     Private Sub ImportResultsPanel_DragEnter(sender As Object, e As DragEventArgs) Handles ImportResultsPanel.DragEnter
