@@ -37,7 +37,7 @@ Public Class CropFieldDialog
             WholeFieldOption.Enabled = False
         End If
 
-        CropCombo.SelectedValue = CLng(existingCroppingFieldRecord.crop.id)
+        CropCombo.SelectedValue = existingCroppingFieldRecord.crop.id
         CroppingAreaInput.Text = Math.Round(CDbl(existingCroppingFieldRecord.cropArea), 3)
 
         ' A Date compared with Nothing is its default value, so a record with no actual date is
