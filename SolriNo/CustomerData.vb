@@ -161,11 +161,11 @@ Public Class CustomerData
 
             BoundaryPoint1X = CurrentBoundary(i).GridX
             BoundaryPoint2Y = CurrentBoundary(i + 1).GridY
-            CalcResult = CDbl(BoundaryPoint1X) * CDbl(BoundaryPoint2Y)
+            CalcResult = BoundaryPoint1X * BoundaryPoint2Y
 
             BoundaryPoint1X = CurrentBoundary(i + 1).GridX
             BoundaryPoint2Y = CurrentBoundary(i).GridY
-            CalcResult -= CDbl(BoundaryPoint1X) * CDbl(BoundaryPoint2Y)
+            CalcResult -= BoundaryPoint1X * BoundaryPoint2Y
 
             Total += CalcResult
 
