@@ -23,7 +23,7 @@ Public Class AddFieldForm
     End Sub
 
     Private Function IsAcres() As Boolean
-        Return selectedFarm IsNot Nothing AndAlso CType(selectedFarm.DefaultAreaUnit, FarmDTO.DefaultAreaUnitEnum) = 2
+        Return selectedFarm IsNot Nothing AndAlso CType(selectedFarm.DefaultAreaUnit, FarmDTO.DefaultAreaUnitEnum) = FarmDTO.DefaultAreaUnitEnum.ACRES
     End Function
 
     Private Sub IsForm_Validate() Implements IsForm.Validate

@@ -29,7 +29,7 @@ Public Class EditFieldForm
     End Sub
 
     Private Function IsAcres() As Boolean
-        Return selectedFarm IsNot Nothing AndAlso CType(selectedFarm.DefaultAreaUnit, FarmDTO.DefaultAreaUnitEnum) = 2
+        Return selectedFarm IsNot Nothing AndAlso CType(selectedFarm.DefaultAreaUnit, FarmDTO.DefaultAreaUnitEnum) = FarmDTO.DefaultAreaUnitEnum.ACRES
     End Function
 
     Private Sub PopulateForm()
