@@ -317,7 +317,7 @@ Public Class BoundaryReportSelectFields
             Dim res As FarmMapBuilderFieldNames = MapDisplay.AddBoundaryMapForReport(fieldName, filenameShape, map.MapType.Value, areaUnit, Nothing)
             ' A zero size means "not supplied by this map". UpdateFieldNames skips zero working
             ' sizes when merging.
-            Dim fieldNamesToUpdate As BoundaryReportBuilderFieldNames = New BoundaryReportBuilderFieldNames(res.FieldName, res.MapExtents, res.Center, If(map.MapType = CType(1, MapDTO.MapTypeEnum), res.FieldSize, 0), If(map.MapType = MapDTO.MapTypeEnum.WORKING, res.FieldSize, 0), "", map.FieldId)
+            Dim fieldNamesToUpdate As BoundaryReportBuilderFieldNames = New BoundaryReportBuilderFieldNames(res.FieldName, res.MapExtents, res.Center, If(map.MapType = MapDTO.MapTypeEnum.FieldBoundary, res.FieldSize, 0), If(map.MapType = MapDTO.MapTypeEnum.WORKING, res.FieldSize, 0), "", map.FieldId)
 
             Me.UpdateFieldNames(fieldNamesToUpdate)
             Me.UpdateExtents(fieldNamesToUpdate.MapExtents)
