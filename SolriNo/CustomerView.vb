@@ -92,9 +92,9 @@ Public Class CustomerView
         Dim boundarySize As FieldSizeDTO = field.FieldSizes.FirstOrDefault(Function(size As FieldSizeDTO) size.SizeType = FieldSizeDTO.SizeTypeEnum.WORKING)
 
         If boundarySize IsNot Nothing Then
-            Dim useHectares = CType(farm.DefaultAreaUnit, FarmDTO.DefaultAreaUnitEnum) = FarmDTO.DefaultAreaUnitEnum.ACRES
+            Dim useAcres = CType(farm.DefaultAreaUnit, FarmDTO.DefaultAreaUnitEnum) = FarmDTO.DefaultAreaUnitEnum.ACRES
 
-            Dim Size As String = If(boundarySize Is Nothing, "-", FieldHandler.GetFieldAreaForTree(boundarySize.Size, useHectares))
+            Dim Size As String = If(boundarySize Is Nothing, "-", FieldHandler.GetFieldAreaForTree(boundarySize.Size, useAcres))
 
             Return field.Name & " " & Size
         Else
