@@ -831,8 +831,8 @@ Public Class AddResults
             If isWholeField OrElse SampleGrid.Rows(0).Cells(colIndex).ReadOnly Then
 
                 Dim cellTag As Object = SampleGrid.Rows(SampleGrid.Rows.Count() - 1).Cells(0).Tag
-                Dim average_PWXMLPointType_Point As New NewLocationDTO(cellTag.Latitude, cellTag.Longitude, Nothing)
-                resultPoints.Add(New NewResultPointDTO(average_PWXMLPointType_Point, SampleGrid.Rows.Item(SampleGrid.Rows.Count() - 1).Cells(0).Value, SampleGrid.Rows.Item(SampleGrid.Rows.Count() - 1).Cells(colIndex).Value))
+                Dim averageLocation As New NewLocationDTO(cellTag.Latitude, cellTag.Longitude, Nothing)
+                resultPoints.Add(New NewResultPointDTO(averageLocation, SampleGrid.Rows.Item(SampleGrid.Rows.Count() - 1).Cells(0).Value, SampleGrid.Rows.Item(SampleGrid.Rows.Count() - 1).Cells(colIndex).Value))
                 newTestItem.DerivedFromAverage = True
                 newTestItem.ResultPoints = resultPoints
                 newTestItems.Add(newTestItem)
