@@ -235,9 +235,9 @@ Public Class BoundaryReportBuilder
         Dim lineCount = 2
         Dim totalFieldArea As Integer
 
-        Dim sSponsor As New StringFormat()
-        sSponsor.Alignment = StringAlignment.Center
-        sSponsor.LineAlignment = StringAlignment.Center
+        Dim sCentre As New StringFormat()
+        sCentre.Alignment = StringAlignment.Center
+        sCentre.LineAlignment = StringAlignment.Center
 
         Dim sFar As New StringFormat()
         sFar.Alignment = StringAlignment.Far
@@ -270,7 +270,7 @@ Public Class BoundaryReportBuilder
             doc.DrawLine(lightGrayPen, New Point(tableLeft, checkHeight), New Point(tableLeft, checkHeight + tableLineSpacing))
             DrawColumns(totalColumns, tableLeft, tableColumnSpacing, checkHeight, tableLineSpacing, template)
 
-            doc.DrawString(f.ToString, smallArialFont, blackBrush, New Point(tableLeft + (ColumnWidthFieldNo / 2) + 5, checkHeight + 3), sSponsor)
+            doc.DrawString(f.ToString, smallArialFont, blackBrush, New Point(tableLeft + (ColumnWidthFieldNo / 2) + 5, checkHeight + 3), sCentre)
 
             'Rowstringlength
             rowleft = ColumnWidthFieldNo
