@@ -395,9 +395,9 @@ Public Class AddVRTemplateForm
                     Return
                 End If
                 Dim parsedValue As String = e.FormattedValue
-                Dim doubleValue As Integer = 0
+                Dim integerValue As Integer = 0
 
-                If Not Integer.TryParse(parsedValue, doubleValue) Then
+                If Not Integer.TryParse(parsedValue, integerValue) Then
 
                     e.Cancel = True
                     MessageBox.Show("Value must be a valid whole number",
