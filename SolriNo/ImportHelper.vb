@@ -366,8 +366,7 @@ Public Class ImportHelper
     Public Shared Function ConvertPWXMLToSoilSampleShape(ByVal PWXMLSourceFileName As String, ByVal OutputFolder As String) As Boolean
         Dim state As CustomerAPIState = CustomerStoreAPI.GetState()
         Dim thisClient As FieldDTO = state.selectedField
-        Dim outputglob As Boolean = ShapeExportHelper.ExportIndividualSoilSamplesFile(PWXMLSourceFileName, OutputFolder, thisClient.Name)
-        Return outputglob
+        Return ShapeExportHelper.ExportIndividualSoilSamplesFile(PWXMLSourceFileName, OutputFolder, thisClient.Name)
     End Function
 
     ''' <summary>

@@ -26,8 +26,7 @@ Partial Public Class MainView
 
         Dim farmDataByTypeRequest = ExceptionHandling.HandleRequest(Function() As FarmDataByTypeDTO
 
-                                                                        Dim farmDataByType = FarmHandler.GetFarmDataByType(selectedCustomer.Id, selectedFarm.Id, False)
-                                                                        Return farmDataByType
+                                                                        Return FarmHandler.GetFarmDataByType(selectedCustomer.Id, selectedFarm.Id, False)
                                                                     End Function, Nothing, True, True)
 
         ' On failure the grid stays empty, since the rows were already cleared above.

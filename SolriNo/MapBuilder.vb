@@ -154,9 +154,7 @@ Public Class MapBuilder
         Dim jobUniqueName As String = IO.Path.GetFileNameWithoutExtension(files.First)
 
         ' Zone maps are registered with an area of 0.
-        Dim newMap As MapDTO = APIFileIO.AddMapJobAndFiles(customer, field, files, MapDTO.MapTypeEnum.ZoneMap, 0, jobUniqueName, mapDescription, Nothing)
-
-        Return newMap
+        Return APIFileIO.AddMapJobAndFiles(customer, field, files, MapDTO.MapTypeEnum.ZoneMap, 0, jobUniqueName, mapDescription, Nothing)
     End Function
 
     ''' <summary>
@@ -237,9 +235,7 @@ Public Class MapBuilder
     Public Shared Function UploadVRTMap(customer As CustomerDTO, farm As FarmDTO, field As FieldDTO, filenames As List(Of String), layername As String) As JobDTO
         Dim jobUniqueName As String = IO.Path.GetFileNameWithoutExtension(filenames.First)
 
-        Dim newJob As JobDTO = APIFileIO.AddJobAndFiles(customer, field, filenames, JobDTO.JobTypeEnum.VRTMap, JobDTO.StatusEnum.Complete, jobUniqueName, layername, 7, CoreSecurity.LoggedInUserContext.Id, Nothing, Nothing)
-
-        Return newJob
+        Return APIFileIO.AddJobAndFiles(customer, field, filenames, JobDTO.JobTypeEnum.VRTMap, JobDTO.StatusEnum.Complete, jobUniqueName, layername, 7, CoreSecurity.LoggedInUserContext.Id, Nothing, Nothing)
     End Function
 
 End Class

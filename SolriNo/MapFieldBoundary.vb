@@ -858,8 +858,7 @@ Public Class MapFieldBoundary
         '         | m * x - y + c |
         '     d = _______________
         '           √ (m^2 + 1)
-        Dim result As Double = Math.Round(Math.Abs((m * mouseX - mouseY + b) / Math.Sqrt((m ^ 2) + 1)) * 10000, 2)
-        Return result
+        Return Math.Round(Math.Abs((m * mouseX - mouseY + b) / Math.Sqrt((m ^ 2) + 1)) * 10000, 2)
     End Function
 
     ''' <summary>
