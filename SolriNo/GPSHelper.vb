@@ -77,7 +77,7 @@ Public Class GPSHelper
     End Sub
 
     Public Shared Function CalcMapDistance(ByVal startX As Double, ByVal startY As Double, ByVal endX As Double, ByVal endY As Double) As Double
-        Return System.Math.Sqrt(System.Math.Pow(CDbl((endX - startX)), CDbl(2)) + System.Math.Pow(CDbl((endY - startY)), CDbl(2)))
+        Return System.Math.Sqrt(System.Math.Pow(endX - startX, CDbl(2)) + System.Math.Pow(endY - startY, CDbl(2)))
     End Function
 
     ''' <summary>
