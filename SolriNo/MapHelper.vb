@@ -727,7 +727,7 @@ Public Class MapHelper
         Dim layerNumber As Int16 = -1
         For c = 0 To MainMap.Overlays.Count - 1
             If MainMap.Overlays(c).Id = name Then
-                layerNumber = CInt(c)
+                layerNumber = c
                 Exit For
             End If
         Next
