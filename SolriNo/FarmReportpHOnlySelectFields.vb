@@ -247,7 +247,7 @@ Public Class FarmReportpHOnlySelectFields
                 Dim boundaryMap = workingBoundariesForFarm.Find(Function(map) map.FieldId = fieldItem.Id)
                 If boundaryMap IsNot Nothing Then
                     Dim fileName = APIFileIO.GetXMLFilenameForMap(boundaryMap)
-                    mapDisplay.AddBoundaryMapForReport(fieldItem.Name, fileName, boundaryMap.MapType.Value, CType(1, FarmDTO.DefaultAreaUnitEnum), Nothing)
+                    mapDisplay.AddBoundaryMapForReport(fieldItem.Name, fileName, boundaryMap.MapType.Value, FarmDTO.DefaultAreaUnitEnum.HECTARES, Nothing)
                 End If
             End If
         Next loop1

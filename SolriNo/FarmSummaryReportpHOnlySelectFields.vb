@@ -283,7 +283,7 @@ Public Class FarmSummaryReportpHOnlySelectFields
                 If boundaryMap IsNot Nothing Then
                     Dim contourMapName = APIFileIO.GetXMLFilenameForMap(boundaryMap)
                     ' The file (or dir for contour maps) has to be downloaded from the API before this can be done... 
-                    mapDisplay.AddBoundaryMapForReport(checkedItem.Name, contourMapName, boundaryMap.MapType.Value, CType(1, FarmDTO.DefaultAreaUnitEnum), Nothing)
+                    mapDisplay.AddBoundaryMapForReport(checkedItem.Name, contourMapName, boundaryMap.MapType.Value, FarmDTO.DefaultAreaUnitEnum.HECTARES, Nothing)
                 End If
             End If
         Next

@@ -274,7 +274,7 @@ Public Class ISOXMLExportSelectFields
 
                     Dim zoomMapName As String = APIFileIO.GetXMLFilenameForMap(workingBoundary)
 
-                    mapDisplay.AddBoundaryMapForReport(fld.Name, zoomMapName, workingBoundary.MapType.Value, CType(1, Alriria.BlackBoxAPI.Client.Model.FarmDTO.DefaultAreaUnitEnum), Nothing)
+                    mapDisplay.AddBoundaryMapForReport(fld.Name, zoomMapName, workingBoundary.MapType.Value, Alriria.BlackBoxAPI.Client.Model.FarmDTO.DefaultAreaUnitEnum.HECTARES, Nothing)
 
                 End If
 
