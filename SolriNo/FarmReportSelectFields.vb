@@ -441,7 +441,7 @@ Public Class FarmReportSelectFields
             Dim fieldMap = MapHandler.GetAllWorkingBoundariesForField(selectedCustomer, reportField).FirstOrDefault
             If fieldMap Is Nothing Then Continue For
             Dim fileName = APIFileIO.GetXMLFilenameForMap(fieldMap)
-            Dim workingSize = reportField.FieldSizes.Find(Function(size) size.SizeType = CType(2, FieldSizeDTO.SizeTypeEnum))
+            Dim workingSize = reportField.FieldSizes.Find(Function(size) size.SizeType = FieldSizeDTO.SizeTypeEnum.WORKING)
             Dim fieldSize = If(workingSize Is Nothing, 0, Math.Round(workingSize.Size, 3))
             Dim field = New PKReportDTO(CStr(reportField.Id), reportField.Name, fieldSize, fileName)
             Dim cropping(3) As PKReportCroppingDTO

@@ -354,7 +354,7 @@ Public Class FarmReportpHOnlySelectFields
             ' add in the field boundary
             Dim fieldMap = MapHandler.GetAllWorkingBoundariesForField(selectedCustomer, selected_field.Field).First
             Dim fileName = APIFileIO.GetXMLFilenameForMap(fieldMap)
-            Dim fieldSize = Math.Round(selected_field.Field.FieldSizes.Find(Function(size) size.SizeType = CType(2, FieldSizeDTO.SizeTypeEnum)).Size, 3)
+            Dim fieldSize = Math.Round(selected_field.Field.FieldSizes.Find(Function(size) size.SizeType = FieldSizeDTO.SizeTypeEnum.WORKING).Size, 3)
             Dim field = New pHReportDTO(CStr(selected_field.Field.Id), selected_field.Field.Name, fieldSize, fileName)
             field.pH = GetpHResult(selected_field)
             ' add field to list of fields
