@@ -113,7 +113,7 @@ Public Class JobBuilder
         If job.AssociatedMaps.Count = 0 Then
             Return UploadSampleJob(cus, farm, field, points, "Sample Plan", Nothing, Nothing)
         Else
-            Dim newAssoc As NewAssociationDTO = New NewAssociationDTO(CType(1, NewAssociationDTO.AssociationTypeEnum), job.AssociatedMaps.First.RelatedMap.Id)
+            Dim newAssoc As NewAssociationDTO = New NewAssociationDTO(NewAssociationDTO.AssociationTypeEnum.MAP, job.AssociatedMaps.First.RelatedMap.Id)
             Dim newAssList As List(Of NewAssociationDTO) = New List(Of NewAssociationDTO)()
             newAssList.Add(newAssoc)
 
