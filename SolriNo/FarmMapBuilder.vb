@@ -8,7 +8,7 @@ Imports SolriNo.ReportHelper
 ''' </summary>
 Public Class FarmMapBuilder
 
-    'ET-5293 Modified a function to creates maps for each nutrient/VRT and save them
+    'Modified a function to creates maps for each nutrient/VRT and save them
 
     Private Shared NutrientMapBmp As Bitmap = Nothing
 

@@ -42,7 +42,6 @@ Public Class ISOXMLExportTemplateHelper
         If index >= 0 And index <= ISOXMLExportTemplates.Count - 1 Then
             ISOXMLExportTemplates.RemoveAt(index)
             ISOXMLExportTemplates.Insert(index, template)
-            'BSS-57
             For i = 0 To ISOXMLExportTemplates.Count - 1
                 ' Clearing lastSelected on every other preset leaves at most one marked: the
                 ' replacement keeps whatever flag it was passed with.
@@ -55,7 +54,6 @@ Public Class ISOXMLExportTemplateHelper
     End Sub
 
     Public Shared Sub Delete(index As Integer)
-        'BSS-57
         If index >= 0 And index <= ISOXMLExportTemplates.Count - 1 Then
             ISOXMLExportTemplates.RemoveAt(index)
             Save()
