@@ -2076,7 +2076,7 @@ Public Class MapHelper
         Dim lx As Double
         Dim ly As Double
         Dim lspd As Double
-        Dim lastretailerismaster As Byte = 0
+        Dim switchStatus As Byte = 0
         Dim enddate As String
         Dim ext As New MapExtents
         Dim firstdate As Boolean = True
@@ -2116,7 +2116,7 @@ Public Class MapHelper
                         x = Convert.ToDouble(parameters(2))
                         y = Convert.ToDouble(parameters(3))
                         spd = Convert.ToDouble(parameters(5))
-                        lastretailerismaster = CByte(Convert.ToInt16(parameters(6)))
+                        switchStatus = CByte(Convert.ToInt16(parameters(6)))
                         ltargetrate = Convert.ToDouble(parameters(7))
                         iactualrate = Convert.ToDouble(parameters(8))
                         Dim injobStatus As Byte = Convert.ToByte(parameters(9))
@@ -2145,7 +2145,7 @@ Public Class MapHelper
                         ' lx and ly start at 0, so the first P record only sets the start. Each
                         ' later one draws from the previous position to this one.
                         If (Not x = 0) And (Not y = 0) And (Not lx = 0) And (Not ly = 0) Then
-                            If lastswstatus <> 0 And lastretailerismaster <> 0 Or v = 0 Or ShowAllPoints = True Then
+                            If lastswstatus <> 0 And switchStatus <> 0 Or v = 0 Or ShowAllPoints = True Then
 
 
                                 Dim status1 As Boolean = True
@@ -2364,7 +2364,7 @@ Public Class MapHelper
                         lx = x
                         ly = y
                         lspd = spd
-                        lastswstatus = lastretailerismaster
+                        lastswstatus = switchStatus
                     End If
                 End If
 
@@ -2400,7 +2400,7 @@ Public Class MapHelper
         Dim lx As Double
         Dim ly As Double
         Dim lspd As Double
-        Dim lastretailerismaster As Byte = 0
+        Dim switchStatus As Byte = 0
         Dim enddate As String
         Dim ext As New MapExtents
         Dim firstdate As Boolean = True
@@ -2672,7 +2672,7 @@ Public Class MapHelper
                         lx = x
                         ly = y
                         lspd = spd
-                        lastswstatus = lastretailerismaster
+                        lastswstatus = switchStatus
                     End If
                 End If
 
