@@ -290,7 +290,7 @@ Public Class FarmReportBuilderpHOnlySummary
         End If
         ' Both panels show the same total: year 1 plus year 2, with year 2 counted as 0 when
         ' absent. Year 1 likewise counts as 0 when absent, e.g. 3500 and 1500 show "5.00 t".
-        Dim reqyear2 = If(record.pH.VRTYear1 IsNot Nothing, record.pH.VRTYear1.TotalProduct, 0) + If(record.pH.VRTYear2 IsNot Nothing, record.pH.VRTYear2.TotalProduct, 0)
+        Dim totalReq = If(record.pH.VRTYear1 IsNot Nothing, record.pH.VRTYear1.TotalProduct, 0) + If(record.pH.VRTYear2 IsNot Nothing, record.pH.VRTYear2.TotalProduct, 0)
 
         doc.DrawString("Layer Name:", smallBoldArialFont, blackBrush, New Point(statsStart.X, statsStart.Y))
         doc.DrawString("Target pH:", smallBoldArialFont, blackBrush, New Point(statsStart.X, statsStart.Y + 14))
@@ -304,7 +304,7 @@ Public Class FarmReportBuilderpHOnlySummary
         doc.DrawString(record.pH.VRTProductName, smallArialFont, blackBrush, New Point(statsStart.X + 80, statsStart.Y + 28))
         ' TotalProduct is divided by 1000 and shown with a "t" suffix, e.g. 2500 shows "2.50 t".
         doc.DrawString((map.TotalProduct / 1000).ToString("0.00") & " t", smallArialFont, blackBrush, New Point(statsStart.X + 80, statsStart.Y + 42))
-        doc.DrawString((reqyear2 / 1000).ToString("0.00") & " t", smallArialFont, blackBrush, New Point(statsStart.X + 80, statsStart.Y + 56))
+        doc.DrawString((totalReq / 1000).ToString("0.00") & " t", smallArialFont, blackBrush, New Point(statsStart.X + 80, statsStart.Y + 56))
 
     End Sub
 
