@@ -365,8 +365,8 @@ Public Class ImportHelper
     ''' </summary>
     Public Shared Function ConvertPWXMLToSoilSampleShape(ByVal PWXMLSourceFileName As String, ByVal OutputFolder As String) As Boolean
         Dim state As CustomerAPIState = CustomerStoreAPI.GetState()
-        Dim thisClient As FieldDTO = state.selectedField
-        Return ShapeExportHelper.ExportIndividualSoilSamplesFile(PWXMLSourceFileName, OutputFolder, thisClient.Name)
+        Dim thisField As FieldDTO = state.selectedField
+        Return ShapeExportHelper.ExportIndividualSoilSamplesFile(PWXMLSourceFileName, OutputFolder, thisField.Name)
     End Function
 
     ''' <summary>
