@@ -66,10 +66,10 @@ Public Class JobRecordingWS
         Return ConnectionErrorUtil.withConnection(Function()
 
                                                       Dim UserGuid As Object = BBCoreWSHelper.UserGuidCheck
-                                                      Dim deletedJobComment As DeleteJobRecordResponse = recordingWS.DeleteJob(BBCoreWSHelper.APIKey, UserGuid.ToString, jobListId, jobInfoId)
-                                                      checkResponseForDelete(deletedJobComment)
+                                                      Dim deleteResponse As DeleteJobRecordResponse = recordingWS.DeleteJob(BBCoreWSHelper.APIKey, UserGuid.ToString, jobListId, jobInfoId)
+                                                      checkResponseForDelete(deleteResponse)
 
-                                                      Return deletedJobComment.id
+                                                      Return deleteResponse.id
                                                   End Function)
     End Function
 
