@@ -22,10 +22,10 @@ Public Class FormValidation
     End Function
 
     Public Shared Function isInputNotInRange(text As String, min As Double, max As Double) As Boolean
-        Dim isNumeric As Double = 0.0
+        Dim parsedValue As Double = 0.0
         ' Text that isn't a number counts as out of range, so one check covers both cases. Parsing
         ' uses the current culture.
-        If Not Double.TryParse(text, isNumeric) Then
+        If Not Double.TryParse(text, parsedValue) Then
             Return True
         End If
         Dim number = Double.Parse(text)
@@ -36,9 +36,9 @@ Public Class FormValidation
     End Function
 
     Public Shared Function isInputTooLarge(text As String, max As Double) As Boolean
-        Dim isNumeric As Double = 0.0
+        Dim parsedValue As Double = 0.0
         ' Text that isn't a number counts as too large.
-        If Not Double.TryParse(text, isNumeric) Then
+        If Not Double.TryParse(text, parsedValue) Then
             Return True
         End If
         Dim number = Double.Parse(text)
@@ -49,9 +49,9 @@ Public Class FormValidation
     End Function
 
     Public Shared Function isInputZero(text As String) As Boolean
-        Dim isNumeric As Double = 0.0
+        Dim parsedValue As Double = 0.0
         ' Text that isn't a number is treated the same as zero.
-        If Not Double.TryParse(text, isNumeric) Then
+        If Not Double.TryParse(text, parsedValue) Then
             Return True
         End If
         Dim number = Double.Parse(text)
