@@ -18,8 +18,8 @@ Public Class LoggedInUser
         Dim solidgreybrush As New SolidBrush(Color.DarkGray)
         Dim solidwhitebrush As New SolidBrush(Color.White)
         Dim solidblackbrush As New SolidBrush(Color.Black)
-        Dim userbrush As New Font("Tahoma", 8, FontStyle.Regular)
-        Dim loggedinbrush As New Font("Tahoma", 12, FontStyle.Regular)
+        Dim userFont As New Font("Tahoma", 8, FontStyle.Regular)
+        Dim loggedinFont As New Font("Tahoma", 12, FontStyle.Regular)
 
 
         Dim clipBounds As SizeF
@@ -27,13 +27,13 @@ Public Class LoggedInUser
         Dim userinitials As String
         userinitials = CoreSecurity.LoggedInUserInitials
 
-        clipBounds = gRR.MeasureString(userinitials, userbrush)
+        clipBounds = gRR.MeasureString(userinitials, userFont)
 
         Dim Username As String
         Username = CoreSecurity.LoggedInName()
 
         Dim loggedinBounds As SizeF
-        loggedinBounds = gRR.MeasureString(Username, loggedinbrush)
+        loggedinBounds = gRR.MeasureString(Username, loggedinFont)
 
         ' Sizes to the name plus 50 pixels, aligns to the parent form's right edge and keeps
         ' AccountSettings 10 pixels to its left.
@@ -50,15 +50,15 @@ Public Class LoggedInUser
 
             ' Centres the initials on X = 12, the circle's middle, so text 14 pixels wide starts
             ' at 5.
-            gRR.DrawString(userinitials, userbrush, solidwhitebrush, (12 - clipBounds.Width / 2), 6)
-            gRR.DrawString(Username, loggedinbrush, solidblackbrush, 26, 2)
+            gRR.DrawString(userinitials, userFont, solidwhitebrush, (12 - clipBounds.Width / 2), 6)
+            gRR.DrawString(Username, loggedinFont, solidblackbrush, 26, 2)
         End If
 
         solidgreybrush.Dispose()
         solidwhitebrush.Dispose()
         solidblackbrush.Dispose()
-        userbrush.Dispose()
-        loggedinbrush.Dispose()
+        userFont.Dispose()
+        loggedinFont.Dispose()
         gRR.Dispose()
 
     End Sub
