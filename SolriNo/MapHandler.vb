@@ -200,8 +200,8 @@ Public Class MapHandler
 
         If map Is Nothing Then Return
 
-        Dim mappedJob As New DeleteMapDTO(Nothing, Nothing, map._Version)
-        Dim apiResponseRemoveMap = ExceptionHandling.HandleRequest(Of Long)(Function() BlackBoxAPI.MapControllerApi.DeleteMap(customer.Team.Id, map.Id, mappedJob), Nothing, True, True)
+        Dim deletePayload As New DeleteMapDTO(Nothing, Nothing, map._Version)
+        Dim apiResponseRemoveMap = ExceptionHandling.HandleRequest(Of Long)(Function() BlackBoxAPI.MapControllerApi.DeleteMap(customer.Team.Id, map.Id, deletePayload), Nothing, True, True)
 
         ' Local files are removed only after the server confirms the delete, so a failed request
         ' leaves the cached copy in place.
