@@ -59,9 +59,9 @@ Partial Public Class MainView
             If theRow.Cells(0).Value = True AndAlso
                 theRow.Cells(5).Value.Equals("Job") Then
 
-                Dim theJobType As JobDTO = CType(theRow.Cells(6).Value, JobDTO)
+                Dim theJob As JobDTO = CType(theRow.Cells(6).Value, JobDTO)
 
-                selectedFarmJobs.Add(theJobType)
+                selectedFarmJobs.Add(theJob)
             End If
         Next
 
