@@ -104,8 +104,7 @@ Public Class Settings
             Dim encData_byte As Byte()
             encData_byte = New Byte(sData.Length - 1) {}
             encData_byte = System.Text.Encoding.UTF8.GetBytes(sData)
-            Dim encodedData As String = Convert.ToBase64String(encData_byte)
-            Return encodedData
+            Return Convert.ToBase64String(encData_byte)
         Catch ex As Exception
             Throw New Exception("Error is base64Encode" & ex.Message)
         End Try
@@ -118,8 +117,7 @@ Public Class Settings
         Dim todecode_byte As Byte() = Convert.FromBase64String(sData)
         Dim utf8Decode(encoder.GetCharCount(todecode_byte, 0, todecode_byte.Length) - 1) As Char
         encoder.GetChars(todecode_byte, 0, todecode_byte.Length, utf8Decode, 0)
-        Dim Result As New String(utf8Decode)
-        Return (Result.ToString)
+        Return New String(utf8Decode)
 
     End Function
 
