@@ -112,11 +112,11 @@ Public Class Settings
 
     Public Shared Function base64Decode(ByVal sData As String) As String
         ' Decode Base64 encoded string
-        Dim encoder As System.Text.Decoder
-        encoder = New System.Text.UTF8Encoding().GetDecoder()
+        Dim decoder As System.Text.Decoder
+        decoder = New System.Text.UTF8Encoding().GetDecoder()
         Dim todecode_byte As Byte() = Convert.FromBase64String(sData)
-        Dim utf8Decode(encoder.GetCharCount(todecode_byte, 0, todecode_byte.Length) - 1) As Char
-        encoder.GetChars(todecode_byte, 0, todecode_byte.Length, utf8Decode, 0)
+        Dim utf8Decode(decoder.GetCharCount(todecode_byte, 0, todecode_byte.Length) - 1) As Char
+        decoder.GetChars(todecode_byte, 0, todecode_byte.Length, utf8Decode, 0)
         Return New String(utf8Decode)
 
     End Function
