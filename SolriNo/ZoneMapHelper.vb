@@ -560,8 +560,7 @@ Partial Public Class ZoneMapHelper
 
     Private Shared Function CalcDistance(ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double) As Double
         Dim Calc1 As Double = ((x2 - x1) * (x2 - x1)) + ((y2 - y1) * (y2 - y1))
-        Dim Result As Double = Math.Sqrt(Calc1)
-        Return Result
+        Return Math.Sqrt(Calc1)
     End Function
 
     ''' <summary>
