@@ -116,8 +116,7 @@ Public Class PSoilBandsView
                                                  ' Cell order is fixed: 0 is the minimum, 2 is the
                                                  ' index, and 3 is the colour. Column 1 is derived
                                                  ' and is not sent.
-                                                 Dim obj As New UpdateSoilBandDTO(hexColor, CStr(row.Cells(2).Value), Double.Parse(CStr(row.Cells(0).Value)))
-                                                 Return obj
+                                                 Return New UpdateSoilBandDTO(hexColor, CStr(row.Cells(2).Value), Double.Parse(CStr(row.Cells(0).Value)))
                                              End Function).ToList
         Return serializedDataGrid
     End Function
