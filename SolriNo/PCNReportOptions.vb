@@ -243,7 +243,7 @@ Public Class PCNReportOptions
     Private Function SerialiseSettings(templateName As String, lastSelected As Boolean) As PCNReportSettings
         ' Every field set here must also be read back in initValues, or a saved template will not
         ' round-trip.
-        Dim dataObject = New PCNReportSettings With {
+        Return New PCNReportSettings With {
                         .TemplateName = templateName,
                         .FrontPageFilename = If(pageFilePathFront.Tag Is Nothing, Nothing, pageFilePathFront.Tag),
                         .BackPageFilename = If(pageFilePathBack.Text Is Nothing, Nothing, pageFilePathBack.Tag),
@@ -259,8 +259,6 @@ Public Class PCNReportOptions
                         .ShowPCNEggs = PCNEggsCheckBox.Checked,
                         .lastSelected = lastSelected
                     }
-
-        Return dataObject
     End Function
 
     Private Sub createSettingsFile(newSettings As PCNReportSettings)
