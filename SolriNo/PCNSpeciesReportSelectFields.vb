@@ -134,8 +134,7 @@ Public Class PCNSpeciesReportSelectFields
 
         ' Element names are matched case-insensitively. These five strings must match the names
         ' passed to GetPCNResult in PopulateFields.
-        Dim pcnTestItemsIds As System.Collections.Generic.List(Of Long) = pcnTestItems.Where(Function(items) LCase(items.Element).Equals(LCase("Globodera - Viable Cysts")) OrElse LCase(items.Element).Equals(LCase("Globodera - Nonviable Cysts")) OrElse LCase(items.Element).Equals(LCase("Heterodera - Viable Cysts")) OrElse LCase(items.Element).Equals(LCase("Heterodera - Nonviable Cysts")) OrElse LCase(items.Element).Equals(LCase("Club Root"))).Select(Function(items) items.Id).ToList()
-        Return pcnTestItemsIds
+        Return pcnTestItems.Where(Function(items) LCase(items.Element).Equals(LCase("Globodera - Viable Cysts")) OrElse LCase(items.Element).Equals(LCase("Globodera - Nonviable Cysts")) OrElse LCase(items.Element).Equals(LCase("Heterodera - Viable Cysts")) OrElse LCase(items.Element).Equals(LCase("Heterodera - Nonviable Cysts")) OrElse LCase(items.Element).Equals(LCase("Club Root"))).Select(Function(items) items.Id).ToList()
     End Function
 
     Private Function GetPCNResultsForFarm(ByVal customer As CustomerDTO, ByVal farm As FarmDTO, ByVal testItemIds As System.Collections.Generic.List(Of Long)) As System.Collections.Generic.List(Of SampleResultDTO)
