@@ -203,9 +203,7 @@ Partial Public Class PWXMLToGeoJson
 
         features.Add(New Feature(BuildGeoBoundary(pwxml)))
 
-        Dim collection = New FeatureCollection(features)
-
-        Return collection.ToJson()
+        Return New FeatureCollection(features).ToJson()
     End Function
 
     Private Shared Function BuildGeoJsonZoneMap(ByVal pwxml As PWXML) As String
@@ -223,9 +221,7 @@ Partial Public Class PWXMLToGeoJson
             features.Add(New Feature(BuildGeoZonePolygon(polygon)))
         Next
 
-        Dim collection = New FeatureCollection(features)
-
-        Return collection.ToJson()
+        Return New FeatureCollection(features).ToJson()
 
     End Function
 
@@ -242,9 +238,7 @@ Partial Public Class PWXMLToGeoJson
             End If
         Next
 
-        Dim collection = New FeatureCollection(features)
-
-        Return collection.ToJson()
+        Return New FeatureCollection(features).ToJson()
     End Function
 
     Private Shared Sub FixSelfIntersectingPointsBoundary(ByRef pwxml As PWXML)
@@ -454,9 +448,7 @@ Partial Public Class PWXMLToGeoJson
             End If
         Next
 
-        Dim collection = New FeatureCollection(features)
-
-        Return collection.ToJson()
+        Return New FeatureCollection(features).ToJson()
 
     End Function
 
@@ -475,9 +467,7 @@ Partial Public Class PWXMLToGeoJson
             End If
         Next
 
-        Dim collection = New FeatureCollection(features)
-
-        Return collection.ToJson()
+        Return New FeatureCollection(features).ToJson()
     End Function
 
     ''' <summary>
