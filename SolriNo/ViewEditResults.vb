@@ -1232,9 +1232,8 @@ Public Class ViewEditResults
     End Function
 
     Private Function getExistingVRTFertiliserJobs(existingSummary As ReportSummaryDTO) As List(Of JobDTO)
-        Dim jobsToDelete As New List(Of JobDTO)
         If existingSummary Is Nothing Then
-            Return jobsToDelete
+            Return New List(Of JobDTO)
         End If
         Return existingSummary.VrtSummary.Where(Function(vrtSummary) vrtSummary.GetType().Name.Equals("VRTFertiliserSummaryDTO")).Select(Function(vrtSummary) DirectCast(vrtSummary, VRTFertiliserSummaryDTO).VrtJob).ToList()
     End Function
