@@ -129,7 +129,7 @@ Public Class ViewEditResults
                     Dim sampleJob = sampleJobsForField.Find(Function(job) sampleResult.SamplePlanJobId IsNot Nothing AndAlso job.Id = sampleResult.SamplePlanJobId)
                     ' Label format: the date, then the elements in test item Id order, then the
                     ' plan job description, or "Whole Field" when no job matches.
-                    options.Add(New KeyValuePair(Of SampleResultDTO, String)(sampleResult, CDate(sampleResult.CreationDate).Date & " - " & Join(formatTestItems, ", ") & " - " & If(sampleJob IsNot Nothing, sampleJob.Description, "Whole Field")))
+                    options.Add(New KeyValuePair(Of SampleResultDTO, String)(sampleResult, sampleResult.CreationDate.Date & " - " & Join(formatTestItems, ", ") & " - " & If(sampleJob IsNot Nothing, sampleJob.Description, "Whole Field")))
                 End Sub)
 
         SampleResultsComboBox.DataSource = options
@@ -158,8 +158,8 @@ Public Class ViewEditResults
         If resultId Is Nothing Then Return Nothing
         Dim reportSummary As ReportSummaryDTO = ExceptionHandling.HandleRequest(Function() BlackBoxAPI.reportSummaryControllerApi.GetReportSummaryByResultTestItemWithDataShare(selectedCustomer.Team.Id, selectedField.Id, resultId.Value), Nothing, True, False).getData
         Dim selectedLimeTemplate As Long? = Nothing
-        If reportSummary IsNot Nothing AndAlso DirectCast(reportSummary.VrtSummary, List(Of Object)).Count <> 0 Then
-            selectedLimeTemplate = CType(DirectCast(reportSummary.VrtSummary, List(Of Object)).First(), VRTLimeSummaryDTO).LimeTemplate.Id
+        If reportSummary IsNot Nothing AndAlso reportSummary.VrtSummary.Count <> 0 Then
+            selectedLimeTemplate = CType(reportSummary.VrtSummary.First(), VRTLimeSummaryDTO).LimeTemplate.Id
         End If
 
         Return selectedLimeTemplate
