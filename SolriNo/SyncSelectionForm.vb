@@ -159,7 +159,7 @@ Public Class SyncSelectionForm
                     Dim updatedCustomerWithFarms = updateResponse.getData
                     ' The tree and the store take a CustomerDTO, so the response, which also
                     ' carries farms, is converted first.
-                    Dim updatedCustomer = CType(BlackBoxAPI.getApiClient.specifyType(Of CustomerDTO, CustomerWithFarmsDTO)(updatedCustomerWithFarms), CustomerDTO)
+                    Dim updatedCustomer = BlackBoxAPI.getApiClient.specifyType(Of CustomerDTO, CustomerWithFarmsDTO)(updatedCustomerWithFarms)
                     SolriNo.frmMain.MainLayout1.mainView.CustomerView.updateCustomerNode(updatedCustomer)
                     ''changes all synced states to match customer
                     updatedCustomerWithFarms.Farms.ForEach(Sub(farm)
@@ -181,7 +181,7 @@ Public Class SyncSelectionForm
                     Dim updatedFarmWithCustomer = updateResponse.getData
                     ' The farm node and the store take a FarmDTO, while the parent customer node
                     ' is repainted from the customer nested in the response.
-                    Dim updatedFarm = CType(BlackBoxAPI.getApiClient.specifyType(Of FarmDTO, FarmWithCustomerDTO)(updatedFarmWithCustomer), FarmDTO)
+                    Dim updatedFarm = BlackBoxAPI.getApiClient.specifyType(Of FarmDTO, FarmWithCustomerDTO)(updatedFarmWithCustomer)
                     SolriNo.frmMain.MainLayout1.mainView.CustomerView.updateCustomerNode(updatedFarmWithCustomer.Customer)
                     SolriNo.frmMain.MainLayout1.mainView.CustomerView.updateFarmNode(updatedFarmWithCustomer.Customer, updatedFarm)
                     updatedFarmWithCustomer.Fields.ForEach(Sub(field)
@@ -200,7 +200,7 @@ Public Class SyncSelectionForm
                     ' The field response also carries its farm and customer. These are used for
                     ' the parent nodes and the store, while the converted FieldDTO is used for the
                     ' field itself.
-                    Dim updatedField = CType(BlackBoxAPI.getApiClient.specifyType(Of FieldDTO, FieldWithFarmAndCustomerDTO)(updateResponse.getData), FieldDTO)
+                    Dim updatedField = BlackBoxAPI.getApiClient.specifyType(Of FieldDTO, FieldWithFarmAndCustomerDTO)(updateResponse.getData)
                     SolriNo.frmMain.MainLayout1.mainView.CustomerView.updateCustomerNode(updateResponse.getData.Customer)
                     SolriNo.frmMain.MainLayout1.mainView.CustomerView.updateFarmNode(updateResponse.getData.Customer, updateResponse.getData.Farm)
                     SolriNo.frmMain.MainLayout1.mainView.CustomerView.updateFieldNode(updateResponse.getData.Customer, updateResponse.getData.Farm, updatedField)
