@@ -351,7 +351,6 @@ Public Class PWShape
     Private Function WriteShapePolygon(writer As BinaryWriter, index As Integer) As Integer
         Dim partcounter As Integer = 0
         Dim PolygonObject As New PWShapePolygonType
-        Dim PolygonIndex As Integer = 0
 
         Try
             PolygonObject = PWShapePolygons(index)
@@ -373,11 +372,10 @@ Public Class PWShape
             Return -1
         End Try
 
-        Return PolygonIndex
+        Return 0
     End Function
 
     Private Function WriteShapePoint(writer As BinaryWriter, index As Integer) As Integer
-        Dim PolygonIndex As Integer = 0
         Dim PointObject As New PWShapePointType
 
         Try
@@ -387,7 +385,7 @@ Public Class PWShape
         Catch
             Return -1
         End Try
-        Return PolygonIndex
+        Return 0
     End Function
 
     ''' <summary>
@@ -395,7 +393,6 @@ Public Class PWShape
     ''' ShapeWriteRecords.
     ''' </summary>
     Private Function WriteShapePointZ(writer As BinaryWriter, index As Integer) As Integer
-        Dim PolygonIndex As Integer = 0
         Dim PointObject As New PWShapePointType
 
         Try
@@ -407,7 +404,7 @@ Public Class PWShape
         Catch
             Return -1
         End Try
-        Return PolygonIndex
+        Return 0
     End Function
 
     ''' <summary>
