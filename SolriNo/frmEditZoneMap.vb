@@ -120,7 +120,7 @@ Public Class frmEditZoneMap
     End Function
 
     Public Sub UpdateDetails()
-        Dim isImperial As Boolean? = CustomerStoreAPI.GetState().selectedFarm.DefaultAreaUnit = CType(2, FarmDTO.DefaultAreaUnitEnum)
+        Dim isImperial As Boolean? = CustomerStoreAPI.GetState().selectedFarm.DefaultAreaUnit = FarmDTO.DefaultAreaUnitEnum.ACRES
 
         txtSelectedZone.Text = ZoneMapHelper.GetCurrentZoneAndText()
         txtNumberOfZones.Text = ZoneMapHelper.GetNumberOfZonesAsText()
