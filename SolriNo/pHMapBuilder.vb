@@ -439,7 +439,6 @@ Public Class pHMapBuilder
     ''' Returns rate × area of the new polygon, which is the product applied to that zone.
     ''' </summary>
     Private Shared Function AddPointsAndLimeValueToNewPolygon(limeXml As PWXML, contourPolygon As PWXMLContourMapPolygonType, limeRate As Double, legend As SnapshotLegend, cellNo As Integer) As Single
-        Dim limeProduct As Single
         Dim vrtPoly As Long
         Dim colour As String
 
@@ -462,8 +461,7 @@ Public Class pHMapBuilder
 
         'calc the product for the polygon and return it to the calling function
         Dim areaSize As Double = limeXml.CalcVRTPolySize(vrtPoly)
-        limeProduct = limeRate * areaSize
-        Return limeProduct
+        Return limeRate * areaSize
     End Function
 
 
