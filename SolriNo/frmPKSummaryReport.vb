@@ -171,12 +171,12 @@ Public Class frmPKSummaryReport
 
         ' Page positions are counted over the whole list, not over matching rows. Rows for other
         ' customers, farms or dates still use up slots, so a page can show fewer than lineCount rows.
-        Dim rintContiue As Boolean = False
+        Dim morePages As Boolean = False
         ' loop either number of lines or total items 
         If ReportHistoryHelper.ReportpHList.Count < lineCount Then
             startIndex = 0
             endIndex = ReportHistoryHelper.ReportpHList.Count - 1
-            rintContiue = False
+            morePages = False
         Else
             ' Example with 95 entries and 40 per page: page 2 covers 40 to 79 and continues; page 3 covers 80 to
             ' 119, which is cut to 94, and stops.
@@ -185,9 +185,9 @@ Public Class frmPKSummaryReport
 
             If endIndex >= ReportHistoryHelper.ReportpHList.Count - 1 Then
                 endIndex = ReportHistoryHelper.ReportpHList.Count - 1
-                rintContiue = False
+                morePages = False
             Else
-                rintContiue = True
+                morePages = True
             End If
         End If
         'v. loop through elements
@@ -316,7 +316,7 @@ Public Class frmPKSummaryReport
         myRTFString = objWriter.ConvertToString(myRTFDocument)
 
         ' This is the value the print engine reads, so it replaces the value set above.
-        e.HasMorePages = rintContiue
+        e.HasMorePages = morePages
 
         'v.Update page count
         PageNumber += 1
