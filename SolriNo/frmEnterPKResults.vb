@@ -1397,9 +1397,9 @@ Public Class frmEnterPKResults
         If CSVData.ImportCSVLabData(openFile.FileName) Then
 
             ' A count mismatch only warns; the import still goes on. Rows are written from index 0
-            ' for each entry of CSVData.aey that has a matching grid row.
-            If CSVData.aey.Count <> CustomerData.SampleResults.Count Then
-                MsgBox("The number of results is different to your selected sample plan. The file contains " + CSVData.aey.Count.ToString + " results.")
+            ' for each entry of CSVData.CSVData that has a matching grid row.
+            If CSVData.CSVData.Count <> CustomerData.SampleResults.Count Then
+                MsgBox("The number of results is different to your selected sample plan. The file contains " + CSVData.CSVData.Count.ToString + " results.")
             End If
 
             ' FindLabColumns sets LabResultPColumn, LabResultKColumn, LabResultMgColumn and
@@ -1408,11 +1408,11 @@ Public Class frmEnterPKResults
             ' to them.
             If CSVData.FindLabColumns Then
                 'LabResultPColumn
-                For i = 0 To Math.Min(CSVData.aey.Count, gridResults.Rows.Count) - 1
-                    gridResults.Rows(i).Cells(1).Value = CSVData.aey(i).Values(CSVData.LabResultPColumn)
-                    gridResults.Rows(i).Cells(2).Value = CSVData.aey(i).Values(CSVData.LabResultKColumn)
-                    gridResults.Rows(i).Cells(3).Value = CSVData.aey(i).Values(CSVData.LabResultMgColumn)
-                    gridResults.Rows(i).Cells(4).Value = CSVData.aey(i).Values(CSVData.LabResultpHColumn)
+                For i = 0 To Math.Min(CSVData.CSVData.Count, gridResults.Rows.Count) - 1
+                    gridResults.Rows(i).Cells(1).Value = CSVData.CSVData(i).Values(CSVData.LabResultPColumn)
+                    gridResults.Rows(i).Cells(2).Value = CSVData.CSVData(i).Values(CSVData.LabResultKColumn)
+                    gridResults.Rows(i).Cells(3).Value = CSVData.CSVData(i).Values(CSVData.LabResultMgColumn)
+                    gridResults.Rows(i).Cells(4).Value = CSVData.CSVData(i).Values(CSVData.LabResultpHColumn)
                 Next
             Else
                 MsgBox("Unable to locate the lab result columns. The layout of the file may have changed.")
