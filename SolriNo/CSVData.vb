@@ -10,15 +10,6 @@ Public Class CSVData
     Public Shared CSVDataString As New List(Of CSVRowString)
 
     ''' <summary>
-    ''' The lab result rows under their older name; the same list as CSVData.
-    ''' </summary>
-    Public Shared ReadOnly Property aey As List(Of CSVRow)
-        Get
-            Return CSVData
-        End Get
-    End Property
-
-    ''' <summary>
     ''' Zero-based header positions set by FindLabColumns. A value of -1 means the heading was not
     ''' found.
     ''' </summary>
