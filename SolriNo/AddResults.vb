@@ -1188,7 +1188,7 @@ Public Class AddResults
                         For i As Integer = 0 To CSVData.CSVData.Count - 1
                             Dim hasSampleRef As Boolean = CSVData.LabResultSampleRefColumn = -1 OrElse CSVData.CSVData(i).Values(CSVData.LabResultSampleRefColumn) <> ""
 
-                            If CSVData.LabResultSampleRefColumn = -1 OrElse hasSampleRef Then
+                            If hasSampleRef Then
                                 SampleGrid.Rows(i).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultpHColumn)
                                 Dim cellValue As Object = SampleGrid.Rows(i).Cells(col.Index).Value
                                 updateAverage(cellValue, SampleGrid.Rows(i).Cells(col.Index))
@@ -1209,7 +1209,7 @@ Public Class AddResults
                         hasP = False
                         For i As Integer = 0 To CSVData.CSVData.Count - 1
                             Dim hasSampleRef As Boolean = CSVData.LabResultSampleRefColumn = -1 OrElse CSVData.CSVData(i).Values(CSVData.LabResultSampleRefColumn) <> ""
-                            If CSVData.LabResultSampleRefColumn = -1 OrElse hasSampleRef Then
+                            If hasSampleRef Then
                                 SampleGrid.Rows(i).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultPColumn)
                                 Dim cellValue As Object = SampleGrid.Rows(i).Cells(col.Index).Value
                                 updateAverage(cellValue, SampleGrid.Rows(i).Cells(col.Index))
@@ -1226,7 +1226,7 @@ Public Class AddResults
                         hasK = False
                         For i As Integer = 0 To CSVData.CSVData.Count - 1
                             Dim hasSampleRef As Boolean = CSVData.LabResultSampleRefColumn = -1 OrElse CSVData.CSVData(i).Values(CSVData.LabResultSampleRefColumn) <> ""
-                            If CSVData.LabResultSampleRefColumn = -1 OrElse hasSampleRef Then
+                            If hasSampleRef Then
                                 SampleGrid.Rows(i).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultKColumn)
                                 Dim cellValue As Object = SampleGrid.Rows(i).Cells(col.Index).Value
                                 updateAverage(cellValue, SampleGrid.Rows(i).Cells(col.Index))
@@ -1243,7 +1243,7 @@ Public Class AddResults
                         hasMg = False
                         For i As Integer = 0 To CSVData.CSVData.Count - 1
                             Dim hasSampleRef As Boolean = CSVData.LabResultSampleRefColumn = -1 OrElse CSVData.CSVData(i).Values(CSVData.LabResultSampleRefColumn) <> ""
-                            If CSVData.LabResultSampleRefColumn = -1 OrElse hasSampleRef Then
+                            If hasSampleRef Then
                                 SampleGrid.Rows(i).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultMgColumn)
                                 Dim cellValue As Object = SampleGrid.Rows(i).Cells(col.Index).Value
                                 updateAverage(cellValue, SampleGrid.Rows(i).Cells(col.Index))
