@@ -36,7 +36,11 @@ Public Class BoundaryGridHelper
         GridCells = New List(Of BoundaryGridCell)
     End Sub
 
-    Private Function SidecarFileName(BoundaryXMLFilename As String, ext As String) As String
+    ''' <summary>
+    ''' The name of a file kept beside the boundary XML, such as the .bgf grid or .gdv values.
+    ''' Both grid helpers name their files with it.
+    ''' </summary>
+    Friend Shared Function SidecarFileName(BoundaryXMLFilename As String, ext As String) As String
         Dim name As String = BoundaryXMLFilename.Replace("xml", ext)
         If String.Equals(System.IO.Path.GetExtension(name), ".xml", System.StringComparison.OrdinalIgnoreCase) Then
             name = System.IO.Path.ChangeExtension(name, ext)

@@ -19,15 +19,14 @@ Public Class BoundaryGridHelper
     Public GridCells As New List(Of BoundaryGridCell)
 
     ''' <summary>
-    ''' Reads the cached grid from the .bgf file beside the boundary XML. When the name ends in
-    ''' "xml", every "xml" in the path is replaced, not only the extension; otherwise the extension
-    ''' is changed to .bgf. The line order must match WriteGridToFile exactly. Returns
+    ''' Reads the cached grid from the .bgf file beside the boundary XML, named as the other grid
+    ''' helper names it. The line order must match WriteGridToFile exactly. Returns
     ''' False if the file cannot be opened or any line fails to convert.
     ''' </summary>
     Private Function ReadGridFromFile(ByVal BoundaryXMLFilename As String) As Boolean
         Dim DataLoader As StreamReader
         Try
-            DataLoader = New StreamReader(GridCacheFilename(BoundaryXMLFilename))
+            DataLoader = New StreamReader(Global.SolriNo.BoundaryGridHelper.SidecarFileName(BoundaryXMLFilename, "bgf"))
         Catch ex As Exception
             Return False
         End Try
@@ -70,13 +69,6 @@ Public Class BoundaryGridHelper
         Return True
     End Function
 
-    Private Function GridCacheFilename(ByVal BoundaryXMLFilename As String, Optional ByVal ext As String = "bgf") As String
-        If BoundaryXMLFilename.EndsWith("xml", StringComparison.Ordinal) Then
-            Return BoundaryXMLFilename.Replace("xml", ext)
-        End If
-        Return Path.ChangeExtension(BoundaryXMLFilename, ext)
-    End Function
-
     ''' <summary>
     ''' Overwrites the .bgf file. Numbers are written in the current culture, and Convert reads them
     ''' back in the current culture, so the file reads back under the same culture it was written
@@ -85,7 +77,7 @@ Public Class BoundaryGridHelper
     Private Function WriteGridToFile(ByVal BoundaryXMLFilename As String) As Boolean
         Dim DataLoader As StreamWriter
         Try
-            DataLoader = New StreamWriter(GridCacheFilename(BoundaryXMLFilename), False)
+            DataLoader = New StreamWriter(Global.SolriNo.BoundaryGridHelper.SidecarFileName(BoundaryXMLFilename, "bgf"), False)
         Catch ex As Exception
             Return False
         End Try
@@ -127,7 +119,7 @@ Public Class BoundaryGridHelper
     Public Function ReadGridValuesFromFile(ByVal BoundaryXMLFilename As String) As Boolean
         Dim DataLoader As StreamReader
         Try
-            DataLoader = New StreamReader(GridCacheFilename(BoundaryXMLFilename, "gdv"))
+            DataLoader = New StreamReader(Global.SolriNo.BoundaryGridHelper.SidecarFileName(BoundaryXMLFilename, "gdv"))
         Catch ex As Exception
             Return False
         End Try
@@ -170,7 +162,7 @@ Public Class BoundaryGridHelper
     Public Function WriteGridValuesToFile(ByVal BoundaryXMLFilename As String) As Boolean
         Dim DataLoader As StreamWriter
         Try
-            DataLoader = New StreamWriter(GridCacheFilename(BoundaryXMLFilename, "gdv"), False)
+            DataLoader = New StreamWriter(Global.SolriNo.BoundaryGridHelper.SidecarFileName(BoundaryXMLFilename, "gdv"), False)
         Catch ex As Exception
             Return False
         End Try
