@@ -4,9 +4,6 @@ Imports C1.C1Pdf
 
 Partial Public Class FarmReportBuilder
 
-    Private Shared ReadOnly limeSummaryLabelFont As New Font("Arial", 10, FontStyle.Bold)
-    Private Shared ReadOnly limeSummaryValueFont As New Font("Arial", 10)
-
     ''' <summary>
     ''' Draws the summary box in the right half, level with the rates box. With pageWidth 612 and
     ''' margin 36 its top is 36+120+540 = 696.
@@ -20,23 +17,23 @@ Partial Public Class FarmReportBuilder
         ' right.
         Dim labelColumn As New Point((pageWidth / 2 + margin) + 40, (margin + 120 + (pageWidth - (margin * 2))) + 20)
 
-        doc.DrawString("Layer Name:", limeSummaryLabelFont, Brushes.Black, New Point(labelColumn.X, labelColumn.Y))
-        doc.DrawString("Target pH:", limeSummaryLabelFont, Brushes.Black, New Point(labelColumn.X, labelColumn.Y + 14))
-        doc.DrawString("Product:", limeSummaryLabelFont, Brushes.Black, New Point(labelColumn.X, labelColumn.Y + 28))
-        doc.DrawString(croppingYear & " Req:", limeSummaryLabelFont, Brushes.Black, New Point(labelColumn.X, labelColumn.Y + 42))
-        doc.DrawString("Low App Rate:", limeSummaryLabelFont, Brushes.Black, New Point(labelColumn.X, labelColumn.Y + 56))
-        doc.DrawString("High App Rate:", limeSummaryLabelFont, Brushes.Black, New Point(labelColumn.X, labelColumn.Y + 70))
-        doc.DrawString("Avg App Rate:", limeSummaryLabelFont, Brushes.Black, New Point(labelColumn.X, labelColumn.Y + 84))
+        doc.DrawString("Layer Name:", smallBoldArialFont, blackBrush, New Point(labelColumn.X, labelColumn.Y))
+        doc.DrawString("Target pH:", smallBoldArialFont, blackBrush, New Point(labelColumn.X, labelColumn.Y + 14))
+        doc.DrawString("Product:", smallBoldArialFont, blackBrush, New Point(labelColumn.X, labelColumn.Y + 28))
+        doc.DrawString(croppingYear & " Req:", smallBoldArialFont, blackBrush, New Point(labelColumn.X, labelColumn.Y + 42))
+        doc.DrawString("Low App Rate:", smallBoldArialFont, blackBrush, New Point(labelColumn.X, labelColumn.Y + 56))
+        doc.DrawString("High App Rate:", smallBoldArialFont, blackBrush, New Point(labelColumn.X, labelColumn.Y + 70))
+        doc.DrawString("Avg App Rate:", smallBoldArialFont, blackBrush, New Point(labelColumn.X, labelColumn.Y + 84))
 
-        doc.DrawString(map.LayerName, limeSummaryValueFont, Brushes.Black, New Point(labelColumn.X + 80, labelColumn.Y))
-        doc.DrawString(Math.Round(result.pH.Nutrient.TargetIndex, 1).ToString, limeSummaryValueFont, Brushes.Black, New Point(labelColumn.X + 80, labelColumn.Y + 14))
-        doc.DrawString(result.pH.VRTProductName, limeSummaryValueFont, Brushes.Black, New Point(labelColumn.X + 80, labelColumn.Y + 28))
+        doc.DrawString(map.LayerName, smallArialFont, blackBrush, New Point(labelColumn.X + 80, labelColumn.Y))
+        doc.DrawString(Math.Round(result.pH.Nutrient.TargetIndex, 1).ToString, smallArialFont, blackBrush, New Point(labelColumn.X + 80, labelColumn.Y + 14))
+        doc.DrawString(result.pH.VRTProductName, smallArialFont, blackBrush, New Point(labelColumn.X + 80, labelColumn.Y + 28))
         ' TotalProduct is divided by 1000 to match the "t" suffix, e.g. 12345 gives "12.35 t".
-        doc.DrawString((map.TotalProduct / 1000).ToString("0.00") & " t", limeSummaryValueFont, Brushes.Black, New Point(labelColumn.X + 80, labelColumn.Y + 42))
+        doc.DrawString((map.TotalProduct / 1000).ToString("0.00") & " t", smallArialFont, blackBrush, New Point(labelColumn.X + 80, labelColumn.Y + 42))
         ' Math.Round rounds halves to even, so 12.5 shows as 12 kg/ha.
-        doc.DrawString(Math.Round(map.MinimumValue).ToString & " kg/ha", limeSummaryValueFont, Brushes.Black, New Point(labelColumn.X + 80, labelColumn.Y + 56))
-        doc.DrawString(Math.Round(map.MaximumValue).ToString & " kg/ha", limeSummaryValueFont, Brushes.Black, New Point(labelColumn.X + 80, labelColumn.Y + 70))
-        doc.DrawString(Math.Round(map.AverageValue).ToString & " kg/ha", limeSummaryValueFont, Brushes.Black, New Point(labelColumn.X + 80, labelColumn.Y + 84))
+        doc.DrawString(Math.Round(map.MinimumValue).ToString & " kg/ha", smallArialFont, blackBrush, New Point(labelColumn.X + 80, labelColumn.Y + 56))
+        doc.DrawString(Math.Round(map.MaximumValue).ToString & " kg/ha", smallArialFont, blackBrush, New Point(labelColumn.X + 80, labelColumn.Y + 70))
+        doc.DrawString(Math.Round(map.AverageValue).ToString & " kg/ha", smallArialFont, blackBrush, New Point(labelColumn.X + 80, labelColumn.Y + 84))
     End Sub
 
     Private Shared Sub AddApplicationMap(ByVal map As PKReportVRTMapDTO, ByVal nutrient As PKReportMapDTO, ByVal template As FarmSoilReportSettings, ByVal selectedCustomer As CustomerDTO, ByVal selectedFarm As FarmDTO, ByVal [field] As PKReportDTO, ByVal year As Short, ByVal croppingYear As String)

@@ -20,7 +20,7 @@ Partial Public Class FarmReportBuilder
             result = CType(mapObject, PKReportMapDTO)
         End If
 
-        Using boldFont As New Font("Arial", 6, FontStyle.Bold), regularFont As New Font("Arial", 6), blackBrush As New SolidBrush(Color.Black)
+        Using boldFont As New Font("Arial", 6, FontStyle.Bold), regularFont As New Font("Arial", 6)
             doc.DrawString("Date:", boldFont, blackBrush, New Point(startPosition.X, startPosition.Y))
             doc.DrawString("Low:", boldFont, blackBrush, New Point(startPosition.X, startPosition.Y + 7))
             doc.DrawString("High:", boldFont, blackBrush, New Point(startPosition.X, startPosition.Y + 14))

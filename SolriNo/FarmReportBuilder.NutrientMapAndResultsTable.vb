@@ -46,12 +46,10 @@ Partial Public Class FarmReportBuilder
 
             ' The border starts 30 units above the map, so it also encloses the band between the
             ' section header and the map. It ends at the map's bottom edge.
-            Using borderPen As New Pen(Color.Black)
-                doc.DrawRectangle(borderPen, New RectangleF(margin, _
+            doc.DrawRectangle(blackPen, New RectangleF(margin, _
                                                                       margin + 75, _
                                                                       pageWidth - margin * 2, _
                                                                       pageWidth + 30 - margin * 2))
-            End Using
 
 
             If nutrient <> "OM" Then
@@ -61,9 +59,7 @@ Partial Public Class FarmReportBuilder
                 ' no box because its legend is a full-width image.
                 DrawSmallSectionHeader(nutrient & " Range", CInt(margin), CInt(margin + 120 + (pageWidth - margin * 2)), CInt(pageWidth / 2 - margin))
 
-                Using rangePen As New Pen(Color.Black)
-                    doc.DrawRectangle(rangePen, New RectangleF(margin, margin + 120 + (pageWidth - margin * 2), pageWidth / 2 - margin, 120))
-                End Using
+                doc.DrawRectangle(blackPen, New RectangleF(margin, margin + 120 + (pageWidth - margin * 2), pageWidth / 2 - margin, 120))
 
             End If
 
