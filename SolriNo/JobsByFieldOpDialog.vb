@@ -15,9 +15,7 @@ Public Class JobsByFieldOpDialog
     End Sub
 
     Private Sub ClearJobFieldList()
-        Dim oldControls = JobFieldList.Controls.Cast(Of Control).ToList()
-        JobFieldList.Controls.Clear()
-        oldControls.ForEach(Sub(oldControl) oldControl.Dispose())
+        UtilHelper.ClearAndDisposeControls(JobFieldList)
         checkboxClicked(Nothing, Nothing)
     End Sub
 
