@@ -140,9 +140,7 @@ Public Class SingleSlider
 
             g.FillEllipse(selectedBrush, selectorArea1)
         End Using
-        Using outlinePen As New Pen(Color.Black)
-            g.DrawEllipse(outlinePen, selectorArea1)
-        End Using
+        g.DrawEllipse(Pens.Black, selectorArea1)
 
     End Sub
 

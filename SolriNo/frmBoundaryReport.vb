@@ -124,25 +124,21 @@ Public Class frmBoundaryReport
         ReportHelper.DrawLeftBoldText(g, "Field Name", 10, 250, 610)
         ReportHelper.DrawLeftBoldText(g, "Boundary Size (ha)", 10, 550, 610)
 
-        Dim RowPen As New Pen(Color.Black, 1)
-
         For i = FirstCrop To LastCrop
             ReportHelper.DrawLeftText(g, BoundaryFieldList.Item(i).FieldNumber.ToString, 10, 120, YPos)
             ReportHelper.DrawLeftText(g, BoundaryFieldList.Item(i).FieldName, 10, 250, YPos)
             ReportHelper.DrawLeftText(g, Math.Round(BoundaryFieldList.Item(i).FieldSize, 3).ToString, 10, 550, YPos)
 
-            g.DrawLine(RowPen, 100, YPos - 1, 100, YPos + 19)
-            g.DrawLine(RowPen, 230, YPos - 1, 230, YPos + 19)
-            g.DrawLine(RowPen, 530, YPos - 1, 530, YPos + 19)
-            g.DrawLine(RowPen, PageWidth - 100, YPos - 1, PageWidth - 100, YPos + 19)
+            g.DrawLine(Pens.Black, 100, YPos - 1, 100, YPos + 19)
+            g.DrawLine(Pens.Black, 230, YPos - 1, 230, YPos + 19)
+            g.DrawLine(Pens.Black, 530, YPos - 1, 530, YPos + 19)
+            g.DrawLine(Pens.Black, PageWidth - 100, YPos - 1, PageWidth - 100, YPos + 19)
 
-            g.DrawLine(RowPen, 100, YPos + 19, PageWidth - 100, YPos + 19)
+            g.DrawLine(Pens.Black, 100, YPos + 19, PageWidth - 100, YPos + 19)
 
             YPos += 20
 
         Next
-
-        RowPen.Dispose()
 
         ' The total goes only on the page that holds the final row.
         If LastCrop = (BoundaryFieldList.Count - 1) Then
