@@ -186,20 +186,19 @@ Public Class AddInputForm
         Dim inputUnitEnum = selectedInputUnit.Key
 
         If inputTypeEnum.Equals(InputProductDTOType.InputTypeEnum.Lime) Then
-            ' Lime and fertiliser nutrient values are sent tagged Kgper1000T, even though the
-            ' panel labels them as percentages.
-            Return New NewLimeInputDTO(0, 0, InputNameInput.Text(), getNutrientElements(NewNutrientElementsDTO.ValueUnitEnum.Kgper1000T), Nothing) With {
+            ' Lime and fertiliser nutrient values are sent tagged Percent, as the panel labels them.
+            Return New NewLimeInputDTO(0, 0, InputNameInput.Text(), getNutrientElements(NewNutrientElementsDTO.ValueUnitEnum.Percent), Nothing) With {
                 .LimeNV = LimeNVInput.Value,
                 .InputUnit = inputUnitEnum
             }
         ElseIf inputTypeEnum.Equals(InputProductDTOType.InputTypeEnum.Fertiliser) Then
-            Return New NewFertiliserInputDTO(0, InputNameInput.Text(), getNutrientElements(NewNutrientElementsDTO.ValueUnitEnum.Kgper1000T), Nothing) With {
+            Return New NewFertiliserInputDTO(0, InputNameInput.Text(), getNutrientElements(NewNutrientElementsDTO.ValueUnitEnum.Percent), Nothing) With {
                     .InputUnit = inputUnitEnum
             }
         ElseIf inputTypeEnum.Equals(InputProductDTOType.InputTypeEnum.Organic) Then
-            ' Organic availability is tagged Kgper1000T and organic contents kgPare1000Litres; the
+            ' Organic availability is tagged Percent and organic contents kgPare1000Litres; the
             ' two units differ on purpose in this call.
-            Return New NewOrganicInputDTO(0, InputNameInput.Text(), getNutrientAvailability(NewNutrientElementsDTO.ValueUnitEnum.Kgper1000T), getNutrientElements(NewNutrientElementsDTO.ValueUnitEnum.kgPare1000Litres), Nothing) With {
+            Return New NewOrganicInputDTO(0, InputNameInput.Text(), getNutrientAvailability(NewNutrientElementsDTO.ValueUnitEnum.Percent), getNutrientElements(NewNutrientElementsDTO.ValueUnitEnum.kgPare1000Litres), Nothing) With {
                 .InputUnit = inputUnitEnum
             }
         End If

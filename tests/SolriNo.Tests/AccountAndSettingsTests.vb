@@ -42,6 +42,12 @@ Public Class AccountAndSettingsTests
         GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(Nothing)})
     End Sub
 
+    ''' <summary>The stand-in's stored record of an input product, as the program sent it.</summary>
+    Private Shared Function StoredInput(id As Long) As Newtonsoft.Json.Linq.JToken
+        Dim store = Newtonsoft.Json.Linq.JObject.Parse(IO.File.ReadAllText(IO.Path.Combine(Server.DataFolder, "store.json")))
+        Return store("inputs").Single(Function(input) CLng(input("id")) = id)
+    End Function
+
     ''' <summary>Picks the first page size of a list's pager, as the user does from its drop-down.</summary>
     Private Shared Sub ChoosePageSize(paginationPanel As Panel)
         Dim pager = paginationPanel.Controls.OfType(Of Pagination)().Single()
@@ -276,11 +282,14 @@ Public Class AccountAndSettingsTests
             Assert.Equal({"Lime", "Fertiliser", "Organic"}, add.InputTypeCombo.Items.Cast(Of KeyValuePair(Of InputProductDTOType.InputTypeEnum, String))().Select(Function(item) item.Value))
             add.InputNameInput.Text = "Calcium lime"
             add.LimeNVInput.Value = 52
+            add.CaInput.Value = 38
             config.formView.SaveButton.PerformClick()
             Dim user = CoreSecurity.LoggedInUserContext
             Dim stored = BlackBoxAPI.inputProductControllerApi.QueryInputProductsByGroupId(user.Group.Id, TemplateHandler.GetPageableByName(0, 100), Nothing, Nothing).Content.Single()
             Assert.Equal("Calcium lime", stored.Name)
             Assert.Equal(InputProductDTOType.InputTypeEnum.Lime, stored.InputType)
+            Assert.Equal(38.0, stored.NutrientElements.Ca)
+            Assert.Equal("PERCENT", CStr(StoredInput(stored.Id)("nutrientElements")("valueUnit")))
         Finally
             main.Dispose()
         End Try
