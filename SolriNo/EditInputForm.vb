@@ -343,8 +343,8 @@ Public Class EditInputForm
                 .InputUnit = inputUnit
             }
         ElseIf inputType.Equals(InputProductDTOType.InputTypeEnum.Organic) Then
-            ' Organics send availability as Percent and contents as KgPerImperialGallon.
-            outgoingObject = New UpdateOrganicInputDTO(0, Nothing, InputNameInput.Text, getNutrientAvailability(NewNutrientElementsDTO.ValueUnitEnum.Percent), getNutrientElements(NewNutrientElementsDTO.ValueUnitEnum.KgPerImperialGallon), Nothing, 0) With {
+            ' Organics send availability as Percent and contents as kgPare1000Litres.
+            outgoingObject = New UpdateOrganicInputDTO(0, Nothing, InputNameInput.Text, getNutrientAvailability(NewNutrientElementsDTO.ValueUnitEnum.Percent), getNutrientElements(NewNutrientElementsDTO.ValueUnitEnum.kgPare1000Litres), Nothing, 0) With {
                 ._Version = editingInput._Version,
                 .InputUnit = inputUnit
             }

@@ -290,6 +290,19 @@ Public Class AccountAndSettingsTests
             Assert.Equal(InputProductDTOType.InputTypeEnum.Lime, stored.InputType)
             Assert.Equal(38.0, stored.NutrientElements.Ca)
             Assert.Equal("PERCENT", CStr(StoredInput(stored.Id)("nutrientElements")("valueUnit")))
+            Page(Of InputConfigView)(config).AddInputButton.PerformClick()
+            add = Form(Of AddInputForm)(config)
+            add.InputTypeCombo.SelectedValue = InputProductDTOType.InputTypeEnum.Organic
+            add.InputNameInput.Text = "Cattle slurry"
+            add.NInput.Value = 3
+            config.formView.SaveButton.PerformClick()
+            Dim card = Page(Of InputConfigView)(config).CardLayoutPanel.Controls.OfType(Of ConfigCard)().Single(Function(c) c.Tag.Name = "Cattle slurry")
+            ClickCard(card)
+            Form(Of EditInputForm)(config).NAvailInput.Value = 40
+            config.formView.SaveButton.PerformClick()
+            Dim slurry = StoredInput(card.Tag.Id)
+            Assert.Equal({"PERCENT", "KG_PER_1000_LITRES"}, {CStr(slurry("nutrientAvailability")("valueUnit")), CStr(slurry("nutrientElements")("valueUnit"))})
+            Assert.Equal({40.0, 3.0}, {CDbl(slurry("nutrientAvailability")("n")), CDbl(slurry("nutrientElements")("n"))})
         Finally
             main.Dispose()
         End Try
