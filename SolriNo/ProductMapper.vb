@@ -44,7 +44,7 @@ Public Class ProductMapper
         destination.potassiumPercent = source.KPercent
         destination.magnesiumPercent = source.MgPercent
         destination.limePercent = source.LimePercent
-        destination.sulphurPercent = source.LimePercent
+        destination.sulphurPercent = source.SulphurPercent
 
         destination.statusReadable = getStatus(source.ProductStatus)
         destination.unitReadable = getUnit(source.ProductUnit)

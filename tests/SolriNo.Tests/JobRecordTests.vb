@@ -174,10 +174,12 @@ Public Class JobRecordTests
     <Fact>
     Public Sub FertiliserJobIsStoredWithItsProducts()
         Dim main As frmMain = Nothing, cropping As CroppingField = Nothing
-        Dim form = AddJobTo(main, cropping, JobTypeValue.FERTILISER_APPLICATION, New RecordingWS.NewProductDTO With {.ProductName = "Nitram", .ProductType = RecordingWS.ProductTypes.FERTILISER, .ProductUnit = RecordingWS.ProductUnits.KGS, .NPercent = 34.5})
+        Dim form = AddJobTo(main, cropping, JobTypeValue.FERTILISER_APPLICATION, New RecordingWS.NewProductDTO With {.ProductName = "Nitram", .ProductType = RecordingWS.ProductTypes.FERTILISER, .ProductUnit = RecordingWS.ProductUnits.KGS, .NPercent = 34.5, .SulphurPerecent = 6})
         Try
             Dim fertiliser = form.MainLayoutPanel.Controls.OfType(Of FertiliserProductFormPartial)().Single()
             fertiliser.ProductComboBox.SelectedIndex = 1
+            Dim picked As SolriNo.Product = fertiliser.ProductComboBox.SelectedValue
+            Assert.Equal({34.5, 0.0, 6.0}, {picked.nitrogenPercent, picked.limePercent, picked.sulphurPercent})
             fertiliser.TargetRateInput.Text = "150"
             fertiliser.AddButton.PerformClick()
             Dim stored = SaveAndRead(main, cropping)
