@@ -238,8 +238,8 @@ Partial Public Class BBCoreWSHelper
                                                       End If
 
                                                       If UserGuid <> "" Then
-                                                          ' As with AddLimeProduct, True reflects only that a
-                                                          ' session existed and the call did not throw.
+                                                          ' True reflects only that a session existed and the
+                                                          ' call did not throw.
                                                           BlackBoxCoreWebService.EditLimeProduct(APIKey, UserGuid, ProductId, ProductName, ProductAmountPer1T, TargetpH, RangeMethod, HigherRate, RangeValues, CustomColours)
                                                           Return True
                                                       End If

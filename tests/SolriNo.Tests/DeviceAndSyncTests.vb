@@ -98,7 +98,7 @@ Public Class DeviceAndSyncTests
     <Fact>
     Public Sub LimeProductEditKeepsItsRangesAndColours()
         SignInSoap()
-        BBCoreWSHelper.AddLimeProduct("Ground Limestone", 1.5, 6.5, 0, 10, New List(Of LimeProductsRange))
+        Assert.True(BBCoreWSHelper.AddLimeProduct("Ground Limestone", 1.5, 6.5, 0, 10, New List(Of LimeProductsRange)))
         BBCoreWSHelper.GetListOfLimeProducts()
         Dim product = LimeProducts.LimeProductList.Single(Function(p) p.Id <> -1)
         Dim ranges As New List(Of LimeProductsRange) From {New LimeProductsRange(5.0, 5.5, 4.0, "#FF0000"), New LimeProductsRange(5.5, 6.0, 2.5, "#00FF00")}
