@@ -930,14 +930,12 @@ Public MustInherit Class MapBase
 
     Public Function FindBoundaryFromPosition(clickpos As PointLatLng) As Nullable(Of Long)
         For Each overlay In Map.Overlays
-            ' Exact Id match. Only the first polygon of the first WorkingBoundary overlay is
-            ' tested, and the search stops there whether or not it hit.
+            ' Exact Id match. Each field's boundary is its own WorkingBoundary overlay, so every
+            ' one is tested until a hit.
             If overlay.Id = "WorkingBoundary" Then
                 If overlay.Polygons(0).IsInside(clickpos) Then
                     Return overlay.Polygons(0).Tag
                 End If
-
-                Exit For
             End If
         Next
 

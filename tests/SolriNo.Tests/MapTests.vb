@@ -103,4 +103,22 @@ Public Class MapTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ClickOnTheFarmMapSelectsTheFieldWhoseBoundaryHoldsIt()
+        Dim c = OpenFieldWithMaps()
+        Try
+            Dim state = CustomerStoreAPI.GetState()
+            MapBuilder.UploadBoundary(state.selectedCustomer, state.selectedFarm, c.North, Square(-1.0), MapDTO.MapTypeEnum.WorkingBoundary)
+            MapBuilder.UploadBoundary(state.selectedCustomer, state.selectedFarm, c.South, Square(-0.99), MapDTO.MapTypeEnum.WorkingBoundary)
+            c.View.CustomerView.selectFarmNode(state.selectedCustomer, state.selectedFarm)
+            Application.DoEvents()
+
+            ' North's boundary was drawn first, so it is not the first boundary overlay.
+            MapEditTests.ClickMap(c.View.MapTablePanel.MainMapDisplay.Map, 50, 50)
+            Assert.Equal("North", CustomerStoreAPI.GetState().selectedField?.Name)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
 End Class
