@@ -1212,11 +1212,13 @@ Public MustInherit Class MapBase
                             pointList.Clear()
                             partsIsSet = True
                         End If
-                    Next
 
-                    If partsIsSet Then
-                        Exit For
-                    End If
+                        ' Part starts differ, so no other part can end at this point.
+                        If partsIsSet Then
+                            partsIsSet = False
+                            Exit For
+                        End If
+                    Next
                 End If
             Next
 

@@ -118,9 +118,10 @@ Public Class DataExchangeTests
 
     ''' <summary>
     ''' Writes a shapefile of 100 m squares side by side, one per value, with the values in a
-    ''' column of its table, through the program's own shapefile writers.
+    ''' column of its table, through the program's own shapefile writers. With parts above 1 each
+    ''' polygon holds that many squares, one above the other.
     ''' </summary>
-    Private Shared Function WritePolygons(column As String, type As FieldType, values As String()) As String
+    Private Shared Function WritePolygons(column As String, type As FieldType, values As String(), Optional parts As Integer = 1) As String
         Dim shape As New PWShape(1000, 5, -1.0, 52.0, -0.98, 52.001, 0, 0, 0, 0)
         Dim table As New PWDBase(DBFFILETYPE.e_dBaseIII, 2026, 1, 1)
         table.AddDBFField(column, type, 30, 0)
@@ -128,9 +129,15 @@ Public Class DataExchangeTests
             Dim corners = Square(-1.0 + i * 0.0015)
             shape.AddPolygonObject(corners(0).Item1, corners(0).Item2, corners(2).Item1, corners(2).Item2)
             shape.AddPWShapeRecord(i + 1, ShapeType.POLYGON)
-            For Each p In corners
-                shape.AddPointToPolygonObject(i, p.Item1, p.Item2)
+            For part = 0 To parts - 1
+                For Each p In corners
+                    shape.AddPointToPolygonObject(i, p.Item1, p.Item2 + part * 0.002)
+                Next
             Next
+            Dim polygon = shape.PWShapePolygons(i)
+            polygon.PWShapeNumParts = parts
+            polygon.PWShapeParts = Enumerable.Range(0, parts).Select(Function(part) part * corners.Length).ToArray()
+            shape.PWShapePolygons(i) = polygon
             table.SetRecordValueForColumnForText(0, table.AddDBFRecord(), values(i), 30)
         Next
         Dim shapefile = Path.Combine(TempFolder("exchange"), "polygons.shp")
@@ -298,10 +305,13 @@ Public Class DataExchangeTests
 
     <Fact>
     Public Sub ShapefileZoneMapImportStoresOneZoneMapOfAllPolygons()
-        Dim shapefile = WritePolygons("ZONE", FieldType.Charactor, {"A", "B"})
+        Dim shapefile = WritePolygons("ZONE", FieldType.Charactor, {"A", "B"}, parts:=2)
         Dim c = OpenField()
         Try
             Dim options = BrowseShapefileImport(c, shapefile)
+            ' The preview draws each part of the two-part polygons as a square of its own.
+            Dim preview = options.MapPanel.Controls.OfType(Of GMap.NET.WindowsForms.GMapControl)().Single().Overlays.Single(Function(o) o.Id = "ShapeFile")
+            Assert.Equal({4, 4, 4, 4}, preview.Polygons.Select(Function(p) p.Points.Count))
             options.DataTypeListBox.SelectedItem = "Zone Map"
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
