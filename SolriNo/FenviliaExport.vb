@@ -210,9 +210,9 @@ Public Class FenviliaExport
                 soilZone = soilZone & FieldName
                 soilZone = soilZone & "-"
                 soilZone = soilZone + (If(FileDescription Is Nothing, "", FileDescription + "-"))
-                ' With a scan date, the fourth name part is replaced by the 14-digit timestamp.
-                ' Maps that share the first three parts and the description then get the same
-                ' filename.
+                ' With a scan date, the 14-digit timestamp follows the fourth name part, which
+                ' keeps maps that share the first three parts apart.
+                soilZone = soilZone & MapName & "-"
                 soilZone = soilZone & safeTimestamp + ".json"
             End If
             ' Remove spaces.
@@ -255,8 +255,9 @@ Public Class FenviliaExport
                 VerisJob = VerisJob & JobType
                 VerisJob = VerisJob & "-"
                 VerisJob = VerisJob + (If(JobName Is Nothing, "", JobName + "-"))
-                ' As with maps, the fourth name part is replaced by the timestamp when a scan date
+                ' As with maps, the timestamp follows the fourth name part when a scan date
                 ' exists.
+                VerisJob = VerisJob & FileDescription & "-"
                 VerisJob = VerisJob & safeTimestamp & ".json"
             End If
             ' Remove spaces.

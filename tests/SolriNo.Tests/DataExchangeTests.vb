@@ -519,12 +519,13 @@ Public Class DataExchangeTests
                                    End Sub
         Dim c = OpenField(externalId:=Guid.NewGuid().ToString("N").Substring(0, 6))
         Try
-            Dim files = MapBuilder.BuildBoundaryPWXML(c.Customer, c.Farm, c.Field, SquarePoints(-1.0))
-            Dim name = "TeamA-Cust-TopField-Boundary"
-            For Each f In files
-                File.Move(FileHelper.TempFolder & f, FileHelper.TempFolder & name & Path.GetExtension(f))
-            Next
-            APIFileIO.AddMapJobAndFiles(c.Customer, c.Field, files.Select(Function(f) name & Path.GetExtension(f)).ToList(), MapDTO.MapTypeEnum.FieldBoundary, 1, name)
+            ' The boundary's files, built under the given name.
+            Dim boundaryFiles = Function(name As String) MapBuilder.BuildBoundaryPWXML(c.Customer, c.Farm, c.Field, SquarePoints(-1.0)).Select(
+                Function(f)
+                    File.Move(FileHelper.TempFolder & f, FileHelper.TempFolder & name & Path.GetExtension(f))
+                    Return name & Path.GetExtension(f)
+                End Function).ToList()
+            APIFileIO.AddMapJobAndFiles(c.Customer, c.Field, boundaryFiles("TeamA-Cust-TopField-Boundary"), MapDTO.MapTypeEnum.FieldBoundary, 1, "TeamA-Cust-TopField-Boundary")
             Dim export As New ExportView
             Assert.True(FenviliaSettings.IsFenviliaAccount())
             ClickTile(export.FenviliaButton)
@@ -540,6 +541,17 @@ Public Class DataExchangeTests
             Assert.Contains("""L" & c.Field.ExternalLink.ReferenceId.Substring(1) & """", json)
             Assert.StartsWith("Unable to connect to the Fenvilia server", messages(0))
             Assert.Equal("1 files have been created", messages(1))
+
+            ' A second map and an in-progress soil zone collection job, which gives the scan date:
+            ' each of the three files keeps a name of its own.
+            APIFileIO.AddMapJobAndFiles(c.Customer, c.Field, boundaryFiles("TeamA-Cust-TopField-Zones"), MapDTO.MapTypeEnum.FieldBoundary, 1, "TeamA-Cust-TopField-Zones")
+            APIFileIO.AddJobAndFiles(c.Customer, c.Field, boundaryFiles("TeamA-Cust-Scan-Veris"), JobDTO.JobTypeEnum.SOILZONECOLLECTION, JobDTO.StatusEnum.INPROGRESS, "TeamA-Cust-Scan-Veris", "Scan", 0, 0, New List(Of NewAssociationDTO), New List(Of NewAssociationDTO))
+            c.Main.MainLayout1.mainView.tabMain.SelectedTab = c.Main.MainLayout1.mainView.tabDataExchange
+            ClickTile(export.FenviliaButton)
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("3 files have been created", messages.Last())
+            Assert.Equal(3, Directory.GetFiles(FileHelper.ExportFolder, "*.json").Length)
         Finally
             answering.Dispose()
             File.Delete(config)
