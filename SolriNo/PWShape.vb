@@ -51,7 +51,7 @@ Public Class PWShape
             ' Lengths are in 16-bit words, so the 100-byte header counts as 50.
             shapelength = 50
 
-            If PWShapeHeader.PWShapeType = ShapeType.Polygon Then
+            If PWShapeHeader.PWShapeType = ShapeType.Polygon Or PWShapeHeader.PWShapeType = ShapeType.PolygonZ Then
                 ' Each record carries a 4-word record header (number and content length).
                 shapelength = shapelength + (4 * PWShapePolygons.Count)
                 For index = 0 To PWShapePolygons.Count - 1
@@ -60,6 +60,8 @@ Public Class PWShape
                     ' index. A single-part polygon from AddPolygonObject gives 24.
                     shapelength = shapelength + 22 + 2 * PWShapePolygons(index).PWShapeNumParts
                     shapelength = shapelength + PWShapePolygons(index).PWShapeNumPoints * 8
+                    ' PolygonZ adds a Z and an M range (8 words each) and a Z and an M per point.
+                    If PWShapeHeader.PWShapeType = ShapeType.PolygonZ Then shapelength = shapelength + 16 + PWShapePolygons(index).PWShapeNumPoints * 8
 
                 Next
             End If
@@ -174,6 +176,24 @@ Public Class PWShape
                     WriteInt32Swap(contentlength, writer)
                     writer.Write(Convert.ToInt32(currentrecord.PWShapeType))
                     WriteShapePolygon(writer, currentrecord.PWShapeIndex)
+                End If
+                If currentrecord.PWShapeType = ShapeType.PolygonZ Then
+                    ' The polygon content, then the Z range and values and the M range and values:
+                    ' 16 more words and 8 more per point.
+                    contentlength = PWShapePolygons(currentrecord.PWShapeIndex).PWShapeNumPoints * 16 + 38 + PWShapePolygons(currentrecord.PWShapeIndex).PWShapeNumParts * 2
+
+                    currentrecord.PWShapeContentLength = contentlength
+                    WriteInt32Swap(contentlength, writer)
+                    writer.Write(Convert.ToInt32(currentrecord.PWShapeType))
+                    WriteShapePolygon(writer, currentrecord.PWShapeIndex)
+                    ' Z and M are not kept on reading, so the fixed Z and M of WriteShapePointZ are
+                    ' written, the ranges included.
+                    For index = 1 To 2 + PWShapePolygons(currentrecord.PWShapeIndex).PWShapeNumPoints
+                        writer.Write(Convert.ToDouble(0))
+                    Next
+                    For index = 1 To 2 + PWShapePolygons(currentrecord.PWShapeIndex).PWShapeNumPoints
+                        writer.Write(Convert.ToDouble(-4097))
+                    Next
                 End If
                 If currentrecord.PWShapeType = ShapeType.Point Then
                     ' 20 bytes = 10 words: type, X, Y.
