@@ -585,6 +585,16 @@ Public Class ShapeImportSelectOptions
             ImportVRTFile(ShapeFilenameTextBox.Text, currentDBField1, VRTType)
         End If
 
+        If currentFileType = ShapeFileType.ECPointValues Then
+            RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
+            ImportECData(ShapeFilenameTextBox.Text, currentDBField1, currentDBField2, currentDBField3)
+        End If
+
+        If currentFileType = ShapeFileType.EMIPointValues Then
+            RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
+            ImportEMIData(ShapeFilenameTextBox.Text, currentDBField1, currentDBField2)
+        End If
+
         ' Reached after any import branch, so a successful Next always leaves the wizard.
         RemoveHandler CustomerStoreAPI.stateChange, AddressOf HandleCustomerStateChange
         wizardForm.CloseAllFormsAndSelectMappingTab()
