@@ -10,10 +10,9 @@ if [ ! -f "$out/SolriNo.exe" ] || [ ! -f "$server" ]; then
   cmake --build stubs/native/build >/dev/null
   dotnet build SolriNo.sln >/dev/null
 fi
-# The folders an earlier install leaves, which the program's start moves files from. The program names its
-# folder both "Alriria" and "alriria" (one folder on Windows): here one is a link to the other.
+# The program names its folder both "Alriria" and "alriria" (one folder on Windows): here one is a link to the other.
 appdata="${XDG_CONFIG_HOME:-$HOME/.config}"
-mkdir -p "$appdata/Alriria/BlackBoxCore/templates" "$appdata/Alriria/BlackBoxCore/gstat"
+mkdir -p "$appdata/Alriria"
 [ -e "$appdata/alriria" ] || ln -s Alriria "$appdata/alriria"
 mono "$server" http://localhost:8080/ &
 server_pid=$!

@@ -102,7 +102,7 @@ Public Class FileHelper
 
     ''' <summary>
     ''' Moves every file from the old templates and gstat folders into the new ones.
-    ''' Directory.GetFiles throws if either old folder does not exist. A file whose name already
+    ''' An old folder that does not exist, as on a fresh install, gives no files. A file whose name already
     ''' exists in the destination fails to copy and stays where it is.
     ''' </summary>
     Public Shared Sub MigrateOldFiles()
@@ -111,7 +111,7 @@ Public Class FileHelper
         Dim Filename As String
         Dim LocalFilename As String
 
-        Files = Directory.GetFiles(SetOldRootDataFolder() + "templates\")
+        Files = If(Directory.Exists(SetOldRootDataFolder() + "templates\"), Directory.GetFiles(SetOldRootDataFolder() + "templates\"), New String() {})
         For I = 0 To Files.Length - 1
             Filename = Files(I)
 
@@ -119,7 +119,7 @@ Public Class FileHelper
             MoveFile(Filename, TemplateFolder + LocalFilename)
         Next
 
-        Files = Directory.GetFiles(SetOldRootDataFolder() + "gstat\")
+        Files = If(Directory.Exists(SetOldRootDataFolder() + "gstat\"), Directory.GetFiles(SetOldRootDataFolder() + "gstat\"), New String() {})
         For I = 0 To Files.Length - 1
             Filename = Files(I)
 

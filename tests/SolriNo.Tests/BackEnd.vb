@@ -22,14 +22,10 @@ Public Module BackEnd
                     SolriNo.My.MySettings.Default("BlackBox_Core_" & service) = url & "/" & service.Substring(service.IndexOf("_"c) + 1) & ".asmx"
                 Next
                 SolriNo.My.MySettings.Default("RPAWSBaseURL") = url & "/rpa"
-                ' The folders an earlier install leaves, which the program's start moves files from. The program
-                ' names its folder both "Alriria" and "alriria" (one folder on Windows): here one is a link to the other.
+                ' The program names its folder both "Alriria" and "alriria" (one folder on Windows): here one is a link to the other.
                 Dim appData = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
                 Directory.CreateDirectory(Path.Combine(appData, "Alriria"))
                 Process.Start(New ProcessStartInfo("sh", "-c ""[ -e alriria ] || ln -s Alriria alriria""") With {.WorkingDirectory = appData, .UseShellExecute = False}).WaitForExit()
-                For Each folder In {"templates", "gstat"}
-                    Directory.CreateDirectory(Path.Combine(appData, "Alriria", "BlackBoxCore", folder))
-                Next
             End If
             Return _server
         End Get
