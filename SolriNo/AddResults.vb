@@ -1114,8 +1114,9 @@ Public Class AddResults
     End Sub
 
     ''' <summary>
-    ''' Fills the grid from a lab CSV. CSV row i is written to grid row i, so the file's rows must
-    ''' be in the same order as the sample plan points. Nothing matches them by sample reference.
+    ''' Fills the grid from a lab CSV. The rows with a sample reference fill the sample rows in
+    ''' file order, so they must be in the same order as the sample plan points. Nothing matches
+    ''' them by sample reference. A row without one goes to the average row.
     ''' </summary>
     Private Sub performSoilAnalysisImport()
 
@@ -1182,6 +1183,10 @@ Public Class AddResults
                 ' feeds only the warning below.
                 Dim hasTwoOM As Object = Not CSVData.LabResultOMColumn = -1 AndAlso Not CSVData.LabResultOM2Column = -1 AndAlso hasOM
 
+                ' Rows without a sample reference move after the others, keeping their order, so
+                ' each row with one fills the next sample row.
+                CSVData.CSVData = CSVData.CSVData.OrderBy(Function(row) CSVData.LabResultSampleRefColumn <> -1 AndAlso row.Values(CSVData.LabResultSampleRefColumn) = "").ToList
+
                 For Each col As DataGridViewColumn In SampleGrid.Columns
                     If col.HeaderText.Equals("pH") Then
                         hasPH = False
@@ -1194,12 +1199,11 @@ Public Class AddResults
                                 updateAverage(cellValue, SampleGrid.Rows(i).Cells(col.Index))
                             End If
                             Dim hasPHResult As Boolean = CSVData.CSVData(i).Values(CSVData.LabResultpHColumn) <> ""
-                            ' A row without a sample reference is written to grid row i, and then
-                            ' every sample cell in the column is blanked and locked. The written
-                            ' value survives only when i is the average row's index.
+                            ' A row without a sample reference is written to the average row, and
+                            ' then every sample cell in the column is blanked and locked.
                             If Not hasSampleRef And hasPHResult Then
-                                SampleGrid.Rows(i).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultpHColumn)
-                                updateAverage(SampleGrid.Rows(i).Cells(col.Index))
+                                SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultpHColumn)
+                                updateAverage(SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index))
                             End If
 
                         Next
@@ -1216,8 +1220,8 @@ Public Class AddResults
                             End If
                             Dim hasPotash As Boolean = CSVData.CSVData(i).Values(CSVData.LabResultPColumn) <> ""
                             If Not hasSampleRef And hasPotash Then
-                                SampleGrid.Rows(i).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultPColumn)
-                                updateAverage(SampleGrid.Rows(i).Cells(col.Index))
+                                SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultPColumn)
+                                updateAverage(SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index))
                             End If
                         Next
                     End If
@@ -1233,8 +1237,8 @@ Public Class AddResults
                             End If
                             Dim hasPotassium As Boolean = CSVData.CSVData(i).Values(CSVData.LabResultKColumn) <> ""
                             If Not hasSampleRef And hasPotassium Then
-                                SampleGrid.Rows(i).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultKColumn)
-                                updateAverage(SampleGrid.Rows(i).Cells(col.Index))
+                                SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultKColumn)
+                                updateAverage(SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index))
                             End If
                         Next
                     End If
@@ -1251,8 +1255,8 @@ Public Class AddResults
                             Dim hasMagnesium As Boolean = CSVData.CSVData(i).Values(CSVData.LabResultMgColumn) <> ""
 
                             If Not hasSampleRef And hasMagnesium Then
-                                SampleGrid.Rows(i).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultMgColumn)
-                                updateAverage(SampleGrid.Rows(i).Cells(col.Index))
+                                SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultMgColumn)
+                                updateAverage(SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index))
                             End If
                         Next
                     End If
@@ -1276,8 +1280,8 @@ Public Class AddResults
                             End If
 
                             If Not hasSampleRef AndAlso (hasOMimmediate Or hasOMalternative) Then
-                                SampleGrid.Rows(i).Cells(col.Index).Value = If(hasOMimmediate, CSVData.CSVData(i).Values(CSVData.LabResultOMColumn), CSVData.CSVData(i).Values(CSVData.LabResultOM2Column))
-                                updateAverage(SampleGrid.Rows(i).Cells(col.Index))
+                                SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index).Value = If(hasOMimmediate, CSVData.CSVData(i).Values(CSVData.LabResultOMColumn), CSVData.CSVData(i).Values(CSVData.LabResultOM2Column))
+                                updateAverage(SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index))
                             End If
                         Next
                     End If

@@ -226,6 +226,15 @@ Public Class ResultsAndReportTests
                         AnswerPathDialog(add.openFile, csv)
                         Click(add.ImportResultsPanel)
                         grid.AddRange(add.SampleGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell)().Skip(1).Select(Function(cell) CStr(cell.Value)))))
+                        ' A second file with sample references, led by a row without one that holds the field's K.
+                        lines = New List(Of String) From {"Sample Ref,pH,P,K", ",,,160"}
+                        For row = 0 To add.SampleGrid.Rows.Count - 2
+                            lines.Add(String.Format("{0},{1},{2},{3}", row + 1, 7 + row / 10, 30 + row, 200 + row))
+                        Next
+                        File.WriteAllLines(csv, lines)
+                        AnswerPathDialog(add.openFile, csv)
+                        Click(add.ImportResultsPanel)
+                        grid.AddRange(add.SampleGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell)().Skip(1).Select(Function(cell) CStr(cell.Value)))))
                     Finally
                         dialog.Close()
                     End Try
@@ -236,6 +245,11 @@ Public Class ResultsAndReportTests
             Assert.Empty(errors)
             Assert.Equal("6 20 150", grid(0))
             Assert.Equal("6.1 21 151", grid(1))
+            ' Each referenced row fills its sample row; the field's K goes to the average row.
+            Dim second = grid.Count \ 2
+            Assert.Equal("7 30 ", grid(second))
+            Assert.Equal("7.1 31 ", grid(second + 1))
+            Assert.EndsWith(" 160", grid.Last())
         Finally
             RemoveHandler Application.ThreadException, handler
             c.Main.Dispose()
