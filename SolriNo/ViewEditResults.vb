@@ -77,9 +77,8 @@ Public Class ViewEditResults
             CreateContourMapsCheckBox.Checked = False
         End If
 
-        ' This must run after populateSampleResults, because selecting a result shows the edit
-        ' controls again. Without READ_WRITE or ADMIN on a shared farm, the screen becomes view
-        ' only.
+        ' Without READ_WRITE or ADMIN on a shared farm, the screen becomes view only. Selecting a
+        ' result keeps the edit controls hidden on such a farm.
         If selectedCustomer.FromShare Then
             If Not DataShareUtils.hasValidShare(CustomerStoreAPI.GetState.selectedFarmDataShareInfo, New List(Of FarmDataShareDTO.DataSharePermissionTypeEnum) From {FarmDataShareDTO.DataSharePermissionTypeEnum.READ_WRITE, FarmDataShareDTO.DataSharePermissionTypeEnum.ADMIN}) Then
                 DeleteButton.Hide()
@@ -304,9 +303,10 @@ Public Class ViewEditResults
             Dim testItems = selectedSampleResult.ResultTestItems.Select(Function(rti) rti.TestItem).ToList()
 
             Dim subscriptionModuleTypes = CoreSecurity.subscriptionModules.Select(Function(m) m.ModuleType.Value).ToList()
-            ' A result is read only when any of its test items needs a module that none of the
-            ' subscription modules match.
-            If testItems.Any(Function(ti) Not ti.RequiredModules.Select(Function(rm) rm.ModuleType.Value).Intersect(subscriptionModuleTypes).Any()) Then
+            ' A result is read only on a shared farm without READ_WRITE or ADMIN, and when any of
+            ' its test items needs a module that none of the subscription modules match.
+            If (selectedCustomer.FromShare AndAlso Not DataShareUtils.hasValidShare(CustomerStoreAPI.GetState.selectedFarmDataShareInfo, New List(Of FarmDataShareDTO.DataSharePermissionTypeEnum) From {FarmDataShareDTO.DataSharePermissionTypeEnum.READ_WRITE, FarmDataShareDTO.DataSharePermissionTypeEnum.ADMIN})) OrElse
+                testItems.Any(Function(ti) Not ti.RequiredModules.Select(Function(rm) rm.ModuleType.Value).Intersect(subscriptionModuleTypes).Any()) Then
 
                 ' If this is a permissionless result then disable all controls on the page
 
