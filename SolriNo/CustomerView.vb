@@ -1084,9 +1084,9 @@ Public Class CustomerView
         Dim selectedField = CustomerStoreAPI.GetState.selectedField
 
         ' The title uses the ACTUAL size rather than the WORKING size shown in the tree, to three
-        ' decimals: 12.3456 gives "North (12.346 ha)". Size is read from FirstOrDefault, so an
-        ' ACTUAL entry must exist.
-        Dim fieldBoundarySize As String = selectedField.FieldSizes.FirstOrDefault(Function(fieldSize As FieldSizeDTO) fieldSize.SizeType.Equals(FieldSizeDTO.SizeTypeEnum.ACTUAL)).Size.ToString("0.000")
+        ' decimals: 12.3456 gives "North (12.346 ha)". A field with no ACTUAL entry shows 0.000.
+        Dim actualSize As FieldSizeDTO = selectedField.FieldSizes.FirstOrDefault(Function(fieldSize As FieldSizeDTO) fieldSize.SizeType.Equals(FieldSizeDTO.SizeTypeEnum.ACTUAL))
+        Dim fieldBoundarySize As String = If(actualSize Is Nothing, 0.0, actualSize.Size).ToString("0.000")
         Dim formTitle As String = selectedField.Name & " (" & fieldBoundarySize & " ha)"
 
         frmMain.MainLayout1.mainView.RecordingLayout.showFormView(New AddFieldBoundaryForm, formTitle, {}, False, True)

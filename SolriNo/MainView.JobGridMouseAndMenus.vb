@@ -259,9 +259,10 @@ Partial Public Class MainView
             ' The field records tab is selected before the add-boundary form is shown in its
             ' layout.
             frmMain.MainLayout1.mainView.tabMain.SelectedTab = frmMain.MainLayout1.mainView.tabFieldRecords
-            ' Requires a BoundaryArea entry in FieldSizes. A size of 12.3456 gives "12.346", so
-            ' the label reads "North (12.346 ha)".
-            Dim fieldArea = field.FieldSizes.FirstOrDefault(Function(fieldSize) fieldSize.SizeType.Equals(FieldSizeDTO.SizeTypeEnum.BoundaryArea)).Size.ToString("0.000")
+            ' A BoundaryArea size of 12.3456 gives "12.346", so the label reads
+            ' "North (12.346 ha)". A field with no BoundaryArea entry shows 0.000.
+            Dim boundaryArea = field.FieldSizes.FirstOrDefault(Function(fieldSize) fieldSize.SizeType.Equals(FieldSizeDTO.SizeTypeEnum.BoundaryArea))
+            Dim fieldArea = If(boundaryArea Is Nothing, 0.0, boundaryArea.Size).ToString("0.000")
             Dim fieldLabel = field.Name + " (" + fieldArea + " ha)"
             frmMain.MainLayout1.mainView.RecordingLayout.showFormView(New AddFieldBoundaryForm(), fieldLabel, New String() {}, False, True)
             Return Nothing

@@ -456,6 +456,13 @@ Public Class MapEditTests
     Public Sub BoundaryDrawnFromTheFieldMenuIsStoredAsTheWorkingBoundary()
         Dim c = OpenField()
         Try
+            ' A field listed without a size, as a device's sync files it, is offered the form from
+            ' the zone map menu (answering Yes) and the field menu alike.
+            CustomerStoreAPI.GetState().selectedField.FieldSizes.Clear()
+            AnswerMessageBox(DialogResult.Yes)
+            c.View.ZoneMapToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Assert.Single(FindControls(Of AddFieldBoundaryForm)(c.Main))
             c.View.CustomerView.FieldContextMenuDrawBoundary.PerformClick()
             Application.DoEvents()
             Dim form = FindControls(Of AddFieldBoundaryForm)(c.Main).Single()
