@@ -68,6 +68,9 @@ Partial Public Class MainView
             FilterImage.Dispose()
             MouseOverImage.Dispose()
             DisabledImage.Dispose()
+            FilterImageO.Dispose()
+            MouseOverImageO.Dispose()
+            DisabledImageO.Dispose()
             ' Marks the cell as painted so the grid does not draw its default content over the
             ' icon.
             e.Handled = True
@@ -102,6 +105,9 @@ Partial Public Class MainView
             DeleteImage.Dispose()
             MouseOverImage.Dispose()
             DisabledImage.Dispose()
+            DeleteImageO.Dispose()
+            MouseOverImageO.Dispose()
+            DisabledImageO.Dispose()
             e.Handled = True
 
         End If
@@ -136,6 +142,9 @@ Partial Public Class MainView
             EditImage.Dispose()
             MouseOverImage.Dispose()
             DisabledImage.Dispose()
+            EditImageO.Dispose()
+            MouseOverImageO.Dispose()
+            DisabledImageO.Dispose()
             e.Handled = True
 
         End If
@@ -180,6 +189,9 @@ Partial Public Class MainView
             SplitImage.Dispose()
             MouseOverImage.Dispose()
             DisabledImage.Dispose()
+            SplitMapImageO.Dispose()
+            MouseOverImageO.Dispose()
+            DisabledImageO.Dispose()
             e.Handled = True
 
         End If
@@ -216,6 +228,9 @@ Partial Public Class MainView
             ExportImage.Dispose()
             MouseOverImage.Dispose()
             DisabledImage.Dispose()
+            ExportImageO.Dispose()
+            MouseOverImageO.Dispose()
+            DisabledImageO.Dispose()
             e.Handled = True
 
         End If
