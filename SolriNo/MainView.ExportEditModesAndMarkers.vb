@@ -207,7 +207,7 @@ Partial Public Class MainView
         ' Every checked row opens the boundary edit dialog in turn with its own job index.
         For iCount As Integer = 0 To JobGrid.Rows.Count - 1
             If JobGrid.Rows(iCount).Cells(0).Value = True Then
-                Dim jobGuid As String = JobGrid.Rows(iCount).Cells(6).Value
+                Dim jobGuid As String = CustomerStore.IdGuid(JobGrid.Rows(iCount).Cells(6).Value.Id)
                 Dim jobIndex As Integer = CustomerData.FindJobIndexByGuid(jobGuid)
 
                 MapHelper.ClearEditBoundaryOverlay()
@@ -316,7 +316,7 @@ Partial Public Class MainView
 
         For iCount As Integer = 0 To JobGrid.Rows.Count - 1
             If JobGrid.Rows(iCount).Cells(0).Value = True Then
-                Dim jobguid As String = JobGrid.Rows(iCount).Cells(6).Value
+                Dim jobguid As String = CustomerStore.IdGuid(JobGrid.Rows(iCount).Cells(6).Value.Id)
 
                 ' Each checked job is copied to every chosen device: 2 jobs and 3 devices give 6
                 ' copies.
