@@ -157,17 +157,17 @@ Public Class FarmpHDetailReportDialog
 
 				Try
 					Dim snap As New Snapshot
-					' Only this call is guarded. The png must exist by the time the Bitmap below
-					' is created, or that line throws.
+					' A map with no snapshot made, whether the call throws or writes no png, leaves
+					' the map box empty and the report goes on.
 					Snapshot.CreateSnapshotFromPWXMLUsingMercator(filename, "", 800, 800, True, "", Color.White, "", field.Samples.Select(Function(s) New ReportSamplesDTO(s.Longitude, s.Latitude, s.SampleRef, s.pHResult)).ToList())
+
+					' Replaces the bitmap created in Load. The last one drawn is kept until the report
+					' run clears it.
+					pHMapBmp = New Bitmap(pngFilename)
+
+					doc.DrawImage(pHMapBmp, drawPosition, System.Drawing.ContentAlignment.TopLeft, C1.C1Pdf.ImageSizeModeEnum.Scale)
 				Catch ex As Exception
 				End Try
-
-				' Replaces the bitmap created in Load. The last one drawn is kept until the report
-				' run clears it.
-				pHMapBmp = New Bitmap(pngFilename)
-
-				doc.DrawImage(pHMapBmp, drawPosition, System.Drawing.ContentAlignment.TopLeft, C1.C1Pdf.ImageSizeModeEnum.Scale)
 
 			End If
 		End If
@@ -192,12 +192,12 @@ Public Class FarmpHDetailReportDialog
 					Dim snap As New Snapshot
 					' Lime snapshots get Nothing where the pH map passes the field's samples.
 					Snapshot.CreateSnapshotFromPWXMLUsingMercator(filename, "", 800, 800, True, "", Color.White, "", Nothing)
+
+					limeMapBmp = New Bitmap(pngFilename)
+
+					doc.DrawImage(limeMapBmp, drawPosition, System.Drawing.ContentAlignment.TopLeft, C1.C1Pdf.ImageSizeModeEnum.Scale)
 				Catch ex As Exception
 				End Try
-
-				limeMapBmp = New Bitmap(pngFilename)
-
-				doc.DrawImage(limeMapBmp, drawPosition, System.Drawing.ContentAlignment.TopLeft, C1.C1Pdf.ImageSizeModeEnum.Scale)
 
 			End If
 		End If

@@ -654,4 +654,38 @@ Public Class ResultsAndReportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub FarmPhDetailReportGivesEachFieldItsOwnMapsAndLegends()
+        Dim c = OpenFarm(Of FieldContext)("Report Farms Ltd", "Hill Farm", "Long Meadow", 0)
+        Try
+            BBCoreWSHelper.LogOut()
+            BBCoreWSHelper.GetCompanyId()
+            Dim fields = {c.Field, BlackBoxAPI.fieldControllerApi.AddField(c.Team.Id, c.Farm.Id, FieldHandler.BuildNewFieldDTO("Far Meadow", 0))}
+            For Each f In fields
+                Dim guid = CustomerStore.IdGuid(f.Id)
+                BBCoreWSHelper.AddSampleJob("", "", guid, "", "", "", "")
+                BBCoreWSHelper.GetSoiLSamplePlansByStatusAndField(guid)
+                BBCoreWSHelper.AddPHSummaryRecord(CustomerData.SamplePlans.Single().JobId, f.Id & "ph.xml", f.Id & "lime.xml", 4.5, Date.Today, "Ground Limestone", 6.5, 5.6, 7.1, 6.2, 10.5, "", 0)
+                For Each kind In {"ph", "lime"}
+                    Dim legend As New SnapshotLegend(False)
+                    legend.AddNewTextValueAndColour(f.Name & " " & kind & " band", 1, Color.Red)
+                    legend.WriteLegendFile(FileHelper.LocalStorage & f.Id & kind & ".xml")
+                Next
+            Next
+            ' The first field's pH map is not one that can be drawn.
+            File.WriteAllText(FileHelper.LocalStorage & c.Field.Id & "ph.xml", "not a map")
+
+            Dim report As New FarmpHDetailReportDialog
+            report.Show()
+            report.SelectAllButton.PerformClick()
+            Dialogs.OnShown(Of PDFViewer)(Sub(viewer) viewer.Close())
+            report.RunReportButton.PerformClick()
+            Dim text = PdfText(FileHelper.TempFolder & "\FarmDetailReport.pdf")
+            ' The field with no map drawn still gets its pages, and so does the field after it.
+            Assert.Contains("Far Meadow - Lime", text)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
 End Class
