@@ -345,8 +345,8 @@ Public Class FarmpHDetailReportDialog
 				' of the width. On a 600-wide page that is (120, 210, 360, 360).
 				DrawpHMap(f, doc, New Rectangle(margin * 4, pageWidth * 0.35, pageWidth - (margin * 8), pageWidth - (margin * 8)))
 
-				' Drawn at two margins from the left edge.
-				PDFHelper.DrawpHLegend(doc, margin * 2, margin + 50 + (pageWidth - (margin * 2)), mapReport.First().pHMapFilename, 8)
+				' Drawn at two margins from the left edge, from the field's own map in local storage.
+				PDFHelper.DrawpHLegend(doc, margin * 2, margin + 50 + (pageWidth - (margin * 2)), FileHelper.LocalStorage & f.pHMapFilename, 8)
 			End If
 
 			If f.Lime1Filename <> "" Then
