@@ -363,7 +363,7 @@ Public Class FarmpHDetailReportDialog
 
 				DrawLimeMap(f, doc, New Rectangle(margin * 4, pageWidth * 0.35, pageWidth - (margin * 8), pageWidth - (margin * 8)))
 
-				PDFHelper.DrawLimeLegend(doc, margin * 2, margin + 50 + (pageWidth - (margin * 2)), mapReport.First().Lime1Filename)
+				PDFHelper.DrawLimeLegend(doc, margin * 2, margin + 50 + (pageWidth - (margin * 2)), f.Lime1Filename)
 			End If
 
 		Next

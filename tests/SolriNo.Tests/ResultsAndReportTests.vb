@@ -683,9 +683,10 @@ Public Class ResultsAndReportTests
             Dim text = PdfText(FileHelper.TempFolder & "\FarmDetailReport.pdf")
             ' The field with no map drawn still gets its pages, and so does the field after it.
             Assert.Contains("Far Meadow - Lime", text)
-            ' Each field's pH page shows the legend of its own pH map.
+            ' Each field's pages show the legends of its own pH and lime maps.
             Assert.Contains("Long Meadow ph band", text)
             Assert.Contains("Far Meadow ph band", text)
+            Assert.Contains("Far Meadow lime band", text)
         Finally
             c.Main.Dispose()
         End Try
