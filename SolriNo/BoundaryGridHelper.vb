@@ -72,7 +72,7 @@ Public Class BoundaryGridHelper
             Me.GridMaxX = Convert.ToDouble(FileReader.ReadLine)
             Me.GridMaxY = Convert.ToDouble(FileReader.ReadLine)
 
-            ' For each cell the file holds only its position and corner flags. PercentageInside,
+            ' For each cell the file holds its position, corner flags and PercentageInside.
             ' CellTotal and CellCount are not stored.
             For j As Integer = 0 To Convert.ToInt32(FileReader.ReadLine) - 1
                 Dim bgc As New BoundaryGridCell
@@ -82,6 +82,7 @@ Public Class BoundaryGridHelper
                 bgc.P2InsideBoundary = Convert.ToBoolean(FileReader.ReadLine)
                 bgc.P3InsideBoundary = Convert.ToBoolean(FileReader.ReadLine)
                 bgc.P4InsideBoundary = Convert.ToBoolean(FileReader.ReadLine)
+                bgc.PercentageInside = Convert.ToInt16(FileReader.ReadLine)
                 ' Cells are appended to GridCells, and index lookups rely on the list keeping the
                 ' column-major order in which they were written.
                 GridCells.Add(bgc)
@@ -124,6 +125,7 @@ Public Class BoundaryGridHelper
                 FileWriter.WriteLine(GridCells(k).P2InsideBoundary)
                 FileWriter.WriteLine(GridCells(k).P3InsideBoundary)
                 FileWriter.WriteLine(GridCells(k).P4InsideBoundary)
+                FileWriter.WriteLine(GridCells(k).PercentageInside)
             Next
         Catch ex As Exception
             FileWriter.Close()
