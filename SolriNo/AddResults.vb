@@ -1187,6 +1187,7 @@ Public Class AddResults
                 ' each row with one fills the next sample row.
                 CSVData.CSVData = CSVData.CSVData.OrderBy(Function(row) CSVData.LabResultSampleRefColumn <> -1 AndAlso row.Values(CSVData.LabResultSampleRefColumn) = "").ToList
 
+                Dim averageRow = SampleGrid.Rows(SampleGrid.Rows.Count - 1)
                 For Each col As DataGridViewColumn In SampleGrid.Columns
                     If col.HeaderText.Equals("pH") Then
                         hasPH = False
@@ -1202,8 +1203,8 @@ Public Class AddResults
                             ' A row without a sample reference is written to the average row, and
                             ' then every sample cell in the column is blanked and locked.
                             If Not hasSampleRef And hasPHResult Then
-                                SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultpHColumn)
-                                updateAverage(SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index))
+                                averageRow.Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultpHColumn)
+                                updateAverage(averageRow.Cells(col.Index))
                             End If
 
                         Next
@@ -1220,8 +1221,8 @@ Public Class AddResults
                             End If
                             Dim hasPotash As Boolean = CSVData.CSVData(i).Values(CSVData.LabResultPColumn) <> ""
                             If Not hasSampleRef And hasPotash Then
-                                SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultPColumn)
-                                updateAverage(SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index))
+                                averageRow.Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultPColumn)
+                                updateAverage(averageRow.Cells(col.Index))
                             End If
                         Next
                     End If
@@ -1237,8 +1238,8 @@ Public Class AddResults
                             End If
                             Dim hasPotassium As Boolean = CSVData.CSVData(i).Values(CSVData.LabResultKColumn) <> ""
                             If Not hasSampleRef And hasPotassium Then
-                                SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultKColumn)
-                                updateAverage(SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index))
+                                averageRow.Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultKColumn)
+                                updateAverage(averageRow.Cells(col.Index))
                             End If
                         Next
                     End If
@@ -1255,8 +1256,8 @@ Public Class AddResults
                             Dim hasMagnesium As Boolean = CSVData.CSVData(i).Values(CSVData.LabResultMgColumn) <> ""
 
                             If Not hasSampleRef And hasMagnesium Then
-                                SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultMgColumn)
-                                updateAverage(SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index))
+                                averageRow.Cells(col.Index).Value = CSVData.CSVData(i).Values(CSVData.LabResultMgColumn)
+                                updateAverage(averageRow.Cells(col.Index))
                             End If
                         Next
                     End If
@@ -1280,8 +1281,8 @@ Public Class AddResults
                             End If
 
                             If Not hasSampleRef AndAlso (hasOMimmediate Or hasOMalternative) Then
-                                SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index).Value = If(hasOMimmediate, CSVData.CSVData(i).Values(CSVData.LabResultOMColumn), CSVData.CSVData(i).Values(CSVData.LabResultOM2Column))
-                                updateAverage(SampleGrid.Rows(SampleGrid.Rows.Count - 1).Cells(col.Index))
+                                averageRow.Cells(col.Index).Value = If(hasOMimmediate, CSVData.CSVData(i).Values(CSVData.LabResultOMColumn), CSVData.CSVData(i).Values(CSVData.LabResultOM2Column))
+                                updateAverage(averageRow.Cells(col.Index))
                             End If
                         Next
                     End If
