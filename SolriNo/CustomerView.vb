@@ -1085,7 +1085,7 @@ Public Class CustomerView
 
         ' The title uses the ACTUAL size rather than the WORKING size shown in the tree, to three
         ' decimals: 12.3456 gives "North (12.346 ha)". A field with no ACTUAL entry shows 0.000.
-        Dim actualSize As FieldSizeDTO = selectedField.FieldSizes.FirstOrDefault(Function(fieldSize As FieldSizeDTO) fieldSize.SizeType.Equals(FieldSizeDTO.SizeTypeEnum.ACTUAL))
+        Dim actualSize As FieldSizeDTO = FieldHandler.GetFieldSize(selectedField, FieldSizeDTO.SizeTypeEnum.ACTUAL)
         Dim fieldBoundarySize As String = If(actualSize Is Nothing, 0.0, actualSize.Size).ToString("0.000")
         Dim formTitle As String = selectedField.Name & " (" & fieldBoundarySize & " ha)"
 

@@ -261,7 +261,7 @@ Partial Public Class MainView
             frmMain.MainLayout1.mainView.tabMain.SelectedTab = frmMain.MainLayout1.mainView.tabFieldRecords
             ' A BoundaryArea size of 12.3456 gives "12.346", so the label reads
             ' "North (12.346 ha)". A field with no BoundaryArea entry shows 0.000.
-            Dim boundaryArea = field.FieldSizes.FirstOrDefault(Function(fieldSize) fieldSize.SizeType.Equals(FieldSizeDTO.SizeTypeEnum.BoundaryArea))
+            Dim boundaryArea = FieldHandler.GetFieldSize(field, FieldSizeDTO.SizeTypeEnum.BoundaryArea)
             Dim fieldArea = If(boundaryArea Is Nothing, 0.0, boundaryArea.Size).ToString("0.000")
             Dim fieldLabel = field.Name + " (" + fieldArea + " ha)"
             frmMain.MainLayout1.mainView.RecordingLayout.showFormView(New AddFieldBoundaryForm(), fieldLabel, New String() {}, False, True)
