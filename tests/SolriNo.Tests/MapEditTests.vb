@@ -456,7 +456,7 @@ Public Class MapEditTests
     Public Sub BoundaryDrawnFromTheFieldMenuIsStoredAsTheWorkingBoundary()
         Dim c = OpenField()
         Try
-            ' A field listed without a size, as a device's sync files it, is offered the form from
+            ' A field listed without a size, as the defs-file import files it, is offered the form from
             ' the zone map menu (answering Yes) and the field menu alike.
             CustomerStoreAPI.GetState().selectedField.FieldSizes.Clear()
             AnswerMessageBox(DialogResult.Yes)
