@@ -170,7 +170,7 @@ Public Class ViewEditResults
 
         Dim response = ExceptionHandling.HandleRequest(Function() BlackBoxAPI.sampleResultControllerApi.GetSampleResultsByFieldId(selectedCustomer.Team.Id, selectedField.Id), Nothing, True, True)
 
-        Return If(response.isSuccessful, response.getData, Nothing)
+        Return If(response.isSuccessful, response.getData, New List(Of SampleResultDTO))
 
     End Function
 
