@@ -924,18 +924,16 @@ Public Class ViewEditResults
         End If
 
         If e.RowIndex >= 0 And e.ColumnIndex >= 0 Then
-            Dim newValue As Object = SampleGrid(e.ColumnIndex, e.RowIndex).Value
             ' initialGridValues is indexed by the same row and column as the grid, so it must have
             ' been taken from the current grid layout.
-            Dim initialValue As Object = initialGridValues(e.RowIndex)(e.ColumnIndex)
-            Dim isChanged = Not Object.Equals(newValue, initialValue)
-            ' isGridChanged follows only the cell just edited, compared with its value from when
-            ' the grid was loaded.
+            Dim isChanged = SampleGrid.Rows.Cast(Of DataGridViewRow).Any(Function(row) row.Cells.Cast(Of DataGridViewCell).Any(Function(cell) Not Object.Equals(cell.Value, initialGridValues(row.Index)(cell.ColumnIndex))))
+            ' isGridChanged is set while any cell differs from its value from when the grid was
+            ' loaded.
             isGridChanged = isChanged
             ' Check table contains contour data first
             If selectedSampleResult.ResultTestItems.Find(Function(ti) ti.TestItem.Category.Equals(TestItemDTO.CategoryEnum.ISOXML)) Is Nothing Then
                 ' Unless the result has ISOXML items, an edited value forces contour maps to be
-                ' built: the box is checked and locked. Restoring the loaded value unchecks and
+                ' built: the box is checked and locked. Restoring every loaded value unchecks and
                 ' unlocks it.
                 CreateContourMapsCheckBox.Enabled = Not isChanged
                 CreateContourMapsCheckBox.Checked = isChanged
@@ -955,7 +953,7 @@ Public Class ViewEditResults
         If Not formLoaded Then Exit Sub
 
         ' Save becomes available when the date differs from the loaded one, when either map option
-        ' is checked, or when the last edited cell differs from its loaded value.
+        ' is checked, or when any cell differs from its loaded value.
         SaveButton.Enabled = (Not ResultDate.Value.Equals(selectedSampleResult.CreationDate) OrElse CreateContourMapsCheckBox.Checked OrElse CreateVRRecommendationsCheckBox.Checked OrElse isGridChanged)
 
     End Sub

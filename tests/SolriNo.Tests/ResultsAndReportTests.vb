@@ -269,6 +269,11 @@ Public Class ResultsAndReportTests
                 Sub(dialog)
                     Dim view = dialog.ResultsPanel.Controls.OfType(Of ViewEditResults)().Single()
                     Type(view.SampleGrid, 0, 1, "5.2")
+                    ' Another cell edited and put back leaves the first edit to be saved.
+                    Dim loaded = CStr(view.SampleGrid.Rows(1).Cells(1).Value)
+                    Type(view.SampleGrid, 1, 1, "7")
+                    Type(view.SampleGrid, 1, 1, loaded)
+                    Assert.True(view.SaveButton.Enabled)
                     view.CreateContourMapsCheckBox.Checked = True
                     view.SaveButton.PerformClick()
                     Application.DoEvents()
