@@ -190,9 +190,14 @@ Public Class frmRestoreData
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
         'get an array of files
         Dim allfiles() As String
+        If Not IO.Directory.Exists("C:\Users\operator\Desktop\sampledata\") Then
+            MessageBox.Show("C:\Users\operator\Desktop\sampledata\ was not found.")
+            Return
+        End If
         allfiles = IO.Directory.GetFiles("C:\Users\operator\Desktop\sampledata\", "*.xml")
 
         Dim outputfolder As String = "C:\Users\operator\Desktop\sampledata\output\"
+        FileHelper.CreateFolder(outputfolder)
         For i = 0 To allfiles.Count - 1
 
             Dim thispwxml As New Alriria.Libraries.PWXML.Win32.PWXML
