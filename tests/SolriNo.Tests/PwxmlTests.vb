@@ -83,6 +83,10 @@ Public Class PwxmlTests
         Assert.Equal("Home Farm", typed.jobs.job(0).site.name)
         Assert.Equal("8", typed.jobs.job(0).operationType.id)
         Assert.Contains(typed.jobs.job(0).records.Items, Function(o) TypeOf o Is AlririaJobXMLJobsJobRecordsContourMap)
+        Dim rates = typed.jobs.job(0).records.Items.OfType(Of AlririaJobXMLJobsJobRecordsVrtPolygons)().Single()
+        Assert.Equal({"Lime", "2.5"}, {rates.vrtRateColumnNames.vrtRateColumnName(0).Value, rates.vrtPolygon(0).vrtRates(0).Value})
+        Assert.Equal("FF8000", typed.jobs.job(0).records.Items.OfType(Of AlririaJobXMLJobsJobRecordsContourMap)().Single().polygon(0).colour)
+        Assert.Equal(2, typed.jobs.job(0).records.Items.OfType(Of AlririaJobXMLJobsJobRecordsPointValues)().Single().pointValue(0).values.Any.Count)
     End Sub
 
     <Fact>

@@ -41,9 +41,6 @@ Public Class AlririaJobXML
         AddArray(xmlOverrides, GetType(AlririaJobXMLJobsJobRecordsContourMapPolygon), "points", "point")
         AddArray(xmlOverrides, GetType(AlririaJobXMLJobsJobRecordsVrtPolygonsVrtPolygon), "points", "point")
         AddArray(xmlOverrides, GetType(AlririaJobXMLJobsJobRecordsVrtPolygonsVrtPolygon), "vrtRates", "rate")
-        ' A rate's text is a number beside its id element, which the serializer can only take as
-        ' string text, so the typed view leaves the rate value out (PWXML reads it).
-        xmlOverrides.Add(GetType(AlririaJobXMLJobsJobRecordsVrtPolygonsVrtPolygonRate), "Value", New XmlAttributes With {.XmlIgnore = True})
         Return New XmlSerializer(GetType(AlririaJobXML), xmlOverrides)
     End Function
 

@@ -40,6 +40,7 @@ Public Class AlririaJobXMLJobsJobRecordsContourMap
         Me.polygonField = New List(Of AlririaJobXMLJobsJobRecordsContourMapPolygon)
     End Sub
 
+    <System.Xml.Serialization.XmlElementAttribute("polygon")> _
     Public Property polygon() As List(Of AlririaJobXMLJobsJobRecordsContourMapPolygon)
         Get
             Return Me.polygonField
@@ -239,6 +240,7 @@ Public Class AlririaJobXMLJobsJobRecordsPointValues
         Me.pointValueField = New List(Of AlririaJobXMLJobsJobRecordsPointValuesPointValue)
     End Sub
 
+    <System.Xml.Serialization.XmlElementAttribute("pointValue")> _
     Public Property pointValue() As List(Of AlririaJobXMLJobsJobRecordsPointValuesPointValue)
         Get
             Return Me.pointValueField
@@ -661,6 +663,7 @@ Public Class AlririaJobXMLJobsJobRecordsVrtPolygons
         End Set
     End Property
 
+    <System.Xml.Serialization.XmlElementAttribute("vrtPolygon")> _
     Public Property vrtPolygon() As List(Of AlririaJobXMLJobsJobRecordsVrtPolygonsVrtPolygon)
         Get
             Return Me.vrtPolygonField
@@ -686,6 +689,7 @@ Public Class AlririaJobXMLJobsJobRecordsVrtPolygonsVrtRateColumnNames
         Me.vrtRateColumnNameField = New List(Of AlririaJobXMLJobsJobRecordsVrtPolygonsVrtRateColumnNamesVrtRateColumnName)
     End Sub
 
+    <System.Xml.Serialization.XmlElementAttribute("vrtRateColumnName")> _
     Public Property vrtRateColumnName() As List(Of AlririaJobXMLJobsJobRecordsVrtPolygonsVrtRateColumnNamesVrtRateColumnName)
         Get
             Return Me.vrtRateColumnNameField
@@ -825,7 +829,7 @@ Public Class AlririaJobXMLJobsJobRecordsVrtPolygonsVrtPolygonRate
 
     Private idField As String
 
-    Private valueField As UShort
+    Private valueField As String
 
     Public Property id() As String
         Get
@@ -837,15 +841,14 @@ Public Class AlririaJobXMLJobsJobRecordsVrtPolygonsVrtPolygonRate
     End Property
 
     ''' <summary>
-    ''' The text is read as UShort, so rates must be whole numbers 0..65535. A fraction or a
-    ''' negative value fails deserialization.
+    ''' The text stands beside the id element, so the serializer takes it only as a string.
     ''' </summary>
     <System.Xml.Serialization.XmlTextAttribute()> _
-    Public Property Value() As UShort
+    Public Property Value() As String
         Get
             Return Me.valueField
         End Get
-        Set(ByVal value As UShort)
+        Set(ByVal value As String)
             Me.valueField = value
         End Set
     End Property
