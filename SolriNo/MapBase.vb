@@ -94,14 +94,23 @@ Public MustInherit Class MapBase
         Map.Left = 0
     End Sub
 
+    ' These handlers' signatures differ from their events', so each is kept as one delegate:
+    ' RemoveHandler with a new AddressOf of such a handler would remove nothing.
+    Private ReadOnly mapClickHandler As EventHandler = AddressOf Map_Click
+    Private ReadOnly mapMouseUpHandler As MouseEventHandler = AddressOf Map_OnMouseUp
+    Private ReadOnly mapMouseClickMoveHandler As MouseEventHandler = AddressOf Map_OnMouseClickMove
+    Private ReadOnly mapMouseMoveHandler As MouseEventHandler = AddressOf Map_OnMouseMove
+    Private ReadOnly mapMarkerClickHandler As MarkerClick = AddressOf Map_MarkerClick
+    Private ReadOnly mapMarkerDoubleClickHandler As MouseEventHandler = AddressOf Map_MarkerDoubleClick
+
     Public Sub InitEvents()
-        AddHandler Map.Click, AddressOf Map_Click
-        AddHandler Map.MouseUp, AddressOf Map_OnMouseUp
+        AddHandler Map.Click, mapClickHandler
+        AddHandler Map.MouseUp, mapMouseUpHandler
         AddHandler Map.MouseDown, AddressOf Map_OnMouseDown
-        AddHandler Map.MouseMove, AddressOf Map_OnMouseClickMove
-        AddHandler Map.MouseMove, AddressOf Map_OnMouseMove
-        AddHandler Map.OnMarkerClick, AddressOf Map_MarkerClick
-        AddHandler Map.MouseDoubleClick, AddressOf Map_MarkerDoubleClick
+        AddHandler Map.MouseMove, mapMouseClickMoveHandler
+        AddHandler Map.MouseMove, mapMouseMoveHandler
+        AddHandler Map.OnMarkerClick, mapMarkerClickHandler
+        AddHandler Map.MouseDoubleClick, mapMarkerDoubleClickHandler
         AddHandler Map.OnMarkerEnter, AddressOf Map_MarkerEnter
         AddHandler Map.OnMarkerLeave, AddressOf Map_MarkerLeave
         AddHandler Map.OnMapDrag, AddressOf Map_Drag
@@ -135,12 +144,13 @@ Public MustInherit Class MapBase
     End Sub
 
     Public Sub DestroyEvents()
-        RemoveHandler Map.MouseUp, AddressOf Map_OnMouseUp
+        RemoveHandler Map.Click, mapClickHandler
+        RemoveHandler Map.MouseUp, mapMouseUpHandler
         RemoveHandler Map.MouseDown, AddressOf Map_OnMouseDown
-        RemoveHandler Map.MouseMove, AddressOf Map_OnMouseClickMove
-        RemoveHandler Map.MouseMove, AddressOf Map_OnMouseMove
-        RemoveHandler Map.OnMarkerClick, AddressOf Map_MarkerClick
-        RemoveHandler Map.MouseDoubleClick, AddressOf Map_MarkerDoubleClick
+        RemoveHandler Map.MouseMove, mapMouseClickMoveHandler
+        RemoveHandler Map.MouseMove, mapMouseMoveHandler
+        RemoveHandler Map.OnMarkerClick, mapMarkerClickHandler
+        RemoveHandler Map.MouseDoubleClick, mapMarkerDoubleClickHandler
         RemoveHandler Map.OnMarkerEnter, AddressOf Map_MarkerEnter
         RemoveHandler Map.OnMarkerLeave, AddressOf Map_MarkerLeave
         RemoveHandler Map.OnMapDrag, AddressOf Map_Drag
