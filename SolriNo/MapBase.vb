@@ -1299,9 +1299,12 @@ Public MustInherit Class MapBase
 
         Dim point As GMap.NET.PointLatLng
         Dim pointList As New List(Of PointLatLng)
+        Dim noOfRowsToSkip As Integer = csvtemplate.NoOfRowsToSkip
 
         For Each csvDataString As CSVRowString In CSVData.CSVDataString
-            If csvtemplate.LatitudeColumn < csvDataString.Values.Count And csvtemplate.LongitudeColumn < csvDataString.Values.Count Then
+            ' As for points, the first NoOfRowsToSkip rows and an unmapped (-1) column are ignored.
+            If noOfRowsToSkip <= 0 AndAlso csvtemplate.LatitudeColumn < csvDataString.Values.Count And csvtemplate.LongitudeColumn < csvDataString.Values.Count _
+                AndAlso Not csvtemplate.LatitudeColumn = -1 AndAlso Not csvtemplate.LongitudeColumn = -1 Then
                 point = New PointLatLng()
 
                 point.Lng = Convert.ToDouble(csvDataString.Values(csvtemplate.LongitudeColumn))
@@ -1322,6 +1325,7 @@ Public MustInherit Class MapBase
                     maxY = Math.Max(point.Lat, maxY)
                 End If
             End If
+            noOfRowsToSkip -= 1
         Next
 
         Dim boundaryPen As System.Drawing.Pen

@@ -151,7 +151,7 @@ Public Class DataExchangeTests
     Public Sub CsvBoundaryImportStoresTheFieldBoundaryAndSavesTheTemplate()
         Dim folder = TempFolder("exchange")
         Dim csv = Path.Combine(folder, "boundary.csv")
-        File.WriteAllLines(csv, {"lat,lon"}.Concat(Square(-1.0).Select(Function(p) Invariant(p.Item2) & "," & Invariant(p.Item1))))
+        File.WriteAllLines(csv, {"lat,lon", "exported,today"}.Concat(Square(-1.0).Select(Function(p) Invariant(p.Item2) & "," & Invariant(p.Item1))))
         Dim c = OpenField()
         Try
             ClickTile(New ImportView().CSVFileButton)
@@ -159,11 +159,15 @@ Public Class DataExchangeTests
             pick.FilenameText.Text = csv
             pick.DataTypeListBox.SelectedIndex = Array.IndexOf(CSVFileSelect.FileTypes, CSVFileType.Boundary)
             pick.FirstRowAsHeaderCheckBox.Checked = True
+            pick.RowsToSkipNumeric.Value = 1
             c.Wizard.NextButton.PerformClick()
             Application.DoEvents()
             Dim options = c.Wizard.Controls.OfType(Of CSVFileSelectOptions)().Single()
             options.LongitudeComboBox.SelectedIndex = 2
             options.LatitudeComboBox.SelectedIndex = 1
+            ' The preview leaves out the row to skip.
+            options.PreviewButton.PerformClick()
+            Assert.False(options.ErrorLabel.Visible, options.ErrorLabel.Text)
             options.FieldBoundaryRadioButton.Checked = True
             options.SaveTemplateCheckBox.Checked = True
             options.TemplateNameText.Text = "Lat first"
