@@ -1368,7 +1368,7 @@ Public MustInherit Class MapBase
         Dim firstPoint As Boolean = True
         Dim pointList = New List(Of PointLatLng)
         Dim markerNumber As Integer = 1
-        Dim noOfRowsToSkip As Short = csvtemplate.NoOfRowsToSkip
+        Dim noOfRowsToSkip As Integer = csvtemplate.NoOfRowsToSkip
 
         Dim minX As Double
         Dim minY As Double

@@ -74,6 +74,31 @@ Public Class DataImportTests
     End Sub
 
     <Fact>
+    Public Sub CsvYieldFileLongerThan32767RowsIsPreviewed()
+        Dim c = DataExchangeTests.OpenField()
+        Try
+            ' A yield monitor logs a row a second, so a day's file runs past 32767 rows.
+            Dim corner = DataExchangeTests.Square(-1.0)(0)
+            Dim csv = Path.Combine(TempFolder("exchange"), "yield.csv")
+            File.WriteAllLines(csv, Enumerable.Repeat(DataExchangeTests.Invariant(corner.Item1 + 0.0002) & "," & DataExchangeTests.Invariant(corner.Item2 + 0.0001) & ",9.75,8.5,14.5,101", 32800))
+            DataExchangeTests.ClickTile(New ImportView().CSVFileButton)
+            Dim pick = c.Wizard.FormPanel.Controls.OfType(Of CSVFileSelect)().Single()
+            pick.FilenameText.Text = csv
+            pick.DataTypeListBox.SelectedIndex = Array.IndexOf(CSVFileSelect.FileTypes, CSVFileType.YieldValues)
+            c.Wizard.NextButton.PerformClick()
+            Application.DoEvents()
+            Dim options = c.Wizard.Controls.OfType(Of CSVFileSelectOptions)().Single()
+            For i = 0 To 5
+                CType(options.Controls.Find({"Longitude", "Latitude", "WetYield", "DryYield", "Moisture", "Altitude"}(i) & "ComboBox", True).Single(), ComboBox).SelectedIndex = i + 1
+            Next
+            options.PreviewButton.PerformClick()
+            Assert.False(options.ErrorLabel.Visible, options.ErrorLabel.Text)
+        Finally
+            c.Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CsvPhImportStoresTheSampleJobAndFilesThePhValues()
         Dim c = DataExchangeTests.OpenField()
         Try
