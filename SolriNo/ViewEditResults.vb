@@ -926,17 +926,16 @@ Public Class ViewEditResults
         If e.RowIndex >= 0 And e.ColumnIndex >= 0 Then
             ' initialGridValues is indexed by the same row and column as the grid, so it must have
             ' been taken from the current grid layout.
-            Dim isChanged = SampleGrid.Rows.Cast(Of DataGridViewRow).Any(Function(row) row.Cells.Cast(Of DataGridViewCell).Any(Function(cell) Not Object.Equals(cell.Value, initialGridValues(row.Index)(cell.ColumnIndex))))
             ' isGridChanged is set while any cell differs from its value from when the grid was
             ' loaded.
-            isGridChanged = isChanged
+            isGridChanged = SampleGrid.Rows.Cast(Of DataGridViewRow).Any(Function(row) row.Cells.Cast(Of DataGridViewCell).Any(Function(cell) Not Object.Equals(cell.Value, initialGridValues(row.Index)(cell.ColumnIndex))))
             ' Check table contains contour data first
             If selectedSampleResult.ResultTestItems.Find(Function(ti) ti.TestItem.Category.Equals(TestItemDTO.CategoryEnum.ISOXML)) Is Nothing Then
                 ' Unless the result has ISOXML items, an edited value forces contour maps to be
                 ' built: the box is checked and locked. Restoring every loaded value unchecks and
                 ' unlocks it.
-                CreateContourMapsCheckBox.Enabled = Not isChanged
-                CreateContourMapsCheckBox.Checked = isChanged
+                CreateContourMapsCheckBox.Enabled = Not isGridChanged
+                CreateContourMapsCheckBox.Checked = isGridChanged
             End If
         End If
         EnableSaveButton()
