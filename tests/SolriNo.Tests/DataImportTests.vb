@@ -18,6 +18,16 @@ Public Class DataImportTests
         Dim rows = values.Select(Function(v, i) v.Replace("LON", DataExchangeTests.Invariant(corner.Item1 + 0.0002 * (i + 1))).Replace("LAT", DataExchangeTests.Invariant(corner.Item2 + 0.0001 * (i + 1))))
         Dim csv = Path.Combine(TempFolder("exchange"), "data.csv")
         File.WriteAllLines(csv, {header}.Concat(rows))
+        OpenCsvOptions(c, type, csv, columns)
+        c.Wizard.NextButton.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the CSV tile's column page on the file (a header first) as the type, with the columns
+    ''' chosen in order (first column 0).
+    ''' </summary>
+    Private Shared Function OpenCsvOptions(c As DataExchangeTests.Opened, type As CSVFileType, csv As String, columns As String()) As CSVFileSelectOptions
         DataExchangeTests.ClickTile(New ImportView().CSVFileButton)
         Dim pick = c.Wizard.FormPanel.Controls.OfType(Of CSVFileSelect)().Single()
         pick.FilenameText.Text = csv
@@ -29,9 +39,8 @@ Public Class DataImportTests
         For i = 0 To columns.Length - 1
             CType(options.Controls.Find(columns(i) & "ComboBox", True).Single(), ComboBox).SelectedIndex = i + 1
         Next
-        c.Wizard.NextButton.PerformClick()
-        Application.DoEvents()
-    End Sub
+        Return options
+    End Function
 
     ''' <summary>The point-value files the inbox filed in the company's completed folder.</summary>
     Private Shared Function CompletedFiles() As List(Of String)
@@ -80,17 +89,8 @@ Public Class DataImportTests
             ' A yield monitor logs a row a second, so a day's file runs past 32767 rows.
             Dim corner = DataExchangeTests.Square(-1.0)(0)
             Dim csv = Path.Combine(TempFolder("exchange"), "yield.csv")
-            File.WriteAllLines(csv, Enumerable.Repeat(DataExchangeTests.Invariant(corner.Item1 + 0.0002) & "," & DataExchangeTests.Invariant(corner.Item2 + 0.0001) & ",9.75,8.5,14.5,101", 32800))
-            DataExchangeTests.ClickTile(New ImportView().CSVFileButton)
-            Dim pick = c.Wizard.FormPanel.Controls.OfType(Of CSVFileSelect)().Single()
-            pick.FilenameText.Text = csv
-            pick.DataTypeListBox.SelectedIndex = Array.IndexOf(CSVFileSelect.FileTypes, CSVFileType.YieldValues)
-            c.Wizard.NextButton.PerformClick()
-            Application.DoEvents()
-            Dim options = c.Wizard.Controls.OfType(Of CSVFileSelectOptions)().Single()
-            For i = 0 To 5
-                CType(options.Controls.Find({"Longitude", "Latitude", "WetYield", "DryYield", "Moisture", "Altitude"}(i) & "ComboBox", True).Single(), ComboBox).SelectedIndex = i + 1
-            Next
+            File.WriteAllLines(csv, {"lon,lat,wet,dry,moisture,alt"}.Concat(Enumerable.Repeat(DataExchangeTests.Invariant(corner.Item1 + 0.0002) & "," & DataExchangeTests.Invariant(corner.Item2 + 0.0001) & ",9.75,8.5,14.5,101", 32800)))
+            Dim options = OpenCsvOptions(c, CSVFileType.YieldValues, csv, {"Longitude", "Latitude", "WetYield", "DryYield", "Moisture", "Altitude"})
             options.PreviewButton.PerformClick()
             Assert.False(options.ErrorLabel.Visible, options.ErrorLabel.Text)
         Finally
